@@ -1,0 +1,50 @@
+Partial Class frmBetsutojiHyoshi
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuBetsutojiHyoshi As System.Windows.Forms.MenuStrip
+    Friend WithEvents tlbBetsutojiHyoshi As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlbBtnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents pnlShadow As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents pnlTitleBack As System.Windows.Forms.Panel
+    Friend WithEvents pnlShinseiKubun As System.Windows.Forms.Panel
+    Friend WithEvents chkHanToku_Gyoshu_Koshin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkGyoshu_Koshin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHanToku_Koshin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHanToku_Gyoshu As System.Windows.Forms.CheckBox
+    Friend WithEvents chkKoshin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkGyoshuTsuika As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHanTokuShinki As System.Windows.Forms.CheckBox
+    Friend WithEvents chkKyokaGaeShinki As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShinki As System.Windows.Forms.CheckBox
+    Friend WithEvents lblShinseiKubun As System.Windows.Forms.Label
+    Friend WithEvents pnlHenkoJiko As System.Windows.Forms.Panel
+    Friend WithEvents chkKessan As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShiyonin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShihainin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkYakuin As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShihon As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOffice As System.Windows.Forms.CheckBox
+    Friend WithEvents lblHenkoJiko As System.Windows.Forms.Label
+    Friend WithEvents chkOffice_Tel As System.Windows.Forms.CheckBox
+    Friend WithEvents chkKokka As System.Windows.Forms.CheckBox
+    Friend WithEvents chkJigyonushi As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOffice_DelGyosyu As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOffice_AddGyosyu As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOffice_Del As System.Windows.Forms.CheckBox
+    Friend WithEvents chkOffice_New As System.Windows.Forms.CheckBox
+End Class

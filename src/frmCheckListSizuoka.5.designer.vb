@@ -1,0 +1,66 @@
+Partial Class frmCheckListSizuoka
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents chkDenki_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents chkYane_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents chkIshi_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkTobiDoko_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents chkSakan_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDaiku_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents chkDoboku_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkKenchiku_Han As System.Windows.Forms.CheckBox
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblToku As System.Windows.Forms.Label
+    Friend WithEvents lblHan As System.Windows.Forms.Label
+    Friend WithEvents lblSeiso As System.Windows.Forms.Label
+    Friend WithEvents lblShobo As System.Windows.Forms.Label
+    Friend WithEvents lblSuido As System.Windows.Forms.Label
+    Friend WithEvents lblTategu As System.Windows.Forms.Label
+    Friend WithEvents mnuSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblSakusei As System.Windows.Forms.Label
+    Friend WithEvents lblZoen As System.Windows.Forms.Label
+    Friend WithEvents lblDenkiTsushin As System.Windows.Forms.Label
+    Friend WithEvents lblNetsuZetsuen As System.Windows.Forms.Label
+    Friend WithEvents lblKikaiKigu As System.Windows.Forms.Label
+    Friend WithEvents lblNaiso As System.Windows.Forms.Label
+    Friend WithEvents lblBosui As System.Windows.Forms.Label
+    Friend WithEvents lblToso As System.Windows.Forms.Label
+    Friend WithEvents lblGlass As System.Windows.Forms.Label
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblBankin As System.Windows.Forms.Label
+    Friend WithEvents mnuKyokaShinseiHyoshi As System.Windows.Forms.MenuStrip
+    Friend WithEvents lblShunsetsu As System.Windows.Forms.Label
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents pnlKyokaGyoshu As System.Windows.Forms.Panel
+    Friend WithEvents lblHoso As System.Windows.Forms.Label
+    Friend WithEvents lblTekkin As System.Windows.Forms.Label
+    Friend WithEvents lblKoKozobutsu As System.Windows.Forms.Label
+    Friend WithEvents lblTile As System.Windows.Forms.Label
+    Friend WithEvents lblKan As System.Windows.Forms.Label
+    Friend WithEvents lblDenki As System.Windows.Forms.Label
+    Friend WithEvents lblYane As System.Windows.Forms.Label
+    Friend WithEvents lblIshi As System.Windows.Forms.Label
+    Friend WithEvents lblTobiDoko As System.Windows.Forms.Label
+    Friend WithEvents lblSakan As System.Windows.Forms.Label
+    Friend WithEvents lblDaiku As System.Windows.Forms.Label
+    Friend WithEvents lblKenchiku As System.Windows.Forms.Label
+    Friend WithEvents lblDoboku As System.Windows.Forms.Label
+    Friend WithEvents lblKubun As System.Windows.Forms.Label
+    Friend WithEvents lblKyokaGyoshu As System.Windows.Forms.Label
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlSennin As System.Windows.Forms.Panel
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents pnlKeiei As System.Windows.Forms.Panel
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents pnlDate As System.Windows.Forms.Panel
+    Friend WithEvents lblDate As System.Windows.Forms.Label
+    Friend WithEvents txtSubmitDate As System.Windows.Forms.TextBox
+    Friend WithEvents pnlKikanKeisan As System.Windows.Forms.Panel
+
+End Class

@@ -1,0 +1,498 @@
+Imports ADODB
+
+Partial Public Class frmGijutsuShokuinIchiran
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' DataGridView用 最終入力行の取得
+    ''' </summary>
+    ''' <returns>最終行(1スタート)</returns>
+    Private Function GetLastInputRow() As Integer
+        Dim lastRow As Integer
+        Dim isExistData As Boolean = False
+
+        Try
+            lastRow = -1
+
+            ' Scans from the bottom and stops at the first row with any input, so blank rows
+            ' between entries still count. Example: input in rows 0 and 3 with rows 1 and 2 blank
+            ' returns 4.
+            For i As Integer = dgvGijutsuShokuinData.Rows.Count - 1 To 0 Step -1
+                For j As Integer = 0 To dgvGijutsuShokuinData.Columns.Count - 1
+                    Dim col As Integer = GetColNum(dgvGijutsuShokuinData.Columns.Item(j).Name, dgvGijutsuShokuinData)
+                    'チェックボックス(専門の化学物質のチェック）の時
+                    Select Case dgvGijutsuShokuinData.Columns.Item(j).Name
+                        ' Columns 6 and 7 are the check columns. Load writes "1" for checked and
+                        ' "2" for anything else, so only "1" counts as input here. A row holding
+                        ' only "2" values counts as empty.
+                        Case 6, 7
+                            If Not dgvGijutsuShokuinData.Item(col, i).Value Is Nothing Then
+                                If CStr(dgvGijutsuShokuinData.Item(col, i).Value) = "1" Then
+                                    isExistData = True
+                                End If
+                            End If
+                        Case Else
+                            If (Not dgvGijutsuShokuinData.Item(col, i).Value Is Nothing) AndAlso dgvGijutsuShokuinData.Item(col, i).Value.ToString.Length > 0 Then
+                                isExistData = True
+                            End If
+                    End Select
+
+                    If isExistData Then Exit For
+                Next
+
+                If isExistData Then
+                    lastRow = i
+                    Exit For
+                End If
+            Next
+
+            ' The result is 1-based: 0 means no row has input, and otherwise it is the index plus
+            ' one. An exception also yields 0, because the Catch leaves the return value at its
+            ' default.
+            If lastRow < 0 Then
+                Return 0
+            Else
+                Return lastRow + 1
+            End If
+        Catch ex As Exception
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 一覧表データ(証明者関連）を読み込む
+    ''' </summary>
+    Private Function LoadIchiranShomeishaData() As Boolean
+        Try
+            'カーソルをビジー状態にする
+            Cursor.Current = Cursors.WaitCursor
+
+            ' gstrDataPath is set before locking, which suggests the lock and open calls read it.
+            ' The same assignment precedes each lock in this form.
+            gstrDataPath = DataFolderPath
+
+            '技術者一覧用DB ロック
+            Dim nInitResult As Long = LockPrefCustomMDB()
+            ' A result of 0 or less means the lock was not taken. The loop asks again until the
+            ' lock succeeds or the user cancels, and it returns False on cancel.
+            If nInitResult <= 0 Then
+                Do
+                    Dim ret As DialogResult = MessageBox.Show("審査基準日、証明者のデータベースに接続できません。再接続を行いますか？　", "データ読込", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                    If ret <> Windows.Forms.DialogResult.OK Then
+                        UnLockPrefCustomMDB()
+                        Cursor.Current = Cursors.Default
+                        Return False
+                    End If
+                    nInitResult = LockPrefCustomMDB()
+                    If nInitResult > 0 Then Exit Do
+                Loop
+            End If
+
+            ' Every exit after this point closes the connection and releases the lock before
+            ' returning, so other users of the shared database are not blocked.
+            If OpenDBPrefCustom() = False Then
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Return False
+            End If
+
+            'Recordset オブジェクトを生成
+            Dim rs As New Recordset
+            Dim strSQL As String
+
+            Dim DataFileID As Double
+            DataFileID = GetDataFileID() 'リリース後追加 20110308 MOD   Catで条件を付ける
+
+            Dim DataFileIDStr As String
+            DataFileIDStr = mdlRegConst.DataFileIDStr
+
+            ' Only UseID 1 and UseID 2 have a WHERE section here. Any other value exits, and Exit
+            ' Function returns the Boolean default False.
+            If mdlRegConst.UseID = 1 OrElse mdlRegConst.UseID = 2 Then
+                strSQL = "SELECT * FROM tKAN_001_002_GIJUTSUSHOKUIN_MAIN" & mdlRegConst.MakeWHERESection(DataFileIDStr) & " AND disabled = 0"
+                strSQL &= "  ORDER BY vno"
+                rs.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
+            Else
+                CloseDBPrefCustom()
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Exit Function
+            End If
+
+            ' Only the lowest vno row is read. An empty result leaves the text boxes unchanged and
+            ' still returns True.
+            If (rs.BOF = False And rs.EOF = False) Then
+
+                rs.MoveFirst()
+
+                If IsDBNull(rs.Fields(tFld_ReviewDate).Value) = False Then
+                    txtReviewDate.Text = ConvertToDateFromNum(CStr(rs.Fields(tFld_ReviewDate).Value), False, False, False)
+                End If
+
+                If IsDBNull(rs.Fields(tFld_Shomeisha).Value) = False Then
+                    txtShomeisha.Text = CStr(rs.Fields(tFld_Shomeisha).Value)
+                End If
+
+                If IsDBNull(rs.Fields(tFld_CorpName).Value) = False Then
+                    txtCorpName.Text = CStr(rs.Fields(tFld_CorpName).Value)
+                End If
+
+                If IsDBNull(rs.Fields(tFld_Yakusyoku).Value) = False Then
+                    txtYakusyoku.Text = CStr(rs.Fields(tFld_Yakusyoku).Value)
+                End If
+
+                If IsDBNull(rs.Fields(tFld_Address).Value) = False Then
+                    txtAddress.Text = CStr(rs.Fields(tFld_Address).Value)
+                End If
+
+            End If
+
+            ' Close order is recordset, then connection, then lock, so the lock is held for the
+            ' whole read.
+            rs.Close()
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+
+            Return True
+        Catch ex As Exception
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 一覧表データ(証明者関連）を保存する
+    ''' </summary>
+    Private Function SaveIchiranShomeisha() As Boolean
+        Dim blnAddNew As Boolean
+        Try
+            'カーソルをビジー状態にする
+            Cursor.Current = Cursors.WaitCursor
+
+            gstrDataPath = DataFolderPath
+
+            '技術者一覧用DB ロック
+            Dim numInitResult As Long = LockPrefCustomMDB()
+            If numInitResult <= 0 Then
+                Do
+                    Dim ret As DialogResult = MessageBox.Show("審査基準日、証明者のデータベースに接続できません。再接続を行いますか？　", "データ保存", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                    If ret <> Windows.Forms.DialogResult.OK Then
+                        UnLockPrefCustomMDB()
+                        Cursor.Current = Cursors.Default
+                        Return False
+                    End If
+                    numInitResult = LockPrefCustomMDB()
+                    If numInitResult > 0 Then Exit Do
+                Loop
+            End If
+
+            If OpenDBPrefCustom() = False Then
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Return False
+            End If
+
+            'Recordset オブジェクトを生成
+            Dim rs As New Recordset
+            Dim strSQL As String
+
+            Dim DataFileID As Double
+            DataFileID = GetDataFileID()
+
+            Dim DataFileIDStr As String
+            DataFileIDStr = mdlRegConst.DataFileIDStr
+
+            If mdlRegConst.UseID = 1 OrElse mdlRegConst.UseID = 2 Then
+                strSQL = "SELECT * FROM tKAN_001_002_GIJUTSUSHOKUIN_MAIN" & mdlRegConst.MakeWHERESection(DataFileIDStr) & " AND disabled = 0"
+                rs.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+            Else
+                CloseDBPrefCustom()
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Exit Function
+            End If
+
+            ' Only the first matching row is edited, and a new row is added only when none exists.
+            ' More than one enabled row for the same file leaves the others untouched.
+            If (rs.BOF = False And rs.EOF = False) Then
+                'データが既にある場合
+                blnAddNew = False
+                rs.MoveFirst()
+            Else
+                'データがない場合
+                blnAddNew = True
+                rs.AddNew()
+            End If
+
+            ' Each Update(field, value) call saves that field at once. After AddNew, the first
+            ' call creates the row, and later calls change the same record.
+            rs.Update("disabled", 0)
+            rs.Update("CustomerID", CustID)
+
+            ' UseID 1 and UseID 2 keep their file identifiers in separate columns (DataFileID* and
+            ' DataFileID*_KY). The column written must match the UseID the WHERE clause was built
+            ' from.
+            If mdlRegConst.UseID = 1 Then
+                rs.Update("DataFileID", DataFileID)
+                rs.Update("DataFileIDStr", DataFileIDStr)
+            ElseIf mdlRegConst.UseID = 2 Then    '2012/07/04
+                rs.Update("DataFileID_KY", DataFileID)
+                rs.Update("DataFileIDStr_KY", DataFileIDStr)
+            Else
+                CloseDBPrefCustom()
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Return False
+            End If
+
+            ' A blank or unreadable date is stored as NULL rather than failing the save.
+            If IsDate2(Trim(txtReviewDate.Text)) Then
+                rs.Update(tFld_ReviewDate, CDate2(Trim(txtReviewDate.Text)))
+            Else
+                rs.Update(tFld_ReviewDate, DBNull.Value)
+            End If
+
+            UpdateData(rs, tFld_Shomeisha, txtShomeisha.Text)
+            UpdateData(rs, tFld_CorpName, txtCorpName.Text)
+            UpdateData(rs, tFld_Yakusyoku, txtYakusyoku.Text)
+            UpdateData(rs, tFld_Address, txtAddress.Text)
+
+            rs.Update("RecordUpdate", Now)
+            ' InetCheckDate is cleared only on a new row. Existing rows keep their value while
+            ' RecordUpdate is stamped on every save.
+            If blnAddNew Then
+                rs.Update("InetCheckDate", DBNull.Value)
+            End If
+
+
+            rs.Close()
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+
+            Return True
+        Catch ex As Exception
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 技術者一覧データを読み込む
+    ''' </summary>
+    Private Function LoadGijutsuShokuinIchiranData() As Boolean
+
+        Try
+
+            Dim bFinalProc As Boolean = False
+            ' bError is True on success and is what the function returns. It turns False when the
+            ' user gives up on the lock, the database cannot be opened, or UseID is not 1 or 2.
+            Dim bError As Boolean = True
+            Dim j As Integer
+            Dim nA As Integer
+            Dim nRow As Integer
+            Dim nRowMax As Integer
+
+
+            'カーソルをビジー状態にする
+            Cursor.Current = Cursors.WaitCursor
+
+            gstrDataPath = DataFolderPath
+
+            '技術者一覧用DB ロック
+            Dim numInitResult As Long
+            numInitResult = LockPrefCustomMDB()
+            If numInitResult <= 0 Then
+                Do
+                    Dim ret As DialogResult = MessageBox.Show("一覧表のデータベースに接続できません。再接続を行いますか？　", "データ読込", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                    If ret <> Windows.Forms.DialogResult.OK Then
+                        UnLockPrefCustomMDB()
+                        bFinalProc = True
+                        bError = False
+                        Exit Do
+                    End If
+                    numInitResult = LockPrefCustomMDB()
+                    If numInitResult > 0 Then Exit Do
+                Loop
+            End If
+
+            '入力最終行のチェック
+            nRowMax = 10
+            nRow = 1
+
+
+            If bFinalProc = False Then
+
+                If OpenDBPrefCustom() = False Then
+                    UnLockPrefCustomMDB()
+                    bError = False
+                End If
+
+                If bError Then
+                    'Recordset オブジェクトを生成
+                    Dim rs As New Recordset
+                    Dim strSQL As String
+
+                    Dim DataFileID As Double
+                    DataFileID = GetDataFileID()
+
+                    Dim DataFileIDStr As String
+                    DataFileIDStr = mdlRegConst.DataFileIDStr
+
+                    If mdlRegConst.UseID = 1 OrElse mdlRegConst.UseID = 2 Then
+
+                        'リリース後修正 20120703 MOD START
+                        strSQL = "SELECT * FROM tKAN_001_002_GIJUTSUSHOKUIN_SUB" & mdlRegConst.MakeWHERESection(DataFileIDStr) & " AND disabled = 0"
+                        strSQL &= " ORDER BY vno"
+                        rs.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
+                        'リリース後修正 20120703 MOD  END
+                    Else
+                        CloseDBPrefCustom()
+                        UnLockPrefCustomMDB()
+                        bError = False
+                    End If
+
+                    If bError Then
+
+                        If (rs.BOF = False And rs.EOF = False) Then
+
+                            rs.MoveFirst()
+
+                            Do Until rs.EOF
+
+                                '行を追加
+                                dgvGijutsuShokuinData.Rows.Add()
+
+                                ' データセット
+                                For j = 0 To dgvGijutsuShokuinData.Columns.Count - 1
+                                    ' Rows.Add leaves the grid's blank new-row entry last, so
+                                    ' Count - 2 is the row just added. Writing to Count - 1 would
+                                    ' fill the new-row entry instead.
+                                    With dgvGijutsuShokuinData.Rows.Item(dgvGijutsuShokuinData.Rows.Count - 2)
+                                        ' Columns are matched by Name against the numbers 0 to 14,
+                                        ' so each column's Name must be its position number. A
+                                        ' column with any other name is skipped and left empty.
+                                        Select Case dgvGijutsuShokuinData.Columns.Item(j).Name
+                                            Case 0 'ページ
+                                                If IsDBNull(rs.Fields(tFld_Page).Value) = False Then
+                                                    If IsNumeric(rs.Fields(tFld_Page).Value) = True Then
+                                                        .Cells(j).Value = CInt((rs.Fields(tFld_Page).Value))
+                                                    End If
+                                                End If
+                                            Case 1 'No
+                                                If IsDBNull(rs.Fields(tFld_No).Value) = False Then
+                                                    If IsNumeric(rs.Fields(tFld_No).Value) = True Then
+                                                        .Cells(j).Value = CInt((rs.Fields(tFld_No).Value))
+                                                    End If
+                                                End If
+                                            Case 2 '氏名
+                                                If IsDBNull(rs.Fields(tFld_Name).Value) = False Then .Cells(j).Value = CStr((rs.Fields(tFld_Name).Value))
+                                            Case 3 '生年月日
+                                                If IsDBNull(rs.Fields(tFld_Birthday).Value) = False Then .Cells(j).Value = ConvertToDateFromNumShort(CStr(rs.Fields(tFld_Birthday).Value))
+                                            Case 4 '学校、学科
+                                                If IsDBNull(rs.Fields(tFld_School_Gakka).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_School_Gakka).Value)
+                                            Case 5 '卒業年月
+                                                If IsDBNull(rs.Fields(tFld_SotsugyoDate).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_SotsugyoDate).Value)
+                                            Case 6 '専門の化学物質
+                                                If IsDBNull(rs.Fields(tFld_SenmonComp).Value) = False Then
+                                                    ' Any stored value other than 1, including 0, shows
+                                                    ' as "2". A non-numeric value makes CInt throw,
+                                                    ' which ends the load through the Catch with False.
+                                                    If CInt(rs.Fields(tFld_SenmonComp).Value) = 1 Then
+                                                        .Cells(j).Value = "1"
+                                                    Else
+                                                        .Cells(j).Value = "2"
+                                                    End If
+                                                End If
+                                            Case 7 '専門の題目
+                                                If IsDBNull(rs.Fields(tFld_SenmonTitle).Value) = False Then
+                                                    If CInt(rs.Fields(tFld_SenmonTitle).Value) = 1 Then
+                                                        .Cells(j).Value = "1"
+                                                    Else
+                                                        .Cells(j).Value = "2"
+                                                    End If
+                                                End If
+                                            Case 8 '経験年数 凝集沈殿
+                                                If IsDBNull(rs.Fields(tFld_GyoshuCode0).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_GyoshuCode0).Value)
+                                            Case 9 '経験年数　薬品沈殿
+                                                If IsDBNull(rs.Fields(tFld_ShikakuCode0).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_ShikakuCode0).Value)
+                                            Case 10 '経験年数 ろ過
+                                                If IsDBNull(rs.Fields(tFld_KeikenNensu0).Value) = False Then
+                                                    ' A non-numeric year count leaves the cell empty
+                                                    ' instead of failing the load.
+                                                    If IsNumeric(rs.Fields(tFld_KeikenNensu0).Value) = True Then
+                                                        .Cells(j).Value = CInt((rs.Fields(tFld_KeikenNensu0).Value))
+                                                    End If
+                                                End If
+                                            Case 11 '工業用水の浄水、沈殿
+                                                If IsDBNull(rs.Fields(tFld_GyoshuCode1).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_GyoshuCode1).Value)
+                                            Case 12 '工業用水の浄水、ろ過
+                                                If IsDBNull(rs.Fields(tFld_ShikakuCode1).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_ShikakuCode1).Value)
+                                            Case 13 '工業用水の浄水、経験年数
+                                                If IsDBNull(rs.Fields(tFld_KeikenNensu1).Value) = False Then
+                                                    If IsNumeric(rs.Fields(tFld_KeikenNensu1).Value) = True Then
+                                                        .Cells(j).Value = CInt((rs.Fields(tFld_KeikenNensu1).Value))
+                                                    End If
+                                                End If
+                                            Case 14 '備考
+                                                If IsDBNull(rs.Fields(tFld_Biko).Value) = False Then .Cells(j).Value = CStr(rs.Fields(tFld_Biko).Value)
+                                        End Select
+
+                                        ' 2012.05.29 
+                                        ' 改行コードの整理を行う
+                                        If .Cells(j).Value IsNot Nothing Then
+                                            ' Stored text may break lines with a bare LF. Cells
+                                            ' get CrLf so the breaks show as line breaks.
+                                            If (.Cells(j).Value.ToString.IndexOf(ControlChars.Lf) >= 0) Then
+                                                .Cells(j).Value = Replace(.Cells(j).Value.ToString, ControlChars.Lf, ControlChars.CrLf)
+                                            End If
+                                        End If
+                                    End With
+                                Next
+
+                                '読込後処理
+                                rs.MoveNext()
+                                nRow += 1
+                            Loop
+
+                        End If
+
+                        rs.Close()
+                        CloseDBPrefCustom()
+                        UnLockPrefCustomMDB()
+
+                    End If
+
+                End If
+
+            End If
+
+            ' Padding runs even when the lock was declined or the database could not be opened, so
+            ' the user still gets an empty grid to fill.
+            If nRow < 1 Then nRow = 1
+
+            ' Pads the grid with blank rows for entry. nRow is one more than the number of records
+            ' read. Example: 3 records give nRow = 4, so rows 4 to 9 are added (6 rows), for 9
+            ' added rows in all. With 9 or more records nothing is added.
+            For nA = nRow To nRowMax - 1
+                dgvGijutsuShokuinData.Rows.Add()
+            Next
+
+            Cursor.Current = Cursors.Default
+
+            Return bError
+
+        Catch ex As Exception
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+            Return False
+        End Try
+
+    End Function
+
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmInputShinseisha
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnKihonSansho As System.Windows.Forms.Button
+    Friend WithEvents lblAddress As System.Windows.Forms.Label
+    Friend WithEvents lblCorpName As System.Windows.Forms.Label
+    Friend WithEvents txtCorpName As System.Windows.Forms.TextBox
+    Friend WithEvents lblPost As System.Windows.Forms.Label
+    Friend WithEvents cboPost As System.Windows.Forms.ComboBox
+    Friend WithEvents lblApfName As System.Windows.Forms.Label
+    Friend WithEvents txtApfName As System.Windows.Forms.TextBox
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents txtPhoneNum1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblPhoneNum1 As System.Windows.Forms.Label
+    Friend WithEvents txtPhoneNum0 As System.Windows.Forms.TextBox
+    Friend WithEvents lblPhoneNum0 As System.Windows.Forms.Label
+    Friend WithEvents txtPhoneNum2 As System.Windows.Forms.TextBox
+    Friend WithEvents lblPhoneNum2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblChName As System.Windows.Forms.Label
+    Friend WithEvents txtChName As System.Windows.Forms.TextBox
+    Friend WithEvents txtChPost As System.Windows.Forms.TextBox
+    Friend WithEvents lblChPost As System.Windows.Forms.Label
+    Friend WithEvents pnlKyokaNum As System.Windows.Forms.Panel
+    Friend WithEvents lblMinCode As System.Windows.Forms.Label
+    Friend WithEvents txtTAddress As System.Windows.Forms.TextBox
+    Friend WithEvents lblTAddress As System.Windows.Forms.Label
+    Friend WithEvents rdoHojin As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoKojin As System.Windows.Forms.RadioButton
+    Friend WithEvents txtCorpNum0 As System.Windows.Forms.TextBox
+    Friend WithEvents lblCorpNum0 As System.Windows.Forms.Label
+    Friend WithEvents lblCorpNum2 As System.Windows.Forms.Label
+    Friend WithEvents txtCorpNum2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtCorpNum1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblCorpNum1 As System.Windows.Forms.Label
+    Friend WithEvents txtKengyoNaiyo As System.Windows.Forms.TextBox
+    Friend WithEvents lblKengyoNaiyo As System.Windows.Forms.Label
+    Friend WithEvents txtCity As System.Windows.Forms.TextBox
+    Friend WithEvents lblCity As System.Windows.Forms.Label
+    Friend WithEvents pnlChTel As System.Windows.Forms.Panel
+    Friend WithEvents lblChPhoneNum2 As System.Windows.Forms.Label
+    Friend WithEvents txtChPhoneNum2 As System.Windows.Forms.TextBox
+    Friend WithEvents txtChPhoneNum1 As System.Windows.Forms.TextBox
+    Friend WithEvents lblChPhoneNum1 As System.Windows.Forms.Label
+    Friend WithEvents txtChPhoneNum0 As System.Windows.Forms.TextBox
+    Friend WithEvents lblChPhoneNum0 As System.Windows.Forms.Label
+    Friend WithEvents pnlCoepNum As System.Windows.Forms.Panel
+    Friend WithEvents pnlTel As System.Windows.Forms.Panel
+    Friend WithEvents pnlHoKoType As System.Windows.Forms.Panel
+    Friend WithEvents pnlPostalCode As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmKakuninSofu
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,65 @@
+Partial Class frmKakuninSofuH25
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuKakuninSofu As MenuStrip
+    Friend WithEvents tlbKakuninSofu1 As ToolStrip
+    Friend WithEvents mnuFile As ToolStripMenuItem
+    Friend WithEvents mnuFileSave As ToolStripMenuItem
+    Friend WithEvents mnuSep1 As ToolStripSeparator
+    Friend WithEvents mnuFilePrint As ToolStripMenuItem
+    Friend WithEvents mnuFilePreview As ToolStripMenuItem
+    Friend WithEvents mnuSep2 As ToolStripSeparator
+    Friend WithEvents mnuFileExit As ToolStripMenuItem
+    Friend WithEvents mnuEdit As ToolStripMenuItem
+    Friend WithEvents mnuEditCut As ToolStripMenuItem
+    Friend WithEvents mnuEditCopy As ToolStripMenuItem
+    Friend WithEvents mnuEditPaste As ToolStripMenuItem
+    Friend WithEvents mnuEditDelete As ToolStripMenuItem
+    Friend WithEvents mnuSep3 As ToolStripSeparator
+    Friend WithEvents mnuEditSelectAll As ToolStripMenuItem
+    Friend WithEvents tlbBtnExit As ToolStripButton
+    Friend WithEvents tlbSep1 As ToolStripSeparator
+    Friend WithEvents tlbBtnSave As ToolStripButton
+    Friend WithEvents tlbSep2 As ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As ToolStripButton
+    Friend WithEvents tlbBtnPreview As ToolStripButton
+    Friend WithEvents tlbSep3 As ToolStripSeparator
+    Friend WithEvents tlbBtnCut As ToolStripButton
+    Friend WithEvents tlbBtnCopy As ToolStripButton
+    Friend WithEvents tlbBtnPaste As ToolStripButton
+    Friend WithEvents tlbBtnDelete As ToolStripButton
+    Friend WithEvents splContBase As SplitContainer
+    Friend WithEvents rdoEditJuEigyosho As RadioButton
+    Friend WithEvents rdoEditShuEigyosho As RadioButton
+    Friend WithEvents lstJuEigyosho As ListBox
+    Friend WithEvents btnAdd As Button
+    Friend WithEvents btnDelete As Button
+    Friend WithEvents btnUp As Button
+    Friend WithEvents btnDown As Button
+    Friend WithEvents lblInfo As Label
+    Friend WithEvents pnlSheet As Panel
+    Friend WithEvents pnlShadow As Panel
+    Friend WithEvents lblTitle As Label
+    Friend WithEvents pnlTitleBack As Panel
+    Friend WithEvents lblEditingOffice As Label
+    Friend WithEvents pnlKyokaNum As Panel
+    Friend WithEvents lblMinCode As Label
+    Friend WithEvents cboMinCode As ComboBox
+    Friend WithEvents pnlPermit As Panel
+    Friend WithEvents txtPmtYear As TextBox
+    Friend WithEvents lblHyphen As Label
+    Friend WithEvents chkPmt1 As CheckBox
+    Friend WithEvents chkPmt0 As CheckBox
+    Friend WithEvents lblRounds As Label
+    Friend WithEvents lblPmtNo As Label
+    Friend WithEvents txtPmtNo As TextBox
+    Friend WithEvents pnlCommon As Panel
+    Friend WithEvents pnlCaution As Panel
+    Friend WithEvents lblCaution As Label
+    Friend WithEvents btnGetEigyosho As Button
+    Friend WithEvents txtSubmitDate As TextBox
+    Friend WithEvents lblSubmitDate As Label
+    Friend WithEvents pnlOfficeData As Panel
+    Friend WithEvents pnlSekininsha As Panel
+
+End Class

@@ -1,0 +1,61 @@
+Partial Class frmKakuninSofuH26
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents pnlTitleBack As System.Windows.Forms.Panel
+    Friend WithEvents splShadow As System.Windows.Forms.Panel
+    Friend WithEvents pnlKyokaNum As System.Windows.Forms.Panel
+    Friend WithEvents txtPmtNo As System.Windows.Forms.TextBox
+    Friend WithEvents lblPmtNo As System.Windows.Forms.Label
+    Friend WithEvents pnlPermit As System.Windows.Forms.Panel
+    Friend WithEvents txtPmtYear As System.Windows.Forms.TextBox
+    Friend WithEvents lblHyphen As System.Windows.Forms.Label
+    Friend WithEvents chkPmt1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPmt0 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblRounds As System.Windows.Forms.Label
+    Friend WithEvents cboMinCode As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMinCode As System.Windows.Forms.Label
+    Friend WithEvents txtSubmitDate As System.Windows.Forms.TextBox
+    Friend WithEvents lblSubmitDate As System.Windows.Forms.Label
+    Friend WithEvents txtAccepteDate As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents dgvEigyousyoData As System.Windows.Forms.DataGridView
+    Friend WithEvents btnAdd As System.Windows.Forms.Button
+    Friend WithEvents btnDown As System.Windows.Forms.Button
+    Friend WithEvents btnUp As System.Windows.Forms.Button
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents chkShu1 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkShu0 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents btnDel As System.Windows.Forms.Button
+    Friend WithEvents contMnuKakuninSofuH26 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents contMnuInsertRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents contMnuAddRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents contMnuDeleteRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKakuninSofuH26 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEdit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditInsertRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditAddRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEditDeleteRow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlbGKakuninSofu As System.Windows.Forms.ToolStrip
+    Friend WithEvents tlbBtnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnInsertRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnAddRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnDeleteRow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents lblAttention As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmKeishinTeishutsuhyo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuKeishinTeishutsuhyo As System.Windows.Forms.MenuStrip
+    Friend WithEvents tlbKeishinTeishutsuhyo As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlbBtnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents pnlShadow As System.Windows.Forms.Panel
+    Friend WithEvents pnlTitleBack As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents btnKihonSansho As System.Windows.Forms.Button
+    Friend WithEvents lblCorpName As System.Windows.Forms.Label
+    Friend WithEvents txtCorpName As System.Windows.Forms.TextBox
+    Friend WithEvents lblApfName As System.Windows.Forms.Label
+    Friend WithEvents txtApfName As System.Windows.Forms.TextBox
+    Friend WithEvents lblPost As System.Windows.Forms.Label
+    Friend WithEvents cboPost As System.Windows.Forms.ComboBox
+    Friend WithEvents lblMinCode As System.Windows.Forms.Label
+    Friend WithEvents cboMinCode As System.Windows.Forms.ComboBox
+    Friend WithEvents pnlPermit As System.Windows.Forms.Panel
+    Friend WithEvents lblRounds As System.Windows.Forms.Label
+    Friend WithEvents chkPmt0 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkPmt1 As System.Windows.Forms.CheckBox
+    Friend WithEvents lblHyphen As System.Windows.Forms.Label
+    Friend WithEvents txtPmtYear As System.Windows.Forms.TextBox
+    Friend WithEvents lblPmtNo As System.Windows.Forms.Label
+    Friend WithEvents txtPmtNo As System.Windows.Forms.TextBox
+    Friend WithEvents lblAddress As System.Windows.Forms.Label
+    Friend WithEvents txtAddress As System.Windows.Forms.TextBox
+    Friend WithEvents lblReviewDate As System.Windows.Forms.Label
+    Friend WithEvents txtReviewDate As System.Windows.Forms.TextBox
+    Friend WithEvents pnlShinseiKubun As System.Windows.Forms.Panel
+    Friend WithEvents rdoSaishinsaMoshitate_Kaisei As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoMoshitate_Seikyu_Kaisei As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoSaishinsaMoshitate As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoMoshitate_Seikyu As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoHyoteichiSeikyu As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoHyokaShinsei As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoShinsei_Seikyu As System.Windows.Forms.RadioButton
+    Friend WithEvents lblKubun As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmKyokaShomeiHyogo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuKyokaShomei As System.Windows.Forms.MenuStrip
+    Friend WithEvents tlbKyokaShomei As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlbBtnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlShadow As System.Windows.Forms.Panel
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents pnlTitleBack As System.Windows.Forms.Panel
+    Friend WithEvents btnInputShinseisha As System.Windows.Forms.Button
+    Friend WithEvents lblSubmitDate As System.Windows.Forms.Label
+    Friend WithEvents txtSubmitDate As System.Windows.Forms.TextBox
+    Friend WithEvents lblShiyoMokuteki As System.Windows.Forms.Label
+    Friend WithEvents txtShiyoMokuteki As System.Windows.Forms.TextBox
+    Friend WithEvents lblTeishutsuSaki As System.Windows.Forms.Label
+    Friend WithEvents txtTeishutsuSaki As System.Windows.Forms.TextBox
+    Friend WithEvents lblBiko As System.Windows.Forms.Label
+    Friend WithEvents txtBiko As System.Windows.Forms.TextBox
+    Friend WithEvents btnGyoshuSansho As System.Windows.Forms.Button
+    Friend WithEvents pnlKyokaGyoshu As System.Windows.Forms.Panel
+    Friend WithEvents chkSeiso As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSeiso As System.Windows.Forms.Label
+    Friend WithEvents chkShobo As System.Windows.Forms.CheckBox
+    Friend WithEvents lblShobo As System.Windows.Forms.Label
+    Friend WithEvents chkSuido As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSuido As System.Windows.Forms.Label
+    Friend WithEvents chkTategu As System.Windows.Forms.CheckBox
+    Friend WithEvents lblTategu As System.Windows.Forms.Label
+    Friend WithEvents chkSakusei As System.Windows.Forms.CheckBox
+    Friend WithEvents lblSakusei As System.Windows.Forms.Label
+    Friend WithEvents chkZoen As System.Windows.Forms.CheckBox
+    Friend WithEvents lblZoen As System.Windows.Forms.Label
+    Friend WithEvents chkDenkiTsushin As System.Windows.Forms.CheckBox
+    Friend WithEvents lblDenkiTsushin As System.Windows.Forms.Label
+    Friend WithEvents chkNetsuZetsuen As System.Windows.Forms.CheckBox
+    Friend WithEvents lblNetsuZetsuen As System.Windows.Forms.Label
+    Friend WithEvents chkKikaiKigu As System.Windows.Forms.CheckBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmKyokaShomeiNagasaki
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuKyokaShomei As System.Windows.Forms.MenuStrip
+    Friend WithEvents tlbKyokaShomei As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFilePrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFilePreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlbBtnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlShadow As System.Windows.Forms.Panel
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents pnlTitleBack As System.Windows.Forms.Panel
+    Friend WithEvents btnInputShinseisha As System.Windows.Forms.Button
+    Friend WithEvents lblSubmitDate As System.Windows.Forms.Label
+    Friend WithEvents txtSubmitDate As System.Windows.Forms.TextBox
+    Friend WithEvents btnGyoshuSansho As System.Windows.Forms.Button
+    Friend WithEvents lblPmtDate As System.Windows.Forms.Label
+    Friend WithEvents txtPmtDate As System.Windows.Forms.TextBox
+    Friend WithEvents lblInfo As System.Windows.Forms.Label
+    Friend WithEvents lblKyokaGyoshu As System.Windows.Forms.Label
+    Friend WithEvents pnlKyokaGyoshu As System.Windows.Forms.Panel
+    Friend WithEvents txtSeiso As System.Windows.Forms.TextBox
+    Friend WithEvents lblSeiso As System.Windows.Forms.Label
+    Friend WithEvents txtShobo As System.Windows.Forms.TextBox
+    Friend WithEvents lblShobo As System.Windows.Forms.Label
+    Friend WithEvents txtSuido As System.Windows.Forms.TextBox
+    Friend WithEvents lblSuido As System.Windows.Forms.Label
+    Friend WithEvents txtTategu As System.Windows.Forms.TextBox
+    Friend WithEvents lblTategu As System.Windows.Forms.Label
+    Friend WithEvents txtSakusei As System.Windows.Forms.TextBox
+    Friend WithEvents lblSakusei As System.Windows.Forms.Label
+    Friend WithEvents txtZoen As System.Windows.Forms.TextBox
+    Friend WithEvents lblZoen As System.Windows.Forms.Label
+    Friend WithEvents txtDenkiTsushin As System.Windows.Forms.TextBox
+    Friend WithEvents lblDenkiTsushin As System.Windows.Forms.Label
+    Friend WithEvents txtNetsuZetsuen As System.Windows.Forms.TextBox
+    Friend WithEvents lblNetsuZetsuen As System.Windows.Forms.Label
+    Friend WithEvents txtKikaiKigu As System.Windows.Forms.TextBox
+    Friend WithEvents lblKikaiKigu As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmSonotaShokuinKakuninHyo
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlBase As System.Windows.Forms.Panel
+    Friend WithEvents pnlSheet As System.Windows.Forms.Panel
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents txtReviewDate As System.Windows.Forms.TextBox
+    Friend WithEvents pnlOthers As System.Windows.Forms.Panel
+    Friend WithEvents lblInfo As System.Windows.Forms.Label
+    Friend WithEvents pnlOthersMeibo As System.Windows.Forms.Panel
+    Friend WithEvents dgvOthersMeibo As System.Windows.Forms.DataGridView
+    Friend WithEvents btnNinzu2 As System.Windows.Forms.Button
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents txtAllNum As System.Windows.Forms.TextBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents txtOthersNum As System.Windows.Forms.TextBox
+    Friend WithEvents btnShokuinSansyo2 As System.Windows.Forms.Button
+    Friend WithEvents lblOthers As System.Windows.Forms.Label
+    Friend WithEvents pnlAcc As System.Windows.Forms.Panel
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents btnNinzu1 As System.Windows.Forms.Button
+    Friend WithEvents pnlAccMeibo As System.Windows.Forms.Panel
+    Friend WithEvents dgvAccMeibo As System.Windows.Forms.DataGridView
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtAccNum As System.Windows.Forms.TextBox
+    Friend WithEvents txtCPANum As System.Windows.Forms.TextBox
+    Friend WithEvents btnShokuinSansyo1 As System.Windows.Forms.Button
+    Friend WithEvents lblAcc As System.Windows.Forms.Label
+    Friend WithEvents pnlGmeiboNum As System.Windows.Forms.Panel
+    Friend WithEvents btnCountGmeiboNum As System.Windows.Forms.Button
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents txtGmeiboNum As System.Windows.Forms.TextBox
+    Friend WithEvents lblGmeiboNum As System.Windows.Forms.Label
+    Friend WithEvents btnInputShinseisha As System.Windows.Forms.Button
+    Friend WithEvents lblTitle As System.Windows.Forms.Label
+    Friend WithEvents pnlTitleBack As System.Windows.Forms.Panel
+    Friend WithEvents pnlShadow As System.Windows.Forms.Panel
+    Friend WithEvents tlbSonotaShokuinKakuninHyo As System.Windows.Forms.ToolStrip
+    Friend WithEvents tlbBtnExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPreview As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tlbBtnCut As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnCopy As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnPaste As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbBtnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tlbSep4 As System.Windows.Forms.ToolStripSeparator
+End Class

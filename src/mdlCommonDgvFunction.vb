@@ -1,0 +1,103 @@
+Module mdlCommonDgvFunction
+
+#Region " 選択された行数・列数の取得 "
+
+    ''' <summary>
+    ''' 選択された行数の取得
+    ''' </summary>
+    ''' <param name="dgv">対象データグリッドビュー</param>
+    ''' <returns>選択された行数・列数</returns>
+    ''' <remarks></remarks>
+    Public Function CountSelectedRows(ByVal dgv As DataGridView, _
+                                      ByRef StartRow As Integer, _
+                                      ByRef EndRow As Integer) As Integer
+        Try
+            ' The sentinels give 0 when nothing is selected. StartRow is right only while some
+            ' selected row index is below 9999.
+            StartRow = 9999
+            EndRow = -1
+
+            For Each oRow As DataGridViewCell In dgv.SelectedCells
+                If StartRow > oRow.RowIndex Then
+                    StartRow = oRow.RowIndex
+                End If
+                If EndRow < oRow.RowIndex Then
+                    EndRow = oRow.RowIndex
+                End If
+            Next
+
+            If EndRow - StartRow < 0 Then
+                Return 0
+            Else
+
+                ' This is the span, not the count: cells in rows 2 and 5 give 5 - 2 + 1 = 4 even
+                ' if rows 3 and 4 are not selected.
+                Return EndRow - StartRow + 1
+            End If
+        Catch ex As Exception
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' 選択された列数の取得
+    ''' </summary>
+    ''' <param name="dgv">対象データグリッドビュー</param>
+    ''' <returns>選択された行数・列数</returns>
+    ''' <remarks></remarks>
+    Public Function CountSelectedColumns(ByVal dgv As DataGridView, _
+                                         ByRef StartCol As Integer, _
+                                         ByRef EndCol As Integer) As Integer
+        Try
+            StartCol = 9999
+            ' Same sentinels as CountSelectedRows; an exception also returns 0.
+            EndCol = -1
+            For Each oCol As DataGridViewCell In dgv.SelectedCells
+                If StartCol > oCol.ColumnIndex Then
+                    StartCol = oCol.ColumnIndex
+                End If
+                If EndCol < oCol.ColumnIndex Then
+                    EndCol = oCol.ColumnIndex
+                End If
+            Next
+            If EndCol - StartCol < 0 Then
+                Return 0
+            Else
+                ' Span again: cells in columns 1 and 3 give 3.
+                Return EndCol - StartCol + 1
+            End If
+        Catch ex As Exception
+        End Try
+    End Function
+
+#End Region
+
+#Region " カラム数の取得 "
+
+    ''' <summary>
+    ''' カラム数の取得
+    ''' </summary>
+    ''' <param name="ColumnsName">対象データグリッドビュー名</param>
+    ''' <param name="dgv">対象データグリッドビュー</param>
+    ''' <returns>カラム数</returns>
+    ''' <remarks></remarks>
+    Public Function GetColNum(ByVal ColumnsName As String, ByVal dgv As DataGridView) As Integer
+        ' Returns 0 when no column matches or on error, which looks the same as a match on the
+        ' first column.
+        Try
+            With dgv
+                Dim index As Integer
+                For index = 0 To .ColumnCount - 1
+                    If dgv.Columns(index).Name = ColumnsName Then
+                        Return index
+                    End If
+                Next
+            End With
+        Catch ex As Exception
+            ' Resets the cursor in case the caller set a wait cursor.
+            Windows.Forms.Cursor.Current = Cursors.Default
+        End Try
+    End Function
+
+#End Region
+
+End Module
