@@ -1,0 +1,215 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' The paper catalogue (書類一覧): one entry a paper, its number (PrefCode * 100 + n), the 申請先 codes
+''' it serves ("" for every code; "a-b" ranges and "," lists) and its name. frmSelect lists it and
+''' OpenPaper opens the chosen one.
+''' </summary>
+Module mdlPaperCustom
+
+	Public Structure PaperRec
+		Dim PaperNo As Integer
+		Dim PrefCodes As String
+		Dim PaperName As String
+	End Structure
+
+	Public ReadOnly PaperList() As PaperRec = {
+		NewPaper(1206, "12", "物品納入経歴書"),
+		NewPaper(1207, "12", "業務委託経歴書"),
+		NewPaper(2201, "22", "建設業許可 申請者用チェックリスト"),
+		NewPaper(2202, "22", "建設業許可 届出者用チェックリスト"),
+		NewPaper(1401, "14", "閲覧対象外法定書類（申請用）"),
+		NewPaper(1402, "14", "閲覧対象外法定書類（変更届用）"),
+		NewPaper(1, "", "技術者経歴書"),
+		NewPaper(2, "", "技術職員名簿確認"),
+		NewPaper(10501, "105,21", "ISO9001取得状況一覧表"),
+		NewPaper(10502, "105,21", "ISO14001取得状況一覧表"),
+		NewPaper(4500, "45", "実務経験者名簿"),
+		NewPaper(2702, "27", "技術職員実務経験申立書"),
+		NewPaper(3, "", "確認資料の送付について"),
+		NewPaper(4, "", "確認資料の送付について（一覧形式）"),
+		NewPaper(5, "", "確認資料の送付について（旧様式）"),
+		NewPaper(6, "", "１級監理受講者名簿"),
+		NewPaper(1901, "19", "兼業費用等整理表"),
+		NewPaper(7, "1-46,101-109", "建設機械の保有状況一覧表"),
+		NewPaper(10601, "106", "建設機械の写真"),
+		NewPaper(2601, "26", "建設機械の写真"),
+		NewPaper(2701, "27", "建設機械の写真"),
+		NewPaper(3301, "33", "建設機械の写真"),
+		NewPaper(3303, "33", "建設機械の写真（２）"),
+		NewPaper(3601, "36", "建設機械の写真"),
+		NewPaper(1201, "12", "建設業許可証明書"),
+		NewPaper(4201, "42", "建設業許可証明書交付願"),
+		NewPaper(8, "", "経営状況分析・経営規模等評価の結果交付申請書"),
+		NewPaper(1208, "12", "念書（経営業務の管理責任者）"),
+		NewPaper(1209, "12", "念書（令3条使用人）"),
+		NewPaper(1210, "12", "念書（専任技術者）"),
+		NewPaper(1205, "12", "専任技術者の略歴書"),
+		NewPaper(4200, "42", "使用人略歴書"),
+		NewPaper(1001, "10", "役員等の氏名一覧"),
+		NewPaper(2001, "2", "その他職員等確認票"),
+		NewPaper(10602, "106", "建設業に係る訂正等の届出書"),
+		NewPaper(2703, "27", "訂正届出書"),
+		NewPaper(1101, "11,13,14,21,22", "役員等氏名一覧表"),
+		NewPaper(1211, "12,23", "経営規模等評価申請等提出票"),
+		NewPaper(1301, "13,22", "別とじ用表紙"),
+		NewPaper(10302, "103", "001及び002資格の技術職員名簿一覧表"),
+		NewPaper(1302, "13", "変更届出書の訂正"),
+		NewPaper(2802, "28", "各種変更届の表紙"),
+		NewPaper(2901, "29", "変更届の表紙"),
+		NewPaper(2704, "27", "変更届の表紙"),
+		NewPaper(1902, "19", "実務経験による主任技術者の届出書"),
+		NewPaper(9, "", "経理処理の適正を確認した旨の書類"),
+		NewPaper(2902, "29", "審査調書（再審査用）"),
+		NewPaper(2903, "29", "審査調書（知事許可用）"),
+		NewPaper(2705, "27", "経営規模等評価申請書の表紙"),
+		NewPaper(2706, "27", "決算変更届の表紙"),
+		NewPaper(2803, "28", "処理事項（表紙裏）"),
+		NewPaper(2707, "27", "建設業許可申請書の表紙"),
+		NewPaper(2708, "27", "表紙（閲覧不可）"),
+		NewPaper(3302, "33", "申請書及び添付書類等の変更届"),
+		NewPaper(2804, "28", "許可証明願"),
+		NewPaper(2801, "28", "証明願"),
+		NewPaper(4202, "42", "建設業許可証明書交付願"),
+		NewPaper(2904, "29", "証明・確認申請書"),
+		NewPaper(1303, "13", "証明書発行申込書"),
+		NewPaper(10, "", "工事進行基準適用工事一覧表")
+	}
+
+	Private Function NewPaper(ByVal PaperNo As Integer, ByVal PrefCodes As String, ByVal PaperName As String) As PaperRec
+		Dim rec As PaperRec
+		rec.PaperNo = PaperNo
+		rec.PrefCodes = PrefCodes
+		rec.PaperName = PaperName
+		Return rec
+	End Function
+
+	'書類名の取得（見つからなければ空文字）
+	Public Function GetPaperName(ByVal PaperNo As Integer) As String
+		For Each rec As PaperRec In PaperList
+			If rec.PaperNo = PaperNo Then Return rec.PaperName
+		Next
+		Return ""
+	End Function
+
+	'書類を開く（PrefCode は frmSelect で選ばれた申請先）
+	Public Sub OpenPaper(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal CustID As Long)
+		Dim PaperName As String = GetPaperName(PaperNo)
+		Select Case PaperNo
+			Case 1206
+				NotYet(PaperName)
+			Case 1207
+				NotYet(PaperName)
+			Case 2201
+				NotYet(PaperName)
+			Case 2202
+				NotYet(PaperName)
+			Case 1401
+				NotYet(PaperName)
+			Case 1402
+				NotYet(PaperName)
+			Case 1
+				NotYet(PaperName)
+			Case 2
+				NotYet(PaperName)
+			Case 10501
+				NotYet(PaperName)
+			Case 10502
+				NotYet(PaperName)
+			Case 4500
+				NotYet(PaperName)
+			Case 2702
+				NotYet(PaperName)
+			Case 3
+				NotYet(PaperName)
+			Case 4
+				NotYet(PaperName)
+			Case 5
+				NotYet(PaperName)
+			Case 6
+				NotYet(PaperName)
+			Case 1901
+				NotYet(PaperName)
+			Case 7
+				NotYet(PaperName)
+			Case 10601, 2601, 2701, 3301, 3303, 3601
+				NotYet(PaperName)
+			Case 1201
+				NotYet(PaperName)
+			Case 4201
+				NotYet(PaperName)
+			Case 8
+				NotYet(PaperName)
+			Case 1208
+				NotYet(PaperName)
+			Case 1209
+				NotYet(PaperName)
+			Case 1210
+				NotYet(PaperName)
+			Case 1205
+				NotYet(PaperName)
+			Case 4200
+				NotYet(PaperName)
+			Case 1001
+				NotYet(PaperName)
+			Case 2001
+				NotYet(PaperName)
+			Case 10602
+				NotYet(PaperName)
+			Case 2703
+				NotYet(PaperName)
+			Case 1101
+				NotYet(PaperName)
+			Case 1211
+				NotYet(PaperName)
+			Case 1301
+				NotYet(PaperName)
+			Case 10302
+				NotYet(PaperName)
+			Case 1302
+				NotYet(PaperName)
+			Case 2802
+				NotYet(PaperName)
+			Case 2901
+				NotYet(PaperName)
+			Case 2704
+				NotYet(PaperName)
+			Case 1902
+				NotYet(PaperName)
+			Case 9
+				NotYet(PaperName)
+			Case 2902
+				NotYet(PaperName)
+			Case 2903
+				NotYet(PaperName)
+			Case 2705
+				NotYet(PaperName)
+			Case 2706
+				NotYet(PaperName)
+			Case 2803
+				NotYet(PaperName)
+			Case 2707
+				NotYet(PaperName)
+			Case 2708
+				NotYet(PaperName)
+			Case 3302
+				NotYet(PaperName)
+			Case 2804, 2801
+				NotYet(PaperName)
+			Case 4202
+				NotYet(PaperName)
+			Case 2904
+				NotYet(PaperName)
+			Case 1303
+				NotYet(PaperName)
+			Case 10
+				NotYet(PaperName)
+		End Select
+	End Sub
+
+	Private Sub NotYet(ByVal PaperName As String)
+		MsgBox(PaperName & " はまだ開けません。", MsgBoxStyle.Information, PaperName)
+	End Sub
+
+End Module
