@@ -100,4 +100,79 @@ Module mdlCommonDgvFunction
 
 #End Region
 
+#Region " セルの移動 "
+    'dgv の右の、表示されていて編集できるセルへ移る（行末なら次の行の先頭へ）
+    Public Sub MoveCellRight(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
+        MoveCellStep(dgv, 1)
+    End Sub
+
+    'dgv の左の、表示されていて編集できるセルへ移る（行頭なら前の行の末尾へ）
+    Public Sub MoveCellLeft(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
+        MoveCellStep(dgv, -1)
+    End Sub
+
+    'dgv の上の、編集できるセルへ移る
+    Public Sub MoveCellAbove(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
+        MoveCellRow(dgv, -1)
+    End Sub
+
+    'dgv の下の、編集できるセルへ移る
+    Public Sub MoveCellBelow(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
+        MoveCellRow(dgv, 1)
+    End Sub
+
+    '現在のセルが見えるようにスクロールする
+    Public Sub DispCell(ByVal dgv As DataGridView, Optional ByVal bTab As Boolean = False, Optional ByVal bShift As Boolean = False)
+        Try
+            If dgv.CurrentCell Is Nothing Then Exit Sub
+            If Not dgv.CurrentCell.Displayed Then
+                dgv.FirstDisplayedScrollingRowIndex = dgv.CurrentCell.RowIndex
+                If dgv.CurrentCell.Frozen = False Then dgv.FirstDisplayedScrollingColumnIndex = dgv.CurrentCell.ColumnIndex
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Function IsCellTarget(ByVal dgv As DataGridView, ByVal iCol As Integer, ByVal iRow As Integer) As Boolean
+        Return dgv.Columns(iCol).Visible AndAlso dgv.Rows(iRow).Visible AndAlso Not dgv(iCol, iRow).ReadOnly
+    End Function
+
+    Private Sub MoveCellStep(ByVal dgv As DataGridView, ByVal iStep As Integer)
+        Try
+            If dgv.CurrentCell Is Nothing Then Exit Sub
+            Dim iCol As Integer = dgv.CurrentCell.ColumnIndex
+            Dim iRow As Integer = dgv.CurrentCell.RowIndex
+            Do
+                iCol += iStep
+                If iCol >= dgv.ColumnCount Then
+                    iCol = 0
+                    iRow += 1
+                ElseIf iCol < 0 Then
+                    iCol = dgv.ColumnCount - 1
+                    iRow -= 1
+                End If
+                If iRow < 0 OrElse iRow >= dgv.RowCount Then Exit Sub
+            Loop Until IsCellTarget(dgv, iCol, iRow)
+            dgv.CurrentCell = dgv(iCol, iRow)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub MoveCellRow(ByVal dgv As DataGridView, ByVal iStep As Integer)
+        Try
+            If dgv.CurrentCell Is Nothing Then Exit Sub
+            Dim iCol As Integer = dgv.CurrentCell.ColumnIndex
+            Dim iRow As Integer = dgv.CurrentCell.RowIndex + iStep
+            Do While iRow >= 0 AndAlso iRow < dgv.RowCount
+                If IsCellTarget(dgv, iCol, iRow) Then
+                    dgv.CurrentCell = dgv(iCol, iRow)
+                    Exit Sub
+                End If
+                iRow += iStep
+            Loop
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
 End Module
