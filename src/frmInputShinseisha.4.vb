@@ -235,7 +235,7 @@ Partial Public Class frmInputShinseisha
                 ' shift later characters into this box.
                 txtCorpNum0.Text = Trim(Mid(KihonOtherRec.OtherEx(18), 2))
                 If Len(txtCorpNum0.Text) >= 4 Then
-                    txtCorpNum0.Text = Trim(Left(txtCorpNum0.Text, 4))
+                    txtCorpNum0.Text = Trim(Strings.Left(txtCorpNum0.Text, 4))
                 End If
                 txtCorpNum0.Text = Replace(txtCorpNum0.Text, vbCrLf, vbLf)
             Else
@@ -244,7 +244,7 @@ Partial Public Class frmInputShinseisha
             If Len(KihonOtherRec.OtherEx(18)) >= 6 Then
                 txtCorpNum1.Text = Trim(Mid(KihonOtherRec.OtherEx(18), 6))
                 If Len(txtCorpNum1.Text) >= 2 Then
-                    txtCorpNum1.Text = Trim(Left(txtCorpNum1.Text, 2))
+                    txtCorpNum1.Text = Trim(Strings.Left(txtCorpNum1.Text, 2))
                 End If
                 txtCorpNum1.Text = Replace(txtCorpNum1.Text, vbCrLf, vbLf)
             Else
@@ -253,7 +253,7 @@ Partial Public Class frmInputShinseisha
             If Len(KihonOtherRec.OtherEx(18)) >= 8 Then
                 txtCorpNum2.Text = Trim(Mid(KihonOtherRec.OtherEx(18), 8))
                 If Len(txtCorpNum2.Text) >= 6 Then
-                    txtCorpNum2.Text = Trim(Left(txtCorpNum2.Text, 6))
+                    txtCorpNum2.Text = Trim(Strings.Left(txtCorpNum2.Text, 6))
                 End If
                 txtCorpNum2.Text = Replace(txtCorpNum2.Text, vbCrLf, vbLf)
             Else
