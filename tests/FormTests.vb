@@ -1,0 +1,34 @@
+Imports System.Linq
+
+Public Class FormTests
+
+    ' Every form of the program builds its controls from its resources (toolbar images, icons,
+    ' frmIcon's image lists); a missing resource key throws in InitializeComponent.
+    <Fact>
+    Public Sub EveryFormConstructsWithItsResources()
+        Dim forms = GetType(frmSelect).Assembly.GetTypes().Where(Function(t) GetType(Form).IsAssignableFrom(t) AndAlso Not t.IsAbstract)
+        For Each t In forms
+            Using f As Form = CType(Activator.CreateInstance(t), Form)
+            End Using
+        Next
+        Assert.Equal(93, cymefen.My.MyProject.Forms.frmIcon.imglstMain256.Images.Count)
+    End Sub
+
+    ' The Excel layout dialog returns the mode of the button the user presses.
+    <Fact>
+    Public Sub SelectModeReturnsThePressedButtonsMode()
+        Dim tmr As New Timer With {.Interval = 100}
+        AddHandler tmr.Tick, Sub()
+                                 For Each f As Form In Application.OpenForms
+                                     If TypeOf f Is frmSelectMode Then
+                                         tmr.Stop()
+                                         CType(f, frmSelectMode).btnMode2.PerformClick()
+                                         Exit For
+                                     End If
+                                 Next
+                             End Sub
+        tmr.Start()
+        Assert.Equal(2, mdlSelectMode.SelectMode(12, 1206))
+        Assert.Equal(0, mdlSelectMode.SelectMode(13, 1206))
+    End Sub
+End Class
