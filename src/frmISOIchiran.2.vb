@@ -21,6 +21,34 @@ Partial Public Class frmISOIchiran
 			PrefCode = Value
 		End Set
 	End Property
+
+    '一覧表の列コードを取得
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Try
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)
+            For i As Integer = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '認証制度（ISO9001/ISO14001）から対象テーブルを設定
+    Public Function SetTargetTable(ByVal ISOType As Integer) As Boolean
+        Select Case ISOType
+            Case ISO9001
+                tblName_ISOICHIRAN_MAIN = tblName_ISO9001ICHIRAN_MAIN
+                tblName_ISOICHIRAN_SUB = tblName_ISO9001ICHIRAN_SUB
+            Case ISO14001
+                tblName_ISOICHIRAN_MAIN = tblName_ISO14001ICHIRAN_MAIN
+                tblName_ISOICHIRAN_SUB = tblName_ISO14001ICHIRAN_SUB
+            Case Else
+                Return False
+        End Select
+        mISOType = ISOType
+        Return True
+    End Function
 #End Region
 #Region "フォームロード"
     Private Sub frmISOIchiran_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -78,11 +78,15 @@ Partial Public Class frmISOIchiran
     Private sDlgTitle As String             ' 確認メッセージ表示用
     ' Tabキー押下の挙動を変更するフラグ
     Private bPressTab As Boolean
+    ' 最後にクリックしたテキストボックス名
+    Private au As String
+    ' ダブルクォーテーション
+    Private Const DQ As String = """"
 
     ''' <summary>
-    ''' Only 0 and 1 are defined, and the field starts at 0, which is ISO9001.
+    ''' SetTargetTable sets it to ISO9001 (1) or ISO14001 (2).
     ''' </summary>
-    Private mISOType As Integer ' 認証制度フラグ 0;ISO9001 1;ISO14001
+    Private mISOType As Integer ' 認証制度フラグ 1;ISO9001 2;ISO14001
 
     ''' <summary>
     ''' The table names come in ISO9001 and ISO14001 pairs for the main and sub tables. A new
