@@ -37,7 +37,7 @@ Module mdlPaperCustom
 		NewPaper(2601, "26", "建設機械の写真"),
 		NewPaper(2701, "27", "建設機械の写真"),
 		NewPaper(3301, "33", "建設機械の写真"),
-		NewPaper(3303, "33", "建設機械の写真（２）"),
+		NewPaper(3303, "33", "保有建設機械（大型ダンプ車）の写真"),
 		NewPaper(3601, "36", "建設機械の写真"),
 		NewPaper(1201, "12", "建設業許可証明書"),
 		NewPaper(4201, "42", "建設業許可証明書交付願"),
@@ -114,9 +114,9 @@ Module mdlPaperCustom
 			Case 2
 				NotYet(PaperName)
 			Case 10501
-				NotYet(PaperName)
+				MakeISOIchiran(CustID, PrefCode, PaperName, ISO9001)
 			Case 10502
-				NotYet(PaperName)
+				MakeISOIchiran(CustID, PrefCode, PaperName, ISO14001)
 			Case 4500
 				NotYet(PaperName)
 			Case 2702
@@ -132,9 +132,9 @@ Module mdlPaperCustom
 			Case 1901
 				NotYet(PaperName)
 			Case 7
-				NotYet(PaperName)
+				MakeKikaiIchiran(CustID, PrefCode, PaperName)
 			Case 10601, 2601, 2701, 3301, 3303, 3601
-				NotYet(PaperName)
+				MakeKikaiShashin(CustID, PrefCode, PaperName, If(PaperNo = 3303, 1, 0))
 			Case 1201
 				NotYet(PaperName)
 			Case 4201
