@@ -187,11 +187,10 @@ Partial Public Class frmISOIchiran
                         ' breaks as LF inside quotes, and they are turned back into CRLF here.
                         If cbUniformData.IndexOf(Chr(10)) >= 0 Then
                             cbUniformData = Replace(cbUniformData, LF, vbCrLf, 1, , vbBinaryCompare)
-                            ' IndexOf("") is 0 and, on .NET Framework, LastIndexOf("") is the last
-                            ' index, so these two lines remove the first and last character, the
-                            ' surrounding double quotes.
-                            cbUniformData = Strings.Right(cbUniformData, Len(cbUniformData) - cbUniformData.IndexOf("") - 1)
-                            cbUniformData = Strings.Left(cbUniformData, cbUniformData.LastIndexOf(""))
+                            ' These two lines remove the surrounding double quotes: everything up
+                            ' to the first one and from the last one on.
+                            cbUniformData = Strings.Right(cbUniformData, Len(cbUniformData) - cbUniformData.IndexOf(DQ) - 1)
+                            cbUniformData = Strings.Left(cbUniformData, cbUniformData.LastIndexOf(DQ))
                             ' A doubled double quote inside a quoted cell stands for one double
                             ' quote.
                             cbUniformData = Replace(cbUniformData, DQ & DQ, DQ, 1, , vbBinaryCompare)

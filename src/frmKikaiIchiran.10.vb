@@ -316,6 +316,196 @@ Partial Public Class frmKikaiIchiran
 
     End Sub
 
+    '**************************************************
+    'dgvKikaiIchiranData - CellBeginEdit
+    '
+    '処理概要：使用不可（グレー）のセルは編集させない
+    '          日付の列は変更前の値を保持する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvKikaiIchiranData.CellBeginEdit
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            If dgv(e.ColumnIndex, e.RowIndex).Style.BackColor = System.Drawing.SystemColors.AppWorkspace Then
+                e.Cancel = True
+                Exit Sub
+            End If
+            bKeyPress = False
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case "6", "7", "8", "9", "14", "35", "50", "51"
+                    sOldDate = CStr(dgv(e.ColumnIndex, e.RowIndex).Value)
+            End Select
+            '一覧が開かれた位置に
+            pnlBase.AutoScrollPosition = New Drawing.Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - CellEndEdit
+    '
+    '処理概要：入力された日付を変換し、行の状態を設定する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiIchiranData.CellEndEdit
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            Dim sColName As String = dgv.Columns(e.ColumnIndex).Name
+            bUsedF4 = False
+
+            '入力された日付を変換（貼り付けと同じ）
+            If bKeyPress Then
+                With dgv(e.ColumnIndex, e.RowIndex)
+                    Dim sCheck As String = CStr(.Value)
+                    Select Case sColName
+                        Case "6", "7", "8", "14", "35", "50", "51"
+                            .Value = ChangeJpDateShort(sCheck)
+                        Case "9"
+                            If PrefCode = 40 Or PrefCode = 43 Or PrefCode = 11 Or PrefCode = 33 Or PrefCode = 15 Or PrefCode = 45 Or PrefCode = 36 Then
+                                If TryDatePeriod(ChangeJpDatePeriod(sCheck), False) Then .Value = ChangeJpDatePeriod(sCheck)
+                            ElseIf PrefCode = 103 Then
+                                If IsDate2(ChangeJpDateShort(sCheck)) Then .Value = ChangeJpDateShort(sCheck)
+                            Else
+                                .Value = ChangeJpDateShort(sCheck)
+                            End If
+                    End Select
+                    Select Case sColName
+                        Case "6", "7", "8", "9", "14", "35", "50", "51"
+                            If Len(sCheck) > 0 AndAlso Len(CStr(.Value)) <= 0 Then .Value = sOldDate
+                            If PrefCode = 12 Or PrefCode = 10 Or PrefCode = 15 Then
+                                CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
+                            End If
+                    End Select
+                End With
+            End If
+
+            '行の状態を設定
+            Select Case sColName
+                Case "1"
+                    CheckMachineTypeSelected(dgv, e.RowIndex)
+                    CheckShinsyaSelected(dgv, e.RowIndex)
+                Case "5"
+                    CheckLeaseShoyuSelected(dgv, e.RowIndex)
+                Case "49"
+                    CheckShinsyaSelected(dgv, e.RowIndex)
+            End Select
+            Select Case sColName
+                Case "5", "7", "8"
+                    CheckLeaseEndOver19MonthsAll()
+            End Select
+
+            bDoubleClick = False
+            bKeyPress = False
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - CellClick
+    '
+    '処理概要：ヘッダーがクリックされたら編集を終了する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiIchiranData.CellClick
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then
+            dgvKikaiIchiranData.EndEdit()
+        End If
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - CellContentClick
+    '
+    '処理概要：チェックボックスそのものが押された（CellMouseUp で二重に切り替えない）
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiIchiranData.CellContentClick
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+        If TypeOf dgvKikaiIchiranData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
+            bPressCellCheck = True
+        End If
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - CellMouseDown / CellMouseMove / CellMouseUp
+    '
+    '処理概要：同じコンボボックスのセルで離されたらドロップダウンを開く
+    '          チェックボックスのセルはどこを押しても切り替える
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKikaiIchiranData.CellMouseDown
+        Try
+            If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+            bDrag = True
+            iClickedRow = e.RowIndex
+            iClickedColumn = e.ColumnIndex
+            If bPressCellCheck AndAlso TypeOf dgvKikaiIchiranData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
+                bPressCellCheck = False
+                dgvKikaiIchiranData.EndEdit()
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvKikaiIchiranData_CellMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKikaiIchiranData.CellMouseMove
+        bPressCellCheck = True
+    End Sub
+
+    Private Sub dgvKikaiIchiranData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKikaiIchiranData.CellMouseUp
+        Try
+            bDrag = False
+            If e.Button <> Windows.Forms.MouseButtons.Left OrElse e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            With dgv(e.ColumnIndex, e.RowIndex)
+                If .Style.BackColor = System.Drawing.SystemColors.AppWorkspace OrElse .ReadOnly Then Exit Sub
+                If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                    If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn Then
+                        SendKeys.Send("{F4}")
+                        bUsedF4 = True
+                    End If
+                ElseIf TypeOf dgv(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
+                    If bPressCellCheck Then
+                        bPressCellCheck = False
+                        dgv.EndEdit()
+                    ElseIf CStr(.Value) = "1" Then
+                        .Value = "2"
+                    Else
+                        .Value = "1"
+                    End If
+                    dgv.EndEdit()
+                End If
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - KeyDown
+    '
+    '処理概要：Delete・BackSpace で選択セルを削除する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvKikaiIchiranData.KeyDown
+        Try
+            If e.KeyCode = Keys.Delete Then
+                dgvDelete()
+            ElseIf e.KeyCode = Keys.Back Then
+                dgvDelete()
+                dgvKikaiIchiranData.BeginEdit(True)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - Leave
+    '
+    '処理概要：一覧から離れたら編集を終了する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKikaiIchiranData.Leave
+        Try
+            If dgvKikaiIchiranData.CurrentCell IsNot Nothing Then
+                dgvKikaiIchiranData.EndEdit()
+                dgvKikaiIchiranData.CurrentCell = Nothing
+            End If
+            bPressTab = False
+        Catch ex As Exception
+        End Try
+    End Sub
+
 #End Region
 
 #Region "イベント処理 - DataGridView操作以外(一覧表)"
@@ -395,6 +585,7 @@ Partial Public Class frmKikaiIchiran
         CheckLeaseShoyuSelectedAll()
         CheckMachineTypeSelectedAll()
         CheckShinsyaSelectedAll()
+        CheckLeaseEndOver19MonthsAll()
     End Sub
 
 

@@ -130,13 +130,13 @@ Partial Public Class frmKikaiIchiran
                                         Select Case dgvKikaiIchiranData.Columns(c).Name
                                             Case sColNo
                                                 If Not IsDBNull(rs.Fields(tFld_No).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_No).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_No).Value) Then
                                                         .Value = CType(rs.Fields(tFld_No).Value, Integer)
                                                     End If
                                                 End If
                                             Case sColMachineTypeName
                                                 If Not IsDBNull(rs.Fields(tFld_MachineType).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_MachineType).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_MachineType).Value) Then
                                                         iMachineTypeNum = rs.Fields(tFld_MachineType).Value
                                                         If Not IsDBNull(rs.Fields(tFld_MachineTypeStr).Value) Then
                                                             strTmpValue = rs.Fields(tFld_MachineTypeStr).Value
@@ -162,7 +162,7 @@ Partial Public Class frmKikaiIchiran
                                                 End If
                                             Case sColSyoyu
                                                 If Not IsDBNull(rs.Fields(tFld_ShoyuLease).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_ShoyuLease).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_ShoyuLease).Value) Then
                                                         Number = rs.Fields(tFld_ShoyuLease).Value
                                                         ' Code 28 keeps 0 to 3, maps 4 to 3, maps 5 to 7 to
                                                         ' 1, and maps anything else to 0. Other codes keep 0

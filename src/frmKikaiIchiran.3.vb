@@ -363,6 +363,8 @@ Partial Public Class frmKikaiIchiran
                         SetInputSubmitExample(lblPrtShinseiDate, txtSubmitDate.Text, cboPrtShinseiDate.SelectedIndex)
                         'PREVIOUS ADD 2008/09/05 **************************************************************************
                     End If
+                    '審査基準日からリース期間が1年7か月に満たない行
+                    If .Name = txtReviewDate.Name Then CheckLeaseEndOver19MonthsAll()
                 End If
             End With
         Catch ex As Exception

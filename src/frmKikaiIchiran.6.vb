@@ -198,10 +198,10 @@ Partial Public Class frmKikaiIchiran
                     ElseIf PrefCode = 29 Then
                         Me.dgvKikaiIchiranData.Item(sColCheckName, .Rows.Count - 1).Value = "2"
                     ElseIf (PrefCode = 103 OrElse PrefCode = 108 OrElse PrefCode = 38) Then
-                        Me.dgvKikaiIchiranData.Item(CStr(44), intStartIdx).Value = "2"
+                        Me.dgvKikaiIchiranData.Item(CStr(44), .Rows.Count - 1).Value = "2"
 
                     ElseIf PrefCode = 26 Then
-                        Me.dgvKikaiIchiranData.Item(CStr(44), intStartIdx).Value = 0
+                        Me.dgvKikaiIchiranData.Item(CStr(44), .Rows.Count - 1).Value = 0
                     End If
                 End With
             Next i

@@ -104,7 +104,13 @@ Partial Public Class frmKikaiIchiran
                 .Columns.Add("Value", GetType(Integer))
                 SelfCheckRow = .Rows
                 SelfCheckRow.Add(New Object() {"", 0})
-                SelfCheckRow.Add(New Object() {"有", 1})
+                ' PrefCode 106 and 36 split 有 by who inspects (3, 4), as their load and paste do.
+                If PrefCode = 106 Or PrefCode = 36 Then
+                    SelfCheckRow.Add(New Object() {"有（検査業者検査）", 3})
+                    SelfCheckRow.Add(New Object() {"有（事業内検査）", 4})
+                Else
+                    SelfCheckRow.Add(New Object() {"有", 1})
+                End If
                 SelfCheckRow.Add(New Object() {"無", 2})
             End With
 

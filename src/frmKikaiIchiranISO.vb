@@ -421,8 +421,8 @@ Public Class frmKikaiIchiranISO
                         'セル内改行が存在する場合
                         If sValue.IndexOf(Chr(10)) >= 0 Then
                             sValue = Replace(sValue, Chr(10), vbCrLf)
-                            sValue = Microsoft.VisualBasic.Right(sValue, Len(sValue) - sValue.IndexOf(Chr(34) & Chr(34)) - 1)
-                            sValue = Microsoft.VisualBasic.Left(sValue, sValue.LastIndexOf(Chr(34) & Chr(34)))
+                            sValue = Microsoft.VisualBasic.Right(sValue, Len(sValue) - sValue.IndexOf(Chr(34)) - 1)
+                            sValue = Microsoft.VisualBasic.Left(sValue, sValue.LastIndexOf(Chr(34)))
                             sValue = Replace(sValue, Chr(34) & Chr(34), Chr(34))
                         End If
 
