@@ -384,6 +384,7 @@ Partial Public Class frmKakuninSofuH25
         txtSenninHokenOr3.Click, txtSenninJuminhyoOr3.Click, txtSenninBirthday3.Click, _
         txtOfficeAddress.Click, txtOfficeName.Click
 
+        Static c As String
         Try
             Dim pText As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
             With pText

@@ -513,6 +513,47 @@ Partial Public Class frmKakuninSofuH26
         End Try
     End Sub
 
+    '営業所マスタ（mdlKihon.MstEigyoRec）の従たる営業所を一覧に読み込む
+    '　名称（空白を除く）が一致する行が既にあればそのまま、無ければ行を追加する
+    Private Sub LoadEigyoMstData()
+        Dim iCnt As Integer
+        Dim iRow As Integer
+        Dim j As Integer
+        Dim sName As String
+        Dim isEigyoExist As Boolean
+        Try
+            Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+            For iCnt = 0 To MstEigyoNum - 1
+                If Not MstEigyoRec(iCnt).MainEigyo Then
+                    sName = Replace(Replace(MstEigyoRec(iCnt).Name, "　", " "), " ", "")
+                    isEigyoExist = False
+                    For iRow = 1 To dgvEigyousyoData.Rows.Count - 1
+                        If Replace(Replace(CStr(dgvEigyousyoData(1, iRow).Value), "　", " "), " ", "") = sName Then
+                            isEigyoExist = True
+                            Exit For
+                        End If
+                    Next
+                    If isEigyoExist = False Then
+                        With dgvEigyousyoData
+                            .Rows.Add()
+                            For j = 0 To MaxColNum - 1
+                                dgvEigyousyoData(j, .Rows.Count - 1).Value = False
+                                dgvEigyousyoData(j, .Rows.Count - 1).ReadOnly = cellJudge(j, .Rows.Count - 1)
+                            Next
+                            dgvEigyousyoData(0, .Rows.Count - 1).Value = True
+                            dgvEigyousyoData(1, .Rows.Count - 1).Value = MstEigyoRec(iCnt).Name
+                            dgvEigyousyoData(2, .Rows.Count - 1).Value = "営業所"
+                        End With
+                    End If
+                End If
+            Next
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            bEdit = True
+        Catch ex As Exception
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+        End Try
+    End Sub
+
     Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp.Click
         Dim lRow As Integer
         Dim lCol As Integer

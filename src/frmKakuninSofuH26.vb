@@ -80,6 +80,30 @@ Partial Public Class frmKakuninSofuH26
     Const pKeyTab = 5
     Const pKeyShiftTab = 6
 
+    '主たる営業所（表外部分）
+    Private Structure MainEigyoshoDataRec
+        Dim dSubmitDate As Date
+        Dim dAccepteDate As Date
+        Dim sMinCode As Integer     'cboMinCode の SelectedIndex
+        Dim iPmtCheck0 As Integer
+        Dim iPmtCheck1 As Integer
+        Dim sPmtYear As String
+        Dim sPmtNo As String
+        Dim ShuCheck0 As Integer
+        Dim ShuCheck1 As Integer
+    End Structure
+
+    '営業所一覧（表部分）の1行
+    Private Structure SubEigyoshoDataRec
+        Dim print As Integer
+        Dim sOfficeName As String
+        Dim Kanrisekininsya As Integer
+        Dim Rei3shiyounin As Integer
+        Dim Sennin As Integer
+        Dim Eigyousyo As Integer
+        Dim HokenKanyu As Integer
+    End Structure
+
     Private MainEigyoshoRec As MainEigyoshoDataRec
     Private SubEigyoshoRec() As SubEigyoshoDataRec
 
