@@ -27,7 +27,7 @@ Module mdlPaperCustom
 		NewPaper(10502, "105,21", "ISO14001取得状況一覧表"),
 		NewPaper(4500, "45", "実務経験者名簿"),
 		NewPaper(2702, "27", "技術職員実務経験申立書"),
-		NewPaper(3, "", "確認資料の送付について"),
+		NewPaper(3, "103,109", "確認資料の送付について"),
 		NewPaper(4, "", "確認資料の送付について（一覧形式）"),
 		NewPaper(5, "", "確認資料の送付について（旧様式）"),
 		NewPaper(6, "", "１級監理受講者名簿"),
@@ -122,11 +122,16 @@ Module mdlPaperCustom
 			Case 2702
 				NotYet(PaperName)
 			Case 3
-				NotYet(PaperName)
+				MakeKakuninSofuH25(CustID, PrefCode, PaperName)
 			Case 4
-				NotYet(PaperName)
+				MakeKakuninSofuH26(CustID, PrefCode, PaperName)
 			Case 5
-				NotYet(PaperName)
+				Dim frm As New frmKakuninSofu
+				frm.Text = PaperName
+				frm.SetCustID = CustID
+				frm.StartPosition = FormStartPosition.CenterScreen
+				frm.ShowDialog()
+				frm.Dispose()
 			Case 6
 				NotYet(PaperName)
 			Case 1901
