@@ -26,7 +26,7 @@ Partial Public Class frmKakuninSofu
 #Region "フォームのイベント"
 
     '起動時の初期処理（共通）
-    Private Sub frmKakuninSofu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmKakuninSofu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' bLoad stays True during initialization so that Resize skips layout and control
             ' changes do not set bEdit.
@@ -194,7 +194,7 @@ Partial Public Class frmKakuninSofu
     End Sub
 
     '終了処理（共通）
-    Private Sub frmKakuninSofu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmKakuninSofu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' The prompt appears only after a user edit. Yes saves and then closes, No closes without
         ' saving, and Cancel keeps the form open.
         If bEdit Then
@@ -211,7 +211,7 @@ Partial Public Class frmKakuninSofu
     End Sub
 
     '最大化、最小化、標準化処理
-    Private Sub frmKakuninSofu_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmKakuninSofu_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Try
             ' Layout is skipped while minimized and during load.
             If Me.WindowState = FormWindowState.Minimized Or bLoad Then

@@ -269,7 +269,7 @@ Partial Public Class frmKakuninSofuH26
             If MainEigyoshoRec.ShuCheck0 = 1 Then
                 chkShu0.Checked = True
             Else
-                chkShu1.Checked = False
+                chkShu0.Checked = False
             End If
             If MainEigyoshoRec.ShuCheck1 = 1 Then
                 chkShu1.Checked = True
@@ -704,5 +704,258 @@ Partial Public Class frmKakuninSofuH26
         Catch ex As Exception
         End Try
     End Sub
+
+#Region "コントロールのイベント"
+
+    '****************************************
+    ' フォームを閉じる時の処理
+    '****************************************
+    Private Sub frmKakuninSofuH26_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) _
+                                            Handles Me.FormClosing
+
+        dgvEigyousyoData.EndEdit()
+        'データが編集されている場合は保存するか確認する
+        If bEdit Then
+            Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+                Case Windows.Forms.DialogResult.Yes 'データを保存する
+                    Call SaveData()
+                Case Windows.Forms.DialogResult.Cancel 'フォームを閉じる処理をキャンセル
+                    e.Cancel = True
+            End Select
+        End If
+
+    End Sub
+
+    '会社情報参照
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        LoadWsKihonData()
+    End Sub
+
+    '営業所マスタ参照
+    Private Sub btnMast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMast.Click
+        Dim Buf As String
+
+        '営業所マスタにデータが有るか
+        If MstEigyoNum <= 0 Then
+            MessageBox.Show("営業所マスタにデータが入力されていません。　", "営業所マスタ参照", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
+        Buf = "営業所マスタのデータを読み込みますか？" & vbCrLf & vbCrLf & _
+              "※「営業所の名称」が一致しない従たる営業所は追加されます。　"
+        If MessageBox.Show(Buf, "営業所マスタとの連動", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> DialogResult.OK Then
+            Exit Sub
+        End If
+
+        dgvEigyousyoData.EndEdit()
+        LoadEigyoMstData()
+    End Sub
+
+    '各ボタンのキー操作
+    Private Sub button_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+            Handles btnAdd.KeyDown, btnDel.KeyDown, btnUp.KeyDown, btnDown.KeyDown
+        EnterKeyDown(e)
+    End Sub
+
+    '****************************************
+    ' テキストボックスのEnter時の処理　※共通処理
+    '****************************************
+    Private Sub textBox_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+        txtSubmitDate.Enter, txtAccepteDate.Enter, txtPmtYear.Enter, txtPmtNo.Enter
+
+        Try
+            Dim pText As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
+
+            Select Case pText.Name
+                Case txtPmtYear.Name, txtPmtNo.Name '半角のみ
+                    pText.ImeMode = System.Windows.Forms.ImeMode.Disable
+                Case txtSubmitDate.Name, txtAccepteDate.Name
+                    pText.ImeMode = System.Windows.Forms.ImeMode.Off
+                    sOldDate = pText.Text
+            End Select
+            pText.SelectAll()
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    '****************************************
+    ' テキストボックスのLeave時の処理（日付）
+    '****************************************
+    Private Sub textBox_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+        txtSubmitDate.Leave, txtAccepteDate.Leave
+
+        Try
+            Dim pText As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
+
+            With pText
+                ' 読めない日付は入る前の値に戻す
+                If Len(.Text) > 0 Then
+                    .Text = ChangeJpDate(.Text)
+                    If Len(.Text) <= 0 Then
+                        .Text = sOldDate
+                    End If
+                    If pText.Name = txtSubmitDate.Name Then
+                        SetInputSubmitExample(lblPrtShinseiDate, txtSubmitDate.Text, cboPrtShinseiDate.SelectedIndex)
+                    End If
+                End If
+            End With
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    '****************************************
+    ' テキストボックスのClick時の処理　※共通処理
+    '****************************************
+    Private Sub textBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+        txtSubmitDate.Click, txtAccepteDate.Click, txtPmtYear.Click, txtPmtNo.Click
+
+        Static sClickedName As String
+        Try
+            Dim pText As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
+            With pText
+                If .Name <> sClickedName Then '初回クリック時のみ
+                    sClickedName = .Name
+                    .SelectAll()
+                End If
+            End With
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    '****************************************
+    ' テキストボックスのDoubleClick時の処理（日付）
+    '****************************************
+    Private Sub textBox_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+        txtSubmitDate.DoubleClick, txtAccepteDate.DoubleClick
+
+        Try
+            Dim pText As System.Windows.Forms.TextBox = CType(sender, System.Windows.Forms.TextBox)
+            With pText
+                .Text = SelectDate(.Text, 0, 0, 0, False)
+                If pText.Name = txtSubmitDate.Name Then
+                    SetInputSubmitExample(lblPrtShinseiDate, txtSubmitDate.Text, cboPrtShinseiDate.SelectedIndex)
+                End If
+            End With
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    '****************************************
+    ' テキストボックスのKeyDown時の処理　※共通処理
+    '****************************************
+    Private Sub textBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles _
+            txtSubmitDate.KeyDown, txtAccepteDate.KeyDown, txtPmtYear.KeyDown, txtPmtNo.KeyDown
+
+        ControlKeyDown(e, True)
+    End Sub
+
+    '****************************************
+    ' 各テキストボックス内容変更処理
+    '****************************************
+    Private Sub textBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles _
+            txtSubmitDate.TextChanged, txtAccepteDate.TextChanged, txtPmtYear.TextChanged, txtPmtNo.TextChanged
+
+        If bLoad = False And bShow = False Then
+            bEdit = True
+        End If
+    End Sub
+
+    Private Sub cboMinCode_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+            Handles cboMinCode.SelectedIndexChanged
+
+        If bLoad = False And bShow = False Then
+            bEdit = True
+        End If
+    End Sub
+
+    Private Sub cboMinCode_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+            Handles cboMinCode.KeyDown
+
+        EnterKeyDown(e)
+    End Sub
+
+    '****************************************
+    ' 提出日ドロップダウン処理
+    '****************************************
+    Private Sub cboPrtShinseiDate_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+            Handles cboPrtShinseiDate.SelectedIndexChanged
+        SetInputSubmitExample(lblPrtShinseiDate, txtSubmitDate.Text, cboPrtShinseiDate.SelectedIndex)
+        SavePrtSubmitDate(cboPrtShinseiDate)
+    End Sub
+
+    Private Sub cboPrtShinseiDate_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+            Handles cboPrtShinseiDate.KeyDown
+
+        ControlKeyDown(e, False)
+    End Sub
+
+    '****************************************
+    ' 各チェックボックス値変更処理
+    '****************************************
+    Private Sub checkBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+            Handles chkPmt0.CheckedChanged, chkPmt1.CheckedChanged, chkShu0.CheckedChanged, chkShu1.CheckedChanged
+
+        If bLoad = False And bShow = False Then
+            bEdit = True
+        End If
+    End Sub
+
+    Private Sub checkBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+            Handles chkPmt0.KeyDown, chkPmt1.KeyDown, chkShu0.KeyDown, chkShu1.KeyDown
+
+        EnterKeyDown(e)
+    End Sub
+
+    '****************************************
+    ' 営業所一覧
+    '****************************************
+    Private Sub dgvEigyousyoData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
+            Handles dgvEigyousyoData.CellValueChanged
+
+        If bLoad = False And bShow = False Then
+            bEdit = True
+        End If
+    End Sub
+
+    'チェックボックスはクリックした時点で値を確定する
+    Private Sub dgvEigyousyoData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
+            Handles dgvEigyousyoData.CellClick
+
+        Try
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+            If TypeOf dgvEigyousyoData.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn AndAlso _
+                    dgvEigyousyoData(e.ColumnIndex, e.RowIndex).ReadOnly = False Then
+                dgvEigyousyoData.CommitEdit(DataGridViewDataErrorContexts.Commit)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvEigyousyoData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) _
+            Handles dgvEigyousyoData.KeyDown
+
+        If e.KeyCode = Keys.Delete Then
+            dgvDelete(dgvEigyousyoData)
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub dgvEigyousyoData_EditingControlShowing(ByVal sender As Object, _
+            ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvEigyousyoData.EditingControlShowing
+        Try
+            If TypeOf e.Control Is DataGridViewTextBoxEditingControl Then
+                Dim tb As DataGridViewTextBoxEditingControl = CType(e.Control, DataGridViewTextBoxEditingControl)
+                RemoveHandler tb.PreviewKeyDown, AddressOf dgvTextBoxEditingControl_PreviewKeyDown
+                AddHandler tb.PreviewKeyDown, AddressOf dgvTextBoxEditingControl_PreviewKeyDown
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+#End Region
 
 End Class
