@@ -16,6 +16,52 @@
 
 
 -- == 確認資料の送付 (frmKakuninSofu, frmKakuninSofuH25, frmKakuninSofuH26) ==
+-- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page); MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
+CREATE TABLE tKAN_KAKUNINSOFU_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER, PmtCheck1 INTEGER,
+    PmtYear TEXT, PmtNo TEXT, PrefName TEXT, AcceptDate DATETIME, KyokaKubun TEXT, OfficeName TEXT,
+    OfficeAddress TEXT, OfficeTel TEXT, TokuGyoshu TEXT, HanGyoshu TEXT, PrintRyakugo INTEGER, WithRound INTEGER,
+    SekininshaName TEXT, SekininshaBirthday DATETIME, SekininshaJuminhyo TEXT, SekininshaHoken TEXT,
+    SekininshaToki TEXT, SekininshaKyoka TEXT, SenninName0 TEXT, SenninName1 TEXT, SenninName2 TEXT, SenninName3 TEXT,
+    SenninName4 TEXT, SenninGyoshu0 TEXT, SenninGyoshu1 TEXT, SenninGyoshu2 TEXT, SenninBirthday0 DATETIME,
+    SenninBirthday1 DATETIME, SenninBirthday2 DATETIME, SenninBirthday3 DATETIME, SenninBirthday4 DATETIME,
+    SenninJuminhyo0 TEXT, SenninJuminhyo1 TEXT, SenninJuminhyo2 TEXT, SenninJuminhyo3 TEXT, SenninJuminhyo4 TEXT,
+    SenninHoken0 TEXT, SenninHoken1 TEXT, SenninHoken2 TEXT, SenninHoken3 TEXT, SenninHoken4 TEXT, SenninKeiken0 TEXT,
+    SenninKeiken1 TEXT, SenninKeiken2 TEXT, SenninKeiken3 TEXT, SenninKeiken4 TEXT, HokenKanyu TEXT,
+    OfficeDocument TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 従たる営業所: page = office (1-based), vno = page within the office (H25)
+CREATE TABLE tKAN_KAKUNINSOFU_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER,
+    PmtCheck1 INTEGER, PmtYear TEXT, PmtNo TEXT, OfficeName TEXT, OfficeAddress TEXT, OfficeTel TEXT, TokuGyoshu TEXT,
+    HanGyoshu TEXT, ShiyoninName TEXT, ShiyoninBirthday DATETIME, ShiyoninJuminhyo TEXT, ShiyoninHoken TEXT,
+    ShiyoninIninjo TEXT, SenninName0 TEXT, SenninName1 TEXT, SenninName2 TEXT, SenninName3 TEXT, SenninName4 TEXT,
+    SenninGyoshu0 TEXT, SenninGyoshu1 TEXT, SenninGyoshu2 TEXT, SenninBirthday0 DATETIME, SenninBirthday1 DATETIME,
+    SenninBirthday2 DATETIME, SenninBirthday3 DATETIME, SenninBirthday4 DATETIME, SenninJuminhyo0 TEXT,
+    SenninJuminhyo1 TEXT, SenninJuminhyo2 TEXT, SenninJuminhyo3 TEXT, SenninJuminhyo4 TEXT, SenninHoken0 TEXT,
+    SenninHoken1 TEXT, SenninHoken2 TEXT, SenninHoken3 TEXT, SenninHoken4 TEXT, SenninKeiken0 TEXT,
+    SenninKeiken1 TEXT, SenninKeiken2 TEXT, SenninKeiken3 TEXT, SenninKeiken4 TEXT, HokenKanyu TEXT,
+    OfficeDocument TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- frmKakuninSofuH26 header: MinCode is the cboMinCode index (0 = 大臣, 1-47 prefectures), EigyouNum = grid rows - 1
+CREATE TABLE tKAN_KAKUNINSOFULIGHT_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, SubmitDate DATETIME, AccepteDate DATETIME, MinCode INTEGER, PmtCheck0 INTEGER,
+    PmtCheck1 INTEGER, PmtYear TEXT, PmtNo TEXT, ShuCheck0 INTEGER, ShuCheck1 INTEGER, EigyouNum INTEGER,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- frmKakuninSofuH26 grid: vno = grid row (1 = 主たる営業所), flags 1/0
+CREATE TABLE tKAN_KAKUNINSOFULIGHT_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Print INTEGER, OfficeName TEXT, Kanrisekininsya INTEGER,
+    Rei3shiyounin INTEGER, Sennin INTEGER, Eigyousyo INTEGER, HokenKanyu INTEGER, RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
 
 
 -- == staff and engineers (frmJitsumuMoshitate, frmJitsumuMeibo, frmJitsumuSyunin, frmGijutsuShokuinIchiran, frmKanriJukoMeibo, frmGijutsushaKeireki, frmGmeiboKakunin, frmShokaiIchiran) ==
