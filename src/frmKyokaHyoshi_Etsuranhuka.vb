@@ -506,7 +506,7 @@ Public Class frmKyokaHyoshi_Etsuranhuka
 
     Private Sub btnInputShinseisha_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnInputShinseisha.Click
         ' Opening the applicant input does not change bEdit.
-        Call mdlInputShinseisha.InputShinseishaData(CustID, Me.Name, ShinseishoMainFormID.Hyoshi)
+        Call mdlInputShinseisha.InputShinseishaData(CustID, Me.Name, 27)
     End Sub
 
     '閉じるメニューの選択

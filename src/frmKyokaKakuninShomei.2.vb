@@ -21,6 +21,18 @@ Partial Public Class frmKyokaKakuninShomei
         End Set
     End Property
 
+    '列コードの取得（フォームロード前に呼ぶ）
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Try
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)
+            For i As Integer = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
 
     ' フォームロード処理
     Private Sub frmKyokaKakuninShomei_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -608,24 +608,24 @@ Partial Public Class frmKyokaKakuninShomei
 
     Private Sub mnuViewTopPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewTopPage.Click, tlbBtnViewTopPage.Click
 
-        ChangePage(PG_VIEWMODE_TOP)
+        ChangePage(ViewTop)
     End Sub
 
     Private Sub mnuViewPrevPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewPrevPage.Click, tlbBtnViewPrevPage.Click
 
-        ChangePage(PG_VIEWMODE_PREV)
+        ChangePage(ViewPrev)
 
     End Sub
 
     Private Sub mnuViewNextPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewNextPage.Click, tlbBtnViewNextPage.Click
 
-        ChangePage(PG_VIEWMODE_NEXT)
+        ChangePage(ViewNext)
 
     End Sub
 
     Private Sub mnuViewLastPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewLastPage.Click, tlbBtnViewLastPage.Click
 
-        ChangePage(PG_VIEWMODE_BOTTOM)
+        ChangePage(ViewLast)
 
     End Sub
 
@@ -639,20 +639,20 @@ Partial Public Class frmKyokaKakuninShomei
 
             Select Case iViewMode
 
-                Case PG_VIEWMODE_TOP
+                Case ViewTop
                     CurrentPage = 1
-                Case PG_VIEWMODE_PREV
+                Case ViewPrev
                     CurrentPage = CurrentPage - 1
                     ' Moving past either end stays on page 1 or on CurrentMaxPage.
                     If CurrentPage <= 0 Then
                         CurrentPage = 1
                     End If
-                Case PG_VIEWMODE_NEXT
+                Case ViewNext
                     CurrentPage = CurrentPage + 1
                     If CurrentPage > CurrentMaxPage Then
                         CurrentPage = CurrentMaxPage
                     End If
-                Case PG_VIEWMODE_BOTTOM
+                Case ViewLast
                     CurrentPage = CurrentMaxPage
 
             End Select

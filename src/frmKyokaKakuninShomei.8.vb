@@ -220,6 +220,211 @@ LoadKyokaGyoshuData_Error:
         LoadKyokaGyoshuData = False
     End Function
 
+    Private Function LoadMakePaperData() As Boolean
+        Dim ii As Integer
+        Dim ret As Long
+        Dim wMsg As System.Windows.Forms.DialogResult
+        Dim oRs As ADODB.Recordset
+        Dim wstrSQL As String
+
+        On Error GoTo LoadMakePaperData_Error
+
+        Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        gstrDataPath = DataFolderPath
+
+TRYNEXT1:
+        ret = LockPrefCustomMDB()
+        If ret <= 0 Then
+            wMsg = MessageBox.Show("作成書類のデータベースに接続できません。再接続を行いますか？　", "データ読込", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+            If wMsg = System.Windows.Forms.DialogResult.OK Then
+                GoTo TRYNEXT1
+            Else
+                UnLockPrefCustomMDB()
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                LoadMakePaperData = False
+                Exit Function
+            End If
+        End If
+        If OpenDBPrefCustom() = False Then
+            UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            LoadMakePaperData = False
+            Exit Function
+        End If
+
+        oRs = New ADODB.Recordset
+
+        If UseID = 1 OrElse UseID = 2 Then
+            wstrSQL = "SELECT * FROM " & tblName_KYOKA_KAKUNINSHOMEI_MAIN & MakeWHERESection(DataFileIDStr) & " AND disabled = 0 ORDER BY page"
+            oRs.Open(wstrSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
+        Else
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            LoadMakePaperData = False
+            Exit Function
+        End If
+
+        '１レコード１ページ
+        If oRs.BOF = False And oRs.EOF = False Then
+            oRs.MoveFirst()
+            ii = 0
+            Do While oRs.EOF = False
+                If ii > CurrentMaxPage - 1 Then
+                    CurrentMaxPage = ii + 1
+                    ReDim Preserve KyokaKakuninShomeiPageRec(CurrentMaxPage)
+                    ReDim KyokaKakuninShomeiPageRec(ii).KyokaGyoshuData(PageRow)
+                End If
+                With KyokaKakuninShomeiPageRec(ii)
+                    If IsDBNull(oRs.Fields(tFld_KakuninShomei).Value) = False Then
+                        .iKakuninShomei = CInt(oRs.Fields(tFld_KakuninShomei).Value)
+                    End If
+                    If IsDBNull(oRs.Fields(tFld_NeedNum).Value) = False Then
+                        .iNeedNum = CInt(oRs.Fields(tFld_NeedNum).Value)
+                    End If
+                    If IsDBNull(oRs.Fields(tFld_SubmitDate).Value) = False AndAlso IsDate2(oRs.Fields(tFld_SubmitDate).Value) = True Then
+                        .dSubmitDate = CDate2(oRs.Fields(tFld_SubmitDate).Value)
+                    Else
+                        .dSubmitDate = Nothing
+                    End If
+                    .sKyokaCorpName = LoadData(oRs, tFld_KyokaCorpName)
+                    .sKyokaApfName = LoadData(oRs, tFld_KyokaApfName)
+                    .sKyokaAddress = LoadData(oRs, tFld_KyokaAddress)
+                End With
+                '印刷設定は先頭ページに保存されたもの
+                If ii = 0 Then
+                    chkPrintRyakugo.Checked = (LoadCheckStateKyoka(oRs, tFld_PrintRyakugo) = 1)
+                    chkWithRound.Checked = (LoadCheckStateKyoka(oRs, tFld_WithRound) = 1)
+                End If
+                ii = ii + 1
+                oRs.MoveNext()
+            Loop
+        End If
+        oRs.Close()
+        CloseDBPrefCustom()
+        UnLockPrefCustomMDB()
+        Cursor.Current = System.Windows.Forms.Cursors.Default
+        LoadMakePaperData = True
+        Exit Function
+
+LoadMakePaperData_Error:
+        CloseDBPrefCustom()
+        UnLockPrefCustomMDB()
+        Cursor.Current = System.Windows.Forms.Cursors.Default
+        LoadMakePaperData = False
+    End Function
+
+    Private Function SaveMakePaperData() As Boolean
+        Dim ii As Integer
+        Dim ret As Long
+        Dim wID As Integer
+        Dim BaseID As Double
+        Dim wMsg As System.Windows.Forms.DialogResult
+        Dim oRs As ADODB.Recordset
+        Dim wstrSQL As String
+        Dim wBool As Boolean
+
+        On Error GoTo SaveMakePaperData_Error
+
+        Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+        gstrDataPath = DataFolderPath
+
+SaveTRYNEXT1:
+        ret = LockPrefCustomMDB()
+        If ret <= 0 Then
+            wMsg = MessageBox.Show("作成書類のデータベースに接続できません。再接続を行いますか？　", "データ保存", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+            If wMsg = System.Windows.Forms.DialogResult.OK Then
+                GoTo SaveTRYNEXT1
+            Else
+                UnLockPrefCustomMDB()
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                SaveMakePaperData = False
+                Exit Function
+            End If
+        End If
+        If OpenDBPrefCustom() = False Then
+            UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            SaveMakePaperData = False
+            Exit Function
+        End If
+
+        oRs = New ADODB.Recordset
+        BaseID = GetDataFileID()
+
+        If UseID = 1 OrElse UseID = 2 Then
+            wstrSQL = "SELECT * FROM " & tblName_KYOKA_KAKUNINSHOMEI_MAIN & MakeWHERESection(DataFileIDStr) & " ORDER BY page"
+            oRs.Open(wstrSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+        Else
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            SaveMakePaperData = False
+            Exit Function
+        End If
+
+        '既存レコードを一旦無効にし、先頭から上書き、足りなければ追加
+        wID = 0
+        If oRs.BOF = False And oRs.EOF = False Then
+            oRs.MoveFirst()
+            Do While oRs.EOF = False
+                wID = wID + 1
+                oRs.Update("disabled", 1)
+                oRs.MoveNext()
+            Loop
+            oRs.MoveFirst()
+        End If
+        wBool = (wID = 0)
+
+        For ii = 0 To CurrentMaxPage - 1
+            If wBool = True Then
+                oRs.AddNew()
+                oRs.Update("InetCheckDate", System.DBNull.Value)
+            End If
+            oRs.Update("disabled", 0)
+            oRs.Update("CustomerID", CustID)
+            If UseID = 1 Then
+                oRs.Update("DataFileID", BaseID)
+                oRs.Update("DataFileIDStr", DataFileIDStr)
+            Else
+                oRs.Update("DataFileID_KY", BaseID)
+                oRs.Update("DataFileIDStr_KY", DataFileIDStr)
+            End If
+            oRs.Update("page", ii + 1)
+            With KyokaKakuninShomeiPageRec(ii)
+                oRs.Update(tFld_KakuninShomei, .iKakuninShomei)
+                oRs.Update(tFld_NeedNum, .iNeedNum)
+                If .dSubmitDate <> #12:00:00 AM# Then
+                    oRs.Update(tFld_SubmitDate, .dSubmitDate)
+                Else
+                    oRs.Update(tFld_SubmitDate, System.DBNull.Value)
+                End If
+                UpdateData(oRs, tFld_KyokaCorpName, .sKyokaCorpName)
+                UpdateData(oRs, tFld_KyokaApfName, .sKyokaApfName)
+                UpdateData(oRs, tFld_KyokaAddress, .sKyokaAddress)
+            End With
+            SaveCheckStateKyoka(oRs, tFld_PrintRyakugo, IIf(chkPrintRyakugo.Checked, 1, 2))
+            SaveCheckStateKyoka(oRs, tFld_WithRound, IIf(chkWithRound.Checked, 1, 2))
+            oRs.Update("RecordUpdate", Now)
+            oRs.MoveNext()
+            If ii = wID - 1 Then
+                wBool = True
+            End If
+        Next ii
+        oRs.Close()
+        CloseDBPrefCustom()
+        UnLockPrefCustomMDB()
+        Cursor.Current = System.Windows.Forms.Cursors.Default
+        SaveMakePaperData = True
+        Exit Function
+
+SaveMakePaperData_Error:
+        CloseDBPrefCustom()
+        UnLockPrefCustomMDB()
+        Cursor.Current = System.Windows.Forms.Cursors.Default
+        SaveMakePaperData = False
+    End Function
+
     Private Function LoadCheckStateKyoka(ByRef rs As ADODB.Recordset, ByVal tFldName As String) As Integer
 
         On Error GoTo LoadCheckStateKyoka_Error

@@ -96,6 +96,51 @@ Partial Public Class frmKyokaKakuninShomei
     Private Const ViewNext As Integer = 2   '次ページ表示
     Private Const ViewLast As Integer = 3   '最終ページ表示
 
+    '---列の名称（列コードの文字列）
+    Private Const NameColumnKY05_COL_KEY As String = "0"                '許可申請先
+    Private Const NameColumn05_Kyoka_Code As String = "1"               '許可年月日
+    Private Const NameColumn05_Input_Kyoka_Code As String = "2"         '般特
+    Private Const NameColumn05_Kyoka_Classification As String = "3"     '許可年
+    Private Const NameColumn05_Kyoka_Gyoshu As String = "4"             '許可番号
+
+    '---列コード（mdlKyokaKakuninShomei.KyokaGyoshuColCode の順）
+    Private Enum colKyokaGyoshu
+        Min
+        PmtDate
+        PmtType
+        PmtYear
+        PmtNo
+        Doboku
+        Kenchiku
+        Daiku
+        Sakan
+        Tobi
+        Ishi
+        Yane
+        Denki
+        Kan
+        Tile
+        KoKozobutsu
+        Tekkin
+        Hoso
+        Shunsetsu
+        Bankin
+        Glass
+        Toso
+        Bosui
+        Naiso
+        KikaiKigu
+        NetsuZetsuen
+        DenkiTsushin
+        Zoen
+        Sakusei
+        Tategu
+        Suido
+        Shobo
+        Seiso
+        Kaitai
+    End Enum
+
     ''' <summary>
     ''' This is the default page ceiling. CurrentMaxPage holds the limit currently in force.
     ''' </summary>

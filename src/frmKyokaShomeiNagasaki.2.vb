@@ -220,6 +220,7 @@ Partial Public Class frmKyokaShomeiNagasaki
 
     End Sub
 
+    Private ba As String
     Private Sub textBox_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtPmtDate.Click, txtSubmitDate.Click, txtSeiso.Click, txtShobo.Click, txtSuido.Click, txtTategu.Click, txtSakusei.Click, txtZoen.Click, txtDenkiTsushin.Click, txtNetsuZetsuen.Click, txtKikaiKigu.Click, txtNaiso.Click, txtBosui.Click, txtToso.Click, txtGlass.Click, txtBankin.Click, txtShunsetsu.Click, txtHoso.Click, txtTekkin.Click, txtKoKozobutsu.Click, txtTile.Click, txtKan.Click, txtDenki.Click, txtYane.Click, txtIshi.Click, txtTobiDoko.Click, txtSakan.Click, txtDaiku.Click, txtKenchiku.Click, txtDoboku.Click
 
         Dim textBox As System.Windows.Forms.TextBox
