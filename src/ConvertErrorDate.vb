@@ -1,7 +1,5 @@
 Imports System.Collections.Generic
 Imports ADODB
-Imports System.Data
-Imports System.Data.OleDb
 
 ''' <summary>
 ''' For every date column, subtracts 1988 years from values whose year is above 3856, in rows
@@ -90,38 +88,28 @@ Public Class ConvertErrorDate
         If OpenDBPrefCustom() = False Then
             UnLockPrefCustomMDB()
         End If
-        Dim strDB As String = DBPrefCustomConnStr
-        Using cn As New OleDbConnection(strDB)
-            cn.Open()
+        Dim cn As ADODB.Connection = CNPrefCustom
 
-            For Each fld As String In FieldList
-                ' Each column gets its own transaction, so a failure rolls back only that column
-                ' and earlier columns stay committed.
-                Using tran As OleDbTransaction = cn.BeginTransaction()
-                    ' Example: year 4007 becomes 2019. The lowest year changed is 3857, which
-                    ' becomes 1869; results stay below the threshold, so a second run does nothing
-                    ' for years up to 5844.
-                    Dim strSql As String = " UPDATE " & TableName _
-                          & " SET " & fld & " = DateAdd('yyyy', -1988, " & fld & ")" _
-                          & MakeWHERESection(DataFileIDStr) _
-                          & " AND YEAR(" & fld & ") > 3856 AND disabled = 0;"
-                    Try
-                        Using sqlcommand As New OleDbCommand(strSql, cn)
-                            sqlcommand.CommandType = CommandType.Text
-                            sqlcommand.Transaction = tran
-                            sqlcommand.ExecuteNonQuery()
-                        End Using
-                        tran.Commit()
-                    Catch ex As Exception
-                        Error_Trap() 'workを実行した時点でエラー
-                        'execution-connection-transactionクローズ
-                        tran.Rollback() '<=ロールバック処理が行われる
-                    End Try
-                End Using
-            Next
-        End Using
-        ' Closes the ADO connection and releases the lock even though the updates ran on the
-        ' separate OleDb connection.
+        For Each fld As String In FieldList
+            ' Each column gets its own transaction, so a failure rolls back only that column
+            ' and earlier columns stay committed.
+            cn.BeginTrans()
+            ' Example: year 4007 becomes 2019. The lowest year changed is 3857, which
+            ' becomes 1869; results stay below the threshold, so a second run does nothing
+            ' for years up to 5844.
+            Dim strSql As String = " UPDATE " & TableName _
+                  & " SET " & fld & " = DateAdd('yyyy', -1988, " & fld & ")" _
+                  & MakeWHERESection(DataFileIDStr) _
+                  & " AND YEAR(" & fld & ") > 3856 AND disabled = 0;"
+            Try
+                cn.Execute(strSql)
+                cn.CommitTrans()
+            Catch ex As Exception
+                Error_Trap() 'workを実行した時点でエラー
+                'execution-connection-transactionクローズ
+                cn.RollbackTrans() '<=ロールバック処理が行われる
+            End Try
+        Next
         CloseDBPrefCustom()
         UnLockPrefCustomMDB()
     End Sub
@@ -159,29 +147,21 @@ Public Class ConvertErrorDate
         If OpenDBPrefCustom() = False Then
             UnLockPrefCustomMDB()
         End If
-        Dim strDB As String = DBPrefCustomConnStr
-        Using cn As New OleDbConnection(strDB)
-            cn.Open()
+        Dim cn As ADODB.Connection = CNPrefCustom
 
-            Using tran As OleDbTransaction = cn.BeginTransaction()
-                Dim strSql As String = " UPDATE " & TableName _
-                      & " SET " & FieldName & " = Format(DateAdd('yyyy', -1988, CDate(" & FieldName & ")), 'gee/MM/dd')" _
-                      & MakeWHERESection(DataFileIDStr) _
-                      & " AND IIf(IsDate(" & FieldName & "), Year(CDate(" & FieldName & ")), 0) > 3856 AND disabled = 0;"
-                Try
-                    Using sqlcommand As New OleDbCommand(strSql, cn)
-                        sqlcommand.CommandType = CommandType.Text
-                        sqlcommand.Transaction = tran
-                        sqlcommand.ExecuteNonQuery()
-                    End Using
-                    tran.Commit()
-                Catch ex As Exception
-                    Error_Trap() 'workを実行した時点でエラー
-                    'execution-connection-transactionクローズ
-                    tran.Rollback() '<=ロールバック処理が行われる
-                End Try
-            End Using
-        End Using
+        cn.BeginTrans()
+        Dim strSql As String = " UPDATE " & TableName _
+              & " SET " & FieldName & " = Format(DateAdd('yyyy', -1988, CDate(" & FieldName & ")), 'gee/MM/dd')" _
+              & MakeWHERESection(DataFileIDStr) _
+              & " AND IIf(IsDate(" & FieldName & "), Year(CDate(" & FieldName & ")), 0) > 3856 AND disabled = 0;"
+        Try
+            cn.Execute(strSql)
+            cn.CommitTrans()
+        Catch ex As Exception
+            Error_Trap() 'workを実行した時点でエラー
+            'execution-connection-transactionクローズ
+            cn.RollbackTrans() '<=ロールバック処理が行われる
+        End Try
         CloseDBPrefCustom()
         UnLockPrefCustomMDB()
     End Sub
