@@ -53,7 +53,8 @@ Module mdlPaperCustom
 		NewPaper(2703, "27", "訂正届出書"),
 		NewPaper(1101, "11,13,14,21,22", "役員等氏名一覧表"),
 		NewPaper(1211, "12,23", "経営規模等評価申請等提出票"),
-		NewPaper(1301, "13,22", "別とじ用表紙"),
+		NewPaper(1301, "13,22", "別とじ用表紙（知事）"),
+		NewPaper(1304, "13,22", "別とじ用表紙（大臣）"),
 		NewPaper(10302, "103", "001及び002資格の技術職員名簿一覧表"),
 		NewPaper(1302, "13", "変更届出書の訂正"),
 		NewPaper(2802, "28", "各種変更届の表紙"),
@@ -168,30 +169,39 @@ Module mdlPaperCustom
 				NotYet(PaperName)
 			Case 1211
 				NotYet(PaperName)
-			Case 1301
-				NotYet(PaperName)
+			Case 1301, 1304
+				Dim frm As New frmBetsutojiHyoshi
+				frm.SetPrefCode = PrefCode
+				frm.SetIsDaijin = (PaperNo = 1304)
+				ShowPaper(frm, PaperName, CustID)
 			Case 10302
 				NotYet(PaperName)
 			Case 1302
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTeisei, PaperName, CustID)
 			Case 2802
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTodokeHyogo, PaperName, CustID)
 			Case 2901
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTodokeNara, PaperName, CustID)
 			Case 2704
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTodokeOsaka, PaperName, CustID)
 			Case 1902
 				NotYet(PaperName)
 			Case 9
-				NotYet(PaperName)
+				Dim frm As New frmKeiriKakunin
+				frm.SetPrefCode = PrefCode
+				ShowPaper(frm, PaperName, CustID)
 			Case 2902
-				NotYet(PaperName)
+				Dim frm As New frmKeishinChosho
+				frm.SetReCheck = True
+				ShowPaper(frm, PaperName, CustID)
 			Case 2903
-				NotYet(PaperName)
+				Dim frm As New frmKeishinChosho
+				frm.SetReCheck = False
+				ShowPaper(frm, PaperName, CustID)
 			Case 2705
-				NotYet(PaperName)
+				ShowPaper(New frmKeishinHyoshiOsaka, PaperName, CustID)
 			Case 2706
-				NotYet(PaperName)
+				ShowPaper(New frmKessanHenkoOsaka, PaperName, CustID)
 			Case 2803
 				NotYet(PaperName)
 			Case 2707
@@ -211,6 +221,15 @@ Module mdlPaperCustom
 			Case 10
 				NotYet(PaperName)
 		End Select
+	End Sub
+
+	'New で作った書類画面に顧客IDと書類名を渡してモーダル表示する
+	Private Sub ShowPaper(ByVal frm As Object, ByVal PaperName As String, ByVal CustID As Long)
+		frm.Text = PaperName
+		frm.SetCustID = CustID
+		frm.StartPosition = FormStartPosition.CenterScreen
+		frm.ShowDialog()
+		frm.Dispose()
 	End Sub
 
 	Private Sub NotYet(ByVal PaperName As String)
