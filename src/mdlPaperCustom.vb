@@ -27,7 +27,7 @@ Module mdlPaperCustom
 		NewPaper(10502, "105,21", "ISO14001取得状況一覧表"),
 		NewPaper(4500, "45", "実務経験者名簿"),
 		NewPaper(2702, "27", "技術職員実務経験申立書"),
-		NewPaper(3, "", "確認資料の送付について"),
+		NewPaper(3, "103,109", "確認資料の送付について"),
 		NewPaper(4, "", "確認資料の送付について（一覧形式）"),
 		NewPaper(5, "", "確認資料の送付について（旧様式）"),
 		NewPaper(6, "", "１級監理受講者名簿"),
@@ -53,7 +53,8 @@ Module mdlPaperCustom
 		NewPaper(2703, "27", "訂正届出書"),
 		NewPaper(1101, "11,13,14,21,22", "役員等氏名一覧表"),
 		NewPaper(1211, "12,23", "経営規模等評価申請等提出票"),
-		NewPaper(1301, "13,22", "別とじ用表紙"),
+		NewPaper(1301, "13,22", "別とじ用表紙（知事）"),
+		NewPaper(1304, "13,22", "別とじ用表紙（大臣）"),
 		NewPaper(10302, "103", "001及び002資格の技術職員名簿一覧表"),
 		NewPaper(1302, "13", "変更届出書の訂正"),
 		NewPaper(2802, "28", "各種変更届の表紙"),
@@ -122,11 +123,16 @@ Module mdlPaperCustom
 			Case 2702
 				NotYet(PaperName)
 			Case 3
-				NotYet(PaperName)
+				MakeKakuninSofuH25(CustID, PrefCode, PaperName)
 			Case 4
-				NotYet(PaperName)
+				MakeKakuninSofuH26(CustID, PrefCode, PaperName)
 			Case 5
-				NotYet(PaperName)
+				Dim frm As New frmKakuninSofu
+				frm.Text = PaperName
+				frm.SetCustID = CustID
+				frm.StartPosition = FormStartPosition.CenterScreen
+				frm.ShowDialog()
+				frm.Dispose()
 			Case 6
 				NotYet(PaperName)
 			Case 1901
@@ -163,30 +169,39 @@ Module mdlPaperCustom
 				NotYet(PaperName)
 			Case 1211
 				NotYet(PaperName)
-			Case 1301
-				NotYet(PaperName)
+			Case 1301, 1304
+				Dim frm As New frmBetsutojiHyoshi
+				frm.SetPrefCode = PrefCode
+				frm.SetIsDaijin = (PaperNo = 1304)
+				ShowPaper(frm, PaperName, CustID)
 			Case 10302
 				NotYet(PaperName)
 			Case 1302
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTeisei, PaperName, CustID)
 			Case 2802
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTodokeHyogo, PaperName, CustID)
 			Case 2901
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTodokeNara, PaperName, CustID)
 			Case 2704
-				NotYet(PaperName)
+				ShowPaper(New frmHenkoTodokeOsaka, PaperName, CustID)
 			Case 1902
 				NotYet(PaperName)
 			Case 9
-				NotYet(PaperName)
+				Dim frm As New frmKeiriKakunin
+				frm.SetPrefCode = PrefCode
+				ShowPaper(frm, PaperName, CustID)
 			Case 2902
-				NotYet(PaperName)
+				Dim frm As New frmKeishinChosho
+				frm.SetReCheck = True
+				ShowPaper(frm, PaperName, CustID)
 			Case 2903
-				NotYet(PaperName)
+				Dim frm As New frmKeishinChosho
+				frm.SetReCheck = False
+				ShowPaper(frm, PaperName, CustID)
 			Case 2705
-				NotYet(PaperName)
+				ShowPaper(New frmKeishinHyoshiOsaka, PaperName, CustID)
 			Case 2706
-				NotYet(PaperName)
+				ShowPaper(New frmKessanHenkoOsaka, PaperName, CustID)
 			Case 2803
 				NotYet(PaperName)
 			Case 2707
@@ -206,6 +221,15 @@ Module mdlPaperCustom
 			Case 10
 				NotYet(PaperName)
 		End Select
+	End Sub
+
+	'New で作った書類画面に顧客IDと書類名を渡してモーダル表示する
+	Private Sub ShowPaper(ByVal frm As Object, ByVal PaperName As String, ByVal CustID As Long)
+		frm.Text = PaperName
+		frm.SetCustID = CustID
+		frm.StartPosition = FormStartPosition.CenterScreen
+		frm.ShowDialog()
+		frm.Dispose()
 	End Sub
 
 	Private Sub NotYet(ByVal PaperName As String)
