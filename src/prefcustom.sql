@@ -73,7 +73,7 @@ CREATE TABLE t99_PRINT_CUSTOMERDATA (
 -- 建設機械の保有状況一覧表 (frmKikaiIchiran; ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
 -- two digits ("-01" none); PmtYear/PmtNo keep their leading zeros.
 CREATE TABLE t99_KIKAIICHIRAN_MAIN (
-    ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
+    ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, CorpName0 TEXT, ApfName0 TEXT, Post0 TEXT, addr1 TEXT,
     ReviewDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER, PmtCheck1 INTEGER, PmtYear TEXT, PmtNo TEXT,
     PromiseDate DATETIME, SubmitDate DATETIME, ISO9001_Ninsho TEXT, ISO9001_Office TEXT, ISO9001_ConstOffice TEXT,
@@ -84,7 +84,7 @@ CREATE TABLE t99_KIKAIICHIRAN_MAIN (
 -- Its rows (frmKikaiIchiran, and TakePicDate/MachineNum/CheckSubmitPic from frmKikaiShashin). CheckPeriod holds an era
 -- date string or free text; HaiGas the label; the *NoDayFlag columns 1/2/3.
 CREATE TABLE t99_KIKAIICHIRAN_SUB (
-    ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
+    ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER, No INTEGER, MachineType INTEGER, MachineTypeStr TEXT,
     Maker TEXT, Model TEXT, SerialNum TEXT, ShoyuLease INTEGER, ShoyuLeaseStr TEXT, GetDate DATETIME,
     LeaseStart DATETIME, LeaseEnd DATETIME, CheckPeriod TEXT, JidoKoshin INTEGER, Attachment TEXT, Weight TEXT,
@@ -101,23 +101,23 @@ CREATE TABLE t99_KIKAIICHIRAN_SUB (
 );
 -- ISO9001/ISO14001 取得状況一覧表 (frmISOIchiran). No is the grid text ("" on new rows).
 CREATE TABLE t99_ISO9001ICHIRAN_MAIN (
-    ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
+    ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, CorpName0 TEXT, ApfName0 TEXT, Post0 TEXT, ReviewDate DATETIME,
     RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 CREATE TABLE t99_ISO9001ICHIRAN_SUB (
-    ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
+    ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER, No TEXT, ConstOffice TEXT, ISOOffice TEXT, Ninsho TEXT,
     NinshoNo TEXT, ValidStart DATETIME, ValidEnd DATETIME, KikanName TEXT, RecordUpdate DATETIME,
     InetCheckDate DATETIME
 );
 CREATE TABLE t99_ISO14001ICHIRAN_MAIN (
-    ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
+    ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, CorpName0 TEXT, ApfName0 TEXT, Post0 TEXT, ReviewDate DATETIME,
     RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 CREATE TABLE t99_ISO14001ICHIRAN_SUB (
-    ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
+    ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER, No TEXT, ConstOffice TEXT, ISOOffice TEXT, Ninsho TEXT,
     NinshoNo TEXT, ValidStart DATETIME, ValidEnd DATETIME, KikanName TEXT, RecordUpdate DATETIME,
     InetCheckDate DATETIME
