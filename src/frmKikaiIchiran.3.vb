@@ -630,10 +630,10 @@ Partial Public Class frmKikaiIchiran
                     Exit Sub
                 End If
             End If
-            ' The form is closed and disposed before the photo sheet opens. MakeKikaiShashin
-            ' receives only values, not this form.
+            ' The form is closed and hidden before the photo sheet opens; its starter disposes it
+            ' once this handler has returned. MakeKikaiShashin receives only values, not this form.
             Me.Close()
-            Me.Dispose()
+            Me.Hide()
 
             MakeKikaiShashin(CustID, PrefCode, sKikaiShashin1, nRes)
         End With

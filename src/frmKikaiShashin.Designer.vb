@@ -193,10 +193,10 @@ Partial Class frmKikaiShashin
         '
         'btnMakeKikaiIchiran
         '
-        Me.btnMakeKikaiIchiran.Location = New System.Drawing.Point(350, 475)
+        Me.btnMakeKikaiIchiran.Location = New System.Drawing.Point(322, 475)
         Me.btnMakeKikaiIchiran.Name = "btnMakeKikaiIchiran"
         Me.btnMakeKikaiIchiran.Padding = New System.Windows.Forms.Padding(3, 0, 0, 0)
-        Me.btnMakeKikaiIchiran.Size = New System.Drawing.Size(245, 40)
+        Me.btnMakeKikaiIchiran.Size = New System.Drawing.Size(300, 40)
         Me.btnMakeKikaiIchiran.TabIndex = 2
         Me.btnMakeKikaiIchiran.Text = "建設機械の保有状況一覧表に戻る（&M）"
         Me.btnMakeKikaiIchiran.UseVisualStyleBackColor = true

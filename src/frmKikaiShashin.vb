@@ -191,6 +191,7 @@ Public Class frmKikaiShashin
                 .RowHeadersWidth = 30
                 .EnableHeadersVisualStyles = False
                 .GridColor = Color.Black
+                .ColumnHeadersDefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 For i As Integer = 0 To MaxColNum - 1
                     Dim col As DataGridViewColumn
@@ -427,7 +428,7 @@ Public Class frmKikaiShashin
             End If
         End If
         Me.Close()
-        Me.Dispose()
+        Me.Hide()
 
         MakeKikaiIchiran(CustID, PrefCode, sKikaiIchiran)
     End Sub

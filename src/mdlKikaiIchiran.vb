@@ -115,6 +115,10 @@ Module mdlKikaiIchiran
                     Case Else
                         .pnlPromise.Visible = False
                 End Select
+                '写真の作成ボタンを誓約事項の下に置く県はシートを伸ばす
+                If PrefCode = 27 Or PrefCode = 36 Then
+                    .pnlSheet.Height = .dgvKikaiIchiranData.Bottom + 5 + .pnlPromise.Height + 15 + .btnMakeKikaiShashin.Height + 25
+                End If
 
                 'ISOの取得状況
                 Select Case PrefCode
@@ -126,25 +130,29 @@ Module mdlKikaiIchiran
                 '建設機械の区分・損料コード番号
                 .pnlSonryoCode.Visible = (PrefCode = 106)
 
-                'リース契約に関する申出書・誓約書
+                'リース契約に関する申出書・誓約書（ボタンは表の下に並べる）
                 Select Case PrefCode
                     Case 103, 108, 12, 38, 19
                         .lblChibaLease.Visible = True
                         .btnPreviewMoshidesyo.Visible = True
                         .btnPreviewSeiyakusyo.Visible = True
-                        .btnPreviewSeiyakusyo.SetBounds(.btnPreviewMoshidesyo.Left - .btnPreviewSeiyakusyo.Width - 10, .btnPreviewMoshidesyo.Top, .btnPreviewSeiyakusyo.Width, .btnPreviewMoshidesyo.Height)
-                        .lblChibaLease.Left = .btnPreviewSeiyakusyo.Left - .lblChibaLease.Width - 10
+                        .btnPreviewMoshidesyo.SetBounds((.pnlSheet.Width - .btnPreviewMoshidesyo.Width * 2 - 15) \ 2, .dgvKikaiIchiranData.Bottom + 15, .btnPreviewMoshidesyo.Width, .btnPreviewSeiyakusyo.Height)
+                        .btnPreviewSeiyakusyo.SetBounds(.btnPreviewMoshidesyo.Right + 15, .btnPreviewMoshidesyo.Top, .btnPreviewMoshidesyo.Width, .btnPreviewSeiyakusyo.Height)
+                        .pnlSheet.Height = .btnPreviewSeiyakusyo.Bottom + 25
                 End Select
 
-                '年月・年のみの日付入力の説明、機械の種類の入力の説明は表の上に置く
+                '年月・年のみの日付入力の説明、機械の種類の入力の説明は表の上に置き、表をその分縮める
+                Dim lblAbove As Label = Nothing
                 Select Case PrefCode
                     Case 12, 10, 15
-                        .lblDateInfo.Visible = True
-                        .dgvKikaiIchiranData.Top = .lblDateInfo.Bottom + 5
+                        lblAbove = .lblDateInfo
                     Case 8
-                        .lblIbarakiMachineType.Visible = True
-                        .dgvKikaiIchiranData.Top = .lblIbarakiMachineType.Bottom + 5
+                        lblAbove = .lblIbarakiMachineType
                 End Select
+                If lblAbove IsNot Nothing Then
+                    lblAbove.Visible = True
+                    .dgvKikaiIchiranData.SetBounds(.dgvKikaiIchiranData.Left, lblAbove.Bottom + 5, .dgvKikaiIchiranData.Width, .dgvKikaiIchiranData.Bottom - lblAbove.Bottom - 5)
+                End If
 
                 '申請日
                 If PrefCode = 21 Then
