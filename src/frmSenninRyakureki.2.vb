@@ -1,4 +1,4 @@
-Option Strict Off
+﻿Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
 
@@ -193,11 +193,11 @@ Partial Public Class frmSenninRyakureki
         End Try
     End Sub
 
-    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlBase.Scroll
         'スクロール位置を記録
         CurrentPoint = pnlBase.AutoScrollPosition
     End Sub
-    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBase.MouseWheel
         'スクロール・ホイール位置を記録
         CurrentPoint = pnlBase.AutoScrollPosition
     End Sub
@@ -249,8 +249,8 @@ Partial Public Class frmSenninRyakureki
             With objTextBox
                 ' Select-all happens only on the first click into a box, so later clicks in the
                 ' same box can place the caret.
-                If .Name <> u Then
-                    u = .Name
+                If .Name <> sTxtPrevClick Then
+                    sTxtPrevClick = .Name
                     .SelectAll()
                 End If
             End With

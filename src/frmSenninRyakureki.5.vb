@@ -701,4 +701,63 @@ Partial Public Class frmSenninRyakureki
         End Try
     End Sub
 
+    Private Sub InitDgvShobatsuData()
+        Try
+            System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+
+            Dim iInd As Integer
+
+            Dim newCol As DataGridViewTextBoxColumn
+
+            dgvShobatsuData.AutoGenerateColumns = False
+            dgvShobatsuData.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+            dgvShobatsuData.ColumnHeadersHeight = 40
+            dgvShobatsuData.AllowUserToAddRows = False
+            dgvShobatsuData.AllowUserToDeleteRows = False
+            dgvShobatsuData.RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
+            dgvShobatsuData.RowHeadersWidth = 55
+            dgvShobatsuData.EnableHeadersVisualStyles = False
+
+            dgvShobatsuData.GridColor = Color.Black
+            dgvShobatsuData.RowHeadersBorderStyle = DataGridViewHeaderBorderStyle.[Single]
+            dgvShobatsuData.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.[Single]
+
+            dgvShobatsuData.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+
+            '   列数分作成
+            For iInd = 0 To MaxShoColNum - 1
+
+                newCol = New DataGridViewTextBoxColumn()
+
+                With newCol
+                    .DataPropertyName = ShoColCode(iInd)
+                    .Name = ShoColCode(iInd)
+                    .HeaderText = GetShokurekiShobatsuColName(ShoColCode(iInd))
+                    .Width = GetShokurekiShobatsuColWidth(ShoColCode(iInd))
+                    .SortMode = DataGridViewColumnSortMode.NotSortable
+
+                    '賞罰の内容（コード4）は左寄せ、年月日は中央
+                    If ShoColCode(iInd) = 4 Then
+                        .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+                    Else
+                        .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    End If
+                    .DefaultCellStyle.WrapMode = DataGridViewTriState.True
+                End With
+
+                dgvShobatsuData.Columns.Add(newCol)
+
+                If ShoColCode(iInd) <> 4 Then
+                    dgvShobatsuData.Columns(dgvShobatsuData.Columns.Count - 1).Resizable = DataGridViewTriState.[False]
+                End If
+            Next
+
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+
+        Catch ex As Exception
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+
+        End Try
+    End Sub
+
 End Class

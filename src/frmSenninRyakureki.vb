@@ -96,6 +96,7 @@ Partial Public Class frmSenninRyakureki
     Private sOldDate As String
     Private sDlgTitle As String
     Private bPressTab As Boolean
+    Private sTxtPrevClick As String
 
     ''' <summary>
     ''' These constants hold table and column names as plain strings, so nothing checks them at

@@ -588,4 +588,80 @@ Partial Public Class frmShiyoninRyakureki
 
         End Try
     End Function
+
+    '===================================================================================================
+    '   機能      : ページにデータが存在しているかの確認
+    '
+    '   返り値    : True  - データあり
+    '               False - データなし
+    '===================================================================================================
+    Private Function CheckPageDataExist() As Boolean
+        Dim i As Integer, j As Integer
+
+        Try
+            For i = 0 To CurrentMaxPage - 1
+                With ShiyoninRyakurekiPageRec(i)
+                    If Len(.sName) > 0 Or .bSennin Or .dBirthday <> Date.MinValue Then Return True
+
+                    For j = 0 To .ShokurekiData.Length - 2
+                        With .ShokurekiData(j)
+                            If .dFromDate <> Date.MinValue Or .dToDate <> Date.MinValue Or _
+                                Len(.sOffice) > 0 Or Len(.sPost) > 0 Or .iSyuruiNo <> 0 Or _
+                                    Len(.sTotalYear) > 0 Or Len(.sTotalMonth) > 0 Then
+                                Return True
+                            End If
+                        End With
+                    Next
+                End With
+            Next
+
+            Return False
+
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    '------------------------------------------------------------------------------------
+    '   日付列(0:自, 1:至)の入力形式から日なしフラグ列(7, 8)を設定する
+    '   （年月形式で入力された場合 "1"、それ以外 "2"）
+    '------------------------------------------------------------------------------------
+    Private Sub CheckInputYearMonthDate(ByRef dgv As System.Windows.Forms.DataGridView, ByVal ColumnIndex As Integer, ByVal RowIndex As Integer)
+        Try
+            Dim udtCell As System.Windows.Forms.DataGridViewCell = dgv.Item(ColumnIndex, RowIndex)
+            Dim strFlagCol As String
+
+            Select Case dgv.Columns(ColumnIndex).Name
+                Case "0"
+                    strFlagCol = "7"
+                Case "1"
+                    strFlagCol = "8"
+                Case Else
+                    Exit Sub
+            End Select
+
+            If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+                dgv.Item(strFlagCol, RowIndex).Value = "1"
+            Else
+                dgv.Item(strFlagCol, RowIndex).Value = "2"
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '------------------------------------------------------------------------------------
+    '   パラメータで渡したカラムコード配列(iColCode)を内部カラムコード配列にコピーする
+    '------------------------------------------------------------------------------------
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Dim i As Integer
+        Try
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)        '確保する配列数を設定
+
+            For i = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
 End Class

@@ -367,7 +367,7 @@ Partial Public Class frmShiyoninRyakureki
                         If AddFlag = True Then ShokurekiRS.Update("InetCheckDate", System.DBNull.Value)
                         ShokurekiRS.MoveNext()
                         VNo += 1
-                        If VNo = Count - 1 Then AddFlag = True  '以前のデータがある場合、Countはレコード数より1多い
+                        If VNo = Count Then AddFlag = True  '以前のデータを使い切ったら新規に作成
                     Next j
                 Next i
             End If

@@ -3,6 +3,160 @@ Partial Public Class frmTeiseiTodokede_Garvitra
 
     Dim k As String
 
+    Private Sub frmTeiseiTodokede_Garvitra_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            bLoad = True    '読込開始
+            bEdit = False
+
+            sDlgTitle = Me.Text
+            Me.Text = Me.Text & GetFileInfoString()
+
+            '届出区分のチェックボックス（Tagは番号：パネル名 pnlSubmitCheck1～3 と対応）
+            chkSubmitCheck(1) = chkSubmitCheck1
+            chkSubmitCheck(2) = chkSubmitCheck2
+            chkSubmitCheck(3) = chkSubmitCheck3
+            lblSubmitCheck(1) = lblSubmitCheck1
+            lblSubmitCheck(2) = lblSubmitCheck2
+            lblSubmitCheck(3) = lblSubmitCheck3
+            For i As Integer = 1 To 3
+                chkSubmitCheck(i).Tag = i
+            Next
+
+            InitMnu()
+            InitTlb()
+            InitContMnu()
+            InitdgvTeiseiJiko()
+            InitPnlSheet()
+            InitCboPost()
+            InitCboPrtSubmitDate(Me.cboPrtShinseiDate)
+
+            CurrentPage = 1
+            CurrentMaxPage = 1
+            ReDim TeiseiTodokedePageData(CurrentMaxPage)
+            TeiseiTodokedePageData(CurrentMaxPage - 1).initialize()
+
+            Using cnvDate As New ConvertErrorDate
+                cnvDate.CustID = CustID
+                cnvDate.ConvertDate(tblName_t99_TEISEI_TODOKE_MAIN)
+                cnvDate.ConvertDate(tblName_t99_TEISEI_TODOKE_SUB)
+            End Using
+
+            If LoadTeiseiTodokedeDataMain() = False Then
+                MessageBox.Show("届出日を読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+            If LoadTeiseiTodokedeDataSub() = False Then
+                MessageBox.Show("届出内容を読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+
+            ShowCurrentPageData()
+            SetViewFuncStatus()
+            SetPageEditFuncStatus()
+            For i As Integer = 1 To 3
+                SetPanleFuncStatus(chkSubmitCheck(i))
+            Next
+
+            '届出日の印刷設定を取得
+            If LoadPrtSubmitDate(Me.cboPrtShinseiDate, CustID) = True Then
+                SetInputSubmitExample(Me.lblPrtShinseiDate, txtSubmitDate.Text, Me.cboPrtShinseiDate.SelectedIndex)
+            Else
+                MessageBox.Show("届出日の印刷設定を読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            End If
+
+            bLoad = False   '読込終了
+        Catch ex As Exception
+            bLoad = False
+        End Try
+    End Sub
+
+    Private Sub frmTeiseiTodokede_Garvitra_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        dgvTeiseiJiko.EndEdit()
+        If bEdit Then
+            Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
+                Case System.Windows.Forms.DialogResult.Yes
+                    SaveData()
+                Case System.Windows.Forms.DialogResult.Cancel
+                    e.Cancel = True
+            End Select
+        End If
+    End Sub
+
+    Private Sub frmTeiseiTodokede_Garvitra_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
+        CurrentPoint = pnlBase.AutoScrollPosition
+    End Sub
+
+    Private Sub frmTeiseiTodokede_Garvitra_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+        Try
+            If Me.WindowState = FormWindowState.Minimized Or bLoad Then Exit Sub
+            pnlBase.AutoScroll = False
+            With pnlSheet
+                If pnlBase.Width > .Width + 40 Then
+                    .Left = (pnlBase.Width - .Width) \ 2
+                Else
+                    .Left = 20
+                End If
+                If pnlBase.Height > .Height + 40 Then
+                    .Top = (pnlBase.Height - .Height) \ 2
+                Else
+                    .Top = 20
+                End If
+                If .Left > 20 And .Top = 20 Then .Left = .Left - 8
+                If .Left = 20 And .Top > 20 Then .Top = .Top - 8
+                If .Left = 20 And .Top = 20 Then .Left = 10 : .Top = 10
+                pnlShadow.Left = .Left + 10
+                pnlShadow.Top = .Top + 10
+            End With
+            pnlBase.AutoScroll = True
+            pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Function GetChkTag(ByVal sender As Object) As Integer
+        Try
+            GetChkTag = CInt(DirectCast(sender, CheckBox).Tag)
+        Catch ex As Exception
+            GetChkTag = 0
+        End Try
+    End Function
+
+    Private Sub chkSubmitCheck_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSubmitCheck1.CheckedChanged, chkSubmitCheck2.CheckedChanged, chkSubmitCheck3.CheckedChanged
+        SetPanleFuncStatus(CType(sender, CheckBox))
+        If bLoad = False And bShow = False Then bEdit = True
+    End Sub
+
+    Private Sub Edit_Changed(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkUsualPmtCheck0.CheckedChanged, chkUsualPmtCheck1.CheckedChanged, cboUsualPost.TextChanged
+        If bLoad = False And bShow = False Then bEdit = True
+    End Sub
+
+    Private Sub cboUsualPost_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cboUsualPost.KeyDown
+        ControlKeyDown(e, False)
+    End Sub
+
+    Private Sub dgvTeiseiJiko_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTeiseiJiko.CellValueChanged
+        If bLoad = False And bShow = False Then bEdit = True
+    End Sub
+
+    '様式番号は「第○○○号」の形式にする（lblInfo の説明どおり、貼り付けと同じ規則）
+    Private Sub dgvTeiseiJiko_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTeiseiJiko.CellEndEdit
+        Try
+            If dgvTeiseiJiko.Columns(e.ColumnIndex).Name <> "1" Then Exit Sub
+            Dim sTemp As String = CStr(dgvTeiseiJiko(e.ColumnIndex, e.RowIndex).Value)
+            If 0 <= sTemp.IndexOf("第") And sTemp.IndexOf("号") < 0 Then
+                sTemp = sTemp & "号"
+            ElseIf sTemp.IndexOf("第") < 0 And 0 <= sTemp.IndexOf("号") Then
+                sTemp = "第" & sTemp
+            ElseIf 0 < Len(sTemp) AndAlso sTemp.IndexOf("第") < 0 And sTemp.IndexOf("号") < 0 Then
+                sTemp = "第 " & sTemp & " 号"
+            End If
+            If sTemp <> CStr(dgvTeiseiJiko(e.ColumnIndex, e.RowIndex).Value) Then dgvTeiseiJiko(e.ColumnIndex, e.RowIndex).Value = sTemp
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvTeiseiJiko_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvTeiseiJiko.KeyDown
+        If e.KeyCode = Keys.Delete Then dgvDelete()
+    End Sub
+
     Private Sub SetPanleFuncStatus(ByVal chk As CheckBox)
         Dim ctlCollection() As Control
         Dim myStyleBody As New DataGridViewCellStyle
@@ -150,7 +304,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
             End With
 
             ' Enter and Esc are swallowed for every box so they never reach the text box.
-            If e.KeyChar = ControlChars.Cr OrElse e.KeyChar = ControlChars.Esc Then
+            If e.KeyChar = ControlChars.Cr OrElse e.KeyChar = ChrW(Keys.Escape) Then
                 e.Handled = True
             End If
 
@@ -211,7 +365,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         ControlKeyDown(e, False)
     End Sub
     Private Sub comboBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboPrtShinseiDate.KeyPress
-        If e.KeyChar = ControlChars.Cr OrElse e.KeyChar = ControlChars.Esc Then
+        If e.KeyChar = ControlChars.Cr OrElse e.KeyChar = ChrW(Keys.Escape) Then
             e.Handled = True
         End If
     End Sub
@@ -386,8 +540,8 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                         sTemp = ldata2(j).ToString
                         If sTemp.IndexOf(ControlChars.Lf) >= 0 Then
                             sTemp = Replace(sTemp, ControlChars.Lf, vbCrLf)
-                            sTemp = Microsoft.VisualBasic.Right(sTemp, Len(sTemp) - sTemp.IndexOf(CStr(ChrW(&H201D))) - 1)
-                            sTemp = Strings.Left(sTemp, sTemp.LastIndexOf(CStr(ChrW(&H201D))))
+                            sTemp = Microsoft.VisualBasic.Right(sTemp, Len(sTemp) - sTemp.IndexOf(ControlChars.Quote) - 1)
+                            sTemp = Strings.Left(sTemp, sTemp.LastIndexOf(ControlChars.Quote))
                             sTemp = Replace(sTemp, ControlChars.Quote & ControlChars.Quote, ControlChars.Quote)
                         End If
 

@@ -151,7 +151,7 @@ Partial Public Class frmYakuNameIchiran
             Call InitTlb()
             Call InitContMnu()
             Call InitPnlSheet()
-            Call InitCboDoboku()
+            Call InitCboDoboku(cboDoboku)
             Call InitCboPrtSubmitDate(cboPrtShinseiDate)
 
             ' A failed load only warns. The form still opens with whatever was read.
@@ -209,12 +209,12 @@ Partial Public Class frmYakuNameIchiran
         End Try
     End Sub
 
-    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlBase.Scroll
         ' CurrentPoint is kept current so the next Resize can restore this position.
         CurrentPoint = pnlBase.AutoScrollPosition()
     End Sub
 
-    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBase.MouseWheel
         CurrentPoint = pnlBase.AutoScrollPosition()
     End Sub
 

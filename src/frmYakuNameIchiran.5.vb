@@ -2,6 +2,15 @@ Partial Public Class frmYakuNameIchiran
     Inherits System.Windows.Forms.Form
 
     'フィールド定数
+    Private Const Col_Print As String = "0"         '印刷
+    Private Const Col_Name As String = "1"          '氏名
+    Private Const Col_Kana As String = "2"          'フリガナ
+    Private Const Col_Seibetu As String = "3"       '性別
+    Private Const Col_BirthDay As String = "4"      '生年月日
+    Private Const Col_Yakusyoku As String = "5"     '役名
+    Private Const Col_Address As String = "6"       '住所
+    Private Const Col_Honseki As String = "7"       '本籍地
+    Private Const Col_ZipCode As String = "8"       '郵便番号
 
     '-------------------------------------------------------------------------------
     '　説明：データ保存処理

@@ -130,4 +130,138 @@ Partial Public Class frmYakuNameIchiran
             Me.dgvYakuNameIchiranData.Item(ColNum, RowNum).Value = PrefName & CityName & TownName
         End If
     End Sub
+
+    '------------------------------------------------------------------------------------
+    '   パラメータで渡したカラムコード配列(iColCode)を内部カラムコード配列にコピーする
+    '------------------------------------------------------------------------------------
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Dim i As Integer
+        Try
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)        '確保する配列数を設定
+
+            For i = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub InitMnu()
+
+        Try
+            With frmIcon.imglstMain256
+                mnuFileSave.Image = .Images("IDM_MNUFILEOVWRITE")
+                mnuFilePrint.Image = .Images("IDM_MNUFILEPRINT")
+                mnuFilePreview.Image = .Images("IDM_MNUFILEPREV")
+                mnuFileExit.Image = .Images("IDM_MNUFILEEXIT")
+                mnuEditCut.Image = .Images("IDM_MNUEDITCUT")
+                mnuEditCopy.Image = .Images("IDM_MNUEDITCOPY")
+                mnuEditPaste.Image = .Images("IDM_MNUEDITPASTE")
+                mnuEditDelete.Image = .Images("IDM_MNUEDITDEL")
+                mnuEditInsertRow.Image = .Images("IDM_MNUINSROW")
+                mnuEditAddRow.Image = .Images("IDM_MNUINSADDROW")
+                mnuEditDeleteRow.Image = .Images("IDM_MNUEDITDELROW")
+            End With
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub InitTlb()
+
+        Try
+            With frmIcon.imglstMain256
+                tlbBtnExit.Image = .Images("IDM_MNUFILEEXIT")
+                tlbBtnSave.Image = .Images("IDM_MNUFILEOVWRITE")
+                tlbBtnPrint.Image = .Images("IDM_MNUFILEPRINT")
+                tlbBtnPreview.Image = .Images("IDM_MNUFILEPREV")
+                tlbBtnCut.Image = .Images("IDM_MNUEDITCUT")
+                tlbBtnCopy.Image = .Images("IDM_MNUEDITCOPY")
+                tlbBtnPaste.Image = .Images("IDM_MNUEDITPASTE")
+                tlbBtnDelete.Image = .Images("IDM_MNUEDITDEL")
+                tlbBtnInsertRow.Image = .Images("IDM_MNUINSROW")
+                tlbBtnAddRow.Image = .Images("IDM_MNUINSADDROW")
+                tlbBtnDeleteRow.Image = .Images("IDM_MNUEDITDELROW")
+            End With
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Private Sub InitContMnu()
+
+        Try
+            With frmIcon.imglstMain256
+                contMnuCut.Image = .Images("IDM_MNUEDITCUT")
+                contMnuCopy.Image = .Images("IDM_MNUEDITCOPY")
+                contMnuPaste.Image = .Images("IDM_MNUEDITPASTE")
+                contMnuDelete.Image = .Images("IDM_MNUEDITDEL")
+                contMnuInsertRow.Image = .Images("IDM_MNUINSROW")
+                contMnuAddRow.Image = .Images("IDM_MNUINSADDROW")
+                contMnuDeleteRow.Image = .Images("IDM_MNUEDITDELROW")
+            End With
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    '-------------------------------------------------------------------------------
+    '　シートパネルを初期化する（InitDgvYakuNameData で求めた DgvWidth に合わせる）
+    '-------------------------------------------------------------------------------
+    Private Sub InitPnlSheet()
+        Dim PnlOldWidth As Integer
+        Dim PnlOldHeight As Integer
+
+        PnlOldWidth = pnlSheet.Width
+        PnlOldHeight = pnlSheet.Height
+        MaxPnlSheetHeight = PnlOldHeight
+
+        pnlBase.Dock = DockStyle.Fill
+        Me.WindowState = FormWindowState.Maximized
+        pnlBase.AutoScroll = False
+
+        With pnlSheet
+            'シートの幅を表の幅に合わせ、表を中央に
+            dgvYakuNameIchiranData.Width = DgvWidth
+            If .Width < DgvWidth + 40 Then .Width = DgvWidth + 40
+            dgvYakuNameIchiranData.Left = (.Width - DgvWidth) \ 2
+
+            If pnlBase.Width > .Width + 40 Then
+                .Left = (pnlBase.Width - .Width) \ 2
+            Else
+                .Left = 10
+            End If
+            If pnlBase.Height > .Height + 40 Then
+                .Top = (pnlBase.Height - .Height) \ 2
+            Else
+                .Top = 10
+            End If
+            If .Left >= 20 And .Top = 10 Then .Left = .Left - 8
+            If .Left = 10 And .Top >= 20 Then .Top = .Top - 8
+
+            StartSheetPositionX = .Left
+            StartSheetPositionY = .Top
+
+            pnlShadow.Size = .Size
+            pnlShadow.Left = .Left + 10
+            pnlShadow.Top = .Top + 10
+        End With
+
+        With lblTitle
+            .Text = sDlgTitle
+            If pnlSheet.Width > .Width Then
+                .Left = (pnlSheet.Width - .Width) \ 2
+            Else
+                .Left = 20
+            End If
+            .Top = 25
+            pnlTitleBack.SetBounds(.Left + 5, .Top + 5, .Width, .Height)
+        End With
+
+        pnlBase.AutoScroll = True
+    End Sub
 End Class

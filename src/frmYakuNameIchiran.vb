@@ -111,6 +111,18 @@ Partial Public Class frmYakuNameIchiran
 	''' Nothing check applies.
 	''' </summary>
 	Private ShokuLoadRec() As YAKUIN_REC
+	'列コード（列の Name は CStr(YakuCol.x)：mdlYakuNameIchiran.YakuNameIchiranColCode と同じ値）
+	Private Enum YakuCol
+		Print = 0       '印刷
+		Name            '氏名
+		Kana            'フリガナ
+		Seibetu         '性別
+		BirthDay        '生年月日
+		Yakusyoku       '役名
+		Address         '住所
+		Honseki         '本籍地
+		ZipCode         '郵便番号
+	End Enum
 	'テーブル名'
 	Private Const tblName_KYOKA_YAKUINNAME_ITIRAN_MAIN As String = "tKYOKA_YAKUINNAME_ITIRAN_MAIN"       '津市介護保険事業者の公正な競争の確保に関する条例による許可又は更新手続に関わる役員名簿
 	Private Const tblName_KYOKA_YAKUINNAME_ITIRAN_SUB As String = "tKYOKA_YAKUINNAME_ITIRAN_SUB"       '津市介護保険事業者の公正な競争の確保に関する条例による許可又は更新手続に関わる役員名簿

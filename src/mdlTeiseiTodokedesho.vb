@@ -27,7 +27,7 @@ Module mdlTeiseiTodokedesho
 
         Try
 
-            Dim daihyouForm As New frmTeiseiTodokedesho
+            Dim daihyouForm As New frmTeiseiTodokede_Garvitra
             Dim ColNumMax As Integer
             Dim ColNum() As Integer
 
@@ -42,7 +42,9 @@ Module mdlTeiseiTodokedesho
             With daihyouForm
 
                 .Text = PaperName
+                .Name = "frmTeiseiTodokedesho"
                 .SetCustID = CustID
+                .SetPrefCode = 27
                 Call .GetColCode(ColNum, ColNumMax)
                 .StartPosition = FormStartPosition.CenterScreen
                 .ShowDialog()

@@ -222,4 +222,16 @@ Module mdlYakuNameIchiran
             GetYakuNameIchiranColWidth = 0
         End Try
     End Function
+    ''' <summary>
+    ''' 土木事務所コンボボックスの初期化（frmYakuNameIchiran, frmCheckListSizuoka 共通）。
+    ''' 事務所名は入力する。先頭の空白項目は切り取り・削除で SelectedIndex = 0 にするためのもの。
+    ''' </summary>
+    Public Sub InitCboDoboku(ByVal cbo As ComboBox)
+        Try
+            cbo.DropDownStyle = ComboBoxStyle.DropDown
+            cbo.Items.Clear()
+            cbo.Items.Add("")
+        Catch ex As Exception
+        End Try
+    End Sub
 End Module
