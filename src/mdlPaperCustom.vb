@@ -154,19 +154,22 @@ Module mdlPaperCustom
 			Case 1210
 				NotYet(PaperName)
 			Case 1205
-				NotYet(PaperName)
+				MakeSenninRyakureki(CustID, PaperName)
 			Case 4200
-				NotYet(PaperName)
+				MakeShiyoninRyakureki(CustID, PaperName)
 			Case 1001
 				NotYet(PaperName)
 			Case 2001
-				NotYet(PaperName)
+				MakeSonotaShokuinHyo(CustID, PaperName)
 			Case 10602
-				NotYet(PaperName)
+				MakeTeiseiTodokede_Garvitra(CustID, PaperName)
 			Case 2703
-				NotYet(PaperName)
+				MakeTeiseiTodokedesho(CustID, PaperName)
 			Case 1101
-				NotYet(PaperName)
+				'印刷様式の名前（14:氏名記入用紙、21:確認表）
+				If PrefCode = 14 Then PaperName = "役員等の氏名記入用紙"
+				If PrefCode = 21 Then PaperName = "役員等確認表"
+				MakeYakuNameIchiran(CustID, PrefCode, PaperName)
 			Case 1211
 				NotYet(PaperName)
 			Case 1301, 1304
