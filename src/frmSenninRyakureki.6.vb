@@ -83,6 +83,215 @@ Partial Public Class frmSenninRyakureki
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' 編集開始：年月日欄（0,1:職歴 3:賞罰）は元の値を保持する
+    ''' </summary>
+    Private Sub DataGridView_CellBeginEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvShokurekiData.CellBeginEdit, dgvShobatsuData.CellBeginEdit
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+
+            pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+
+            sOldDate = ""
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case CStr(0), CStr(1), CStr(3)
+                    sOldDate = CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value)
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 編集終了：年月日欄は和暦に変換し、日付でなければ元の値に戻す
+    ''' </summary>
+    Private Sub DataGridView_CellEndEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellEndEdit, dgvShobatsuData.CellEndEdit
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case CStr(0), CStr(1), CStr(3)
+                    If Len(dgv.Item(e.ColumnIndex, e.RowIndex).Value) > 0 Then
+                        Dim sDate As String = ChangeJpDateShort(CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value))
+                        If IsDate2(sDate) Then
+                            dgv.Item(e.ColumnIndex, e.RowIndex).Value = sDate
+                        Else
+                            dgv.Item(e.ColumnIndex, e.RowIndex).Value = sOldDate
+                        End If
+                    End If
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellEnter, dgvShobatsuData.CellEnter
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case CStr(0), CStr(1), CStr(3)
+                    dgv.ImeMode = ImeMode.Off
+                Case Else
+                    dgv.ImeMode = ImeMode.Hiragana
+            End Select
+            pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellClick, dgvShobatsuData.CellClick
+        ' A click on a header cell commits any edit in progress.
+        If e.RowIndex < 0 Or e.ColumnIndex < 0 Then CType(sender, DataGridView).EndEdit()
+    End Sub
+
+    Private Sub DataGridView_Leave(sender As Object, e As System.EventArgs) Handles dgvShokurekiData.Leave, dgvShobatsuData.Leave
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        dgv.EndEdit()
+        dgv.CurrentCell = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' 列見出しと行番号の描画
+    ''' </summary>
+    Private Sub DataGridView_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvShokurekiData.CellPainting, dgvShobatsuData.CellPainting
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+
+        '列見出しの描画指定
+        If (e.ColumnIndex >= 0) And (e.RowIndex < 0) Then
+            Dim Brush = New SolidBrush(e.CellStyle.BackColor)
+            Try
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim R As Rectangle = New Rectangle(e.CellBounds.X + 1, e.CellBounds.Y + 2, e.CellBounds.Width - 2, e.CellBounds.Height - 4)
+                e.Graphics.FillRectangle(Brush, R)
+                If Len(CStr(e.Value)) > 0 Then
+                    TextRenderer.DrawText(e.Graphics, CStr(e.Value), e.CellStyle.Font, R, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter)
+                End If
+                e.Handled = True
+            Catch ex As Exception
+            Finally
+                Brush.Dispose()
+            End Try
+        End If
+
+        '行ヘッダー部分の描画指定（行番号）
+        If (e.ColumnIndex < 0) And (e.RowIndex >= 0) Then
+            Dim Brush = New SolidBrush(e.CellStyle.BackColor)
+            Try
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim RowRect As Rectangle = e.CellBounds
+                RowRect.Inflate(-2, -2)
+                TextRenderer.DrawText(e.Graphics, CStr(e.RowIndex + 1), e.CellStyle.Font, RowRect, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+                If e.RowIndex = 0 Then
+                    e.Graphics.FillRectangle(Brush, New Rectangle(2, 2, dgv.RowHeadersWidth - 2, dgv.ColumnHeadersHeight - 2))
+                End If
+                e.Handled = True
+            Catch ex As Exception
+            Finally
+                Brush.Dispose()
+            End Try
+        End If
+    End Sub
+
+    Private Sub DataGridView_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvShokurekiData.EditingControlShowing, dgvShobatsuData.EditingControlShowing
+        If TypeOf e.Control Is DataGridViewTextBoxEditingControl Then
+            ' The editing control is reused between cells, so the handler is removed before it is added.
+            RemoveHandler e.Control.PreviewKeyDown, AddressOf dgvTextBoxEditingControl_PreviewKeyDown
+            AddHandler e.Control.PreviewKeyDown, AddressOf dgvTextBoxEditingControl_PreviewKeyDown
+        End If
+    End Sub
+
+    Private Sub dgvTextBoxEditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
+        Dim dgv As DataGridView = CType(sender, DataGridViewTextBoxEditingControl).EditingControlDataGridView
+        PressKey = 0
+        ' Enter moves one cell right: the grid's own move down is undone by the queued Up.
+        If (e.KeyCode = Keys.Return) And (Not e.Shift) Then
+            If dgv.CurrentCell.RowIndex <> dgv.Rows.Count - 1 Then SendKeys.Send("{Up}")
+            SendKeys.Send("{Tab}")
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Right) Then
+            PressKey = pKeyRight
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Left) Then
+            PressKey = pKeyLeft
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Up) Then
+            PressKey = pKeyUp
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Down) Then
+            PressKey = pKeyDown
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Tab) Then
+            PressKey = pKeyTab
+        ElseIf e.Shift And (e.KeyCode = Keys.Tab) Then
+            PressKey = pKeyShiftTab
+        End If
+    End Sub
+
+    Private Sub DataGridView_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvShokurekiData.SelectionChanged, dgvShobatsuData.SelectionChanged
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            If PressKey = pKeyRight Then
+                PressKey = 0
+                bPressTab = False
+                SendKeys.Send("{Right}")
+                Call MoveCellRight(dgv, True)
+            ElseIf PressKey = pKeyLeft Then
+                PressKey = 0
+                bPressTab = False
+                SendKeys.Send("{Left}")
+                Call MoveCellLeft(dgv, True)
+            ElseIf PressKey = pKeyUp Then
+                PressKey = 0
+                bPressTab = False
+                SendKeys.Send("{Up}")
+                Call MoveCellAbove(dgv, True)
+            ElseIf PressKey = pKeyDown Then
+                PressKey = 0
+                bPressTab = False
+                SendKeys.Send("{Down}")
+                Call MoveCellBelow(dgv, True)
+            ElseIf PressKey = pKeyTab Then
+                PressKey = 0
+                bPressTab = True
+                Call MoveCellRight(dgv, False)
+                Call DispCell(dgv, True, False)
+            ElseIf PressKey = pKeyShiftTab Then
+                PressKey = 0
+                bPressTab = True
+                Call MoveCellLeft(dgv, False)
+                Call DispCell(dgv, True, True)
+            End If
+            PressKey = 0
+            If Not bPressTab Then Call DispCell(dgv, False, False)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvShokurekiData.KeyDown, dgvShobatsuData.KeyDown
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+
+            If (e.Shift = False) And (e.KeyCode = Keys.Enter) Then
+                Call EnterKeyDown(e)
+                bPressTab = False
+                Call DispCell(dgv, False, False)
+            ElseIf ((e.Shift = False) And (e.KeyCode = Keys.Tab)) Or ((e.Shift = False) And (e.KeyCode = Keys.Right)) Then
+                Call MoveCellRight(dgv, False)
+                bPressTab = (e.KeyCode = Keys.Tab)
+                If bPressTab Then Call DispCell(dgv, True, False)
+            ElseIf ((e.Shift = True) And (e.KeyCode = Keys.Tab)) Or ((e.Shift = False) And (e.KeyCode = Keys.Left)) Then
+                Call MoveCellLeft(dgv, False)
+                bPressTab = (e.KeyCode = Keys.Tab)
+                If bPressTab Then Call DispCell(dgv, True, True)
+            ElseIf (e.Shift = False) And (e.KeyCode = Keys.Up) Then
+                Call MoveCellAbove(dgv, False)
+                bPressTab = False
+            ElseIf (e.Shift = False) And (e.KeyCode = Keys.Down) Then
+                Call MoveCellBelow(dgv, False)
+                bPressTab = False
+            ElseIf e.KeyCode = Keys.Delete Then
+                Call dgvDelete(dgv)
+            ElseIf e.KeyCode = Keys.Back Then
+                Call dgvDelete(dgv)
+                Call dgv.BeginEdit(True)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
 #End Region
 
 #Region "データグリッド制限処理"

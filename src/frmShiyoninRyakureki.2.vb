@@ -232,14 +232,14 @@ Partial Public Class frmShiyoninRyakureki
         End Try
     End Sub
 
-    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlBase.Scroll
 
         'パネルがスクロールされた時にスクロール位置をセーブしておく
         CurrentPoint = pnlBase.AutoScrollPosition
 
     End Sub
 
-    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBase.MouseWheel
 
         'パネルがスクロールされた時にスクロール位置をセーブしておく
         CurrentPoint = pnlBase.AutoScrollPosition
@@ -459,6 +459,11 @@ Partial Public Class frmShiyoninRyakureki
                 Exit Sub
             End If
         End If
+        ' 出力順を選択して保存してから印刷する
+        Dim PrintOrder As Integer = SelectPrintMode()
+        If PrintOrder = 0 Then Exit Sub
+        If Not SavePrintOrder(PrintOrder) Then Exit Sub
+
         ' The print routine reads PrintRootForm and PrintCustID, so both are set before it runs.
         PrintRootForm = Me
         PrintCustID = Me.CustID
@@ -483,6 +488,11 @@ Partial Public Class frmShiyoninRyakureki
                 Exit Sub
             End If
         End If
+
+        ' 出力順を選択して保存してから印刷する
+        Dim PrintOrder As Integer = SelectPrintMode()
+        If PrintOrder = 0 Then Exit Sub
+        If Not SavePrintOrder(PrintOrder) Then Exit Sub
 
         PrintRootForm = Me
         PrintCustID = Me.CustID

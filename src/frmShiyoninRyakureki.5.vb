@@ -544,6 +544,151 @@ Partial Public Class frmShiyoninRyakureki
         End Try
     End Sub
 
+    Private Sub dgvShokurekiData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvShokurekiData.CellBeginEdit
+        Try
+            Me.pnlBase.AutoScrollPosition = New Point(Me.CurrentPoint.X * (-1), Me.CurrentPoint.Y * (-1))
+            ' 日付（0,1）と年数（5,6）は編集前の値を保持する
+            Select Case dgvShokurekiData.Columns(e.ColumnIndex).Name
+                Case CType(0, String), CType(1, String)
+                    sOldDate = CStr(dgvShokurekiData(e.ColumnIndex, e.RowIndex).Value)
+                Case CType(5, String), CType(6, String)
+                    sOldNum = CStr(dgvShokurekiData(e.ColumnIndex, e.RowIndex).Value)
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvShokurekiData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellEndEdit
+        Try
+            Dim dgv As DataGridView = dgvShokurekiData
+            Dim sWork As String = Trim(CStr(dgv(e.ColumnIndex, e.RowIndex).Value))
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case CType(0, String), CType(1, String)
+                    If Len(sWork) > 0 Then
+                        sWork = ChangeJpDateShort(sWork)
+                        If IsDate2(sWork) Then
+                            dgv(e.ColumnIndex, e.RowIndex).Value = sWork
+                        Else
+                            dgv(e.ColumnIndex, e.RowIndex).Value = sOldDate
+                        End If
+                    End If
+                    CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
+                Case CType(5, String)
+                    ' 年は1～9999、月は0～12（貼り付けと同じ規則）
+                    If Len(sWork) > 0 AndAlso Not (IsNumeric(sWork) AndAlso CInt(sWork) > 0 AndAlso CInt(sWork) < 10000) Then
+                        dgv(e.ColumnIndex, e.RowIndex).Value = sOldNum
+                    End If
+                Case CType(6, String)
+                    If Len(sWork) > 0 AndAlso Not (IsNumeric(sWork) AndAlso CInt(sWork) >= 0 AndAlso CInt(sWork) < 13) Then
+                        dgv(e.ColumnIndex, e.RowIndex).Value = sOldNum
+                    End If
+            End Select
+            bKeyPress = False
+            bUsedF4 = False
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvShokurekiData_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellDoubleClick
+        Try
+            Dim dgv As DataGridView = dgvShokurekiData
+            If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+
+            Dim sFlagCol As String
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case CType(0, String)
+                    sFlagCol = CType(7, String)
+                Case CType(1, String)
+                    sFlagCol = CType(8, String)
+                Case Else
+                    Exit Sub
+            End Select
+            bDoubleClick = True
+            ' 日なしフラグ "1" の日付は年月形式で入力画面を開く
+            YearMonthStyle = (CStr(dgv(sFlagCol, e.RowIndex).Value) = "1")
+            dgv(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort(SelectDate(CStr(dgv(e.ColumnIndex, e.RowIndex).Value), 0, 1, 0, False))
+            CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
+            dgv.EndEdit()
+            bDoubleClick = False
+
+            Me.pnlBase.AutoScrollPosition = New Point(Me.CurrentPoint.X * (-1), Me.CurrentPoint.Y * (-1))
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvShokurekiData_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvShokurekiData.CellMouseDown
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+            bDrag = True
+            iClickedRow = e.RowIndex
+            iClickedColumn = e.ColumnIndex
+        End If
+    End Sub
+
+    Private Sub dgvShokurekiData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvShokurekiData.CellMouseUp
+        Try
+            bDrag = False
+            ' 同じコンボボックスセルで押して離したら一覧を開く
+            If e.Button = Windows.Forms.MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
+                        AndAlso TypeOf dgvShokurekiData.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                    SendKeys.Send("{F4}")
+                    bUsedF4 = True
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvShokurekiData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellValueChanged
+        If Not bLoad And Not bShow Then bEdit = True
+    End Sub
+
+    Private Sub dgvShokurekiData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvShokurekiData.CurrentCellDirtyStateChanged
+        ' コンボボックスは選択した時点で確定し、CellValueChanged を発生させる
+        If TypeOf dgvShokurekiData.CurrentCell Is DataGridViewComboBoxCell Then dgvShokurekiData.EndEdit()
+    End Sub
+
+    Private Sub dgvShokurekiData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellClick
+        If e.RowIndex < 0 Or e.ColumnIndex < 0 Then dgvShokurekiData.EndEdit()
+    End Sub
+
+    Private Sub dgvShokurekiData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvShokurekiData.Leave
+        dgvShokurekiData.EndEdit()
+        dgvShokurekiData.CurrentCell = Nothing
+    End Sub
+
+    Private Sub dgvShokurekiData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvShokurekiData.KeyDown
+        Try
+            Dim dgv As DataGridView = dgvShokurekiData
+
+            If (e.Shift = False) And (e.KeyCode = Keys.Enter) Then
+                Call EnterKeyDown(e)
+                bPressTab = False
+                Call DispCell(dgv, False, False)
+            ElseIf ((e.Shift = False) And (e.KeyCode = Keys.Tab)) Or ((e.Shift = False) And (e.KeyCode = Keys.Right)) Then
+                Call MoveCellRight(dgv, False)
+                bPressTab = (e.KeyCode = Keys.Tab)
+                If bPressTab Then Call DispCell(dgv, True, False)
+            ElseIf ((e.Shift = True) And (e.KeyCode = Keys.Tab)) Or ((e.Shift = False) And (e.KeyCode = Keys.Left)) Then
+                Call MoveCellLeft(dgv, False)
+                bPressTab = (e.KeyCode = Keys.Tab)
+                If bPressTab Then Call DispCell(dgv, True, True)
+            ElseIf (e.Shift = False) And (e.KeyCode = Keys.Up) Then
+                Call MoveCellAbove(dgv, False)
+                bPressTab = False
+            ElseIf (e.Shift = False) And (e.KeyCode = Keys.Down) Then
+                Call MoveCellBelow(dgv, False)
+                bPressTab = False
+            ElseIf e.KeyCode = Keys.Delete Then
+                Call dgvDelete()
+            ElseIf e.KeyCode = Keys.Back Then
+                Call dgvDelete()
+                Call dgv.BeginEdit(True)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
 #End Region
 
 End Class

@@ -342,6 +342,159 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         End Try
     End Sub
 
+    Private Sub DataGridView_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOthersMeibo.CellClick, dgvAccMeibo.CellClick
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        If e.RowIndex < 0 Or e.ColumnIndex < 0 Then
+            dgv.EndEdit()
+        ElseIf TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+            ' チェックボックスはクリックした時点で確定し、CellValueChanged を発生させる
+            dgv.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        End If
+    End Sub
+
+    Private Sub DataGridView_CellValueChanged(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvOthersMeibo.CellValueChanged, dgvAccMeibo.CellValueChanged
+        If Not bLoad And Not bShow Then bEdit = True
+    End Sub
+
+    Private Sub DataGridView_Leave(sender As Object, e As System.EventArgs) Handles dgvOthersMeibo.Leave, dgvAccMeibo.Leave
+        ' 行の挿入・追加・削除は CurrentCell のある表を対象にするので、離れた表の CurrentCell は消す
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        dgv.EndEdit()
+        dgv.CurrentCell = Nothing
+    End Sub
+
+    Private Sub DataGridView_EditingControlShowing(sender As Object, e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvOthersMeibo.EditingControlShowing, dgvAccMeibo.EditingControlShowing
+        ' The editing control is reused between cells, so the handler is removed before it is added.
+        RemoveHandler e.Control.PreviewKeyDown, AddressOf EditingControl_PreviewKeyDown
+        AddHandler e.Control.PreviewKeyDown, AddressOf EditingControl_PreviewKeyDown
+    End Sub
+
+    Private Sub EditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
+        PressKey = 0
+        If (Not e.Shift) And (e.KeyCode = Keys.Return) Then
+            PressKey = pKeyEnter
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Right) Then
+            PressKey = pKeyRight
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Left) Then
+            PressKey = pKeyLeft
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Up) Then
+            PressKey = pKeyUp
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Down) Then
+            PressKey = pKeyDown
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Tab) Then
+            PressKey = pKeyTab
+        ElseIf e.Shift And (e.KeyCode = Keys.Tab) Then
+            PressKey = pKeyShiftTab
+        End If
+    End Sub
+
+    Private Sub DataGridView_SelectionChanged(sender As Object, e As System.EventArgs) Handles dgvOthersMeibo.SelectionChanged, dgvAccMeibo.SelectionChanged
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            ' 編集中のキーで移動した時は、そのキーの方向へもう一度移動する
+            Select Case PressKey
+                Case pKeyEnter
+                    ' Enter は右のセルへ（表が下へ移った分を戻してから Tab）
+                    SendKeys.Send("{Up}")
+                    SendKeys.Send("{Tab}")
+                Case pKeyRight
+                    SendKeys.Send("{Right}")
+                    MoveCellRight(dgv, True)
+                Case pKeyLeft
+                    SendKeys.Send("{Left}")
+                    MoveCellLeft(dgv, True)
+                Case pKeyUp
+                    SendKeys.Send("{Up}")
+                    MoveCellAbove(dgv, True)
+                Case pKeyDown
+                    SendKeys.Send("{Down}")
+                    MoveCellBelow(dgv, True)
+            End Select
+            bPressTab = (PressKey = pKeyTab Or PressKey = pKeyShiftTab)
+            PressKey = 0
+            DispCell(dgv, bPressTab, False)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles dgvOthersMeibo.KeyDown, dgvAccMeibo.KeyDown
+        Dim dgv As DataGridView = CType(sender, DataGridView)
+        If e.KeyCode = Keys.Delete Then
+            dgvDelete(dgv)
+        ElseIf e.KeyCode = Keys.Back Then
+            dgvDelete(dgv)
+            dgv.BeginEdit(True)
+        ElseIf (e.Shift = False) And (e.KeyCode = Keys.Enter) Then
+            EnterKeyDown(e)
+        End If
+    End Sub
+
+    Private Sub frmSonotaShokuinKakuninHyo_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
+        CurrentPoint = pnlBase.AutoScrollPosition
+    End Sub
+
+    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlBase.Scroll
+        CurrentPoint = pnlBase.AutoScrollPosition
+    End Sub
+
+    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBase.MouseWheel
+        CurrentPoint = pnlBase.AutoScrollPosition
+    End Sub
+
+    '人数欄
+    Private Sub txtNum_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtGmeiboNum.Enter, txtCPANum.Enter, txtAccNum.Enter, txtOthersNum.Enter, txtAllNum.Enter
+        With CType(sender, TextBox)
+            .ImeMode = ImeMode.Disable
+            .SelectAll()
+        End With
+    End Sub
+
+    '審査基準日
+    Private Sub txtReviewDate_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReviewDate.Enter
+        txtReviewDate.ImeMode = ImeMode.Off
+        sOldDate = txtReviewDate.Text
+        txtReviewDate.SelectAll()
+    End Sub
+
+    Private Sub txtReviewDate_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReviewDate.DoubleClick
+        txtReviewDate.Text = SelectDate(txtReviewDate.Text, 0, 0, 0, False)
+    End Sub
+
+    Private Sub txtReviewDate_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReviewDate.Leave
+        With txtReviewDate
+            If Len(.Text) > 0 Then
+                .Text = ChangeJpDate(.Text)
+                ' 日付でなければ入力前に戻す
+                If Len(.Text) <= 0 Then .Text = sOldDate
+            End If
+        End With
+    End Sub
+
+    '人数欄・審査基準日共通
+    Private Sub textBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReviewDate.Click, txtGmeiboNum.Click, txtCPANum.Click, txtAccNum.Click, txtOthersNum.Click, txtAllNum.Click
+        With CType(sender, TextBox)
+            ' 最初のクリックだけ全選択する
+            If .Name <> sTxtPrevClick Then
+                sTxtPrevClick = .Name
+                .SelectAll()
+            End If
+        End With
+    End Sub
+
+    Private Sub textBox_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtReviewDate.KeyDown, txtGmeiboNum.KeyDown, txtCPANum.KeyDown, txtAccNum.KeyDown, txtOthersNum.KeyDown, txtAllNum.KeyDown
+        ControlKeyDown(e, True)
+    End Sub
+
+    Private Sub textBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtReviewDate.KeyPress, txtGmeiboNum.KeyPress, txtCPANum.KeyPress, txtAccNum.KeyPress, txtOthersNum.KeyPress, txtAllNum.KeyPress
+        If e.KeyChar = ControlChars.Cr OrElse e.KeyChar = ChrW(Keys.Escape) Then e.Handled = True
+        ' 人数欄は数字と BackSpace のみ入力できる
+        If sender IsNot txtReviewDate AndAlso (e.KeyChar < "0"c OrElse "9"c < e.KeyChar) AndAlso e.KeyChar <> ControlChars.Back Then e.Handled = True
+    End Sub
+
+    Private Sub textBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtReviewDate.TextChanged, txtGmeiboNum.TextChanged, txtCPANum.TextChanged, txtAccNum.TextChanged, txtOthersNum.TextChanged, txtAllNum.TextChanged
+        If Not bLoad Then bEdit = True
+    End Sub
+
 #End Region
 
 End Class

@@ -130,6 +130,78 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         End Try
     End Sub
 
+    Private Sub mnuEditCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles tlbBtnCut.Click, mnuEditCut.Click, contMnuCut.Click
+        If TypeOf Me.ActiveControl Is TextBox Then
+            CType(Me.ActiveControl, TextBox).Cut()
+        ElseIf TypeOf Me.ActiveControl Is DataGridView Then
+            Dim dgv As DataGridView = CType(Me.ActiveControl, DataGridView)
+            dgvCopy(dgv)
+            dgvDelete(dgv)
+        End If
+    End Sub
+
+    Private Sub mnuEditCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles tlbBtnCopy.Click, mnuEditCopy.Click, contMnuCopy.Click
+        If TypeOf Me.ActiveControl Is TextBox Then
+            CType(Me.ActiveControl, TextBox).Copy()
+        ElseIf TypeOf Me.ActiveControl Is DataGridView Then
+            dgvCopy(CType(Me.ActiveControl, DataGridView))
+        End If
+    End Sub
+
+    Private Sub mnuEditPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
+        Handles tlbBtnPaste.Click, mnuEditPaste.Click, contMnuPaste.Click
+        If TypeOf Me.ActiveControl Is TextBox Then
+            CType(Me.ActiveControl, TextBox).Paste()
+        ElseIf TypeOf Me.ActiveControl Is DataGridView Then
+            dgvPaste(CType(Me.ActiveControl, DataGridView))
+        End If
+    End Sub
+
+    Private Sub dgvCopy(ByVal dgv As DataGridView)
+        On Error Resume Next
+        'クリップボードにコピー
+        Clipboard.SetDataObject(dgvGetClipboard(dgv))
+        Clipboard.SetDataObject(Clipboard.GetData(DataFormats.Text))
+        On Error GoTo 0
+    End Sub
+
+    ''' <summary>
+    ''' 選択範囲をタブ区切りの文字列にする。チェックボックス列は "○" / "" にするので、
+    ''' dgvPaste で同じ値に戻る。
+    ''' </summary>
+    Private Function dgvGetClipboard(ByVal dgv As DataGridView) As String
+        Dim sRet As String = ""
+        Dim sCell As String
+        Dim r1, r2, c1, c2 As Integer
+
+        Try
+            If dgv.SelectedCells.Count <= 0 Then Return String.Empty
+
+            CountSelectedRows(dgv, r1, r2)
+            CountSelectedColumns(dgv, c1, c2)
+            For r As Integer = r1 To r2
+                For c As Integer = c1 To c2
+                    sCell = CStr(dgv(c, r).Value)
+                    Select Case dgv.Columns(c).Name
+                        Case "3", "6", "7", "8", "9", "10"
+                            If Len(sCell) > 0 AndAlso CBool(dgv(c, r).Value) Then sCell = "○" Else sCell = ""
+                    End Select
+                    ' A cell holding CRLF is quoted with its CRLFs turned into LF.
+                    If sCell.IndexOf(vbCrLf) >= 0 Then
+                        sCell = """" & Replace(sCell, vbCrLf, vbLf) & """"
+                    End If
+                    sRet = sRet & sCell & vbTab
+                Next
+                sRet = VB.Left(sRet, sRet.LastIndexOf(vbTab)) & vbCrLf
+            Next
+            Return sRet
+        Catch ex As Exception
+            Return String.Empty
+        End Try
+    End Function
+
     Private Sub mnuEditDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles tlbBtnDelete.Click, mnuEditDelete.Click, contMnuDelete.Click
         Dim dgv As DataGridView

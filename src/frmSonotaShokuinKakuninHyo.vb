@@ -81,6 +81,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
     ''' </summary>
     Private CurrentPoint As Point                 'カーソル座標作成
     Private sOldDate As String        '前回日付
+    Private sTxtPrevClick As String   'テキストボックスの前回クリック
 
     'j2.2.0
     Private PrefCode As Long 'グループID

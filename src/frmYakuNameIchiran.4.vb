@@ -160,6 +160,173 @@ Partial Public Class frmYakuNameIchiran
         ' sets bEdit.
         If bLoad = False And bShow = False Then bEdit = True
     End Sub
+
+    Private Sub DataGridView_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvYakuNameIchiranData.CellBeginEdit
+        Try
+            pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+            '生年月日は編集前の値を保持する
+            If dgvYakuNameIchiranData.Columns(e.ColumnIndex).Name = CStr(YakuCol.BirthDay) Then
+                sOldDate = CStr(dgvYakuNameIchiranData(e.ColumnIndex, e.RowIndex).Value)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvYakuNameIchiranData.CellEndEdit
+        Try
+            Dim dgv As DataGridView = dgvYakuNameIchiranData
+            Dim sValue As String = CStr(dgv(e.ColumnIndex, e.RowIndex).Value)
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case CStr(YakuCol.BirthDay)
+                    ' 日付でなければ編集前に戻す
+                    If Len(sValue) > 0 Then
+                        sValue = ChangeJpDateShort(sValue)
+                        If IsDate2(sValue) Then
+                            dgv(e.ColumnIndex, e.RowIndex).Value = sValue
+                        Else
+                            dgv(e.ColumnIndex, e.RowIndex).Value = sOldDate
+                        End If
+                    End If
+                Case CStr(YakuCol.ZipCode)
+                    ' 郵便番号は貼り付けと同じく編集し、空の住所欄を埋める
+                    dgv(e.ColumnIndex, e.RowIndex).Value = FormatZipCode(sValue)
+                    SetZipCodeToAddress(FormatZipCode(sValue), GetColNum(CStr(YakuCol.Address), dgv), e.RowIndex)
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvYakuNameIchiranData.CellEnter
+        Try
+            With dgvYakuNameIchiranData
+                Select Case .Columns(e.ColumnIndex).Name
+                    Case CStr(YakuCol.Name), CStr(YakuCol.Yakusyoku), CStr(YakuCol.Address), CStr(YakuCol.Honseki)
+                        .ImeMode = ImeMode.Hiragana
+                    Case CStr(YakuCol.Kana)
+                        .ImeMode = ImeMode.Katakana
+                    Case CStr(YakuCol.BirthDay), CStr(YakuCol.ZipCode)
+                        .ImeMode = ImeMode.Off
+                End Select
+            End With
+            pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvYakuNameIchiranData.Leave
+        dgvYakuNameIchiranData.EndEdit()
+        dgvYakuNameIchiranData.CurrentCell = Nothing
+    End Sub
+
+    '列見出しと行番号の描画
+    Private Sub DataGridView_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvYakuNameIchiranData.CellPainting
+        If (e.ColumnIndex >= 0) And (e.RowIndex < 0) Then
+            Dim Brush = New SolidBrush(e.CellStyle.BackColor)
+            Try
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim R As Rectangle = New Rectangle(e.CellBounds.X + 1, e.CellBounds.Y + 2, e.CellBounds.Width - 2, e.CellBounds.Height - 4)
+                e.Graphics.FillRectangle(Brush, R)
+                If Len(CStr(e.Value)) > 0 Then
+                    TextRenderer.DrawText(e.Graphics, CStr(e.Value), e.CellStyle.Font, R, e.CellStyle.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.HorizontalCenter)
+                End If
+                e.Handled = True
+            Catch ex As Exception
+            Finally
+                Brush.Dispose()
+            End Try
+        End If
+
+        If (e.ColumnIndex < 0) And (e.RowIndex >= 0) Then
+            Dim Brush = New SolidBrush(e.CellStyle.BackColor)
+            Try
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                Dim RowRect As Rectangle = e.CellBounds
+                RowRect.Inflate(-2, -2)
+                TextRenderer.DrawText(e.Graphics, CStr(e.RowIndex + 1), e.CellStyle.Font, RowRect, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+                If e.RowIndex = 0 Then
+                    e.Graphics.FillRectangle(Brush, New Rectangle(2, 2, dgvYakuNameIchiranData.RowHeadersWidth - 2, dgvYakuNameIchiranData.ColumnHeadersHeight - 2))
+                End If
+                e.Handled = True
+            Catch ex As Exception
+            Finally
+                Brush.Dispose()
+            End Try
+        End If
+    End Sub
+
+    Private Sub DataGridView_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvYakuNameIchiranData.EditingControlShowing
+        ' The editing control is reused between cells, so the handler is removed before it is added.
+        RemoveHandler e.Control.PreviewKeyDown, AddressOf EditingControl_PreviewKeyDown
+        AddHandler e.Control.PreviewKeyDown, AddressOf EditingControl_PreviewKeyDown
+    End Sub
+
+    Private Sub EditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
+        PressKey = 0
+        ' Enter moves one cell right: the grid's own move down is undone by the queued Up.
+        If (e.KeyCode = Keys.Return) And (Not e.Shift) Then
+            With dgvYakuNameIchiranData
+                If .CurrentCell.RowIndex <> .Rows.Count - 1 Then SendKeys.Send("{Up}")
+            End With
+            SendKeys.Send("{Tab}")
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Right) Then
+            PressKey = pKeyRight
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Left) Then
+            PressKey = pKeyLeft
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Up) Then
+            PressKey = pKeyUp
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Down) Then
+            PressKey = pKeyDown
+        ElseIf (Not e.Shift) And (e.KeyCode = Keys.Tab) Then
+            PressKey = pKeyTab
+        ElseIf e.Shift And (e.KeyCode = Keys.Tab) Then
+            PressKey = pKeyShiftTab
+        End If
+    End Sub
+
+    Private Sub DataGridView_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvYakuNameIchiranData.SelectionChanged
+        Try
+            Dim dgv As DataGridView = dgvYakuNameIchiranData
+            If PressKey = pKeyRight Then
+                bPressTab = False
+                SendKeys.Send("{Right}")
+                Call MoveCellRight(dgv, True)
+            ElseIf PressKey = pKeyLeft Then
+                bPressTab = False
+                SendKeys.Send("{Left}")
+                Call MoveCellLeft(dgv, True)
+            ElseIf PressKey = pKeyUp Then
+                bPressTab = False
+                SendKeys.Send("{Up}")
+                Call MoveCellAbove(dgv, True)
+            ElseIf PressKey = pKeyDown Then
+                bPressTab = False
+                SendKeys.Send("{Down}")
+                Call MoveCellBelow(dgv, True)
+            ElseIf PressKey = pKeyTab Then
+                bPressTab = True
+                Call MoveCellRight(dgv, False)
+                Call DispCell(dgv, True, False)
+            ElseIf PressKey = pKeyShiftTab Then
+                bPressTab = True
+                Call MoveCellLeft(dgv, False)
+                Call DispCell(dgv, True, True)
+            End If
+            PressKey = 0
+            If Not bPressTab Then Call DispCell(dgv, False, False)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    'すべて選択
+    Private Sub mnuEditSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditSelectAll.Click
+        If TypeOf Me.ActiveControl Is TextBox Then
+            CType(Me.ActiveControl, TextBox).SelectAll()
+        ElseIf TypeOf Me.ActiveControl Is ComboBox Then
+            CType(Me.ActiveControl, ComboBox).SelectAll()
+        ElseIf TypeOf Me.ActiveControl Is DataGridView Then
+            CType(Me.ActiveControl, DataGridView).SelectAll()
+        End If
+    End Sub
     '"指定された行のデータが存在するかどうか探す"
     '"（引数）index:対象の行"
     '"（戻り値）True:データあり / False:データなし"
