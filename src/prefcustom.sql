@@ -131,6 +131,104 @@ CREATE TABLE tKAN_KAKUNINSOFULIGHT_SUB (
 
 
 -- == 略歴書, 確認票, 役員等氏名一覧表, 訂正届 (frmSenninRyakureki, frmShiyoninRyakureki, frmSonotaShokuinKakuninHyo, frmYakuNameIchiran, frmTeiseiTodokede_Garvitra) ==
+-- 専任技術者の略歴書 (12): one row a page (page 1-based)
+CREATE TABLE t12_SENNINRYAKUREKI_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, Name TEXT, Birthday DATETIME, Address TEXT, Post TEXT,
+    CheckDate DATETIME, Shomeisha TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 職歴: 6 rows a page (vno 1-6), every slot written, blanks included
+CREATE TABLE t12_SENNINRYAKUREKI_SHOKUREKI (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, WorkStart DATETIME, WorkEnd DATETIME,
+    WorkDetail TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 賞罰: 2 rows a page (vno 1-2)
+CREATE TABLE t12_SENNINRYAKUREKI_SHOBATSU (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, ShobatsuDate DATETIME, ShobatsuDetail TEXT
+);
+
+-- 使用人（技術職員）略歴書 (42): one row a page (person), Sennin 1/2
+CREATE TABLE t42_SHIYONIN_RYAKUREKI_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, Name TEXT, Sennin INTEGER, Birthday DATETIME,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 職歴 rows of a page: SyuruiNo 0-29 (業種), FromDateNoDayFlag/ToDateNoDayFlag 1 = 年月のみ / 2
+CREATE TABLE t42_SHIYONIN_RYAKUREKI_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, FromDate DATETIME, ToDate DATETIME, Office TEXT,
+    Post TEXT, SyuruiNo INTEGER, TotalYear TEXT, TotalMonth TEXT, FromDateNoDayFlag INTEGER, ToDateNoDayFlag INTEGER,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- options of a data file, one row: NagasakiRyakuPrintOrder 1-4 (使用人略歴書の出力順), and the Chiba
+-- 物品納入/業務委託 period and unit (1 千円 / 2 円) that frmBuppinGyomuKeireki reads and writes
+CREATE TABLE t99_SYSTEM_OPTION (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, NagasakiRyakuPrintOrder INTEGER, ChibaBuppinFromDate DATETIME,
+    ChibaBuppinToDate DATETIME, ChibaGyomuFromDate DATETIME, ChibaGyomuToDate DATETIME, ChibaBuppinYenUnit INTEGER,
+    ChibaGyomuYenUnit INTEGER
+);
+
+-- その他職員等確認票 (2): one row a data file, counts are whole numbers
+CREATE TABLE t02_SONOTASHOKUIN_KAKUNIN_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, ReviewDate DATETIME, GMeiboNum INTEGER, CPANum INTEGER,
+    AccNum INTEGER, OthersNum INTEGER, AllNum INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 経理に関する資格を有する者: flags 1/2
+CREATE TABLE t02_SONOTASHOKUIN_KAKUNIN_KEIRI (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, AccName TEXT, AccBirthday DATETIME, AccCPACheck INTEGER,
+    Acc2ndAccCheck INTEGER, IsGijyutsusya INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- その他の職員: flags 1/2
+CREATE TABLE t02_SONOTASHOKUIN_KAKUNIN_SONOTA (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, OthersName TEXT, OthersBirthday DATETIME, YakuinCheck INTEGER,
+    SyomuCheck INTEGER, KeiriCheck INTEGER, EigyoCheck INTEGER, OthersCheck INTEGER, RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
+
+-- 役員等氏名一覧表 (11, 13, 14, 21, 22): SubmitOffice 1 県庁 / 2 土木事務所, Shinki/Koshin/Tsuika 1/2
+CREATE TABLE tKYOKA_YAKUINNAME_ITIRAN_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, SubmitOffice INTEGER, SubmitOfficeName TEXT, SubmitDate DATETIME,
+    Shinki INTEGER, Koshin INTEGER, Tsuika INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 役員: Print 1/2, Seibetu 0 / 1 男 / 2 女
+CREATE TABLE tKYOKA_YAKUINNAME_ITIRAN_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Print INTEGER, Name TEXT, Kana TEXT, Seibetu INTEGER,
+    BirthDay DATETIME, Yakusyoku TEXT, Address TEXT, Honseki TEXT, ZipCode TEXT, RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
+
+-- 訂正等の届出書 (106, 27): 届出日, one row a data file
+CREATE TABLE t99_TEISEI_TODOKE_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, SubmitDate DATETIME, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- one row a page: SubmitCheck1-3 and UsualPmtCheck0/1 are 1/2, rows 0-4 of the 訂正 grid
+CREATE TABLE t99_TEISEI_TODOKE_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, SubmitCheck1 INTEGER, SubmitCheck2 INTEGER,
+    SubmitCheck3 INTEGER, ReceptionDate DATETIME, TodokedeJiko0 TEXT, TodokedeJiko1 TEXT, TodokedeJiko2 TEXT,
+    TodokedeJiko3 TEXT, TodokedeJiko4 TEXT, Yoshiki0 TEXT, Yoshiki1 TEXT, Yoshiki2 TEXT, Yoshiki3 TEXT, Yoshiki4 TEXT,
+    TeiseiNaiyo0 TEXT, TeiseiNaiyo1 TEXT, TeiseiNaiyo2 TEXT, TeiseiNaiyo3 TEXT, TeiseiNaiyo4 TEXT,
+    UsualAccountStart DATETIME, UsualAccountEnd DATETIME, UsualAddr TEXT, UsualCorpName TEXT, UsualApfName TEXT,
+    UsualPost TEXT, UsualPmtCheck0 INTEGER, UsualPmtCheck1 INTEGER, UsualPmtYear TEXT, UsualPmtNo TEXT, Naiyo TEXT,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
 
 
 -- == checklist, 兼業, 経審, 変更届 and other covers (frmCheckListSizuoka, frmKengyoSeiriList, frmKeishinTeishutsuhyo, frmKeishinChosho, frmKeishinHyoshiOsaka, frmKessanHenkoOsaka, frmKeiriKakunin, frmHenkoTeisei, frmHenkoTodoke*, frmBetsutojiHyoshi) ==
