@@ -200,6 +200,8 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                 'DataGridView
                 If objControl.GetType.Equals(GetType(DataGridView)) Then
                     dgvTemp = CType(objControl, DataGridView)
+                    ' Mono does not fill a style's missing font from the grid as .NET does.
+                    myStyleBody.Font = dgvTemp.Font : myStyleHead.Font = dgvTemp.Font
                     dgvTemp.DefaultCellStyle = myStyleBody
                     dgvTemp.ColumnHeadersDefaultCellStyle = myStyleHead
                 End If
