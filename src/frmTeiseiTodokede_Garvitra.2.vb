@@ -346,8 +346,8 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     Private Sub txtBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSubmitDate.TextChanged, txtReceptionDate.TextChanged, txtNaiyo.TextChanged, txtUsualApfName.TextChanged, txtUsualCorpName.TextChanged, txtUsualAddr.TextChanged, txtUsualAccountStart.TextChanged, txtUsualAccountEnd.TextChanged, txtUsualPmtYear.TextChanged, txtUsualPmtNo.TextChanged
         Dim objTextBox As TextBox
 
-        ' Text filled in during loading does not count as an edit.
-        If bLoad = False Then
+        ' Text filled in during loading or page display does not count as an edit.
+        If bLoad = False And bShow = False Then
             bEdit = True
         End If
 
