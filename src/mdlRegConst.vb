@@ -180,7 +180,8 @@ Module mdlRegConst
     Public Sub SaveRegFlag()
         On Error Resume Next
         Dim path As String
-        path = DEFAULT_REG_KEYNAME & REGCATEGORY_APPLICATION & "\" & REGSECTION_RENDOPREFCUSTOM
+        ' 本体が連動ファイル（RendoFilePath）を置くのと同じキー（Program.Main が読むキー）に返す
+        path = "SOFTWARE\Sample Soft\" & REGCATEGORY_APPLICATION & "\" & REGSECTION_RENDOPREFCUSTOM
         ' The flag is written as the string "1", not as a DWORD.
         SetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER, path, REGKEY_SAVEPREFCUSTDATA, "1", Microsoft.Win32.RegistryValueKind.String)
         On Error GoTo 0

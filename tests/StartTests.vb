@@ -1,14 +1,19 @@
 Imports System.IO
+Imports System.Linq
 
 Public Class StartTests
 
-    '本体システムの代わりが書いた作業ファイル（見本の入力）をプログラムが読む
-    <Fact>
-    Public Sub WorkFileOfMainSystemLoads()
+    '本体システムの代わりが見本の入力から書いた作業ファイルを読む
+    Friend Shared Function LoadSampleWorkFile() As Boolean
         Dim sFile As String = Path.GetTempFileName()
         MainSystem.MainSystem.WriteWorkFile(sFile, File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "sample.txt")))
-        Assert.True(LoadVB6WorkFile(sFile))
+        LoadSampleWorkFile = LoadVB6WorkFile(sFile)
         File.Delete(sFile)
+    End Function
+
+    <Fact>
+    Public Sub WorkFileOfMainSystemLoads()
+        Assert.True(LoadSampleWorkFile())
         Assert.Equal("株式会社見本建設", KihonWisRec2004.Kaisha(0))
         Assert.Equal("東京営業所", MstEigyoRec(1).Name)
         Assert.Equal(2, ShokuinNum)
@@ -16,6 +21,54 @@ Public Class StartTests
         '名簿より後の記録も同じ位置から読める
         Assert.Equal("例示", GMeiboRec_RowData(0).Row(1, 0).Namae(0))
         Assert.Equal(1, Kyo_Rec.Kubun(2))
+    End Sub
+
+    'メニュー：申請先 27 の一覧に「変更届の表紙」があり、開くとその書類の画面が出て、閉じるとメニューに戻る
+    <Fact>
+    Public Sub MenuOpensAPaperOfTheChosenPrefCode()
+        Assert.True(LoadSampleWorkFile())
+        Using frm As New frmSelect With {.PrefID = 27}
+            frm.Show()
+            Assert.Contains("変更届の表紙", frm.lstPaper.Items.Cast(Of String)())
+            frm.lstPaper.SelectedItem = "変更届の表紙"
+            Dim opened As New List(Of String)
+            Dim tmr As New Timer With {.Interval = 300}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms
+                                         If f IsNot frm Then
+                                             opened.Add(f.GetType().Name)
+                                             f.Close()
+                                             Exit For
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            frm.btnOpen.PerformClick()
+            tmr.Stop()
+            Assert.Equal({"frmHenkoTodokeOsaka"}, opened)
+            Assert.True(frm.Visible)
+        End Using
+    End Sub
+
+    '申請先の名（知事は都道府県順、100..109 は大臣、それ以外は空）
+    <Theory>
+    <InlineData(13, "東京都知事")>
+    <InlineData(27, "大阪府知事")>
+    <InlineData(47, "沖縄県知事")>
+    <InlineData(105, "国土交通大臣")>
+    <InlineData(0, "")>
+    <InlineData(48, "")>
+    Public Sub ShinseiSakiByCode(ByVal code As Long, ByVal expected As String)
+        Assert.Equal(expected, GetShinseiSaki(code))
+    End Sub
+
+    '書類番号から書類名（写真帳票の題名に使われる番号と、無い番号）
+    <Theory>
+    <InlineData(10601, "建設機械の写真")>
+    <InlineData(3303, "建設機械の写真（２）")>
+    <InlineData(9999, "")>
+    Public Sub PaperNameByNumber(ByVal PaperNo As Integer, ByVal expected As String)
+        Assert.Equal(expected, GetPaperName(PaperNo))
     End Sub
 
 End Class

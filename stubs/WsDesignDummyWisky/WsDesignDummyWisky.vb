@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 Friend Module WsDesignDummyWisky
 
     Sub Main()
-        Console.OutputEncoding = Text.Encoding.UTF8
+        Console.OutputEncoding = New Text.UTF8Encoding(False)
         Dim sArgs As String = String.Join(" ", Environment.GetCommandLineArgs(), 1, Environment.GetCommandLineArgs().Length - 1)
         Console.WriteLine(sArgs)
         '書式印刷と同じデータフォルダ（DataSavePath、なければ DataPath）
