@@ -2,13 +2,12 @@ Imports System.Diagnostics
 Imports System.Reflection
 Imports System.Text.RegularExpressions
 Imports Microsoft.Win32
-Imports Mono.Data.Sqlite
 Imports cymefen
 
 ''' <summary>
 ''' 本体システムの代わり。入力ファイル（sample.txt の形）から、
 ''' (1) プログラムとその書類が読むレジストリ値を設定し、
-''' (2) データフォルダに prefcustom.dat（同梱の prefcustom.sql から）、プログラムの横に ZipCode.dat を、無ければ作り、
+''' (2) データフォルダに prefcustom.dat、プログラムの横に ZipCode.dat を、無ければ同梱のスキーマ（prefcustom.sql, zipcode.sql）から作り、
 ''' (3) 作業ファイルをプログラム自身のレコード型で FilePut し（LoadVB6WorkFile の読む順）、
 ''' (4) cymefen.exe をデータファイルIDで起動して終了を待つ。
 ''' </summary>
@@ -36,19 +35,12 @@ Public Module MainSystem
             End Select
         Next
 
-        'データベース（無ければ作る）
+        'データベース（無ければ同梱のスキーマから作る）
         Directory.CreateDirectory(sDataFolder)
-        Dim sSchema As String = File.ReadAllText(Path.Combine(sAppDir, "prefcustom.sql"))
-        Dim sDB As String = Path.Combine(sDataFolder, "prefcustom.dat")
-        If Not File.Exists(sDB) Then RunSql(sDB, sSchema)
-        Dim sZipDB As String = Path.Combine(sAppDir, "ZipCode.dat")
-        If Not File.Exists(sZipDB) Then
-            RunSql(sZipDB, Array.Find(sSchema.Split(";"c), Function(s) s.Contains("CREATE TABLE tZipCode")))
-            For i As Integer = 0 To zips.Count - 1
-                RunSql(sZipDB, "INSERT INTO tZipCode (ID, ZipCode, Prefecture, City, Street) VALUES (@p0, @p1, @p2, @p3, @p4)",
-                       i + 1, zips(i)(0), zips(i)(1), zips(i)(2), zips(i)(3))
-            Next
-        End If
+        Dim sDB As String = Path.Combine(sDataFolder, conDBPrefCustom)
+        If Not File.Exists(sDB) Then CreateDatabase(sDB, "prefcustom.sql", Nothing)
+        Dim sZipDB As String = Path.Combine(sAppDir, conDBZipcode)
+        If Not File.Exists(sZipDB) Then CreateDatabase(sZipDB, "zipcode.sql", zips)
 
         '作業ファイルとレジストリ
         Dim sWorkFile As String = Path.Combine(sDataFolder, "rendo.wrk")
@@ -145,17 +137,24 @@ Public Module MainSystem
         End Using
     End Sub
 
-    ''' <summary>
-    ''' SQL を一つ実行する（値は @p0, @p1, … の引数）。ファイルが無ければ SQLite が作る。
-    ''' </summary>
-    Public Sub RunSql(ByVal sFile As String, ByVal sSql As String, ByVal ParamArray values() As Object)
-        Using cn As New SqliteConnection("Data Source=" & sFile), cmd As New SqliteCommand(sSql, cn)
-            For i As Integer = 0 To values.Length - 1
-                cmd.Parameters.AddWithValue("@p" & i, values(i))
+    '同梱のスキーマ（MainSystem.exe の横の .sql）から空のデータベースを作り、郵便番号の行があれば tZipCode に入れる
+    Private Sub CreateDatabase(ByVal sFile As String, ByVal sSchema As String, ByVal zips As List(Of String()))
+        Dim cn As New ADODB.Connection
+        cn.ConnectionString = DB_CONN_PROVIDER & DB_CONN_SRC & sFile
+        cn.Open()
+        cn.Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sSchema)))
+        If zips IsNot Nothing Then
+            Dim rs As New ADODB.Recordset
+            rs.Open("SELECT * FROM tZipCode", cn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+            For Each z As String() In zips
+                rs.AddNew()
+                For i As Integer = 0 To 3
+                    rs.Update({"ZipCode", "Prefecture", "City", "Street"}(i), z(i))
+                Next
             Next
-            cn.Open()
-            cmd.ExecuteNonQuery()
-        End Using
+            rs.Close()
+        End If
+        cn.Close()
     End Sub
 
     '入力の各行：節の見出しは {節, Nothing, Nothing}、項目は {節, 名前, 値}（空行と ; の行は飛ばす）
