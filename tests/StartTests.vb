@@ -27,7 +27,7 @@ Public Class StartTests
     <Fact>
     Public Sub MenuOpensAPaperOfTheChosenPrefCode()
         Assert.True(LoadSampleWorkFile())
-        Using frm As New frmSelect With {.PrefID = 27}
+        Using env As New TestEnv, frm As New frmSelect With {.PrefID = 27}
             frm.Show()
             Assert.Contains("変更届の表紙", frm.lstPaper.Items.Cast(Of String)())
             frm.lstPaper.SelectedItem = "変更届の表紙"
@@ -47,6 +47,58 @@ Public Class StartTests
             tmr.Stop()
             Assert.Equal({"frmHenkoTodokeOsaka"}, opened)
             Assert.True(frm.Visible)
+        End Using
+    End Sub
+
+    '申請者情報入力（書類の「申請者」ボタンから）：入力して OK で t99_PRINT_CUSTOMERDATA に保存し、開き直すと同じ値が出る
+    <Fact>
+    Public Sub ApplicantScreenSavesAndLoadsItsRow()
+        Using env As New TestEnv
+            '作業ファイルの会社情報は空（会社情報参照の問い合わせを出さない）
+            KihonWisRec2004 = New KIHON_WIS_RECORD_2004
+            KihonWisRec2004.Initialize()
+            Dim sShown As String = Nothing
+            Dim others As New List(Of String)
+            Dim tmr As New Timer With {.Interval = 300}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f As Form In Application.OpenForms
+                                         If TypeOf f IsNot frmInputShinseisha Then
+                                             others.Add(f.Text)
+                                             f.Close()
+                                         ElseIf sShown Is Nothing Then
+                                             CType(f, frmInputShinseisha).txtCorpName.Text = "株式会社例示工務店"
+                                             CType(f, frmInputShinseisha).btnOK.PerformClick()
+                                             sShown = ""
+                                         Else
+                                             sShown = CType(f, frmInputShinseisha).txtCorpName.Text
+                                             CType(f, frmInputShinseisha).btnCancel.PerformClick()
+                                         End If
+                                         Exit For
+                                     Next
+                                 End Sub
+            tmr.Start()
+            InputShinseishaData(0, "frmHenkoTodokeOsaka", 27)
+            InputShinseishaData(0, "frmHenkoTodokeOsaka", 27)
+            tmr.Stop()
+            Assert.Equal("株式会社例示工務店", sShown)
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    '郵便番号から住所（プログラムの横の ZipCode.dat）：ある番号は都道府県・市区町村・町域、無い番号は False で空のまま
+    <Theory>
+    <InlineData("541-0053", True, "大阪府大阪市中央区本町")>
+    <InlineData("５４１００５４", False, "")>
+    Public Sub ZipCodeToAddress(ByVal zip As String, ByVal found As Boolean, ByVal address As String)
+        Using env As New TestEnv
+            Dim sZipDB As String = GetAppPath() & conDBZipcode
+            File.Delete(sZipDB)
+            MainSystem.MainSystem.CreateDatabase(sZipDB, "zipcode.sql", New List(Of String()) From {New String() {"5410053", "大阪府", "大阪市中央区", "本町"}})
+            gstrDataPath = DataFolderPath
+            Dim sPref As String = "", sCity As String = "", sStreet As String = ""
+            Assert.Equal(found, ConvertZipCodeToAddress(zip, sPref, sCity, sStreet))
+            Assert.Equal(address, sPref & sCity & sStreet)
+            CloseDBZipcode()
         End Using
     End Sub
 

@@ -138,7 +138,7 @@ Public Module MainSystem
     End Sub
 
     '同梱のスキーマ（MainSystem.exe の横の .sql）から空のデータベースを作り、郵便番号の行があれば tZipCode に入れる
-    Private Sub CreateDatabase(ByVal sFile As String, ByVal sSchema As String, ByVal zips As List(Of String()))
+    Public Sub CreateDatabase(ByVal sFile As String, ByVal sSchema As String, ByVal zips As List(Of String()))
         Dim cn As New ADODB.Connection
         cn.ConnectionString = DB_CONN_PROVIDER & DB_CONN_SRC & sFile
         cn.Open()
