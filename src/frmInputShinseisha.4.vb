@@ -226,6 +226,10 @@ Partial Public Class frmInputShinseisha
                 txtTAddress.Text = KihonWisRec2004AddTouki.TSyozai(0) & KihonWisRec2004AddTouki.TSyozai(1) & KihonWisRec2004AddTouki.TSyozai(2)
             End If
             txtAddressKana.Text = KihonWisRec2004AddTouki.Reserved1
+            ' 兼業内容（CheckInputKihonData が比べるのと同じ欄）
+            If Len(KihonWisRec2004Add.Reserved1(4)) > 0 Then
+                txtKengyoNaiyo.Text = KihonWisRec2004Add.Reserved1(4)
+            End If
 
             ' OtherEx(18) is split by position: characters 2–5, 6–7 and 8–13 go to the three
             ' boxes, and character 1 is never shown. For a 13-character value the boxes get 4, 2
