@@ -20,22 +20,13 @@ Public Class TestEnv
     Public Sub New(Optional ByVal sDataFileID As String = "TEST-0001")
         DataFolder = Path.Combine(Path.GetTempPath(), "cymefen-test-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(DataFolder)
-        CreateDatabase(Path.Combine(DataFolder, conDBPrefCustom), "prefcustom.sql")
+        MainSystem.MainSystem.CreateDatabase(Path.Combine(DataFolder, conDBPrefCustom), "prefcustom.sql", Nothing)
         Using key As RegistryKey = Registry.CurrentUser.CreateSubKey(OptionsKey)
             mOldPath = key.GetValue("DataSavePath")
             key.SetValue("DataSavePath", DataFolder)
         End Using
         ForgetDataFolder()
         DataFileIDStr = sDataFileID
-    End Sub
-
-    ''' <summary>An empty database file from one of the schema files copied beside the program.</summary>
-    Public Shared Sub CreateDatabase(ByVal sFile As String, ByVal sSchema As String)
-        Dim cn As New ADODB.Connection
-        cn.ConnectionString = DB_CONN_PROVIDER & DB_CONN_SRC & sFile
-        cn.Open()
-        cn.Execute(File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, sSchema)))
-        cn.Close()
     End Sub
 
     ' DataFolderPath keeps the first folder it read from the registry.
