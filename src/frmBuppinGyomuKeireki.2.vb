@@ -10,6 +10,32 @@ Partial Public Class frmBuppinGyomuKeireki
         End Set
     End Property
 
+    '列コードの設定
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Try
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)
+            For i As Integer = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '作成する一覧表と対象テーブルの設定（1:物品納入経歴書 2:業務委託経歴書）
+    Public Function SetTargetTable(ByVal KeirekiType As Integer) As Boolean
+        Select Case KeirekiType
+            Case BUPPIN
+                tblName_KEIREKIDATA = tblName_BUPPINNONYU
+            Case GYOMU
+                tblName_KEIREKIDATA = tblName_GYOMUITAKU
+            Case Else
+                Return False
+        End Select
+        MakeSheet = KeirekiType
+        Return True
+    End Function
+
     Private Sub frmBuppinGyomuKeireki_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
 
         Try

@@ -216,7 +216,7 @@ Partial Public Class frmBuppinGyomuKeireki
     'Excel出力(実績調書形式)
     '※納入経歴書と業務経歴書で作成することができます
     '------------------------------------------------------------------------------------------------
-    Private Sub OutputExcel_JissekiFormat()
+    Private Sub OutputExcel_JissekiFormat(Optional ByVal bCopy As Boolean = False)
 
         ' Every COM object is held in a local so Finally can release it whatever path the method
         ' leaves by.
@@ -293,46 +293,46 @@ Partial Public Class frmBuppinGyomuKeireki
                 WorkRange.RowHeight = 26.25
                 ' Each Cells access returns a new Range object, so it is released as soon as its
                 ' width is set.
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'B列（業務内容）
                 .Cells(1, 2) = "業　　務　　内　　容"
                 WorkRange = .Cells(1, 2)
                 WorkRange.ColumnWidth = 31.25
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'C列（期間）
                 WorkRange = .Cells(1, 3)
                 WorkRange.ColumnWidth = 13.25
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'D列（...）
                 WorkRange = .Cells(1, 4)
                 WorkRange.ColumnWidth = 1.88
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'E列（期間...年月）
                 WorkRange = .Cells(1, 5)
                 WorkRange.ColumnWidth = 13.25
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'C1セルとE1セルをセル結合
                 .Range("C1:E1").MergeCells = True
                 .Cells(1, 3) = "期  間"
                 'F列（契約金額（円）...百万）
                 WorkRange = .Cells(1, 6)
                 WorkRange.ColumnWidth = 8.75
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'G列（契約金額（円）...千円）
                 WorkRange = .Cells(1, 7)
                 WorkRange.ColumnWidth = 6.13
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'F1セルとG1セルをセル結合
                 .Range("F1:G1").MergeCells = True
                 .Cells(1, 6) = "契約金額（円）"
                 'H列（契約締結年月...元号）
                 WorkRange = .Cells(1, 8)
                 WorkRange.ColumnWidth = 4.38
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'I列〜L列（契約締結年月）
                 WorkRange = .Range("I1:L1")
                 WorkRange.ColumnWidth = 2.63
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 'H1セルとL1セルをセル結合
                 .Range("H1:L1").MergeCells = True
                 .Cells(1, 8) = "契約締結年月"
@@ -632,8 +632,21 @@ Partial Public Class frmBuppinGyomuKeireki
                 ' again so the merged headers stay centred.
                 ExcSheet.Range("A1:L1").HorizontalAlignment = Excel.XlHAlign.xlHAlignCenter
 
-                'Excelを表示可能にする
-                ExcObj.Application.Visible = True
+                If bCopy Then
+                    '貼り付け用：データ行をタブ区切りでクリップボードへ
+                    Dim sList As String = ""
+                    For i = 2 To ExcRow - 1
+                        For j = 1 To 12
+                            sList &= CStr(ExcSheet.Cells(i, j).Value) & If(j < 12, vbTab, vbCrLf)
+                        Next
+                    Next
+                    Clipboard.SetText(sList)
+                    ExcObj.DisplayAlerts = False
+                    ExcObj.Quit()
+                Else
+                    'Excelを表示可能にする
+                    ExcObj.Application.Visible = True
+                End If
 
             Else
 
@@ -664,34 +677,34 @@ Partial Public Class frmBuppinGyomuKeireki
             ' References are released from range up to application, in the reverse order they were
             ' taken. Releasing them does not close an Excel window that is already visible.
             If EndRange Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(EndRange)
+                If Runtime.InteropServices.Marshal.IsComObject(EndRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(EndRange)
                 EndRange = Nothing
             End If
 
             If StartRange Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(StartRange)
+                If Runtime.InteropServices.Marshal.IsComObject(StartRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(StartRange)
                 StartRange = Nothing
             End If
 
             If WorkRange Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
                 WorkRange = Nothing
             End If
 
             If ExcSheet Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(ExcSheet)
+                If Runtime.InteropServices.Marshal.IsComObject(ExcSheet) Then Runtime.InteropServices.Marshal.ReleaseComObject(ExcSheet)
             End If
 
             If ExcBook Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(ExcBook)
+                If Runtime.InteropServices.Marshal.IsComObject(ExcBook) Then Runtime.InteropServices.Marshal.ReleaseComObject(ExcBook)
             End If
 
             If ExcBooks Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(ExcBooks)
+                If Runtime.InteropServices.Marshal.IsComObject(ExcBooks) Then Runtime.InteropServices.Marshal.ReleaseComObject(ExcBooks)
             End If
 
             If ExcObj Is Nothing = False Then
-                Runtime.InteropServices.Marshal.ReleaseComObject(ExcObj)
+                If Runtime.InteropServices.Marshal.IsComObject(ExcObj) Then Runtime.InteropServices.Marshal.ReleaseComObject(ExcObj)
             End If
 
         End Try

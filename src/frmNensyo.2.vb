@@ -189,11 +189,11 @@ Partial Public Class frmNensyo
         End Try
     End Sub
 
-    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlBase.Scroll
         CurrentPoint = Me.pnlBase.AutoScrollPosition
     End Sub
 
-    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBase.MouseWheel
         CurrentPoint = Me.pnlBase.AutoScrollPosition
     End Sub
 

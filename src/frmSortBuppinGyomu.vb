@@ -47,9 +47,10 @@ Public Class frmSortBuppinGyomu
     Private Sub btnSort_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSort.Click
         'ソートキーの指定
         Try
-            ' Value -1 comes from the blank entry and means no key at this priority.
-            SortKeys(0) = CType(cboKey0.SelectedItem, System.Collections.DictionaryEntry).Value
-            SortKeys(1) = CType(cboKey1.SelectedItem, System.Collections.DictionaryEntry).Value
+            ' Value -1 comes from the blank entry and means no key at this priority; so does a
+            ' cleared list (no item selected).
+            SortKeys(0) = If(cboKey0.SelectedIndex < 0, -1, CType(cboKey0.SelectedItem, System.Collections.DictionaryEntry).Value)
+            SortKeys(1) = If(cboKey1.SelectedIndex < 0, -1, CType(cboKey1.SelectedItem, System.Collections.DictionaryEntry).Value)
 
             If rdoAscending0.Checked = True Then
                 'ソート方向の指定

@@ -345,4 +345,73 @@ Module mdlBuppinGyomuKeireki
         ColCheckPrintWidth = 25
     End Enum
 
+    '入力画面の列コード（上の物品・業務の列コードと同じ値）
+    Public Enum enumBuppinGyomuKeirekiInputColCode
+        hokoumu_chihou = BuppinKeirekiColCode.ColPrefName
+        wagakuni_gaikoku_tasankoku = GyomuKeirekiColCode.ColPrefName
+        nendo_1 = BuppinKeirekiColCode.ColItakuPrice
+        nendo_2 = GyomuKeirekiColCode.ColItakuPrice
+        buppin_gyoumu_keireki_meisaku_toiawase_kai_1 = BuppinKeirekiColCode.ColSupplyDate
+        buppin_gyoumu_keireki_meisaku_toiawase_kai_2 = BuppinKeirekiColCode.ColContractDate
+        buppin_gyoumu_keireki_meisaku_noukou_kai_1 = GyomuKeirekiColCode.ColChakkoDate
+        buppin_gyoumu_keireki_meisaku_noukou_kai_2 = GyomuKeirekiColCode.ColFinishDate
+        wagakuni_koyuu_gijutsuka = BuppinKeirekiColCode.ColCheckPrint
+        kokusai_koyuu_gijutsuka = GyomuKeirekiColCode.ColCheckPrint
+        naiyou_2 = BuppinKeirekiColCode.ColSupplyDateNoDayFlag
+        naiyou_3 = BuppinKeirekiColCode.ColContractDateNoDayFlag
+        kishu_2 = GyomuKeirekiColCode.ColChakkoDateNoDayFlag
+        kishu_3 = GyomuKeirekiColCode.ColFinishDateNoDayFlag
+        kishu_4 = GyomuKeirekiColCode.ColContractDateNoDayFlag
+    End Enum
+
 End Module
+
+'経歴書の種類・列コード・押されたキー（クラスにまとめ、入れ子の名前がフォームの PressKey などと重ならないようにする）
+Friend NotInheritable Class Galnoro130
+
+    '作成する一覧表（MakeSheet の値）
+    Public Enum GyomuKeireki
+        業務経歴 = BUPPIN
+        その他業種の経歴 = GYOMU
+    End Enum
+
+    '物品納入経歴書の列コード
+    Public Enum BuppinGyomuKeirekiData
+        郵便番号 = BuppinKeirekiColCode.ColOrderer
+        所在地語句１ = BuppinKeirekiColCode.ColKenmei
+        所在地県名 = BuppinKeirekiColCode.ColPrefName
+        業務請負収入 = BuppinKeirekiColCode.ColItakuPrice
+        開始年月 = BuppinKeirekiColCode.ColSupplyDate
+        終了年月 = BuppinKeirekiColCode.ColContractDate
+        金額確認 = BuppinKeirekiColCode.ColCheckPrint
+        開始年月確認 = BuppinKeirekiColCode.ColSupplyDateNoDayFlag
+        終了年月確認 = BuppinKeirekiColCode.ColContractDateNoDayFlag
+    End Enum
+
+    '業務委託経歴書の列コード
+    Public Enum SonotaBuppinGyomuKeirekiData
+        その他郵便番号 = GyomuKeirekiColCode.ColOrderer
+        その他所在地語句１ = GyomuKeirekiColCode.ColKenmei
+        その他所在地県名 = GyomuKeirekiColCode.ColPrefName
+        その他業務請負収入 = GyomuKeirekiColCode.ColItakuPrice
+        その他開始年月 = GyomuKeirekiColCode.ColChakkoDate
+        その他終了年月 = GyomuKeirekiColCode.ColFinishDate
+        その他年月 = GyomuKeirekiColCode.ColContractDate
+        その他金額確認 = GyomuKeirekiColCode.ColCheckPrint
+        その他開始年月確認 = GyomuKeirekiColCode.ColChakkoDateNoDayFlag
+        その他終了年月確認 = GyomuKeirekiColCode.ColFinishDateNoDayFlag
+        その他年月確認 = GyomuKeirekiColCode.ColContractDateNoDayFlag
+    End Enum
+
+    '最後に押したキー
+    Public Enum PressKey
+        None = 0
+        Right = 1
+        Left = 2
+        Up = 3
+        Down = 4
+        Tab = 5
+        ShiftTab = 6
+    End Enum
+
+End Class

@@ -24,6 +24,22 @@ Module mdlPrefConst
 		End Select
 	End Function
 
+	'都道府県名（コード 1-47 から）。該当しないコードは空文字
+	Public Function ConvertPrefName(ByVal code As Long) As String
+		If code >= 1 AndAlso code <= 47 Then Return PrefNames(code - 1)
+		Return ""
+	End Function
+
+	'入力された名前を都道府県名にそろえる（「千葉」→「千葉県」）。該当しなければ空文字
+	Public Function ConvertPrefName(ByVal name As String) As String
+		Dim s As String = Trim(name)
+		If Len(s) = 0 Then Return ""
+		For Each pref As String In PrefNames
+			If s = pref OrElse (s & "都" = pref) OrElse (s & "道" = pref) OrElse (s & "府" = pref) OrElse (s & "県" = pref) Then Return pref
+		Next
+		Return ""
+	End Function
+
 End Module
 
 ''' <summary>
