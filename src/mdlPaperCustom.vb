@@ -98,9 +98,9 @@ Module mdlPaperCustom
 		Dim PaperName As String = GetPaperName(PaperNo)
 		Select Case PaperNo
 			Case 1206
-				NotYet(PaperName)
+				MakeBuppinGyomuKeireki(CustID, PaperName, BUPPIN)
 			Case 1207
-				NotYet(PaperName)
+				MakeBuppinGyomuKeireki(CustID, PaperName, GYOMU)
 			Case 2201
 				NotYet(PaperName)
 			Case 2202
@@ -142,11 +142,11 @@ Module mdlPaperCustom
 			Case 8
 				NotYet(PaperName)
 			Case 1208
-				NotYet(PaperName)
+				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeKeikan)
 			Case 1209
-				NotYet(PaperName)
+				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeRei3)
 			Case 1210
-				NotYet(PaperName)
+				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeSennin)
 			Case 1205
 				NotYet(PaperName)
 			Case 4200
@@ -204,7 +204,7 @@ Module mdlPaperCustom
 			Case 1303
 				NotYet(PaperName)
 			Case 10
-				NotYet(PaperName)
+				MakeShinkoTekiyo(CustID, PrefCode, PaperName)
 		End Select
 	End Sub
 
