@@ -1,12 +1,72 @@
--- Schema of prefcustom.dat (the papers' database), run by the main-system stand-in and the tests on an
--- empty SQLite file. Types: INTEGER (ids, 0/1/2 flags, counts), REAL (DataFileID and other Double
--- values), TEXT (text that may be empty, memo text), DATETIME (dates: read back as Date, Field.Type adDate).
--- Common key columns as each table uses them: ID INTEGER, disabled INTEGER, CustomerID INTEGER,
--- DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER,
--- page INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME.
--- One CREATE TABLE a table, ending with ";", grouped by the forms that use it.
+-- Schema of prefcustom.dat (the papers' database, in the data folder), run by the main-system stand-in and the
+-- tests on a new SQLite file as one script: `cn.Execute(File.ReadAllText("prefcustom.sql"))` on an ADODB.Connection
+-- (see tests/TestEnv.vb). Conventions:
+-- * One CREATE TABLE a table, each statement ending with a semicolon, grouped by the forms that use it. No
+--   semicolon inside a comment, so a loader that splits the text at semicolons works too.
+-- * Types: INTEGER (ids, 0/1/2 flags, counts), REAL (DataFileID and other Double values), TEXT (text that may be
+--   empty, memo text, codes with leading zeros), DATETIME (dates: read back as Date, Field.Type adDate, the ADODB
+--   stand-in stores them as yyyy-MM-dd HH:mm:ss and refuses text that is no date, as Jet did).
+-- * Common key columns as each table uses them: ID INTEGER, disabled INTEGER, CustomerID INTEGER,
+--   DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER,
+--   page INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME. A new row the code gives no ID gets
+--   MAX(ID) + 1 from the stand-in, as a Jet AutoNumber.
 
 -- == core: applicant screen (frmInputShinseisha) ==
+-- 申請者: one row a data file (frmInputShinseisha saves with AddNew / Update(field, value)), also read by
+-- frmHenkoTodokeNara. Flags ChkKihonRendo, ChkChRendo, PmtCheck0/1 are 1/2, HoKoType 0/1/2, DaijinChiji -1..2.
+CREATE TABLE t99_PRINT_CUSTOMERDATA (
+    ID INTEGER,
+    disabled INTEGER,
+    CustomerID INTEGER,
+    DataFileID REAL,
+    DataFileIDStr TEXT,
+    DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT,
+    ChkKihonRendo INTEGER,
+    ChkChRendo INTEGER,
+    addr1 TEXT,
+    addrKana1 TEXT,
+    CorpName0 TEXT,
+    CorpNameKana0 TEXT,
+    Post0 TEXT,
+    ApfName0 TEXT,
+    ApfNameKana0 TEXT,
+    ZipCode1 TEXT,
+    ZipCode2 TEXT,
+    Tel1 TEXT,
+    Tel2 TEXT,
+    Tel3 TEXT,
+    Fax1 TEXT,
+    Fax2 TEXT,
+    Fax3 TEXT,
+    PmtCheck0 INTEGER,
+    PmtCheck1 INTEGER,
+    PmtYear TEXT,
+    PmtNo TEXT,
+    TAddress TEXT,
+    City TEXT,
+    HoKoType INTEGER,
+    KengyoNaiyo TEXT,
+    CorpNum1 TEXT,
+    CorpNum2 TEXT,
+    CorpNum3 TEXT,
+    DaijinChiji INTEGER,
+    MandGCode TEXT,
+    PmtDate DATETIME,
+    ChPost TEXT,
+    ChName TEXT,
+    ChTel1 TEXT,
+    ChTel2 TEXT,
+    ChTel3 TEXT,
+    ChFax1 TEXT,
+    ChFax2 TEXT,
+    ChFax3 TEXT,
+    ChOffice TEXT,
+    ChAddress TEXT,
+    ChBrought TEXT,
+    RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
 
 
 -- == machinery and ISO (frmKikaiIchiran, frmKikaiShashin, frmISOIchiran) ==
@@ -16,6 +76,52 @@
 
 
 -- == 確認資料の送付 (frmKakuninSofu, frmKakuninSofuH25, frmKakuninSofuH26) ==
+-- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page); MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
+CREATE TABLE tKAN_KAKUNINSOFU_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER, PmtCheck1 INTEGER,
+    PmtYear TEXT, PmtNo TEXT, PrefName TEXT, AcceptDate DATETIME, KyokaKubun TEXT, OfficeName TEXT,
+    OfficeAddress TEXT, OfficeTel TEXT, TokuGyoshu TEXT, HanGyoshu TEXT, PrintRyakugo INTEGER, WithRound INTEGER,
+    SekininshaName TEXT, SekininshaBirthday DATETIME, SekininshaJuminhyo TEXT, SekininshaHoken TEXT,
+    SekininshaToki TEXT, SekininshaKyoka TEXT, SenninName0 TEXT, SenninName1 TEXT, SenninName2 TEXT, SenninName3 TEXT,
+    SenninName4 TEXT, SenninGyoshu0 TEXT, SenninGyoshu1 TEXT, SenninGyoshu2 TEXT, SenninBirthday0 DATETIME,
+    SenninBirthday1 DATETIME, SenninBirthday2 DATETIME, SenninBirthday3 DATETIME, SenninBirthday4 DATETIME,
+    SenninJuminhyo0 TEXT, SenninJuminhyo1 TEXT, SenninJuminhyo2 TEXT, SenninJuminhyo3 TEXT, SenninJuminhyo4 TEXT,
+    SenninHoken0 TEXT, SenninHoken1 TEXT, SenninHoken2 TEXT, SenninHoken3 TEXT, SenninHoken4 TEXT, SenninKeiken0 TEXT,
+    SenninKeiken1 TEXT, SenninKeiken2 TEXT, SenninKeiken3 TEXT, SenninKeiken4 TEXT, HokenKanyu TEXT,
+    OfficeDocument TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 従たる営業所: page = office (1-based), vno = page within the office (H25)
+CREATE TABLE tKAN_KAKUNINSOFU_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER,
+    PmtCheck1 INTEGER, PmtYear TEXT, PmtNo TEXT, OfficeName TEXT, OfficeAddress TEXT, OfficeTel TEXT, TokuGyoshu TEXT,
+    HanGyoshu TEXT, ShiyoninName TEXT, ShiyoninBirthday DATETIME, ShiyoninJuminhyo TEXT, ShiyoninHoken TEXT,
+    ShiyoninIninjo TEXT, SenninName0 TEXT, SenninName1 TEXT, SenninName2 TEXT, SenninName3 TEXT, SenninName4 TEXT,
+    SenninGyoshu0 TEXT, SenninGyoshu1 TEXT, SenninGyoshu2 TEXT, SenninBirthday0 DATETIME, SenninBirthday1 DATETIME,
+    SenninBirthday2 DATETIME, SenninBirthday3 DATETIME, SenninBirthday4 DATETIME, SenninJuminhyo0 TEXT,
+    SenninJuminhyo1 TEXT, SenninJuminhyo2 TEXT, SenninJuminhyo3 TEXT, SenninJuminhyo4 TEXT, SenninHoken0 TEXT,
+    SenninHoken1 TEXT, SenninHoken2 TEXT, SenninHoken3 TEXT, SenninHoken4 TEXT, SenninKeiken0 TEXT,
+    SenninKeiken1 TEXT, SenninKeiken2 TEXT, SenninKeiken3 TEXT, SenninKeiken4 TEXT, HokenKanyu TEXT,
+    OfficeDocument TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- frmKakuninSofuH26 header: MinCode is the cboMinCode index (0 = 大臣, 1-47 prefectures), EigyouNum = grid rows - 1
+CREATE TABLE tKAN_KAKUNINSOFULIGHT_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, SubmitDate DATETIME, AccepteDate DATETIME, MinCode INTEGER, PmtCheck0 INTEGER,
+    PmtCheck1 INTEGER, PmtYear TEXT, PmtNo TEXT, ShuCheck0 INTEGER, ShuCheck1 INTEGER, EigyouNum INTEGER,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- frmKakuninSofuH26 grid: vno = grid row (1 = 主たる営業所), flags 1/0
+CREATE TABLE tKAN_KAKUNINSOFULIGHT_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Print INTEGER, OfficeName TEXT, Kanrisekininsya INTEGER,
+    Rei3shiyounin INTEGER, Sennin INTEGER, Eigyousyo INTEGER, HokenKanyu INTEGER, RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
 
 
 -- == staff and engineers (frmJitsumuMoshitate, frmJitsumuMeibo, frmJitsumuSyunin, frmGijutsuShokuinIchiran, frmKanriJukoMeibo, frmGijutsushaKeireki, frmGmeiboKakunin, frmShokaiIchiran) ==
