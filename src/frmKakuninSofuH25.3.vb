@@ -39,8 +39,6 @@ Partial Public Class frmKakuninSofuH25
         Try
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            ' The form stays hidden until loading finishes; the wait form is shown in its place.
-            Me.Visible = False
 
             'データ読込中メッセージフォーム表示
             Dim fWait As New frmWait
@@ -138,7 +136,6 @@ Partial Public Class frmKakuninSofuH25
             End If
 
             bLoad = False
-            Me.Visible = True
 
             '従たる営業所が無い場合は自社情報から入力
             If lstJuEigyosho.Items.Count <= 0 Then
