@@ -769,4 +769,211 @@ Partial Public Class frmJitsumuMeibo
 #End Region
 
 
+#Region "　データグリッドビューのイベント "
+    Private Sub dgvJitsumuMeiboData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvJitsumuMeiboData.CellBeginEdit
+        '変更前の文字列を保持
+        sOldDate = CStr(dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex).Value)
+        Me.pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuMeiboData.CellClick
+        'ヘッダーがクリックされたら編集終了
+        If (e.ColumnIndex < 0 OrElse e.RowIndex < 0) Then
+            dgvJitsumuMeiboData.EndEdit()
+        End If
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuMeiboData.CellDoubleClick
+        Try
+            If (e.ColumnIndex < 0 OrElse e.RowIndex < 0) Then Exit Sub
+            With dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex)
+                Select Case dgvJitsumuMeiboData.Columns(e.ColumnIndex).Name
+                    Case tdgZaisekiKikan
+                        '生年月日
+                        .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
+                        dgvJitsumuMeiboData.EndEdit()
+                    Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                        '在籍期間（年月）
+                        .Value = ChangeJpDateYearMonthShort(SelectDate(CStr(.Value), 0, 2, 0, False))
+                        dgvJitsumuMeiboData.EndEdit()
+                        CalcZaisekiMonth(e.RowIndex)
+                End Select
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvJitsumuMeiboData.CellValidating
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            If Not dgv.IsCurrentCellInEditMode Then Exit Sub
+            Dim s As String = Trim(CStr(e.FormattedValue))
+            If Len(s) <= 0 Then Exit Sub
+            '日付に変換できない入力は元に戻す
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case tdgZaisekiKikan
+                    If Len(ChangeJpDateShort(s)) <= 0 Then dgv.CancelEdit()
+                Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                    If Len(ChangeJpDateYearMonthShort(s)) <= 0 Then dgv.CancelEdit()
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuMeiboData.CellEndEdit
+        Try
+            bUsedF4 = False
+            With dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex)
+                If Len(CStr(.Value)) <= 0 Then Exit Sub
+                Select Case dgvJitsumuMeiboData.Columns(e.ColumnIndex).Name
+                    Case tdgZaisekiKikan
+                        .Value = ChangeJpDateShort(CStr(.Value))
+                        If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
+                    Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                        .Value = ChangeJpDateYearMonthShort(CStr(.Value))
+                        If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
+                    Case tdgZaisekiNensu, tdgJitsumuNends
+                        '1～999 の数値
+                        If IsNumeric(.Value) AndAlso CInt(.Value) > 0 AndAlso CInt(.Value) < 1000 Then
+                            .Value = CInt(.Value)
+                        Else
+                            .Value = ""
+                        End If
+                End Select
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuMeiboData.CellEnter
+        Try
+            With dgvJitsumuMeiboData
+                Select Case .Columns(e.ColumnIndex).Name
+                    Case CStr(JitumuMeiboColCode.ColName), CStr(tdgSchoolName), CStr(JitumuMeiboColCode.ColKinmu)
+                        '日本語入力
+                        .ImeMode = ImeMode.Hiragana
+                    Case Else
+                        .ImeMode = ImeMode.Off
+                End Select
+            End With
+            Me.pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvJitsumuMeiboData.CellMouseDown
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+            bDrag = True
+            iClickedRow = e.RowIndex
+            iClickedColumn = e.ColumnIndex
+        End If
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvJitsumuMeiboData.CellMouseUp
+        Try
+            bDrag = False
+            'コンボボックスのセルをクリックしたらドロップダウンを開く
+            If e.Button = Windows.Forms.MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
+                        AndAlso TypeOf dgvJitsumuMeiboData.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                    SendKeys.Send("{F4}")
+                    bUsedF4 = True
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuMeiboData.CellValueChanged
+        Try
+            If bLoad = True OrElse e.RowIndex < 0 Then Exit Sub
+            bEdit = True
+            Select Case dgvJitsumuMeiboData.Columns(e.ColumnIndex).Name
+                Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                    '在籍月数の再計算
+                    CalcZaisekiMonth(e.RowIndex)
+                Case tdgShokushu
+                    '区分イは学校名・学科名を取得
+                    If CStr(dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex).Value) = "イ" _
+                        AndAlso Len(CStr(dgvJitsumuMeiboData(CStr(tdgSchoolName), e.RowIndex).Value)) <= 0 Then
+                        GetSchoolAndSenkou(e.RowIndex)
+                    End If
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles dgvJitsumuMeiboData.EditingControlShowing
+        Try
+            If TypeOf e.Control Is DataGridViewTextBoxEditingControl Then
+                Dim tb As DataGridViewTextBoxEditingControl = CType(e.Control, DataGridViewTextBoxEditingControl)
+                RemoveHandler tb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+                AddHandler tb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+                RemoveHandler tb.KeyPress, AddressOf dgvTextBoxEditingControl_KeyPress
+                AddHandler tb.KeyPress, AddressOf dgvTextBoxEditingControl_KeyPress
+            ElseIf TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
+                Dim cb As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
+                RemoveHandler cb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+                AddHandler cb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvEditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
+        PressKey = 0
+        If e.KeyCode = Keys.Tab Then
+            If e.Shift Then
+                PressKey = pKeyShiftTab
+            Else
+                PressKey = pKeyTab
+            End If
+        End If
+    End Sub
+
+    Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+        '月数の列は数字のみ
+        Select Case dgvJitsumuMeiboData.CurrentCell.OwningColumn.Name
+            Case tdgZaisekiNensu, tdgJitsumuNends
+                If (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) AndAlso e.KeyChar <> vbBack Then e.Handled = True
+        End Select
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvJitsumuMeiboData.KeyDown
+        Try
+            If e.KeyCode = Keys.Delete Then
+                '削除
+                dgvDelete()
+            ElseIf e.KeyCode = Keys.Back Then
+                '削除して編集状態にする
+                dgvDelete()
+                dgvJitsumuMeiboData.BeginEdit(True)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuMeiboData.Leave
+        Try
+            If dgvJitsumuMeiboData.CurrentCell IsNot Nothing Then
+                'フォーカスの解除
+                dgvJitsumuMeiboData.EndEdit()
+                dgvJitsumuMeiboData.CurrentCell = Nothing
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuMeiboData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuMeiboData.SelectionChanged
+        Try
+            bUsedF4 = False
+            'キー入力による移動はグリッドが済ませているので、選択セルが見えるようにする
+            bPressTab = (PressKey = pKeyTab OrElse PressKey = pKeyShiftTab)
+            DispCell(dgvJitsumuMeiboData, bPressTab, PressKey = pKeyShiftTab)
+            PressKey = 0
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
 End Class

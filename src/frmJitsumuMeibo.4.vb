@@ -405,7 +405,7 @@ Partial Public Class frmJitsumuMeibo
             Cursor.Current = Cursors.WaitCursor
             ' The print-ellipsis checkbox is kept per user under HKEY_CURRENT_USER as a
             ' string-kind value.
-            Dim KeyName As String = "SOFTWARE\Sample Soft\書式デザイン\Options"
+            Dim KeyName As String = DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS
 
             '印刷時省略表示
             SetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER, KeyName, "JitsumuMeiboPrintEllipsis", chkPrintEllipsis.Checked, RegistryValueKind.String)
@@ -419,4 +419,110 @@ Partial Public Class frmJitsumuMeibo
             Return False
         End Try
     End Function
+
+    '列コード（JitumuMeiboColCode と同じ値。列名は CStr(列コード)）
+    Private Const tdgZaisekiKikan As Integer = JitumuMeiboColCode.ColBirthday          '生年月日
+    Private Const tdgGyoshu As Integer = JitumuMeiboColCode.ColGyoshu                  '業種
+    Private Const tdgShokushu As Integer = JitumuMeiboColCode.ColKubun                 '区分（イ・ロ・ハ）
+    Private Const tdgSchoolName As Integer = JitumuMeiboColCode.ColSchool_Shikaku      '学校名及び学科名又は資格・免許の名称
+    Private Const tdgShokuninKikan_N As Integer = JitumuMeiboColCode.ColZaiseki_Start  '在籍期間(自)
+    Private Const tdgShokuninKikan_Y As Integer = JitumuMeiboColCode.ColZaiseki_End    '在籍期間(至)
+    Private Const tdgZaisekiNensu As Integer = JitumuMeiboColCode.ColZaiseki_Month     '在籍期間(月数)
+    Private Const tdgJitsumuNends As Integer = JitumuMeiboColCode.ColJitsumu_Month     '実務経験月数
+
+    'ユーザー操作（F4キー）によりドロップダウンを開いたときのフラグ
+    Private bUsedF4 As Boolean
+
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Try
+            'DataGridViewColumnのIndex値をセット
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)
+            For i As Integer = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 一覧表にデータが入力されているか（読み込んだデータがあるか）
+    ''' </summary>
+    Private Function CheckDataExist() As Boolean
+        Return GetLastInputRow() > 0
+    End Function
+
+    ''' <summary>
+    ''' DataGridView用 最終入力行の取得
+    ''' </summary>
+    ''' <returns>最終行(1スタート)、入力がなければ 0</returns>
+    Private Function GetLastInputRow() As Integer
+        Try
+            For i As Integer = dgvJitsumuMeiboData.Rows.Count - 1 To 0 Step -1
+                For j As Integer = 0 To dgvJitsumuMeiboData.Columns.Count - 1
+                    If (Not dgvJitsumuMeiboData.Item(j, i).Value Is Nothing) AndAlso dgvJitsumuMeiboData.Item(j, i).Value.ToString.Length > 0 Then
+                        Return i + 1
+                    End If
+                Next
+            Next
+        Catch ex As Exception
+        End Try
+        Return 0
+    End Function
+
+    ''' <summary>
+    ''' 技術職員名簿から実務経験者（有資格区分001・002）及び実務経験を要する有資格者を取得する
+    ''' （最後の要素は予備）
+    ''' </summary>
+    ''' <returns>対象者が１人以上いれば True</returns>
+    Private Function LoadGMeiboRecData() As Boolean
+        JitsumuMeiboRec = GetGMeiboShokuinRec(New String() {"001", "002"}, True)
+        Return Len(JitsumuMeiboRec(0).sName) > 0
+    End Function
+
+    ''' <summary>
+    ''' 職員データから学校名と学科名を取得して、指定行の「学校名及び学科名又は資格・免許の名称」に設定する
+    ''' </summary>
+    Private Sub GetSchoolAndSenkou(ByVal iRow As Integer)
+        Dim iRet As Integer
+        Dim sBirthday As String
+
+        Try
+            sBirthday = CStr(dgvJitsumuMeiboData(CStr(tdgZaisekiKikan), iRow).Value)
+            If IsDate2(sBirthday) = False Then Exit Sub
+
+            iRet = CheckSameNameShokuinMeibo(CStr(dgvJitsumuMeiboData(CStr(JitumuMeiboColCode.ColName), iRow).Value), CDate2(sBirthday))
+            If iRet >= 0 Then
+                dgvJitsumuMeiboData(CStr(tdgSchoolName), iRow).Value = Trim(ShokuinRec(iRet).School & " " & ShokuinRec(iRet).Senkou)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 在籍期間(自)・(至)の年月から在籍月数を計算する（両端の月を含む。どちらかが空欄なら空欄）
+    ''' </summary>
+    Private Sub CalcZaisekiMonth(ByVal iRow As Integer)
+        Dim sStart As String
+        Dim sEnd As String
+        Dim lMonth As Long
+
+        Try
+            sStart = CStr(dgvJitsumuMeiboData(CStr(tdgShokuninKikan_N), iRow).Value)
+            sEnd = CStr(dgvJitsumuMeiboData(CStr(tdgShokuninKikan_Y), iRow).Value)
+
+            If Len(sStart) > 0 AndAlso Len(sEnd) > 0 AndAlso IsDate2(sStart & "/01") AndAlso IsDate2(sEnd & "/01") Then
+                lMonth = DateDiff(DateInterval.Month, CDate2(sStart & "/01"), CDate2(sEnd & "/01")) + 1
+                If lMonth > 0 Then
+                    dgvJitsumuMeiboData(CStr(tdgZaisekiNensu), iRow).Value = CInt(lMonth)
+                Else
+                    dgvJitsumuMeiboData(CStr(tdgZaisekiNensu), iRow).Value = ""
+                End If
+            Else
+                dgvJitsumuMeiboData(CStr(tdgZaisekiNensu), iRow).Value = ""
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
 End Class

@@ -69,6 +69,7 @@ Partial Public Class frmJitsumuMoshitate
             With JitsumuMoushitatePageRec(CurrentMaxPage - 1) '現在の最大ページで初期化
                 .dBirthday = Nothing            '生年月日
                 .dSubmitDate = Nothing          '申請年月日
+                ReDim .JitsumuKeikenData(PageRow) '実務経験データ
             End With
             '------------------------------------------------------------------------------
             '２００７（平19）年５月追加
@@ -228,12 +229,12 @@ Partial Public Class frmJitsumuMoshitate
         End Try
     End Sub
 
-    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs)
+    Private Sub pnlBase_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles pnlBase.Scroll
         ' Keeps CurrentPoint current for the next Resize.
         CurrentPoint = pnlBase.AutoScrollPosition   '現在の座標を保持
     End Sub
 
-    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub pnlBase_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles pnlBase.MouseWheel
         ' Keeps CurrentPoint current for the next Resize.
         CurrentPoint = pnlBase.AutoScrollPosition   '現在の座標を保持
     End Sub

@@ -1,6 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
+Imports ADODB
 
 Partial Public Class frmJitsumuMoshitate
     Inherits System.Windows.Forms.Form
@@ -572,6 +573,507 @@ Partial Public Class frmJitsumuMoshitate
             End With
         Catch e As Exception
 
+        End Try
+    End Sub
+
+
+    '------------------------------------------
+    '技術職員名簿から有資格区分コード002または099の技術者を取得する
+    '（最後の要素は予備。該当者がいない場合は Nothing）
+    '------------------------------------------
+    Private Sub LoadGMeiboRecData()
+        GijutsuShokuinRec = GetGMeiboShokuinRec(New String() {"002", "099"}, False)
+        '該当者がいない場合はコンボボックスを空にする
+        If Len(GijutsuShokuinRec(0).sName) <= 0 Then GijutsuShokuinRec = Nothing
+    End Sub
+
+    '===================================================================================================
+    '   機能      : 技術職員を追加する（初回は選択された技術職員でページを作成し直す）
+    '===================================================================================================
+    Private Sub AddShokuin(ByVal bFirstLoad As Boolean)
+        Dim index As Integer
+        Dim index2 As Integer
+        Dim iMaxPage As Integer
+        Dim bFound As Boolean
+        Dim s1 As String
+        Dim s2 As String
+        Dim ret As System.Windows.Forms.DialogResult
+        Dim sGijutsuRec() As ShokuinDataRec
+
+        Try
+            ReDim sGijutsuRec(1)
+            ret = SelectShokuin(GijutsuShokuinRec, sGijutsuRec, 27, 2702, bFirstLoad)
+
+            If ret = System.Windows.Forms.DialogResult.OK Then
+                If bFirstLoad = True Then
+                    '申立書のデータが存在しなかったとき
+                    If UBound(sGijutsuRec) < 1 OrElse Len(sGijutsuRec(0).sName) <= 0 Then Exit Sub
+                    CurrentMaxPage = UBound(sGijutsuRec)
+                    ReDim JitsumuMoushitatePageRec(CurrentMaxPage)
+                    For index = 0 To CurrentMaxPage - 1
+                        SetShokuinPageData(JitsumuMoushitatePageRec(index), sGijutsuRec(index))
+                        ReDim JitsumuMoushitatePageRec(index).JitsumuKeikenData(PageRow)
+                    Next index
+                    CurrentPage = 1
+                Else
+                    '申立書のデータが存在するとき：まだないものだけ最後に追加する
+                    iMaxPage = CurrentMaxPage
+                    For index2 = 0 To UBound(sGijutsuRec) - 1
+                        bFound = False
+                        s2 = Replace(Replace(sGijutsuRec(index2).sName, "　", " "), " ", "")
+                        For index = 0 To iMaxPage - 1
+                            With JitsumuMoushitatePageRec(index)
+                                s1 = Replace(Replace(.sName, "　", " "), " ", "")
+                                If s1 = s2 AndAlso DateDiff(DateInterval.Day, .dBirthday, sGijutsuRec(index2).dBirthday) = 0 Then
+                                    bFound = True
+                                End If
+                            End With
+                        Next index
+                        If bFound = False AndAlso CurrentMaxPage < DefMaxPage Then
+                            CurrentMaxPage = CurrentMaxPage + 1
+                            ReDim Preserve JitsumuMoushitatePageRec(CurrentMaxPage)
+                            SetShokuinPageData(JitsumuMoushitatePageRec(CurrentMaxPage - 1), sGijutsuRec(index2))
+                            ReDim JitsumuMoushitatePageRec(CurrentMaxPage - 1).JitsumuKeikenData(PageRow)
+                        End If
+                    Next index2
+                End If
+
+                Call SetViewFuncStatus()
+                Call SetPageEditFuncStatus()
+                Call ShowCurrentPageData()
+
+                '編集中
+                bEdit = True
+            End If
+
+        Catch ex As Exception
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+        End Try
+    End Sub
+
+    '選択された技術職員をページの見出しに設定する（業種は有資格区分002・099の業種）
+    Private Sub SetShokuinPageData(ByRef PageRec As JitsumuMoushitatePageDataRec, ByVal Shokuin As ShokuinDataRec)
+        Dim i As Integer
+        Dim iGyoshu As Integer
+
+        With PageRec
+            .sName = Shokuin.sName
+            .sFurigana = Shokuin.sFurigana
+            .dBirthday = Shokuin.dBirthday
+            .iGyoshuCode0 = 0
+            .iGyoshuCode1 = 0
+            For i = 0 To UBound(Shokuin.SelSikaku)
+                If (Shokuin.SelSikaku(i) = "002" OrElse Shokuin.SelSikaku(i) = "099") AndAlso IsNumeric(Shokuin.SelGyosyu(i)) Then
+                    iGyoshu = CInt(Shokuin.SelGyosyu(i))
+                    If iGyoshu >= 1 AndAlso iGyoshu <= 29 Then
+                        If .iGyoshuCode0 = 0 Then
+                            .iGyoshuCode0 = iGyoshu
+                        ElseIf .iGyoshuCode1 = 0 AndAlso .iGyoshuCode0 <> iGyoshu Then
+                            .iGyoshuCode1 = iGyoshu
+                        End If
+                    End If
+                End If
+            Next
+        End With
+    End Sub
+
+    '===================================================================================================
+    '   機能      : 入力されたページデータがあるか調べる
+    '===================================================================================================
+    Private Function CheckPageDataExist() As Boolean
+        Dim i As Integer
+        Dim j As Integer
+
+        Try
+            For i = 0 To CurrentMaxPage - 1
+                With JitsumuMoushitatePageRec(i)
+                    If Len(.sName) > 0 OrElse Len(.sFurigana) > 0 OrElse .dBirthday <> Nothing _
+                        OrElse .iGyoshuCode0 > 0 OrElse .iGyoshuCode1 > 0 Then
+                        Return True
+                    End If
+                    If .JitsumuKeikenData Is Nothing Then Continue For
+                    For j = 0 To PageRow - 1
+                        With .JitsumuKeikenData(j)
+                            If Len(.sGyoshuCode) > 0 OrElse Len(.sFromNengo) > 0 OrElse Len(.sFromYear) > 0 OrElse Len(.sFromMonth) > 0 _
+                                OrElse Len(.sToNengo) > 0 OrElse Len(.sToYear) > 0 OrElse Len(.sToMonth) > 0 OrElse Len(.sTotalYear) > 0 _
+                                OrElse Len(.sTotalMonth) > 0 OrElse Len(.sCorpName) > 0 OrElse Len(.sJitsumuDetail) > 0 Then
+                                Return True
+                            End If
+                        End With
+                    Next
+                End With
+            Next
+            Return False
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    '===================================================================================================
+    '   機能      : 申立書（ページ見出し）のデータを読み込む（1行1ページ）
+    '===================================================================================================
+    Private Function LoadGijutsuShokuinData() As Boolean
+        Dim recIndex As Integer
+        Dim objRS As Recordset = Nothing
+
+        Try
+            Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+            If OpenPrefCustomRecordset("SELECT * FROM " & tblName_JITSUMU_MOSHITATE_MAIN & MakeWHERESection(DataFileIDStr) & " AND disabled = 0 ORDER BY page", "技術職員", "データ読込", LockTypeEnum.adLockReadOnly, objRS) = False Then
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Return False
+            End If
+
+            recIndex = 0
+            If objRS.BOF = False And objRS.EOF = False Then
+                Call objRS.MoveFirst()
+                Do Until objRS.EOF
+                    recIndex = recIndex + 1
+                    '現在保持している以上のレコードが来た場合は１つ追加する
+                    If recIndex > CurrentMaxPage Then
+                        ReDim Preserve JitsumuMoushitatePageRec(recIndex)
+                        CurrentMaxPage = recIndex
+                    End If
+
+                    With JitsumuMoushitatePageRec(recIndex - 1)
+                        .sName = LoadData(objRS, tFld_Name)
+                        .sFurigana = LoadData(objRS, tFld_Furigana)
+                        If IsDBNull(objRS.Fields(tFld_Birthday).Value) = False AndAlso IsDate2(objRS.Fields(tFld_Birthday).Value) Then
+                            .dBirthday = CDate2(objRS.Fields(tFld_Birthday).Value)
+                        Else
+                            .dBirthday = Nothing
+                        End If
+                        If IsDBNull(objRS.Fields(tFld_GyoshuCode0).Value) = False AndAlso IsNumeric(objRS.Fields(tFld_GyoshuCode0).Value) Then
+                            .iGyoshuCode0 = CInt(objRS.Fields(tFld_GyoshuCode0).Value)
+                        Else
+                            .iGyoshuCode0 = 0
+                        End If
+                        If IsDBNull(objRS.Fields(tFld_GyoshuCode1).Value) = False AndAlso IsNumeric(objRS.Fields(tFld_GyoshuCode1).Value) Then
+                            .iGyoshuCode1 = CInt(objRS.Fields(tFld_GyoshuCode1).Value)
+                        Else
+                            .iGyoshuCode1 = 0
+                        End If
+                        If IsDBNull(objRS.Fields(tFld_SubmitDate).Value) = False AndAlso IsDate2(objRS.Fields(tFld_SubmitDate).Value) Then
+                            .dSubmitDate = CDate2(objRS.Fields(tFld_SubmitDate).Value)
+                        Else
+                            .dSubmitDate = Nothing
+                        End If
+                    End With
+
+                    Call objRS.MoveNext()
+                Loop
+            End If
+
+            Call objRS.Close()
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+
+            'すべてのページに実務経験データ（表）の領域を設定する
+            For recIndex = 0 To CurrentMaxPage - 1
+                ReDim JitsumuMoushitatePageRec(recIndex).JitsumuKeikenData(PageRow)
+            Next
+
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return True
+
+        Catch ex As Exception
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    '===================================================================================================
+    '   機能      : 実務経験データ（表）を読み込む（page, vno の順）
+    '===================================================================================================
+    Private Function LoadJitsumuKeikenData() As Boolean
+        Dim iPage As Integer
+        Dim iVno As Integer
+        Dim objRS As Recordset = Nothing
+
+        Try
+            Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+            If OpenPrefCustomRecordset("SELECT * FROM " & tblName_JITSUMU_MOSHITATE_SUB & MakeWHERESection(DataFileIDStr) & " AND disabled = 0 ORDER BY page, vno", "実務経験", "データ読込", LockTypeEnum.adLockReadOnly, objRS) = False Then
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Return False
+            End If
+
+            If objRS.BOF = False And objRS.EOF = False Then
+                Call objRS.MoveFirst()
+                Do Until objRS.EOF
+                    iPage = 0
+                    iVno = 0
+                    If IsNumeric(objRS.Fields("page").Value) Then iPage = CInt(objRS.Fields("page").Value)
+                    If IsNumeric(objRS.Fields("vno").Value) Then iVno = CInt(objRS.Fields("vno").Value)
+                    '保持しているページと行の範囲だけ読み込む
+                    If iPage >= 1 AndAlso iPage <= CurrentMaxPage AndAlso iVno >= 1 AndAlso iVno <= PageRow Then
+                        With JitsumuMoushitatePageRec(iPage - 1).JitsumuKeikenData(iVno - 1)
+                            .sGyoshuCode = LoadData(objRS, tFld_GyoshuCode)
+                            .sFromNengo = LoadData(objRS, tFld_FromNengo)
+                            .sFromYear = LoadData(objRS, tFld_FromYear)
+                            .sFromMonth = LoadData(objRS, tFld_FromMonth)
+                            .sToNengo = LoadData(objRS, tFld_ToNengo)
+                            .sToYear = LoadData(objRS, tFld_ToYear)
+                            .sToMonth = LoadData(objRS, tFld_ToMonth)
+                            .sTotalYear = LoadData(objRS, tFld_TotalYear)
+                            .sTotalMonth = LoadData(objRS, tFld_TotalMonth)
+                            .sCorpName = LoadData(objRS, tFld_CorpName)
+                            .sJitsumuDetail = LoadData(objRS, tFld_JitsumuDetail)
+                        End With
+                    End If
+                    Call objRS.MoveNext()
+                Loop
+            End If
+
+            Call objRS.Close()
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return True
+
+        Catch ex As Exception
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    '===================================================================================================
+    '   機能      : 現在のデータをデータベースに書き込む
+    '===================================================================================================
+    Private Function SaveData() As Boolean
+
+        SaveData = True
+
+        '現在のページデータを保存
+        Call SaveCurrentPageData()
+
+        If SaveGijutsuShokuinData() = False Then
+            MessageBox.Show("技術職員のデータを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            SaveData = False
+        End If
+
+        If SaveJitsumuKeikenData() = False Then
+            MessageBox.Show("実務経験のデータを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            SaveData = False
+        End If
+
+        If SaveData = True Then
+            bEdit = False
+            SaveRegFlag()
+        End If
+
+        Return SaveData
+
+    End Function
+
+    'データベースをロックして開き、レコードセットを開く（ロックは再接続の確認つき）
+    Private Function OpenPrefCustomRecordset(ByVal strSQL As String, ByVal sDataName As String, ByVal sCaption As String, _
+                                             ByVal LockType As LockTypeEnum, ByRef objRS As Recordset) As Boolean
+        Dim lRet As Long
+        Dim result As System.Windows.Forms.DialogResult
+
+        gstrDataPath = DataFolderPath
+        'LANにおけるロック
+        lRet = LockPrefCustomMDB
+        If lRet <= 0 Then
+            Do
+                result = MessageBox.Show(sDataName & "のデータベースに接続できません。再接続を行いますか？　", sCaption, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                If result <> System.Windows.Forms.DialogResult.OK Then
+                    Call UnLockPrefCustomMDB()
+                    Return False
+                End If
+                lRet = LockPrefCustomMDB
+            Loop While (lRet <= 0)
+        End If
+
+        If Not OpenDBPrefCustom Then
+            Call UnLockPrefCustomMDB()
+            Return False
+        End If
+
+        If UseID <> 1 And UseID <> 2 Then
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Return False
+        End If
+
+        objRS = New Recordset
+        objRS.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockType)
+        Return True
+    End Function
+
+    '顧客番号・データファイルIDなど、行に共通の項目を書き込む
+    Private Sub UpdateKeyFields(ByVal objRS As Recordset, ByVal dataFileID As Double, ByVal page As Integer, ByVal vno As Integer, ByVal makeNewData As Boolean)
+        Call objRS.Update("disabled", 0)
+        Call objRS.Update("CustomerID", CustID)
+        If UseID = 1 Then
+            Call objRS.Update("DataFileID", dataFileID)
+            Call objRS.Update("DataFileIDStr", DataFileIDStr)
+        Else
+            Call objRS.Update("DataFileID_KY", dataFileID)
+            Call objRS.Update("DataFileIDStr_KY", DataFileIDStr)
+        End If
+        Call objRS.Update("page", page)
+        Call objRS.Update("vno", vno)
+        Call objRS.Update("RecordUpdate", Now)
+        '初めて書き込むときは削除日をインサートする
+        If makeNewData = True Then Call objRS.Update("InetCheckDate", System.DBNull.Value)
+    End Sub
+
+    '既存の行をすべて無効にして、その数を返す
+    Private Function DisableAllRows(ByVal objRS As Recordset) As Integer
+        Dim Count As Integer = 0
+        If objRS.BOF = False And objRS.EOF = False Then
+            Call objRS.MoveFirst()
+            Do Until objRS.EOF
+                Count = Count + 1
+                Call objRS.Update("disabled", 1)
+                Call objRS.MoveNext()
+            Loop
+            Call objRS.MoveFirst()
+        End If
+        Return Count
+    End Function
+
+    '===================================================================================================
+    '   機能      : 申立書（ページ見出し）のデータを保存（1ページ1行）
+    '===================================================================================================
+    Private Function SaveGijutsuShokuinData() As Boolean
+        Dim pageIndex As Integer
+        Dim recCount As Integer
+        Dim makeNewData As Boolean
+        Dim objRS As Recordset = Nothing
+
+        Try
+            Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+            If OpenPrefCustomRecordset("SELECT * FROM " & tblName_JITSUMU_MOSHITATE_MAIN & MakeWHERESection(DataFileIDStr) & " ORDER BY page", "技術職員", "データ保存", LockTypeEnum.adLockOptimistic, objRS) = False Then
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Return False
+            End If
+
+            recCount = DisableAllRows(objRS)
+            makeNewData = (recCount = 0)
+
+            For pageIndex = 0 To CurrentMaxPage - 1
+                If makeNewData = True Then Call objRS.AddNew()
+                UpdateKeyFields(objRS, GetDataFileID, pageIndex + 1, 1, makeNewData)
+
+                With JitsumuMoushitatePageRec(pageIndex)
+                    Call UpdateData(objRS, tFld_Name, .sName)
+                    Call UpdateData(objRS, tFld_Furigana, .sFurigana)
+                    If .dBirthday <> Nothing Then
+                        Call objRS.Update(tFld_Birthday, .dBirthday)
+                    Else
+                        Call objRS.Update(tFld_Birthday, System.DBNull.Value)
+                    End If
+                    Call objRS.Update(tFld_GyoshuCode0, .iGyoshuCode0)
+                    Call objRS.Update(tFld_GyoshuCode1, .iGyoshuCode1)
+                    If .dSubmitDate <> Nothing Then
+                        Call objRS.Update(tFld_SubmitDate, .dSubmitDate)
+                    Else
+                        Call objRS.Update(tFld_SubmitDate, System.DBNull.Value)
+                    End If
+                End With
+
+                If makeNewData = False Then
+                    Call objRS.MoveNext()
+                    '既存の行を使い切ったら新規に作成する
+                    If pageIndex = recCount - 1 Then makeNewData = True
+                End If
+            Next
+
+            Call objRS.Close()
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return True
+
+        Catch ex As Exception
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    '===================================================================================================
+    '   機能      : 実務経験データ（表）を保存（1ページ PageRow 行）
+    '===================================================================================================
+    Private Function SaveJitsumuKeikenData() As Boolean
+        Dim pageIndex As Integer
+        Dim rowIndex As Integer
+        Dim recCount As Integer
+        Dim written As Integer
+        Dim makeNewData As Boolean
+        Dim objRS As Recordset = Nothing
+
+        Try
+            Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
+
+            If OpenPrefCustomRecordset("SELECT * FROM " & tblName_JITSUMU_MOSHITATE_SUB & MakeWHERESection(DataFileIDStr) & " ORDER BY page, vno", "実務経験", "データ保存", LockTypeEnum.adLockOptimistic, objRS) = False Then
+                Cursor.Current = System.Windows.Forms.Cursors.Default
+                Return False
+            End If
+
+            recCount = DisableAllRows(objRS)
+            makeNewData = (recCount = 0)
+            written = 0
+
+            For pageIndex = 0 To CurrentMaxPage - 1
+                For rowIndex = 0 To PageRow - 1
+                    If makeNewData = True Then Call objRS.AddNew()
+                    UpdateKeyFields(objRS, GetDataFileID, pageIndex + 1, rowIndex + 1, makeNewData)
+
+                    With JitsumuMoushitatePageRec(pageIndex).JitsumuKeikenData(rowIndex)
+                        Call UpdateData(objRS, tFld_GyoshuCode, .sGyoshuCode)
+                        Call UpdateData(objRS, tFld_FromNengo, .sFromNengo)
+                        Call UpdateData(objRS, tFld_FromYear, .sFromYear)
+                        Call UpdateData(objRS, tFld_FromMonth, .sFromMonth)
+                        Call UpdateData(objRS, tFld_ToNengo, .sToNengo)
+                        Call UpdateData(objRS, tFld_ToYear, .sToYear)
+                        Call UpdateData(objRS, tFld_ToMonth, .sToMonth)
+                        Call UpdateData(objRS, tFld_TotalYear, .sTotalYear)
+                        Call UpdateData(objRS, tFld_TotalMonth, .sTotalMonth)
+                        Call UpdateData(objRS, tFld_CorpName, .sCorpName)
+                        Call UpdateData(objRS, tFld_JitsumuDetail, .sJitsumuDetail)
+                    End With
+
+                    written = written + 1
+                    If makeNewData = False Then
+                        Call objRS.MoveNext()
+                        If written = recCount Then makeNewData = True
+                    End If
+                Next
+            Next
+
+            Call objRS.Close()
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return True
+
+        Catch ex As Exception
+            Call CloseDBPrefCustom()
+            Call UnLockPrefCustomMDB()
+            Cursor.Current = System.Windows.Forms.Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Try
+            'DataGridViewColumnのIndex値をセット
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)
+            For i As Integer = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
         End Try
     End Sub
 

@@ -636,4 +636,107 @@ Partial Public Class frmJitsumuMoshitate
         End Try
     End Sub
 
+    Private Sub dgvJitsumuKeikenData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvJitsumuKeikenData.CellBeginEdit
+        'パネルのスクロール位置を戻す
+        pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuKeikenData.CellClick
+        'ヘッダーがクリックされたら編集終了
+        If (e.ColumnIndex < 0 OrElse e.RowIndex < 0) Then
+            dgvJitsumuKeikenData.EndEdit()
+        End If
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuKeikenData.CellEndEdit
+        bUsedF4 = False
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_CellMouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvJitsumuKeikenData.CellMouseDown
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+            bDrag = True
+            iClickedRow = e.RowIndex
+            iClickedColumn = e.ColumnIndex
+        End If
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_CellMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvJitsumuKeikenData.CellMouseUp
+        Try
+            bDrag = False
+            'コンボボックスのセルをクリックしたらドロップダウンを開く
+            If e.Button = Windows.Forms.MouseButtons.Left Then
+                Dim dgv As DataGridView = CType(sender, DataGridView)
+                If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then
+                ElseIf bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
+                        AndAlso TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                    SendKeys.Send("{F4}")
+                    bUsedF4 = True
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuKeikenData.CellValueChanged
+        '読込中・表示中の変更は編集としない
+        If bLoad = False And bShow = False Then bEdit = True
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuKeikenData.CurrentCellDirtyStateChanged
+        With dgvJitsumuKeikenData
+            'コンボボックスの選択は１回で確定する
+            If bLoad = False And TypeOf .CurrentCell Is DataGridViewComboBoxCell Then
+                .CommitEdit(DataGridViewDataErrorContexts.Commit)
+            End If
+        End With
+        pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvJitsumuKeikenData.KeyDown
+        Try
+            If e.Shift = False And e.KeyCode = Keys.Enter Then
+                'Enterで右に移動
+                MoveCellRight(dgvJitsumuKeikenData)
+                e.Handled = True
+                Exit Sub
+            End If
+            If e.KeyCode = Keys.Delete Then
+                '削除
+                dgvDelete()
+                Exit Sub
+            End If
+            If e.KeyCode = Keys.Back Then
+                '削除して編集状態にする
+                dgvDelete()
+                dgvJitsumuKeikenData.BeginEdit(True)
+                Exit Sub
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuKeikenData.Leave
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            If dgv.CurrentCell IsNot Nothing Then
+                'フォーカスの解除
+                dgv.EndEdit()
+                dgv.CurrentCell = Nothing
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvJitsumuKeikenData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuKeikenData.SelectionChanged
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            bUsedF4 = False
+            'キー入力による移動はグリッドが済ませているので、選択セルが見えるようにする
+            bPressTab = (PressKey = pKeyTab OrElse PressKey = pKeyShiftTab)
+            DispCell(dgv, bPressTab, PressKey = pKeyShiftTab)
+            PressKey = 0
+        Catch ex As Exception
+        End Try
+    End Sub
+
 End Class

@@ -1,4 +1,4 @@
-<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+﻿<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class frmJitsumuMoshitate
     Inherits System.Windows.Forms.Form
 
@@ -95,6 +95,50 @@ Partial Public Class frmJitsumuMoshitate
 
     '実務経験書用のページデータレコード
     Private JitsumuMoushitatePageRec() As JitsumuMoushitatePageDataRec
+
+    '実務経験データ（表の１行分）
+    Public Structure JitsumuKeikenDataRec
+        Dim sGyoshuCode As String       '業種コード
+        Dim sFromNengo As String        '開始年(元号）
+        Dim sFromYear As String         '開始年(年）
+        Dim sFromMonth As String        '開始年(月）
+        Dim sToNengo As String          '終了年(元号）
+        Dim sToYear As String           '終了年(年）
+        Dim sToMonth As String          '終了年(月）
+        Dim sTotalYear As String        '年数（年）
+        Dim sTotalMonth As String       '年数（月）
+        Dim sCorpName As String         '雇用会社
+        Dim sJitsumuDetail As String    '主な実務内容
+    End Structure
+
+    '実務経験申立書の１ページ分のデータ
+    Public Structure JitsumuMoushitatePageDataRec
+        Dim sName As String             '氏名
+        Dim sFurigana As String         'ふりがな
+        Dim dBirthday As Date           '生年月日
+        Dim iGyoshuCode0 As Integer     '一番多い業種
+        Dim iGyoshuCode1 As Integer     '二番目に多い業種
+        Dim dSubmitDate As Date         '提出日
+        Dim JitsumuKeikenData() As JitsumuKeikenDataRec '実務経験データ（PageRow + 1）
+    End Structure
+
+    '実務経験データの列
+    Private Enum JK_Col
+        業種コード = 0
+        資格都道府県
+        年月
+        月数
+        従事月数_1
+        実務年数
+        年月_2
+        資格番号
+        資格年度
+        会社名
+        職務内容
+    End Enum
+
+    '最後にクリックしたテキストボックス名
+    Private ad As String
 
     '初期処理が実行されたかを示す
     Dim bLoad As Boolean

@@ -276,6 +276,84 @@ exit_function:
         End Try
     End Function
 
+    '------------------------------------------------------------
+    '
+    '   機能      :技術職員名簿から、有資格区分コードが sSikaku のいずれかの技術者
+    '              （bKeiken が True なら実務経験の業種がある技術者も）を取得する
+    '
+    '   返り値    :職員選択用のデータ（最後の要素は予備。該当者がいなければ要素0の氏名が空）
+    '
+    '------------------------------------------------------------
+    Public Function GetGMeiboShokuinRec(ByVal sSikaku() As String, ByVal bKeiken As Boolean) As ShokuinDataRec()
+        Dim rec() As ShokuinDataRec
+        Dim Born As Date
+        Dim index As Integer
+        Dim indexRow As Integer
+        Dim indexCol As Integer
+        Dim iRet As Integer
+        Dim bTarget As Boolean
+        Dim g As Integer
+
+        g = 0
+        ReDim rec(1)
+        Try
+            For indexCol = 0 To GMeiboRec_RowData(0).Row.Length \ 30 - 1
+                For indexRow = 0 To 30 - 1
+                    With GMeiboRec_RowData(0).Row(indexRow, indexCol)
+                        '削除された技術者は対象外
+                        If DataSpliterRead(.Other(6), 7, "#") = "1" Then Continue For
+                        If Len(Trim(.Namae(0))) <= 0 AndAlso Len(Trim(.Namae(1))) <= 0 Then Continue For
+
+                        bTarget = False
+                        For index = 0 To UBound(.SelSikaku)
+                            If Array.IndexOf(sSikaku, .SelSikaku(index)) >= 0 Then bTarget = True
+                        Next
+                        If bKeiken Then
+                            For index = 0 To UBound(.KeikenCode)
+                                If .KeikenCode(index) > 0 Then bTarget = True
+                            Next
+                        End If
+                        If bTarget = False Then Continue For
+
+                        If Len(.Born) > 0 AndAlso IsDate2(.Born) Then
+                            Born = CDate2(.Born)
+                        Else
+                            Born = Date.MinValue
+                        End If
+
+                        g = g + 1
+                        If g > 1 Then
+                            ReDim Preserve rec(g)
+                        End If
+                        rec(g - 1).Initialize()
+                        rec(g - 1).sName = Trim(Trim(.Namae(0)) & "　" & Trim(.Namae(1)))
+                        rec(g - 1).sFurigana = Trim(Trim(.Namae(2)) & "　" & Trim(.Namae(3)))
+                        rec(g - 1).dBirthday = Born
+                        For index = 0 To UBound(.SelSikaku)
+                            rec(g - 1).SelSikaku(index) = .SelSikaku(index)
+                            rec(g - 1).SelGyosyu(index) = .SelGyosyu(index)
+                        Next
+                        For index = 0 To UBound(.KeikenCode)
+                            rec(g - 1).KeikenCode(index) = .KeikenCode(index)
+                        Next
+                        For index = 0 To UBound(.Code)
+                            rec(g - 1).SikakuCode(index) = .Code(index)
+                        Next
+                        '学校名・学科名は職員データから
+                        iRet = CheckSameNameShokuinMeibo(rec(g - 1).sName, Born)
+                        If iRet >= 0 Then
+                            rec(g - 1).sSchool = Trim(ShokuinRec(iRet).School)
+                            rec(g - 1).sSenkou = Trim(ShokuinRec(iRet).Senkou)
+                        End If
+                    End With
+                Next
+            Next
+        Catch ex As Exception
+        End Try
+
+        Return rec
+    End Function
+
     Public Function CountGmeiboNum() As Integer
         Dim jjj As Integer
         Dim iii As Integer
