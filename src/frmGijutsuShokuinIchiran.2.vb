@@ -336,19 +336,17 @@ Partial Public Class frmGijutsuShokuinIchiran
         End If
 
         Dim bPrintToKyotu As Boolean
-        With mdlPrintPreview
-            .PrintRootForm = Me
-            .PrintCustID = CustID
-            ' PrefCode 19 prints with the last PrintPreview argument set to False. All other codes
-            ' use True.
-            Select Case PrefCode
-                Case 19
-                    bPrintToKyotu = False
-                Case Else
-                    bPrintToKyotu = True
-            End Select
-            .PrintPreview(True, "*技術職員名簿一覧表*", "*技術職員名簿一覧表*", bPrintToKyotu)
-        End With
+        mdlPrintPreview.PrintRootForm = Me
+        mdlPrintPreview.PrintCustID = CustID
+        ' PrefCode 19 prints with the last PrintPreview argument set to False. All other codes
+        ' use True.
+        Select Case PrefCode
+            Case 19
+                bPrintToKyotu = False
+            Case Else
+                bPrintToKyotu = True
+        End Select
+        mdlPrintPreview.PrintPreview(True, "*技術職員名簿一覧表*", "*技術職員名簿一覧表*", bPrintToKyotu)
     End Sub
 #End Region
 

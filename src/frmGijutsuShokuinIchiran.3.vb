@@ -609,4 +609,366 @@ Partial Public Class frmGijutsuShokuinIchiran
 
     End Sub
 
+
+    '============================================================================
+    '用紙部分の初期化（一覧表の列を作り、画面の大きさに合わせて配置する）
+    '============================================================================
+    Private Sub InitPnlSheet()
+        Dim PnlSheetWidth As Integer = pnlSheet.Width
+        Dim PnlSheetHeight As Integer = pnlSheet.Height
+
+        MaxPnlSheetHeight = PnlSheetHeight
+
+        ' DgvWidth は列を作るときに決まる
+        InitDgvGijutsuShokuinData()
+
+        pnlBase.Dock = DockStyle.Fill
+        Me.WindowState = FormWindowState.Maximized
+        pnlBase.AutoScroll = False
+
+        With pnlSheet
+            If pnlBase.Width > DgvWidth + 85 Then
+                dgvGijutsuShokuinData.Width = DgvWidth
+                If .Width < DgvWidth + 40 Then .Width = DgvWidth + 40
+                dgvGijutsuShokuinData.Left = (.Width - DgvWidth) \ 2
+                .Left = (pnlBase.Width - .Width) \ 2
+            ElseIf pnlBase.Width > PnlSheetWidth + 40 Then
+                .Width = pnlBase.Width - 40
+                dgvGijutsuShokuinData.Width += .Width - PnlSheetWidth
+                .Left = 20
+            Else
+                .Left = 10
+            End If
+
+            lblDateInfo.Left = dgvGijutsuShokuinData.Left + dgvGijutsuShokuinData.Width - lblDateInfo.Width
+
+            If pnlBase.Height <= PnlSheetHeight + 40 Then
+                .Height = pnlBase.Height - 40
+                dgvGijutsuShokuinData.Height -= PnlSheetHeight - .Height
+            End If
+            .Top = (pnlBase.Height - .Height) \ 2
+            If .Left >= 20 And .Top = 10 Then .Left -= 8
+            If .Left = 10 And .Top >= 20 Then .Top -= 8
+
+            pnlShadow.Size = .Size
+            pnlShadow.Left = .Left + 10
+            pnlShadow.Top = .Top + 10
+        End With
+
+        With lblTitle
+            .Text = sDlgTitle
+            If pnlSheet.Width > .Width Then
+                .Left = (pnlSheet.Width - .Width) \ 2
+            Else
+                .Left = 20
+            End If
+            .Top = 25
+            pnlTitleBack.SetBounds(.Left + 5, .Top + 5, .Width, .Height)
+        End With
+
+        pnlBase.AutoScroll = True
+    End Sub
+
+    '============================================================================
+    '一覧表（データグリッドビュー）の列の作成
+    '============================================================================
+    Private Sub InitDgvGijutsuShokuinData()
+        Dim i As Integer
+        Dim iCode As Integer
+
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            With dgvGijutsuShokuinData
+                .AutoGenerateColumns = False
+                .ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+                .ColumnHeadersHeight = 70
+                ' 最終行は新しいデータを入力する行（読込・保存は Rows.Count - 2 まで）
+                .AllowUserToAddRows = True
+                .AllowUserToDeleteRows = False
+                .RowHeadersWidthSizeMode = DataGridViewRowHeadersWidthSizeMode.DisableResizing
+                .RowHeadersWidth = 50
+                .EnableHeadersVisualStyles = False
+                .GridColor = Color.Black
+                .RowHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
+                .ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
+                .ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+
+                For i = 0 To MaxColNum - 1
+                    Dim col As DataGridViewColumn
+                    Select Case ColCode(i)
+                        Case IsFullTime, IsPartTime
+                            'チェックあり "1"、なし "2"
+                            Dim chk As New DataGridViewCheckBoxColumn
+                            chk.TrueValue = "1"
+                            chk.FalseValue = "2"
+                            col = chk
+                        Case MainTyotatsu, MainTyotatsuShikaku
+                            '業種コード 01～29、99
+                            Dim cmb As New DataGridViewComboBoxColumn
+                            cmb.MaxDropDownItems = 16
+                            cmb.DisplayStyleForCurrentCellOnly = True
+                            cmb.Items.Add("")
+                            For iCode = 1 To 29
+                                cmb.Items.Add(iCode.ToString("00"))
+                            Next
+                            cmb.Items.Add("99")
+                            col = cmb
+                        Case Else
+                            Dim txt As New DataGridViewTextBoxColumn
+                            Select Case ColCode(i)
+                                Case CustCode, BranchCode, WhenJoined, WhenAverage
+                                    txt.MaxInputLength = 2
+                                Case SubTyotatsu, SubTyotatsuShikaku
+                                    txt.MaxInputLength = 3
+                            End Select
+                            txt.DefaultCellStyle.WrapMode = DataGridViewTriState.True
+                            col = txt
+                    End Select
+
+                    With col
+                        .Name = CStr(ColCode(i))
+                        .DataPropertyName = CStr(ColCode(i))
+                        .HeaderText = GetGijutsuShokuinIchiranColName(ColCode(i))
+                        .Width = GetGijutsuShokuinIchiranColWidth(ColCode(i))
+                        .SortMode = DataGridViewColumnSortMode.NotSortable
+                        Select Case ColCode(i)
+                            Case GijutsuShokuinIchiranColCode.ColName, GijutsuShokuinIchiranColCode.ColSchool_Gakka, GijutsuShokuinIchiranColCode.ColBiko
+                                .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
+                            Case Else
+                                .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                                .Resizable = DataGridViewTriState.False
+                        End Select
+                    End With
+                    .Columns.Add(col)
+                Next
+
+                '一覧表の幅（列幅 + 行ヘッダー幅 + 余白20）
+                DgvWidth = .RowHeadersWidth + 20
+                For i = 0 To .Columns.Count - 1
+                    If .Columns(i).Visible Then DgvWidth += .Columns(i).Width
+                Next
+            End With
+            Cursor.Current = Cursors.Default
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    '============================================================================
+    '一覧表のイベント
+    '============================================================================
+    Private Sub dgvGijutsuShokuinData_CellPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs) Handles dgvGijutsuShokuinData.CellPainting
+        Dim sb As SolidBrush
+        Dim rct As Rectangle
+
+        If e.ColumnIndex >= 0 And e.RowIndex < 0 Then
+            '列ヘッダー：罫線を残して内側を塗り、見出しを中央に描く
+            sb = New SolidBrush(e.CellStyle.BackColor)
+            Try
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                rct = New Rectangle(e.CellBounds.X + 1, e.CellBounds.Y + 2, e.CellBounds.Width - 2, e.CellBounds.Height - 4)
+                e.Graphics.FillRectangle(sb, rct)
+                TextRenderer.DrawText(e.Graphics, CStr(e.Value), e.CellStyle.Font, rct, e.CellStyle.ForeColor, TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
+                e.Handled = True
+            Catch ex As Exception
+            Finally
+                sb.Dispose()
+            End Try
+        ElseIf e.ColumnIndex < 0 And e.RowIndex >= 0 Then
+            '行ヘッダー：行番号
+            sb = New SolidBrush(e.CellStyle.BackColor)
+            Try
+                e.Paint(e.ClipBounds, DataGridViewPaintParts.All)
+                rct = e.CellBounds
+                rct.Inflate(-2, -2)
+                TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString, e.CellStyle.Font, rct, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
+                If e.RowIndex = 0 Then
+                    e.Graphics.FillRectangle(sb, New Rectangle(2, 2, dgvGijutsuShokuinData.RowHeadersWidth - 2, dgvGijutsuShokuinData.ColumnHeadersHeight - 2))
+                End If
+                e.Handled = True
+            Catch ex As Exception
+            Finally
+                sb.Dispose()
+            End Try
+        End If
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellEnter
+        Try
+            Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
+                Case GijutsuShokuinIchiranColCode.ColName, GijutsuShokuinIchiranColCode.ColSchool_Gakka, GijutsuShokuinIchiranColCode.ColBiko
+                    dgvGijutsuShokuinData.ImeMode = ImeMode.Hiragana
+                Case Else
+                    dgvGijutsuShokuinData.ImeMode = ImeMode.Off
+            End Select
+            pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvGijutsuShokuinData.CellBeginEdit
+        '変更前の値を保持
+        sOldDate = CStr(dgvGijutsuShokuinData(e.ColumnIndex, e.RowIndex).Value)
+        sOldNum = sOldDate
+        sOldGyoshuCode = sOldDate
+        pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellClick
+        'ヘッダーがクリックされたら編集終了
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then dgvGijutsuShokuinData.EndEdit()
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellDoubleClick
+        Try
+            If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+            With dgvGijutsuShokuinData(e.ColumnIndex, e.RowIndex)
+                Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
+                    Case WhereJoined
+                        '生年月日
+                        .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
+                        dgvGijutsuShokuinData.EndEdit()
+                    Case WhenJoinedYM
+                        '卒業年月
+                        .Value = ChangeJpDateYearMonthShort(SelectDate(CStr(.Value), 0, 2, 0, False))
+                        dgvGijutsuShokuinData.EndEdit()
+                End Select
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles dgvGijutsuShokuinData.CellValidating
+        Try
+            If Not dgvGijutsuShokuinData.IsCurrentCellInEditMode Then Exit Sub
+            Dim s As String = Trim(CStr(e.FormattedValue))
+            If Len(s) <= 0 Then Exit Sub
+            '日付に変換できない入力は元に戻す
+            Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
+                Case WhereJoined
+                    If Len(ChangeJpDateShort(s)) <= 0 Then dgvGijutsuShokuinData.CancelEdit()
+                Case WhenJoinedYM
+                    If Len(ChangeJpDateYearMonthShort(s)) <= 0 Then dgvGijutsuShokuinData.CancelEdit()
+            End Select
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellEndEdit
+        Dim sValue As String
+
+        Try
+            bUsedF4 = False
+            With dgvGijutsuShokuinData(e.ColumnIndex, e.RowIndex)
+                sValue = Trim(CStr(.Value))
+                If Len(sValue) <= 0 Then Exit Sub
+                Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
+                    Case WhereJoined
+                        .Value = ChangeJpDateShort(sValue)
+                        If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
+                    Case WhenJoinedYM
+                        .Value = ChangeJpDateYearMonthShort(sValue)
+                        If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
+                    Case CustCode, BranchCode, WhenJoined, WhenAverage
+                        '1～99 の数値
+                        If IsNumeric(sValue) AndAlso CInt(sValue) > 0 AndAlso CInt(sValue) < 100 Then
+                            .Value = CInt(sValue)
+                        Else
+                            .Value = ""
+                        End If
+                    Case SubTyotatsu, SubTyotatsuShikaku
+                        '有資格区分コード 001、002、099
+                        If IsNumeric(sValue) AndAlso (CInt(sValue) = 1 OrElse CInt(sValue) = 2 OrElse CInt(sValue) = 99) Then
+                            .Value = CInt(sValue).ToString("000")
+                        Else
+                            .Value = ""
+                        End If
+                    Case MainTyotatsu, MainTyotatsuShikaku
+                        '同じ業種コードは重複して設定できない
+                        If CStr(dgvGijutsuShokuinData(CStr(MainTyotatsu), e.RowIndex).Value) = CStr(dgvGijutsuShokuinData(CStr(MainTyotatsuShikaku), e.RowIndex).Value) Then
+                            MessageBox.Show(CStr(e.RowIndex + 1) & "行目に同じ業種コードが入力されました。　同じ業種コードは重複して設定できません。　", _
+                                            "業種コード重複", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            .Value = sOldGyoshuCode
+                        End If
+                End Select
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvGijutsuShokuinData.CellMouseDown
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+            bDrag = True
+            iClickedRow = e.RowIndex
+            iClickedColumn = e.ColumnIndex
+        End If
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellMouseUp(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvGijutsuShokuinData.CellMouseUp
+        bDrag = False
+        'コンボボックスのセルをクリックしたらドロップダウンを開く
+        DropDownClickedCombo(dgvGijutsuShokuinData, e, iClickedRow, iClickedColumn, bUsedF4)
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellValueChanged
+        If bLoad = False Then bEdit = True
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvGijutsuShokuinData.EditingControlShowing
+        Try
+            If TypeOf e.Control Is DataGridViewTextBoxEditingControl Then
+                Dim tb As DataGridViewTextBoxEditingControl = CType(e.Control, DataGridViewTextBoxEditingControl)
+                RemoveHandler tb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+                AddHandler tb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+                RemoveHandler tb.KeyPress, AddressOf dgvTextBoxEditingControl_KeyPress
+                AddHandler tb.KeyPress, AddressOf dgvTextBoxEditingControl_KeyPress
+            ElseIf TypeOf e.Control Is DataGridViewComboBoxEditingControl Then
+                Dim cb As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
+                RemoveHandler cb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+                AddHandler cb.PreviewKeyDown, AddressOf dgvEditingControl_PreviewKeyDown
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvEditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As PreviewKeyDownEventArgs)
+        PressKey = GetTabPressKey(e)
+    End Sub
+
+    Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        '数値の列は数字のみ
+        Select Case dgvGijutsuShokuinData.CurrentCell.OwningColumn.Name
+            Case CustCode, BranchCode, WhenJoined, WhenAverage, SubTyotatsu, SubTyotatsuShikaku
+                AcceptDigitsOnly(e)
+        End Select
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvGijutsuShokuinData.KeyDown
+        Try
+            If e.KeyCode = Keys.Delete Then
+                dgvDelete()
+            ElseIf e.KeyCode = Keys.Back Then
+                dgvDelete()
+                dgvGijutsuShokuinData.BeginEdit(True)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles dgvGijutsuShokuinData.Leave
+        'フォーカスの解除
+        EndEditAndLeave(dgvGijutsuShokuinData)
+    End Sub
+
+    Private Sub dgvGijutsuShokuinData_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvGijutsuShokuinData.SelectionChanged
+        Try
+            bUsedF4 = False
+            'キー入力による移動はグリッドが済ませているので、選択セルが見えるようにする
+            bPressTab = (PressKey = pKeyTab OrElse PressKey = pKeyShiftTab)
+            DispCell(dgvGijutsuShokuinData, bPressTab, PressKey = pKeyShiftTab)
+            PressKey = 0
+        Catch ex As Exception
+        End Try
+    End Sub
+
 End Class

@@ -495,4 +495,347 @@ Partial Public Class frmGijutsuShokuinIchiran
 
     End Function
 
+
+    '列コード（GijutsuShokuinIchiranColCode と同じ値。列名は CStr(列コード)）
+    Private Const CustCode As Integer = GijutsuShokuinIchiranColCode.ColPage                 '頁
+    Private Const BranchCode As Integer = GijutsuShokuinIchiranColCode.ColNo                 '通番
+    Private Const WhereJoined As Integer = GijutsuShokuinIchiranColCode.ColBirthday          '生年月日
+    Private Const WhenJoinedYM As Integer = GijutsuShokuinIchiranColCode.ColSotsugyoDate     '卒業年月
+    Private Const IsFullTime As Integer = GijutsuShokuinIchiranColCode.ColSenmonComp         '専門課程修了（チェック）
+    Private Const IsPartTime As Integer = GijutsuShokuinIchiranColCode.ColSenmonTitle        '専門士等の称号（チェック）
+    Private Const MainTyotatsu As Integer = GijutsuShokuinIchiranColCode.ColGyoshuCode0      '業種コード
+    Private Const SubTyotatsu As Integer = GijutsuShokuinIchiranColCode.ColShikakuCode0      '有資格区分コード
+    Private Const WhenJoined As Integer = GijutsuShokuinIchiranColCode.ColKeikenNensu0       '経験年数
+    Private Const MainTyotatsuShikaku As Integer = GijutsuShokuinIchiranColCode.ColGyoshuCode1   '業種コード２
+    Private Const SubTyotatsuShikaku As Integer = GijutsuShokuinIchiranColCode.ColShikakuCode1   '有資格区分コード２
+    Private Const WhenAverage As Integer = GijutsuShokuinIchiranColCode.ColKeikenNensu1      '経験年数２
+
+    '最後にクリックしたテキストボックス名
+    Private a As String
+
+    Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+        Try
+            'DataGridViewColumnのIndex値をセット
+            MaxColNum = count
+            ReDim ColCode(MaxColNum)
+            For i As Integer = 0 To MaxColNum - 1
+                ColCode(i) = iColCode(i)
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 一覧表にデータが入力されているか（読み込んだデータがあるか）
+    ''' </summary>
+    Private Function CheckDataExist() As Boolean
+        Return GetLastInputRow() > 0
+    End Function
+
+    ''' <summary>
+    ''' 技術職員名簿に有資格区分コード001・002・099の技術者がいるか
+    ''' </summary>
+    Private Function CheckTargetGijutsuShokuinExist() As Boolean
+        Return Len(GetGMeiboShokuinRec(New String() {"001", "002", "099"}, False)(0).sName) > 0
+    End Function
+
+    ''' <summary>
+    ''' 技術職員名簿から有資格区分コード001・002・099の技術者を取得する（最後の要素は予備）
+    ''' </summary>
+    Private Sub LoadGMeiboRecData()
+        JitsumuMeiboRec = GetGMeiboShokuinRec(New String() {"001", "002", "099"}, False)
+    End Sub
+
+    ''' <summary>
+    ''' 選択された技術職員を一覧表に追加する（入力済みの職員はその行を更新する）
+    ''' </summary>
+    Private Sub AddShokuin()
+        Dim ReturnRec() As ShokuinDataRec
+        Dim i As Integer
+        Dim k As Integer
+        Dim iRow As Integer
+        Dim iSlot As Integer
+        Dim iGmRow As Integer
+        Dim iGmPage As Integer
+        Dim sName As String
+
+        Try
+            ReDim ReturnRec(1)
+            If SelectShokuin(JitsumuMeiboRec, ReturnRec, 103, 10302, Not CheckDataExist()) <> Windows.Forms.DialogResult.OK Then Exit Sub
+
+            With dgvGijutsuShokuinData
+                For i = 0 To ReturnRec.Length - 2
+                    If Len(ReturnRec(i).sName) <= 0 Then Continue For
+
+                    '氏名・生年月日が同じ行を探す（なければ最終入力行の次）
+                    sName = Replace(Replace(ReturnRec(i).sName, "　", ""), " ", "")
+                    iRow = -1
+                    For k = 0 To .Rows.Count - 2
+                        If Replace(Replace(CStr(.Item(CStr(GijutsuShokuinIchiranColCode.ColName), k).Value), "　", ""), " ", "") = sName _
+                            AndAlso IsDate2(.Item(CStr(WhereJoined), k).Value) _
+                            AndAlso DateDiff(DateInterval.Day, CDate2(.Item(CStr(WhereJoined), k).Value), ReturnRec(i).dBirthday) = 0 Then
+                            iRow = k
+                            Exit For
+                        End If
+                    Next
+                    If iRow < 0 Then
+                        iRow = GetLastInputRow()
+                        If iRow > .Rows.Count - 2 Then .Rows.Add()
+                    End If
+
+                    '頁・通番は技術職員名簿での位置
+                    If CheckSomeNameGmeibo(ReturnRec(i).sName, ReturnRec(i).dBirthday, iGmRow, iGmPage) Then
+                        .Item(CStr(CustCode), iRow).Value = iGmPage + 1
+                        .Item(CStr(BranchCode), iRow).Value = iGmRow + 1
+                    End If
+                    .Item(CStr(GijutsuShokuinIchiranColCode.ColName), iRow).Value = ReturnRec(i).sName
+                    If ReturnRec(i).dBirthday <> Date.MinValue Then
+                        .Item(CStr(WhereJoined), iRow).Value = ConvertToDateFromNumShort(ReturnRec(i).dBirthday)
+                    End If
+                    .Item(CStr(GijutsuShokuinIchiranColCode.ColSchool_Gakka), iRow).Value = Trim(ReturnRec(i).sSchool & " " & ReturnRec(i).sSenkou)
+
+                    '有資格区分コード001・002・099の業種（２つまで）
+                    iSlot = 0
+                    For k = 0 To UBound(ReturnRec(i).SelSikaku)
+                        If iSlot > 1 Then Exit For
+                        Select Case ReturnRec(i).SelSikaku(k)
+                            Case "001", "002", "099"
+                                If iSlot = 0 Then
+                                    .Item(CStr(MainTyotatsu), iRow).Value = FormatCode(ReturnRec(i).SelGyosyu(k), "00")
+                                    .Item(CStr(SubTyotatsu), iRow).Value = ReturnRec(i).SelSikaku(k)
+                                Else
+                                    .Item(CStr(MainTyotatsuShikaku), iRow).Value = FormatCode(ReturnRec(i).SelGyosyu(k), "00")
+                                    .Item(CStr(SubTyotatsuShikaku), iRow).Value = ReturnRec(i).SelSikaku(k)
+                                End If
+                                iSlot = iSlot + 1
+                        End Select
+                    Next
+                Next
+            End With
+
+            bEdit = True
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    '数字のコードを指定の桁に揃える（数字でなければ空欄）
+    Private Function FormatCode(ByVal sCode As String, ByVal sFormat As String) As String
+        If IsNumeric(sCode) Then Return CInt(sCode).ToString(sFormat)
+        Return ""
+    End Function
+
+    ''' <summary>
+    ''' 現在のデータを保存する
+    ''' </summary>
+    Private Function SaveData() As Boolean
+        SaveData = True
+
+        If SaveIchiranShomeisha() = False Then
+            MessageBox.Show("審査基準日、証明者を保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            SaveData = False
+        End If
+
+        If SaveGijutsuShokuinIchiranData() = False Then
+            MessageBox.Show("一覧表を保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            SaveData = False
+        End If
+
+        If SaveData Then
+            bEdit = False
+            SaveRegFlag()
+        End If
+    End Function
+
+    ''' <summary>
+    ''' 一覧表（明細）を保存する。既存の行を無効にしてから vno 順に上書きし、足りない分を追加する。
+    ''' </summary>
+    Private Function SaveGijutsuShokuinIchiranData() As Boolean
+        Dim bNew As Boolean
+        Dim i As Integer
+        Dim j As Integer
+        Dim intCount As Integer
+        Dim strValue As String
+        Dim dblDataFileID As Double
+        Dim rs As Recordset
+        Dim strSQL As String
+
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            gstrDataPath = DataFolderPath
+
+            '技術者一覧用DB ロック
+            Dim numInitResult As Long = LockPrefCustomMDB()
+            If numInitResult <= 0 Then
+                Do
+                    Dim ret As DialogResult = MessageBox.Show("一覧表のデータベースに接続できません。再接続を行いますか？　", "データ保存", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                    If ret <> Windows.Forms.DialogResult.OK Then
+                        UnLockPrefCustomMDB()
+                        Cursor.Current = Cursors.Default
+                        Return False
+                    End If
+                    numInitResult = LockPrefCustomMDB()
+                Loop While numInitResult <= 0
+            End If
+
+            If OpenDBPrefCustom() = False Then
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Return False
+            End If
+
+            rs = New Recordset
+            dblDataFileID = GetDataFileID()
+            If mdlRegConst.UseID = 1 OrElse mdlRegConst.UseID = 2 Then
+                strSQL = "SELECT * FROM " & tblName_001_002_GIJUTSUSHOKUIN_SUB & mdlRegConst.MakeWHERESection(DataFileIDStr) & " ORDER BY vno"
+                rs.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+            Else
+                CloseDBPrefCustom()
+                UnLockPrefCustomMDB()
+                Cursor.Current = Cursors.Default
+                Return False
+            End If
+
+            '既存の行はすべて無効にしてから上書きする
+            intCount = 0
+            If Not rs.BOF And Not rs.EOF Then
+                rs.MoveFirst()
+                Do While Not rs.EOF
+                    intCount += 1
+                    rs.Update("disabled", 1)
+                    rs.MoveNext()
+                Loop
+                rs.MoveFirst()
+            End If
+            bNew = (intCount = 0)
+
+            With dgvGijutsuShokuinData
+                '最終行（新しいデータを入力する行）は保存しない
+                For i = 0 To .Rows.Count - 2
+                    If bNew Then rs.AddNew()
+                    rs.Update("disabled", 0)
+                    rs.Update("CustomerID", CustID)
+                    If mdlRegConst.UseID = 1 Then
+                        rs.Update("DataFileID", dblDataFileID)
+                        rs.Update("DataFileIDStr", DataFileIDStr)
+                    Else
+                        rs.Update("DataFileID_KY", dblDataFileID)
+                        rs.Update("DataFileIDStr_KY", DataFileIDStr)
+                    End If
+                    rs.Update("vno", i + 1)
+
+                    For j = 0 To .Columns.Count - 1
+                        If .Rows(i).Cells(j).Value IsNot Nothing Then
+                            strValue = Trim(CStr(.Rows(i).Cells(j).Value))
+                        Else
+                            strValue = ""
+                        End If
+                        Select Case .Columns(j).Name
+                            Case CustCode
+                                SaveNumber(rs, tFld_Page, strValue)
+                            Case BranchCode
+                                SaveNumber(rs, tFld_No, strValue)
+                            Case GijutsuShokuinIchiranColCode.ColName
+                                UpdateData(rs, tFld_Name, strValue)
+                            Case WhereJoined
+                                If IsDate2(strValue) Then
+                                    rs.Update(tFld_Birthday, CDate2(strValue))
+                                Else
+                                    rs.Update(tFld_Birthday, DBNull.Value)
+                                End If
+                            Case GijutsuShokuinIchiranColCode.ColSchool_Gakka
+                                UpdateData(rs, tFld_School_Gakka, strValue)
+                            Case WhenJoinedYM
+                                UpdateData(rs, tFld_SotsugyoDate, strValue)
+                            Case IsFullTime, IsPartTime
+                                'チェックあり（"1"）だけを 1、それ以外は 2
+                                Dim sFld As String = tFld_SenmonComp
+                                If .Columns(j).Name = CStr(IsPartTime) Then sFld = tFld_SenmonTitle
+                                If strValue = "1" OrElse strValue = CStr(True) Then
+                                    rs.Update(sFld, 1)
+                                Else
+                                    rs.Update(sFld, 2)
+                                End If
+                            Case MainTyotatsu
+                                UpdateData(rs, tFld_GyoshuCode0, strValue)
+                            Case SubTyotatsu
+                                UpdateData(rs, tFld_ShikakuCode0, strValue)
+                            Case WhenJoined
+                                SaveNumber(rs, tFld_KeikenNensu0, strValue)
+                            Case MainTyotatsuShikaku
+                                UpdateData(rs, tFld_GyoshuCode1, strValue)
+                            Case SubTyotatsuShikaku
+                                UpdateData(rs, tFld_ShikakuCode1, strValue)
+                            Case WhenAverage
+                                SaveNumber(rs, tFld_KeikenNensu1, strValue)
+                            Case GijutsuShokuinIchiranColCode.ColBiko
+                                UpdateData(rs, tFld_Biko, strValue)
+                        End Select
+                    Next
+
+                    rs.Update("RecordUpdate", Now)
+                    If bNew Then rs.Update("InetCheckDate", DBNull.Value)
+                    If Not bNew Then
+                        rs.MoveNext()
+                        '既存の行を使い切ったら以降は追加
+                        If i = intCount - 1 Then bNew = True
+                    End If
+                Next
+            End With
+
+            rs.Close()
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+            Return True
+        Catch ex As Exception
+            CloseDBPrefCustom()
+            UnLockPrefCustomMDB()
+            Cursor.Current = Cursors.Default
+            Return False
+        End Try
+    End Function
+
+    '数値の項目を保存する（数値でなければ Null）
+    Private Sub SaveNumber(ByVal rs As Recordset, ByVal sFld As String, ByVal strValue As String)
+        If IsNumeric(strValue) Then
+            rs.Update(sFld, CInt(strValue))
+        Else
+            rs.Update(sFld, DBNull.Value)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 頁・通番順の並べ替え（頁、通番とも数値で比較し、空欄は最後）
+    ''' </summary>
+    Private Class RowComparer
+        Implements System.Collections.IComparer
+
+        Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
+            Dim row1 As DataGridViewRow = CType(x, DataGridViewRow)
+            Dim row2 As DataGridViewRow = CType(y, DataGridViewRow)
+            Dim ret As Integer
+
+            ret = CompareKey(row1.Cells(CStr(GijutsuShokuinIchiranColCode.ColPage)).Value, row2.Cells(CStr(GijutsuShokuinIchiranColCode.ColPage)).Value)
+            If ret = 0 Then
+                ret = CompareKey(row1.Cells(CStr(GijutsuShokuinIchiranColCode.ColNo)).Value, row2.Cells(CStr(GijutsuShokuinIchiranColCode.ColNo)).Value)
+            End If
+            Return ret
+        End Function
+
+        Private Function CompareKey(ByVal o1 As Object, ByVal o2 As Object) As Integer
+            Dim s1 As String = Trim(CStr(o1))
+            Dim s2 As String = Trim(CStr(o2))
+
+            '空欄は後ろ
+            If Len(s1) <= 0 AndAlso Len(s2) <= 0 Then Return 0
+            If Len(s1) <= 0 Then Return 1
+            If Len(s2) <= 0 Then Return -1
+            If IsNumeric(s1) AndAlso IsNumeric(s2) Then
+                Return CDbl(s1).CompareTo(CDbl(s2))
+            End If
+            Return String.Compare(s1, s2)
+        End Function
+    End Class
+
 End Class

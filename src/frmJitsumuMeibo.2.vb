@@ -870,18 +870,9 @@ Partial Public Class frmJitsumuMeibo
     End Sub
 
     Private Sub dgvJitsumuMeiboData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvJitsumuMeiboData.CellMouseUp
-        Try
-            bDrag = False
-            'コンボボックスのセルをクリックしたらドロップダウンを開く
-            If e.Button = Windows.Forms.MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
-                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
-                        AndAlso TypeOf dgvJitsumuMeiboData.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                    SendKeys.Send("{F4}")
-                    bUsedF4 = True
-                End If
-            End If
-        Catch ex As Exception
-        End Try
+        bDrag = False
+        'コンボボックスのセルをクリックしたらドロップダウンを開く
+        DropDownClickedCombo(dgvJitsumuMeiboData, e, iClickedRow, iClickedColumn, bUsedF4)
     End Sub
 
     Private Sub dgvJitsumuMeiboData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuMeiboData.CellValueChanged
@@ -921,21 +912,14 @@ Partial Public Class frmJitsumuMeibo
     End Sub
 
     Private Sub dgvEditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)
-        PressKey = 0
-        If e.KeyCode = Keys.Tab Then
-            If e.Shift Then
-                PressKey = pKeyShiftTab
-            Else
-                PressKey = pKeyTab
-            End If
-        End If
+        PressKey = GetTabPressKey(e)
     End Sub
 
     Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         '月数の列は数字のみ
         Select Case dgvJitsumuMeiboData.CurrentCell.OwningColumn.Name
             Case tdgZaisekiNensu, tdgJitsumuNends
-                If (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) AndAlso e.KeyChar <> vbBack Then e.Handled = True
+                AcceptDigitsOnly(e)
         End Select
     End Sub
 
@@ -954,14 +938,8 @@ Partial Public Class frmJitsumuMeibo
     End Sub
 
     Private Sub dgvJitsumuMeiboData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuMeiboData.Leave
-        Try
-            If dgvJitsumuMeiboData.CurrentCell IsNot Nothing Then
-                'フォーカスの解除
-                dgvJitsumuMeiboData.EndEdit()
-                dgvJitsumuMeiboData.CurrentCell = Nothing
-            End If
-        Catch ex As Exception
-        End Try
+        'フォーカスの解除
+        EndEditAndLeave(dgvJitsumuMeiboData)
     End Sub
 
     Private Sub dgvJitsumuMeiboData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuMeiboData.SelectionChanged

@@ -661,20 +661,9 @@ Partial Public Class frmJitsumuMoshitate
     End Sub
 
     Private Sub dgvJitsumuKeikenData_CellMouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvJitsumuKeikenData.CellMouseUp
-        Try
-            bDrag = False
-            'コンボボックスのセルをクリックしたらドロップダウンを開く
-            If e.Button = Windows.Forms.MouseButtons.Left Then
-                Dim dgv As DataGridView = CType(sender, DataGridView)
-                If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then
-                ElseIf bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
-                        AndAlso TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                    SendKeys.Send("{F4}")
-                    bUsedF4 = True
-                End If
-            End If
-        Catch ex As Exception
-        End Try
+        bDrag = False
+        'コンボボックスのセルをクリックしたらドロップダウンを開く
+        DropDownClickedCombo(dgvJitsumuKeikenData, e, iClickedRow, iClickedColumn, bUsedF4)
     End Sub
 
     Private Sub dgvJitsumuKeikenData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvJitsumuKeikenData.CellValueChanged
@@ -716,15 +705,8 @@ Partial Public Class frmJitsumuMoshitate
     End Sub
 
     Private Sub dgvJitsumuKeikenData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuKeikenData.Leave
-        Try
-            Dim dgv As DataGridView = CType(sender, DataGridView)
-            If dgv.CurrentCell IsNot Nothing Then
-                'フォーカスの解除
-                dgv.EndEdit()
-                dgv.CurrentCell = Nothing
-            End If
-        Catch ex As Exception
-        End Try
+        'フォーカスの解除
+        EndEditAndLeave(dgvJitsumuKeikenData)
     End Sub
 
     Private Sub dgvJitsumuKeikenData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuKeikenData.SelectionChanged

@@ -815,14 +815,14 @@ Partial Public Class frmKanriJukoMeibo
                                 ' otherwise. On paste, any non-empty text turns the box on.
                                 Case CStr(colDgvSanchoku)
                                     '直接コード入力(GrdComboBoxColumn)
-                                    If CBool(CellValue) = True Then
+                                    If CellValue = CStr(True) Then
                                         RtnStr = RtnStr & "○" & vbTab
                                     Else
                                         RtnStr = RtnStr & vbTab
                                     End If
                                 Case CStr(colDgvShuyo)
                                     '直接コード入力(GrdComboBoxColumn)
-                                    If CBool(CellValue) = True Then
+                                    If CellValue = CStr(True) Then
                                         RtnStr = RtnStr & "○" & vbTab
                                     Else
                                         RtnStr = RtnStr & vbTab
@@ -1032,7 +1032,7 @@ Partial Public Class frmKanriJukoMeibo
                                     ' shows the message and clears the cell that was just pasted,
                                     ' so the earlier value stays.
                                     If CStr(dgvKanriJukoData.Item(CStr(colDgvGyoutaisCode1), RowSt + j).Value) = CStr(dgvKanriJukoData.Item(CStr(colDgvGyoutaisCode2), RowSt + j).Value) Then
-                                        MessageBox.Show(CStr(RowSt + j) & "行目に同じ業種コードが貼り付けられました。　" & _
+                                        MessageBox.Show(CStr(RowSt + j + 1) & "行目に同じ業種コードが貼り付けられました。　" & _
                                                         "同じ業種コードは重複して設定できません。　", _
                                                         "業種コード重複", _
                                                         MessageBoxButtons.OK, _

@@ -378,8 +378,7 @@ Partial Public Class frmKanriJukoMeibo
 #End Region
 #Region "最後に画面入力されている行を取得"
     ''' <summary>
-    ''' Returns the index of the lowest row with any content, or -1 when none is found. Row 0 is
-    ''' never examined, so a roster filled only in row 0 also returns -1. Check-box columns 0 and 2
+    ''' Returns the index of the lowest row with any content, or -1 when none is found. Check-box columns 0 and 2
     ''' count only when checked, and course columns 8 and 11 count only for "1" or "2". Every other
     ''' column counts for any non-empty text. On an exception, the value found so far is returned.
     ''' </summary>
@@ -391,8 +390,8 @@ Partial Public Class frmKanriJukoMeibo
         Dim LastRec As Integer
         Try
             LastRec = -1
-            '2行目からチェック
-            For i = dgvKanriJukoData.Rows.Count - 1 To 1 Step -1
+            '1行目までチェック
+            For i = dgvKanriJukoData.Rows.Count - 1 To 0 Step -1
 
                 For j = 0 To dgvKanriJukoData.Columns.Count - 1
                     ColNum = GetColNum(dgvKanriJukoData.Columns(j).Name)

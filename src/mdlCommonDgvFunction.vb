@@ -175,4 +175,44 @@ Module mdlCommonDgvFunction
     End Sub
 #End Region
 
+#Region " グリッドの共通イベント処理 "
+    '押したのと同じコンボボックスのセルで左ボタンを離したらドロップダウンを開く（F4。開いたら bUsedF4 = True）
+    Public Sub DropDownClickedCombo(ByVal dgv As DataGridView, ByVal e As DataGridViewCellMouseEventArgs, _
+                                    ByVal iClickedRow As Integer, ByVal iClickedColumn As Integer, ByRef bUsedF4 As Boolean)
+        Try
+            If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
+                        AndAlso TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                    SendKeys.Send("{F4}")
+                    bUsedF4 = True
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    'フォーカスが離れるとき、編集を確定して現在のセルを外す
+    Public Sub EndEditAndLeave(ByVal dgv As DataGridView)
+        Try
+            If dgv.CurrentCell IsNot Nothing Then
+                dgv.EndEdit()
+                dgv.CurrentCell = Nothing
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '編集中に押されたキーの番号（Tab = 5、Shift + Tab = 6、ほかは 0）
+    Public Function GetTabPressKey(ByVal e As PreviewKeyDownEventArgs) As Integer
+        If e.KeyCode <> Keys.Tab Then Return 0
+        If e.Shift Then Return 6
+        Return 5
+    End Function
+
+    '数字とBackSpaceのほかは入力させない
+    Public Sub AcceptDigitsOnly(ByVal e As KeyPressEventArgs)
+        If (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) AndAlso e.KeyChar <> ControlChars.Back Then e.Handled = True
+    End Sub
+#End Region
+
 End Module

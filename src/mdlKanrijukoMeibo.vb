@@ -509,7 +509,7 @@ Module mdlKanrijukoMeibo
 
 	'エラー対応
 	'既にデータがあるか？
-	Private Function CheckDataExist(ByVal CustID As Long) As Boolean
+	Friend Function CheckDataExist(ByVal CustID As Long) As Boolean
 
 		
 		Dim rcdTrnzakai As ADODB.Recordset
@@ -523,8 +523,8 @@ Module mdlKanrijukoMeibo
 		Dim OpenFlg As Boolean
 
         Try
-			' Returns True as soon as any SUB row has a non-empty text field, a code above 0, or a
-			' training value of 1 or 2.
+			' True once any SUB row has a non-empty text field, a code above 0, or a training value
+			' of 1 or 2; the scan then stops and everything is released as usual.
 			ExistFlg = False
 			OpenFlg = True
 
@@ -585,47 +585,46 @@ Module mdlKanrijukoMeibo
 							Do Until rcdTrnzakai.EOF
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_No).Value) Then
 									If Len(rcdTrnzakai.Fields(tFld_No).Value) > 0 Then
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_Name).Value) Then
 									If Len(rcdTrnzakai.Fields(tFld_Name).Value) > 0 Then
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_Birthday).Value) Then
 									If Len(rcdTrnzakai.Fields(tFld_Birthday).Value) > 0 Then
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_Age).Value) Then
 									If IsNumeric(IsDBNull(rcdTrnzakai.Fields(tFld_Age).Value)) Then
 										If Len(rcdTrnzakai.Fields(tFld_Age).Value) > 0 Then
-											CheckDataExist = True
-											Exit Function
+											ExistFlg = True
+											Exit Do
 										End If
 									End If
 								End If
-								' Code columns count only when above 0, so 0 is treated as unset.
-								' CInt fails on non-numeric text, which reaches the Catch and
-								' returns False.
+								' Code columns count only when above 0, so 0 and "" are treated
+								' as unset.
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_GyoshuCode0).Value) Then
-									If CInt(rcdTrnzakai.Fields(tFld_GyoshuCode0).Value) > 0 Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_GyoshuCode0).Value) AndAlso CInt(rcdTrnzakai.Fields(tFld_GyoshuCode0).Value) > 0 Then
 										'エラー
 
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_ShikakuCode0).Value) Then
-									If CInt(rcdTrnzakai.Fields(tFld_ShikakuCode0).Value) > 0 Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_ShikakuCode0).Value) AndAlso CInt(rcdTrnzakai.Fields(tFld_ShikakuCode0).Value) > 0 Then
 										'エラー
 
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) Then
@@ -635,25 +634,25 @@ Module mdlKanrijukoMeibo
 										If CInt(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) > 0 AndAlso CInt(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) <= 2 Then
 											'エラー
 
-											CheckDataExist = True
-											Exit Function
+											ExistFlg = True
+											Exit Do
 										End If
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_GyoshuCode1).Value) Then
-									If CInt(rcdTrnzakai.Fields(tFld_GyoshuCode1).Value) > 0 Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_GyoshuCode1).Value) AndAlso CInt(rcdTrnzakai.Fields(tFld_GyoshuCode1).Value) > 0 Then
 										'エラー
 
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_ShikakuCode1).Value) Then
-									If CInt(rcdTrnzakai.Fields(tFld_ShikakuCode1).Value) > 0 Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_ShikakuCode1).Value) AndAlso CInt(rcdTrnzakai.Fields(tFld_ShikakuCode1).Value) > 0 Then
 										'エラー
 
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) Then
@@ -661,27 +660,27 @@ Module mdlKanrijukoMeibo
 										If CInt(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) > 0 AndAlso CInt(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) <= 2 Then
 											'エラー
 
-											CheckDataExist = True
-											Exit Function
+											ExistFlg = True
+											Exit Do
 										End If
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_KanriShikakuNo).Value) Then
 									If Len(rcdTrnzakai.Fields(tFld_KanriShikakuNo).Value) > 0 Then
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_KanriShikakuLimit).Value) Then
 									If Len(rcdTrnzakai.Fields(tFld_KanriShikakuLimit).Value) > 0 Then
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_ShuryoDate).Value) Then
 									If Len(rcdTrnzakai.Fields(tFld_ShuryoDate).Value) > 0 Then
-										CheckDataExist = True
-										Exit Function
+										ExistFlg = True
+										Exit Do
 									End If
 								End If
 								rcdTrnzakai.MoveNext()
@@ -697,9 +696,9 @@ Module mdlKanrijukoMeibo
 				End If
 			End If
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
-			' OpenFlg is False when the open failed or UseID was neither 1 nor 2. Both of those
-			' paths already released the lock.
-			CheckDataExist = OpenFlg
+			' False when nothing was found, the open failed or UseID was neither 1 nor 2. Those
+			' failure paths already released the lock.
+			CheckDataExist = ExistFlg
 
 		Catch excep As Exception
 			Call CloseDBPrefCustom()
