@@ -279,7 +279,7 @@ exit_function:
     '------------------------------------------------------------
     '
     '   機能      :技術職員名簿から、有資格区分コードが sSikaku のいずれかの技術者
-    '              （bKeiken が True なら実務経験の業種がある技術者も）を取得する
+    '              （bKeiken が True なら実務経験の業種がある技術者も。sSikaku が Nothing なら全員）を取得する
     '
     '   返り値    :職員選択用のデータ（最後の要素は予備。該当者がいなければ要素0の氏名が空）
     '
@@ -304,9 +304,10 @@ exit_function:
                         If DataSpliterRead(.Other(6), 7, "#") = "1" Then Continue For
                         If Len(Trim(.Namae(0))) <= 0 AndAlso Len(Trim(.Namae(1))) <= 0 Then Continue For
 
-                        bTarget = False
+                        '有資格区分コードの指定がなければ全員
+                        bTarget = (sSikaku Is Nothing)
                         For index = 0 To UBound(.SelSikaku)
-                            If Array.IndexOf(sSikaku, .SelSikaku(index)) >= 0 Then bTarget = True
+                            If sSikaku IsNot Nothing AndAlso Array.IndexOf(sSikaku, .SelSikaku(index)) >= 0 Then bTarget = True
                         Next
                         If bKeiken Then
                             For index = 0 To UBound(.KeikenCode)
