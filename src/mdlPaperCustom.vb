@@ -111,17 +111,17 @@ Module mdlPaperCustom
 			Case 1402
 				NotYet(PaperName)
 			Case 1
-				NotYet(PaperName)
+				MakeGijutsushaKeirekisho(CustID, PaperName)
 			Case 2
-				NotYet(PaperName)
+				MakeGmeiboKakunin(CustID, PaperName)
 			Case 10501
 				NotYet(PaperName)
 			Case 10502
 				NotYet(PaperName)
 			Case 4500
-				NotYet(PaperName)
+				MakeJitumuMeibo(CustID, PaperName)
 			Case 2702
-				NotYet(PaperName)
+				MakeJitsumuMoshitate(CustID, PaperName)
 			Case 3
 				MakeKakuninSofuH25(CustID, PrefCode, PaperName)
 			Case 4
@@ -134,7 +134,7 @@ Module mdlPaperCustom
 				frm.ShowDialog()
 				frm.Dispose()
 			Case 6
-				NotYet(PaperName)
+				MakeKanriJukoMeibo(CustID, PaperName)
 			Case 1901
 				NotYet(PaperName)
 			Case 7
@@ -158,7 +158,7 @@ Module mdlPaperCustom
 			Case 4200
 				NotYet(PaperName)
 			Case 1001
-				NotYet(PaperName)
+				MakeShokaiIchiran(CustID, PaperName)
 			Case 2001
 				NotYet(PaperName)
 			Case 10602
@@ -175,7 +175,7 @@ Module mdlPaperCustom
 				frm.SetIsDaijin = (PaperNo = 1304)
 				ShowPaper(frm, PaperName, CustID)
 			Case 10302
-				NotYet(PaperName)
+				MakeGijutsuShokuinIchiran(CustID, PrefCode, PaperName)
 			Case 1302
 				ShowPaper(New frmHenkoTeisei, PaperName, CustID)
 			Case 2802
@@ -185,7 +185,7 @@ Module mdlPaperCustom
 			Case 2704
 				ShowPaper(New frmHenkoTodokeOsaka, PaperName, CustID)
 			Case 1902
-				NotYet(PaperName)
+				ShowPaper(New frmJitsumuSyunin, PaperName, CustID)
 			Case 9
 				Dim frm As New frmKeiriKakunin
 				frm.SetPrefCode = PrefCode
