@@ -125,6 +125,87 @@ CREATE TABLE tKAN_KAKUNINSOFULIGHT_SUB (
 
 
 -- == staff and engineers (frmJitsumuMoshitate, frmJitsumuMeibo, frmJitsumuSyunin, frmGijutsuShokuinIchiran, frmKanriJukoMeibo, frmGijutsushaKeireki, frmGmeiboKakunin, frmShokaiIchiran) ==
+-- 技術職員実務経験申立書 (frmJitsumuMoshitate): one MAIN row a page (one engineer), PageRow (10) SUB rows a page.
+-- GyoshuCode0/1 are the trade combo indexes (0 = blank, n = code n). The SUB columns keep the grid text as typed.
+CREATE TABLE t27_JITSUMU_MOSHITATE_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, Name TEXT, Furigana TEXT, Birthday DATETIME,
+    GyoshuCode0 INTEGER, GyoshuCode1 INTEGER, SubmitDate DATETIME, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+CREATE TABLE t27_JITSUMU_MOSHITATE_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, GyoshuCode TEXT, FromNengo TEXT, FromYear TEXT,
+    FromMonth TEXT, ToNengo TEXT, ToYear TEXT, ToMonth TEXT, TotalYear TEXT, TotalMonth TEXT, CorpName TEXT,
+    JitsumuDetail TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 実務経験者名簿 (frmJitsumuMeibo): one row a grid row. GyoshuCode is the trade code of the short trade name,
+-- Zaiseki_Start/End the era year-month text ("R05/03"), the month counts Null when blank or 0.
+CREATE TABLE t45_JITSUMU_MEIBO_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Name TEXT, Birthday DATETIME, GyoshuCode INTEGER, Kubun TEXT,
+    School_Shikaku TEXT, Kinmu TEXT, Zaiseki_Start TEXT, Zaiseki_End TEXT, Zaiseki_Month INTEGER,
+    Jitsumu_Month INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 実務経験による主任技術者の届出書 (frmJitsumuSyunin): one row a page (vno 1). Kubun is the combo index as text,
+-- ShikakuCode "01"/"02", GyosyuCode "01".."29".
+CREATE TABLE t19_JITSUMUSYUNIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, page INTEGER, vno INTEGER, SubmitDate DATETIME, Kubun TEXT, Furigana TEXT,
+    Name1 TEXT, Birthday1 DATETIME, ShikakuCode TEXT, GyosyuCode TEXT, Name2 TEXT, Birthday2 DATETIME,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 001及び002資格の技術職員名簿一覧表 (frmGijutsuShokuinIchiran): the header row and one row a grid row.
+-- SotsugyoDate is era year-month text, SenmonComp/SenmonTitle 1 (checked) or 2, the codes keep their zeros.
+CREATE TABLE tKAN_001_002_GIJUTSUSHOKUIN_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, ReviewDate DATETIME, Shomeisha TEXT, CorpName TEXT, Yakusyoku TEXT,
+    Address TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+CREATE TABLE tKAN_001_002_GIJUTSUSHOKUIN_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Page INTEGER, No INTEGER, Name TEXT, Birthday DATETIME,
+    School_Gakka TEXT, SotsugyoDate TEXT, SenmonComp INTEGER, SenmonTitle INTEGER, GyoshuCode0 TEXT,
+    ShikakuCode0 TEXT, KeikenNensu0 INTEGER, GyoshuCode1 TEXT, ShikakuCode1 TEXT, KeikenNensu1 INTEGER,
+    Biko TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- １級監理受講者名簿 (frmKanriJukoMeibo, mdlKanrijukoMeibo): the review date with the yearly-update flag
+-- (KoshinFlag 1 = update pending), and one row a grid row. Print/ShinkiKeisai 1 or 2, KoshuJuko 0/1/2,
+-- No is kept as the text of the cell.
+CREATE TABLE t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, ReviewDate DATETIME, KoshinFlag INTEGER, RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
+CREATE TABLE t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, ShikakuKanriJukoID INTEGER, Print INTEGER, No TEXT,
+    ShinkiKeisai INTEGER, Name TEXT, Birthday DATETIME, Age INTEGER, GyoshuCode0 TEXT, ShikakuCode0 TEXT,
+    KoshuJuko0 INTEGER, GyoshuCode1 TEXT, ShikakuCode1 TEXT, KoshuJuko1 INTEGER, KanriShikakuNo TEXT,
+    KanriShikakuLimit DATETIME, ShuryoDate DATETIME, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 技術者経歴書 (frmGijutsushaKeireki), 技術職員名簿確認 (frmGmeiboKakunin), 役員等の氏名一覧 (frmShokaiIchiran):
+-- one row a grid row (mdlListTable). The licence names and dates are lines joined by CRLF (stored LF).
+CREATE TABLE t99_GIJUTSUSHA_KEIREKI_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Name TEXT, Age INTEGER, School TEXT, Senko TEXT, Keireki TEXT,
+    JitsumuNen TEXT, LicenseName TEXT, LicenseDate TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+CREATE TABLE t99_GMEIBO_KAKUNIN_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Name TEXT, Saiyo DATETIME, KanriShikaku_Start DATETIME,
+    KanriShikaku_End DATETIME, KanriKoshu_Start DATETIME, KanriKoshu_End DATETIME, RecordUpdate DATETIME,
+    InetCheckDate DATETIME
+);
+CREATE TABLE t10_SHOKAI_ICHIRAN_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Name TEXT, Kana TEXT, Birthday DATETIME, Seibetu TEXT,
+    RecordUpdate DATETIME, InetCheckDate DATETIME
+);
 
 
 -- == permit papers (frmKyokaKakuninShomei, frmKyokaShomeiHyogo, frmShomeiNegaiHyogo, frmKyokaShomeiNagasaki/Nara/Tokyo, 表紙, frmEtsurantaisyogai) ==
