@@ -106,9 +106,9 @@ Module mdlPaperCustom
 			Case 2202
 				NotYet(PaperName)
 			Case 1401
-				NotYet(PaperName)
+				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1402
-				NotYet(PaperName)
+				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1
 				NotYet(PaperName)
 			Case 2
@@ -136,11 +136,11 @@ Module mdlPaperCustom
 			Case 10601, 2601, 2701, 3301, 3303, 3601
 				NotYet(PaperName)
 			Case 1201
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 4201
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 8
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 1208
 				NotYet(PaperName)
 			Case 1209
@@ -188,21 +188,78 @@ Module mdlPaperCustom
 			Case 2706
 				NotYet(PaperName)
 			Case 2803
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2707
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshiOsaka
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2708
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshi_Etsuranhuka
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 3302
-				NotYet(PaperName)
-			Case 2804, 2801
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShinseiHenkoHyoshi
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.SetPrefCode = PrefCode
+					.ShowDialog()
+					.Dispose()
+				End With
+			Case 2804
+				Dim frm As New frmKyokaShomeiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
+			Case 2801
+				Dim frm As New frmShomeiNegaiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 4202
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiNagasaki
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2904
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiNara
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 1303
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiTokyo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 10
 				NotYet(PaperName)
 		End Select
