@@ -317,7 +317,7 @@ Partial Public Class frmKyokaHyoshiOsaka
         '印刷処理
         PrintRootForm = Me
         PrintCustID = CustID
-        PrintPreview(False, "*建設業許可申請書　表紙*", "*建設業許可申請書 表紙", False)
+        PrintPreview(False, "*建設業許可申請書　表紙*", "*建設業許可申請書 表紙*", False)
     End Sub
 
     '**************************************************'

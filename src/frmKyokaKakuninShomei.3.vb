@@ -717,8 +717,8 @@ Partial Public Class frmKyokaKakuninShomei
                         If bufStr.IndexOf(Chr(10)) >= 0 Then
                             '改行を置き換え
                             bufStr = Replace(bufStr, Chr(10), vbCrLf, , , CompareMethod.Binary)
-                            bufStr = Microsoft.VisualBasic.Right(bufStr, Len(bufStr) - bufStr.IndexOf(Chr(11)) - 1)
-                            bufStr = Microsoft.VisualBasic.Left(bufStr, bufStr.LastIndexOf(Chr(11)))
+                            bufStr = Microsoft.VisualBasic.Right(bufStr, Len(bufStr) - bufStr.IndexOf(Chr(34)) - 1)
+                            bufStr = Microsoft.VisualBasic.Left(bufStr, bufStr.LastIndexOf(Chr(34)))
                             bufStr = Replace(bufStr, """""", """", , , CompareMethod.Binary)
                         End If
 

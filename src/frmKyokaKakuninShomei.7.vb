@@ -934,6 +934,164 @@ Partial Public Class frmKyokaKakuninShomei
     End Sub
 #End Region
 
+#Region "データグリッドビュー編集終了"
+    Private Sub dgvKyokaGyoshuData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKyokaGyoshuData.CellEndEdit
+        Try
+            bUsedF4 = False
+
+            Dim dgv As DataGridView = DirectCast(sender, DataGridView)
+            Dim sWork As String = Trim(CStr(dgv(e.ColumnIndex, e.RowIndex).Value))
+
+            '入力値の整形（貼り付け時と同じ規則）
+            Select Case dgv.Columns(e.ColumnIndex).Name
+                Case "1"
+                    '和暦変換、変換できなければ編集前に戻す
+                    If Len(sWork) > 0 Then
+                        sWork = ChangeJpDateShort(sWork)
+                        If Len(sWork) <= 0 Then sWork = sOldDate
+                        dgv(e.ColumnIndex, e.RowIndex).Value = sWork
+                    End If
+                Case "3"
+                    '0～99の数値を設定可
+                    If IsNumeric(sWork) AndAlso CInt(sWork) >= 0 AndAlso CInt(sWork) < 100 Then
+                        dgv(e.ColumnIndex, e.RowIndex).Value = CInt(sWork).ToString("00")
+                    Else
+                        dgv(e.ColumnIndex, e.RowIndex).Value = ""
+                    End If
+                Case "4"
+                    '0～999999の数値を設定可
+                    If IsNumeric(sWork) AndAlso CInt(sWork) >= 0 AndAlso CInt(sWork) < 1000000 Then
+                        dgv(e.ColumnIndex, e.RowIndex).Value = CInt(sWork).ToString("000000")
+                    Else
+                        dgv(e.ColumnIndex, e.RowIndex).Value = ""
+                    End If
+            End Select
+
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
+#Region "セルのダブルクリック（許可年月日の入力画面）"
+    Private Sub dgvKyokaGyoshuData_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKyokaGyoshuData.CellDoubleClick
+        Try
+            If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+
+            Dim dgv As DataGridView = DirectCast(sender, DataGridView)
+            If dgv.Columns(e.ColumnIndex).Name = "1" Then
+                dgv.EndEdit()
+                dgv(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort(SelectDate(CStr(dgv(e.ColumnIndex, e.RowIndex).Value), 0, 0, 0, False))
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
+#Region "セルのクリック"
+    Private Sub dgvKyokaGyoshuData_CellClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKyokaGyoshuData.CellClick
+        'クリックしたセルを表示範囲に入れる
+        Call DispCell(DirectCast(sender, DataGridView), False, False)
+    End Sub
+
+    Private Sub dgvKyokaGyoshuData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKyokaGyoshuData.CellContentClick
+        'チェックボックス自体がクリックされた（MouseUpで二重に切り替えない）
+        bPressCellCheck = True
+    End Sub
+
+    Private Sub dgvKyokaGyoshuData_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKyokaGyoshuData.CellMouseDown
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+
+        bDrag = True
+        iClickedRow = e.RowIndex
+        iClickedColumn = e.ColumnIndex
+
+        'チェックボックス列のチェックを外すときに使用
+        If bPressCellCheck = True AndAlso TypeOf dgvKyokaGyoshuData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
+            bPressCellCheck = False
+            dgvKyokaGyoshuData.EndEdit()
+        End If
+    End Sub
+
+    Private Sub dgvKyokaGyoshuData_CellMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKyokaGyoshuData.CellMouseMove
+        bPressCellCheck = True
+    End Sub
+
+    Private Sub dgvKyokaGyoshuData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKyokaGyoshuData.CellMouseUp
+        Try
+            bDrag = False
+
+            If e.Button <> Windows.Forms.MouseButtons.Left OrElse e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+
+            Dim dgv As DataGridView = DirectCast(sender, DataGridView)
+
+            If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                '同じセルで離したらドロップダウンを開く
+                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn Then
+                    SendKeys.Send("{F4}")
+                    bUsedF4 = True
+                End If
+
+            ElseIf TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+                If bPressCellCheck = True Then
+                    bPressCellCheck = False
+                    dgv.EndEdit()
+                    Exit Sub
+                End If
+                'セル内のチェックボックス以外をクリックした場合は値を切り替える
+                With dgv(e.ColumnIndex, e.RowIndex)
+                    If CStr(.Value) = "1" Then
+                        .Value = "2"
+                    Else
+                        .Value = "1"
+                    End If
+                End With
+                dgv.EndEdit()
+            End If
+
+        Catch ex As Exception
+        End Try
+    End Sub
+#End Region
+
+#Region "セルの値変更"
+    Private Sub dgvKyokaGyoshuData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKyokaGyoshuData.CellValueChanged
+        '編集状態に設定する(編集中でなければ)
+        If (bLoad = False) And (bShow = False) Then bEdit = True
+    End Sub
+
+    Private Sub dgvKyokaGyoshuData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKyokaGyoshuData.CurrentCellDirtyStateChanged
+        With dgvKyokaGyoshuData
+            'チェックボックス・選択リストは１クリックで値を確定する
+            If .IsCurrentCellDirty AndAlso TypeOf .CurrentCell IsNot DataGridViewTextBoxCell Then
+                .CommitEdit(DataGridViewDataErrorContexts.Commit)
+            End If
+        End With
+
+        'クリックでスクロールした位置を戻す
+        pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+    End Sub
+#End Region
+
+#Region "キー操作・フォーカス移動"
+    Private Sub dgvKyokaGyoshuData_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles dgvKyokaGyoshuData.KeyDown
+        Select Case e.KeyCode
+            Case Keys.Delete
+                dgvDelete()
+            Case Keys.Back
+                'セルを空にしてから編集を始める
+                dgvDelete()
+                dgvKyokaGyoshuData.BeginEdit(True)
+            Case Keys.F4
+                bUsedF4 = True
+        End Select
+    End Sub
+
+    Private Sub dgvKyokaGyoshuData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKyokaGyoshuData.Leave
+        '編集中の値を確定する
+        dgvKyokaGyoshuData.EndEdit()
+    End Sub
+#End Region
+
 #End Region
 
 #End Region
