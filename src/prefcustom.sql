@@ -22,6 +22,83 @@
 
 
 -- == permit papers (frmKyokaKakuninShomei, frmKyokaShomeiHyogo, frmShomeiNegaiHyogo, frmKyokaShomeiNagasaki/Nara/Tokyo, 表紙, frmEtsurantaisyogai) ==
+-- ID is the AutoNumber key (Tokyo's INSERT leaves it out and reads it back for its UPDATE).
+CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  page INTEGER, vno INTEGER,
+  KakuninShomei INTEGER, NeedNum INTEGER, SubmitDate DATETIME,
+  KyokaCorpName TEXT, KyokaApfName TEXT, KyokaAddress TEXT, PrintRyakugo INTEGER, WithRound INTEGER,
+  ShiyoMokuteki TEXT, TeishutsuSaki TEXT, Biko TEXT, KyokaGyoshu TEXT, CheckDate DATETIME,
+  PmtDate DATETIME, KyokaGyoshu_Han TEXT, KyokaGyoshu_Toku TEXT,
+  ShinseishaAddress TEXT, ShinseishaName TEXT, ShinseishaFrigana TEXT, ShinseiTanto TEXT, GetHopeDate DATETIME,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  page INTEGER, vno INTEGER,
+  MinCode INTEGER, PmtDate DATETIME, PmtType TEXT, PmtYear TEXT, PmtNo TEXT,
+  Doboku INTEGER, Kenchiku INTEGER, Daiku INTEGER, Sakan INTEGER, TobiDoko INTEGER, Ishi INTEGER, Yane INTEGER, Denki INTEGER, Kan INTEGER, Tile INTEGER,
+  KoKozobutsu INTEGER, Tekkin INTEGER, Hoso INTEGER, Shunsetsu INTEGER, Bankin INTEGER, Glass INTEGER, Toso INTEGER, Bosui INTEGER, Naiso INTEGER, KikaiKigu INTEGER,
+  NetsuZetsuen INTEGER, DenkiTsushin INTEGER, Zoen INTEGER, Sakusei INTEGER, Tategu INTEGER, Suido INTEGER, Shobo INTEGER, Seiso INTEGER, Kaitai INTEGER,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t28_SHOMEI_NEGAI (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  page INTEGER,
+  SubmitDate DATETIME, ShiyoMokuteki TEXT,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  Shinki INTEGER, KyokaGaeShinki INTEGER, HanTokuShinki INTEGER, GyoshuTsuika INTEGER, Koshin INTEGER,
+  HanToku_Gyoshu INTEGER, HanToku_Koshin INTEGER, Gyoshu_Koshin INTEGER, HanToku_Gyoshu_Koshin INTEGER,
+  Doboku_Han INTEGER, Doboku_Toku INTEGER, Kenchiku_Han INTEGER, Kenchiku_Toku INTEGER, Daiku_Han INTEGER, Daiku_Toku INTEGER, Sakan_Han INTEGER, Sakan_Toku INTEGER, TobiDoko_Han INTEGER, TobiDoko_Toku INTEGER,
+  Ishi_Han INTEGER, Ishi_Toku INTEGER, Yane_Han INTEGER, Yane_Toku INTEGER, Denki_Han INTEGER, Denki_Toku INTEGER, Kan_Han INTEGER, Kan_Toku INTEGER, Tile_Han INTEGER, Tile_Toku INTEGER,
+  KoKozobutsu_Han INTEGER, KoKozobutsu_Toku INTEGER, Tekkin_Han INTEGER, Tekkin_Toku INTEGER, Hoso_Han INTEGER, Hoso_Toku INTEGER, Shunsetsu_Han INTEGER, Shunsetsu_Toku INTEGER, Bankin_Han INTEGER, Bankin_Toku INTEGER,
+  Glass_Han INTEGER, Glass_Toku INTEGER, Toso_Han INTEGER, Toso_Toku INTEGER, Bosui_Han INTEGER, Bosui_Toku INTEGER, Naiso_Han INTEGER, Naiso_Toku INTEGER, KikaiKigu_Han INTEGER, KikaiKigu_Toku INTEGER,
+  NetsuZetsuen_Han INTEGER, NetsuZetsuen_Toku INTEGER, DenkiTsushin_Han INTEGER, DenkiTsushin_Toku INTEGER, Zoen_Han INTEGER, Zoen_Toku INTEGER, Sakusei_Han INTEGER, Sakusei_Toku INTEGER, Tategu_Han INTEGER, Tategu_Toku INTEGER,
+  Suido_Han INTEGER, Suido_Toku INTEGER, Shobo_Han INTEGER, Shobo_Toku INTEGER, Seiso_Han INTEGER, Seiso_Toku INTEGER, Kaitai_Han INTEGER, Kaitai_Toku INTEGER,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ShoriJiko0 TEXT, ShoriJiko1 TEXT, ShoriJiko2 TEXT, ShoriJiko3 TEXT,
+  ShoriDate0 DATETIME, ShoriDate1 DATETIME, ShoriDate2 DATETIME, ShoriDate3 DATETIME, ShoriDate4 DATETIME,
+  ShoriKeika0 TEXT, ShoriKeika1 TEXT, ShoriKeika2 TEXT, ShoriKeika3 TEXT, ShoriKeika4 TEXT,
+  Tantosha0 TEXT, Tantosha1 TEXT, Tantosha2 TEXT, Tantosha3 TEXT, Tantosha4 TEXT,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  Keikan INTEGER, Keikan_Betsu INTEGER, Sennin INTEGER, Sennin_Syosyo INTEGER, Jitsumu INTEGER, Shido INTEGER, Kokka INTEGER,
+  Shinseisya INTEGER, Shiyonin INTEGER, Tokijiko_Koken INTEGER, ShityosonSyomei INTEGER, Kabunushi INTEGER, SyogyoTokibo INTEGER,
+  Tokijiko_Dairi INTEGER, Nozei INTEGER, OfficeMap INTEGER, OfficePhoto INTEGER, Ininjyo INTEGER, Doc7no3 INTEGER,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t33_KYOKA_SHINSEI_HENKO_HYOSHI (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  vno INTEGER,
+  Todoke1 INTEGER, Todoke2 INTEGER, Todoke3 INTEGER, Todoke4 INTEGER, Todoke5 INTEGER, Todoke6 INTEGER, Todoke7 INTEGER,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t14_KYOKA_SHINSEI_HYOSHI_ETSURANTAISHOGAI (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ShinseiTitle TEXT,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+CREATE TABLE t14_KYOKA_HENKO_HYOSHI_ETSURANTAISHOGAI (
+  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  HenkotodokeTitle TEXT,
+  RecordUpdate DATETIME, InetCheckDate DATETIME
+);
 
 
 -- == 略歴書, 確認票, 役員等氏名一覧表, 訂正届 (frmSenninRyakureki, frmShiyoninRyakureki, frmSonotaShokuinKakuninHyo, frmYakuNameIchiran, frmTeiseiTodokede_Garvitra) ==
