@@ -353,6 +353,7 @@ Partial Public Class frmKeishinTeishutsuhyo
         End Try
     End Sub
 
+    Private aw As String
     '============================================================================
     ' 処理名　：textBox_Click
     '

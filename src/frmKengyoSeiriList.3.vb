@@ -427,6 +427,81 @@ Partial Public Class frmKengyoSeiriList
         End Try
     End Sub
 
+    '入力後：金額を整形して合計を計算し直す（dgvDelete と同じ集計）
+    Private Sub DataGridView_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvUriageKubunData.CellEndEdit, dgvHiyoKubunData.CellEndEdit, dgvKankoGenkaData.CellEndEdit
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            With dgv(e.ColumnIndex, e.RowIndex)
+                '完成工事原価科目（文字）以外は金額
+                If Not (dgv.Name = dgvHiyoKubunData.Name And dgv.Columns(e.ColumnIndex).Name = "2") Then
+                    If IsNumeric(.Value) Then
+                        .Value = Format(CLng(.Value), "#,0")
+                    Else
+                        .Value = ""
+                    End If
+                End If
+            End With
+
+            If dgv.Name = dgvHiyoKubunData.Name And e.ColumnIndex <> 0 Then
+                AutoSum_Hiyo(e.RowIndex)
+            End If
+            If dgv.Name = dgvKankoGenkaData.Name And e.ColumnIndex <> dgvKankoGenkaData.Columns.Count - 1 Then
+                AutoSum_Kanko(e.RowIndex)
+            End If
+            If chkAutoSum.Checked = True And e.RowIndex <> dgv.Rows.Count - 1 Then
+                AutoSum(dgv, False, e.ColumnIndex)
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvUriageKubunData.CellEnter, dgvHiyoKubunData.CellEnter, dgvKankoGenkaData.CellEnter
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridView)
+            If dgv.Name = dgvHiyoKubunData.Name And dgv.Columns(e.ColumnIndex).Name = "2" Then
+                dgv.ImeMode = ImeMode.Hiragana
+            Else
+                dgv.ImeMode = ImeMode.Disable
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub DataGridView_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvUriageKubunData.EditingControlShowing, dgvHiyoKubunData.EditingControlShowing, dgvKankoGenkaData.EditingControlShowing
+        Try
+            If TypeOf e.Control Is DataGridViewTextBoxEditingControl Then
+                Dim dgvTextBox As DataGridViewTextBoxEditingControl = DirectCast(e.Control, DataGridViewTextBoxEditingControl)
+                RemoveHandler dgvTextBox.KeyPress, AddressOf dgvTextBoxEditingControl_KeyPress
+                AddHandler dgvTextBox.KeyPress, AddressOf dgvTextBoxEditingControl_KeyPress
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '金額欄は数字・マイナス・カンマ・BackSpace のみ
+    Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
+        Try
+            Dim dgv As DataGridView = CType(sender, DataGridViewTextBoxEditingControl).EditingControlDataGridView
+            If dgv.Name = dgvHiyoKubunData.Name And dgv.CurrentCell.OwningColumn.Name = "2" Then Exit Sub
+            If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "-"c Or e.KeyChar = ","c Or e.KeyChar = ControlChars.Back) Then
+                e.Handled = True
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    'Enter：下の入力できるセルへ
+    Private Sub DataGridView_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvUriageKubunData.KeyDown, dgvHiyoKubunData.KeyDown, dgvKankoGenkaData.KeyDown
+        If e.KeyCode = Keys.Enter And e.Shift = False Then
+            Call MoveCellBelow(CType(sender, DataGridView), False)
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub DataGridView_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvUriageKubunData.SelectionChanged, dgvHiyoKubunData.SelectionChanged, dgvKankoGenkaData.SelectionChanged
+        Call DispCell(CType(sender, DataGridView), False, False)
+    End Sub
+
 #Region " 共通コピペ関数 "
     Private Sub mnuEditCut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditCut.Click, tlbBtnCut.Click, contMnuCut.Click
         If TypeOf Me.ActiveControl Is DataGridView Then

@@ -136,7 +136,7 @@ Module mdlPaperCustom
 			Case 6
 				NotYet(PaperName)
 			Case 1901
-				NotYet(PaperName)
+				MakeKengyoSeiriList(CustID, PaperName)
 			Case 7
 				NotYet(PaperName)
 			Case 10601, 2601, 2701, 3301, 3303, 3601
@@ -168,7 +168,7 @@ Module mdlPaperCustom
 			Case 1101
 				NotYet(PaperName)
 			Case 1211
-				NotYet(PaperName)
+				MakeKeishinTeishutsuhyo(CustID, PrefCode, PaperName)
 			Case 1301, 1304
 				Dim frm As New frmBetsutojiHyoshi
 				frm.SetPrefCode = PrefCode
