@@ -33,7 +33,7 @@ Partial Public Class frmCheckListSizuoka
             InitCboKeikan()
             InitCboSennin()
             InitCboHosa()
-            InitCboDoboku()
+            InitCboDoboku(cboDoboku)
             InitCboPrtSubmitDate(cboPrtShinseiDate)         '申請日印刷指定コンボボックスの初期化
 
             'ページ関連の初期化

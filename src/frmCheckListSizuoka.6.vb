@@ -207,6 +207,64 @@ Partial Public Class frmCheckListSizuoka
 
 #End Region
 
+#Region " チェックボックスにフォーカスが来た時 "
+    ''' <summary>
+    ''' The Enter, Leave and CheckedChanged handler lists and the Select Case in
+    ''' ChangeChkKyokaGyoshuLblColor must name the same 58 boxes. A box left out of any of them
+    ''' loses its highlight or its edit tracking.
+    ''' </summary>
+    Private Sub chkKyokaGyoshu_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDoboku_Toku.Enter, chkDoboku_Han.Enter, _
+        chkKenchiku_Toku.Enter, chkKenchiku_Han.Enter, chkDaiku_Toku.Enter, chkDaiku_Han.Enter, chkSakan_Toku.Enter, chkSakan_Han.Enter, _
+        chkTobiDoko_Toku.Enter, chkTobiDoko_Han.Enter, chkIshi_Toku.Enter, chkIshi_Han.Enter, chkYane_Toku.Enter, chkYane_Han.Enter, _
+        chkDenki_Toku.Enter, chkDenki_Han.Enter, _
+        chkKan_Toku.Enter, chkKan_Han.Enter, chkTile_Toku.Enter, chkTile_Han.Enter, chkKoKozobutsu_Toku.Enter, chkKoKozobutsu_Han.Enter, _
+        chkTekkin_Toku.Enter, chkTekkin_Han.Enter, chkHoso_Toku.Enter, chkHoso_Han.Enter, chkShunsetsu_Toku.Enter, chkShunsetsu_Han.Enter, _
+        chkBankin_Toku.Enter, chkBankin_Han.Enter, chkGlass_Toku.Enter, chkGlass_Han.Enter, chkToso_Toku.Enter, chkToso_Han.Enter, _
+        chkBosui_Toku.Enter, chkBosui_Han.Enter, chkNaiso_Toku.Enter, chkNaiso_Han.Enter, chkKikaiKigu_Toku.Enter, chkKikaiKigu_Han.Enter, _
+        chkNetsuZetsuen_Toku.Enter, chkNetsuZetsuen_Han.Enter, chkDenkiTsushin_Toku.Enter, chkDenkiTsushin_Han.Enter, _
+        chkZoen_Toku.Enter, chkZoen_Han.Enter, chkSakusei_Toku.Enter, chkSakusei_Han.Enter, chkTategu_Toku.Enter, chkTategu_Han.Enter, _
+        chkSuido_Toku.Enter, chkSuido_Han.Enter, chkShobo_Toku.Enter, chkShobo_Han.Enter, chkSeiso_Toku.Enter, chkSeiso_Han.Enter, _
+        chkKaitai_Toku.Enter, chkKaitai_Han.Enter
+
+        Try
+
+            ' Only the listed boxes raise this event, so the cast always receives a CheckBox.
+            Dim chk As CheckBox = CType(sender, CheckBox)
+            ChangeChkKyokaGyoshuLblColor(chk.Name, Color.Blue)
+
+        Catch ex As Exception
+        End Try
+
+    End Sub
+#End Region
+
+#Region " チェックボックスがフォーカスを離れた時 "
+    Private Sub chkKyokaGyoshu_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkDoboku_Toku.Leave, chkDoboku_Han.Leave, _
+        chkKenchiku_Toku.Leave, chkKenchiku_Han.Leave, chkDaiku_Toku.Leave, chkDaiku_Han.Leave, chkSakan_Toku.Leave, chkSakan_Han.Leave, _
+        chkTobiDoko_Toku.Leave, chkTobiDoko_Han.Leave, chkIshi_Toku.Leave, chkIshi_Han.Leave, chkYane_Toku.Leave, chkYane_Han.Leave, _
+        chkDenki_Toku.Leave, chkDenki_Han.Leave, _
+        chkKan_Toku.Leave, chkKan_Han.Leave, chkTile_Toku.Leave, chkTile_Han.Leave, chkKoKozobutsu_Toku.Leave, chkKoKozobutsu_Han.Leave, _
+        chkTekkin_Toku.Leave, chkTekkin_Han.Leave, chkHoso_Toku.Leave, chkHoso_Han.Leave, chkShunsetsu_Toku.Leave, chkShunsetsu_Han.Leave, _
+        chkBankin_Toku.Leave, chkBankin_Han.Leave, chkGlass_Toku.Leave, chkGlass_Han.Leave, chkToso_Toku.Leave, chkToso_Han.Leave, _
+        chkBosui_Toku.Leave, chkBosui_Han.Leave, chkNaiso_Toku.Leave, chkNaiso_Han.Leave, chkKikaiKigu_Toku.Leave, chkKikaiKigu_Han.Leave, _
+        chkNetsuZetsuen_Toku.Leave, chkNetsuZetsuen_Han.Leave, chkDenkiTsushin_Toku.Leave, chkDenkiTsushin_Han.Leave, _
+        chkZoen_Toku.Leave, chkZoen_Han.Leave, chkSakusei_Toku.Leave, chkSakusei_Han.Leave, chkTategu_Toku.Leave, chkTategu_Han.Leave, _
+        chkSuido_Toku.Leave, chkSuido_Han.Leave, chkShobo_Toku.Leave, chkShobo_Han.Leave, chkSeiso_Toku.Leave, chkSeiso_Han.Leave, _
+        chkKaitai_Toku.Leave, chkKaitai_Han.Leave
+
+        Try
+
+            Dim chk As CheckBox = CType(sender, CheckBox)
+            ' The label returns to the system text color rather than a stored color. Any other
+            ' color set on the label beforehand is lost.
+            ChangeChkKyokaGyoshuLblColor(chk.Name, SystemColors.ControlText)
+
+        Catch ex As Exception
+        End Try
+
+    End Sub
+#End Region
+
 #Region "申請区分チェックボックスCheckedChangedEventHander"
     ''' <summary>
     ''' Application-type boxes only mark the form as edited. Nothing here makes them exclusive, so

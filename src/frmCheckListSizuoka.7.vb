@@ -903,6 +903,288 @@ Partial Public Class frmCheckListSizuoka
 #End Region
 
 
+#Region " ページ表示"
+
+    '表示機能状態の設定（タイトルのページ表示とページ移動メニュー）
+    Private Sub SetViewFuncStatus()
+
+        Try
+            With lblTitle
+                If CurrentMaxPage <= 1 Then
+                    .Text = sDlgTitle
+                Else
+                    .Text = sDlgTitle & "（" & CurrentPage & "ページ/" & CurrentMaxPage & "ページ）"
+                End If
+                If pnlSheet.Width > .Width Then
+                    .Left = (pnlSheet.Width - .Width) \ 2
+                Else
+                    .Left = 20
+                End If
+                .Top = 25
+                pnlTitleBack.SetBounds(.Left + 5, .Top + 5, .Width, .Height)
+            End With
+
+            'ページ移動メニューの使用可否
+            mnuView.Enabled = True
+            If CurrentPage <= 1 Then        '1ページの場合　先頭･前を無効
+                tlbBtnViewTopPage.Enabled = False
+                tlbBtnViewPrevPage.Enabled = False
+                If CurrentMaxPage > 1 Then  '2ページ以上なら次･最終を有効
+                    mnuViewTopPage.Enabled = False
+                    mnuViewPrevPage.Enabled = False
+                    mnuViewNextPage.Enabled = True
+                    tlbBtnViewNextPage.Enabled = True
+                    mnuViewLastPage.Enabled = True
+                    tlbBtnViewLastPage.Enabled = True
+                Else
+                    mnuView.Enabled = False
+                    tlbBtnViewNextPage.Enabled = False
+                    tlbBtnViewLastPage.Enabled = False
+                End If
+            Else                            '先頭･前を有効
+                mnuViewTopPage.Enabled = True
+                tlbBtnViewTopPage.Enabled = True
+                mnuViewPrevPage.Enabled = True
+                tlbBtnViewPrevPage.Enabled = True
+                If CurrentPage < CurrentMaxPage Then    '最終ページより前なら次･最終を有効
+                    mnuViewNextPage.Enabled = True
+                    tlbBtnViewNextPage.Enabled = True
+                    mnuViewLastPage.Enabled = True
+                    tlbBtnViewLastPage.Enabled = True
+                Else                                    '最終ページなら次･最終を無効
+                    mnuViewNextPage.Enabled = False
+                    tlbBtnViewNextPage.Enabled = False
+                    mnuViewLastPage.Enabled = False
+                    tlbBtnViewLastPage.Enabled = False
+                End If
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    'ページ編集機能状態の設定（1 ページは削除不可、DefMaxPage で挿入・追加不可）
+    Private Sub SetPageEditFuncStatus()
+
+        Try
+            If CurrentMaxPage <= 1 Then
+                mnuPEditInsertPage.Enabled = True
+                tlbBtnInsertPage.Enabled = True
+                mnuPEditAddPage.Enabled = True
+                tlbBtnAddPage.Enabled = True
+                mnuPEditDeletePage.Enabled = False
+                tlbBtnDeletePage.Enabled = False
+            ElseIf CurrentMaxPage < DefMaxPage Then
+                mnuPEditInsertPage.Enabled = True
+                tlbBtnInsertPage.Enabled = True
+                mnuPEditAddPage.Enabled = True
+                tlbBtnAddPage.Enabled = True
+                mnuPEditDeletePage.Enabled = True
+                tlbBtnDeletePage.Enabled = True
+            Else
+                mnuPEditInsertPage.Enabled = False
+                tlbBtnInsertPage.Enabled = False
+                mnuPEditAddPage.Enabled = False
+                tlbBtnAddPage.Enabled = False
+                mnuPEditDeletePage.Enabled = True
+                tlbBtnDeletePage.Enabled = True
+            End If
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    '合計年数（年・月）の入力欄：期間計算の列の組の順
+    Private Function GetGoukeiText() As TextBox(,)
+        Return New TextBox(,) {{txtGoukeiNen1, txtGoukeiTuki1}, {txtGoukeiNen2, txtGoukeiTuki2}, {txtGoukeiNen3, txtGoukeiTuki3}}
+    End Function
+
+    ''' <summary>
+    ''' 現在のページのデータを画面に表示する。期間計算の k 組目（列 2k, 2k+1）の i 行目が
+    ''' ページデータの j = k * 行数 + i 番目、その下の合計年数が k 番目。
+    ''' </summary>
+    Private Sub ShowCurrentPageData()
+        Dim i, j, k As Integer
+        Dim txtGoukei(,) As TextBox = GetGoukeiText()
+
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            bShow = True
+
+            With CheckListPageData(CurrentPage - 1)
+                cboKeikan.Text = .sKeikanName
+                For k = 0 To MaxColNum \ 2 - 1
+                    For i = 0 To dgvKikanKeisan.Rows.Count - 1
+                        j = k * dgvKikanKeisan.Rows.Count + i
+                        If IsNumeric(.sKikanGyosyu(j)) Then
+                            dgvKikanKeisan(k * 2, i).Value = CInt(.sKikanGyosyu(j))
+                        Else
+                            dgvKikanKeisan(k * 2, i).Value = 0
+                        End If
+                        If .dKikanDate(j) <> #12:00:00 AM# Then
+                            dgvKikanKeisan(k * 2 + 1, i).Value = GetWareki(.dKikanDate(j))
+                        Else
+                            dgvKikanKeisan(k * 2 + 1, i).Value = ""
+                        End If
+                    Next
+                    txtGoukei(k, 0).Text = .sKikanGokeiY(k)
+                    txtGoukei(k, 1).Text = .sKikanGokeiM(k)
+                Next
+                cboSennin.Text = .sSenninName
+                cboHosaZaiName.Text = .sHosaZaiName
+                cboHosaRouName.Text = .sHosaRouName
+                cboHosaGyoName.Text = .sHosaGyoName
+            End With
+
+            '申請区分・許可業種は１ページ目と共通
+            lblShinsei.Visible = (CurrentPage > 1)
+            lblGyosyu.Visible = (CurrentPage > 1)
+
+            bShow = False
+            Cursor.Current = Cursors.Default
+        Catch ex As Exception
+            bShow = False
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+    '画面の内容を現在のページのデータに戻す（ページを替える前と保存の前）
+    Private Sub SaveCurrentPageData()
+        Dim i, j, k As Integer
+        Dim txtGoukei(,) As TextBox = GetGoukeiText()
+
+        Try
+            Cursor.Current = Cursors.WaitCursor
+            dgvKikanKeisan.EndEdit()
+
+            With CheckListPageData(CurrentPage - 1)
+                .sKeikanName = cboKeikan.Text
+                For k = 0 To MaxColNum \ 2 - 1
+                    For i = 0 To dgvKikanKeisan.Rows.Count - 1
+                        j = k * dgvKikanKeisan.Rows.Count + i
+                        .sKikanGyosyu(j) = CStr(dgvKikanKeisan(k * 2, i).Value)
+                        If IsDate2(dgvKikanKeisan(k * 2 + 1, i).Value) Then
+                            .dKikanDate(j) = CDate2(dgvKikanKeisan(k * 2 + 1, i).Value)
+                        Else
+                            .dKikanDate(j) = Nothing
+                        End If
+                    Next
+                    .sKikanGokeiY(k) = txtGoukei(k, 0).Text
+                    .sKikanGokeiM(k) = txtGoukei(k, 1).Text
+                Next
+                .sSenninName = cboSennin.Text
+                .sHosaZaiName = cboHosaZaiName.Text
+                .sHosaRouName = cboHosaRouName.Text
+                .sHosaGyoName = cboHosaGyoName.Text
+            End With
+
+            Cursor.Current = Cursors.Default
+        Catch ex As Exception
+            Cursor.Current = Cursors.Default
+        End Try
+    End Sub
+
+#End Region
+
+#Region " 期間計算グリッド"
+
+    '日付の列は編集前の値を取っておく
+    Private Sub dgvKikanKeisan_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvKikanKeisan.CellBeginEdit
+        If dgvKikanKeisan.Columns(e.ColumnIndex).Name = CStr(KikanKeisanColCode.colDate) Then
+            sOldDate = CStr(dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value)
+        End If
+    End Sub
+
+    '日付の列はダブルクリックで日付入力画面
+    Private Sub dgvKikanKeisan_CellDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKikanKeisan.CellDoubleClick
+        Try
+            If e.RowIndex < 0 OrElse dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colDate) Then Exit Sub
+            dgvKikanKeisan.EndEdit()
+            With dgvKikanKeisan(e.ColumnIndex, e.RowIndex)
+                .Value = mdlInputDate.SelectDate(CStr(.Value), 0, 0, 0, False)
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '日付の列は和暦に直す（日付にならない入力は元に戻す）
+    Private Sub dgvKikanKeisan_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKikanKeisan.CellEndEdit
+        Try
+            If dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colDate) Then Exit Sub
+            With dgvKikanKeisan(e.ColumnIndex, e.RowIndex)
+                If Len(CStr(.Value)) > 0 Then
+                    .Value = ChangeJpDate(CStr(.Value))
+                    If Len(CStr(.Value)) = 0 Then .Value = sOldDate
+                End If
+            End With
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvKikanKeisan_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKikanKeisan.CellEnter
+        If dgvKikanKeisan.Columns(e.ColumnIndex).Name = CStr(KikanKeisanColCode.colDate) Then
+            dgvKikanKeisan.ImeMode = Windows.Forms.ImeMode.Off
+        Else
+            dgvKikanKeisan.ImeMode = Windows.Forms.ImeMode.Disable
+        End If
+    End Sub
+
+    Private Sub dgvKikanKeisan_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKikanKeisan.CellValueChanged
+        If bLoad = False And bShow = False Then bEdit = True
+    End Sub
+
+    '業種は選んだときに確定する
+    Private Sub dgvKikanKeisan_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvKikanKeisan.EditingControlShowing
+        If TypeOf e.Control Is ComboBox Then
+            Dim cbo As ComboBox = CType(e.Control, ComboBox)
+            RemoveHandler cbo.SelectionChangeCommitted, AddressOf dgvComboBox_SelectionChangeCommitted
+            AddHandler cbo.SelectionChangeCommitted, AddressOf dgvComboBox_SelectionChangeCommitted
+        End If
+    End Sub
+
+    Private Sub dgvComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+        dgvKikanKeisan.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    'Delete・BackSpace で選択セルを消す
+    Private Sub dgvKikanKeisan_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvKikanKeisan.KeyDown
+        If e.KeyCode = Keys.Delete OrElse e.KeyCode = Keys.Back Then
+            dgvDelete()
+            e.Handled = True
+        End If
+    End Sub
+
+    Private Sub dgvKikanKeisan_Leave(ByVal sender As Object, ByVal e As EventArgs) Handles dgvKikanKeisan.Leave
+        Try
+            If dgvKikanKeisan.CurrentCell IsNot Nothing Then
+                dgvKikanKeisan.EndEdit()
+                dgvKikanKeisan.CurrentCell = Nothing
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub dgvKikanKeisan_SelectionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvKikanKeisan.SelectionChanged
+        Call DispCell(dgvKikanKeisan, False, False)
+    End Sub
+
+    '合計年数の欄を列の組ごとに罫線で囲む
+    Private Sub pnlKikanKeisan_Paint(ByVal sender As Object, ByVal e As PaintEventArgs) Handles pnlKikanKeisan.Paint
+        Try
+            Dim x As Integer = 0
+            Dim y As Integer = dgvKikanKeisan.Bottom
+            Dim h As Integer = pnlKikanKeisan.Height - y - 1
+            For i As Integer = 0 To dgvKikanKeisan.Columns.Count - 2 Step 2
+                Dim w As Integer = dgvKikanKeisan.Columns(i).Width + dgvKikanKeisan.Columns(i + 1).Width
+                e.Graphics.DrawRectangle(Pens.Black, x, y, w - 1, h)
+                x = x + w
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+#End Region
+
 #Region "ページレイアウト変更"
 
     Private Sub mnuViewTopPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuViewTopPage.Click, tlbBtnViewTopPage.Click

@@ -326,7 +326,232 @@ Partial Public Class frmCheckListSizuoka
 		End Select
 		
 		' Runs after the Select, so the caption and dialog title follow the mode chosen above.
-		Me.Text = lblTitle.Text
+		Me.Text = lblTitle.Text & mdlInputShinseisha.GetFileInfoString()
 		sDlgTitle = lblTitle.Text
+	End Sub
+	
+	'パラメータで渡したカラムコード配列(iColCode)を内部カラムコード配列にコピーする
+	Public Sub GetColCode(ByVal iColCode() As Integer, ByVal count As Integer)
+		Dim i As Integer
+		Try
+			MaxColNum = count
+			ReDim ColCode(MaxColNum)		'確保する配列数を設定
+			
+			For i = 0 To MaxColNum - 1
+				ColCode(i) = iColCode(i)
+			Next
+		Catch ex As Exception
+		End Try
+	End Sub
+	
+	'共通メニューの初期化
+	Private Sub InitMnu()
+		Try
+			With frmIcon.imglstMain256
+				mnuFileSave.Image = .Images("IDM_MNUFILEOVWRITE")
+				mnuFilePrint.Image = .Images("IDM_MNUFILEPRINT")
+				mnuFilePreview.Image = .Images("IDM_MNUFILEPREV")
+				mnuFileExit.Image = .Images("IDM_MNUFILEEXIT")
+				
+				mnuEditCut.Image = .Images("IDM_MNUEDITCUT")
+				mnuEditCopy.Image = .Images("IDM_MNUEDITCOPY")
+				mnuEditPaste.Image = .Images("IDM_MNUEDITPASTE")
+				mnuEditDelete.Image = .Images("IDM_MNUEDITDEL")
+				
+				mnuPEditInsertPage.Image = .Images("IDM_MNUINSPAGE")
+				mnuPEditAddPage.Image = .Images("IDM_MNUINSADDPAGE")
+				mnuPEditDeletePage.Image = .Images("IDM_MNUEDITPAGEDEL")
+				
+				mnuViewTopPage.Image = .Images("IDM_MNUVIEWTOP")
+				mnuViewPrevPage.Image = .Images("IDM_MNUVIEWPREV")
+				mnuViewNextPage.Image = .Images("IDM_MNUVIEWNEXT")
+				mnuViewLastPage.Image = .Images("IDM_MNUVIEWLAST")
+			End With
+		Catch ex As Exception
+		End Try
+	End Sub
+	
+	'共通ツールバーの初期化
+	Private Sub InitTlb()
+		Try
+			With frmIcon.imglstMain256
+				tlbBtnExit.Image = .Images("IDM_MNUFILEEXIT")
+				tlbBtnSave.Image = .Images("IDM_MNUFILEOVWRITE")
+				tlbBtnPrint.Image = .Images("IDM_MNUFILEPRINT")
+				tlbBtnPreview.Image = .Images("IDM_MNUFILEPREV")
+				
+				tlbBtnCut.Image = .Images("IDM_MNUEDITCUT")
+				tlbBtnCopy.Image = .Images("IDM_MNUEDITCOPY")
+				tlbBtnPaste.Image = .Images("IDM_MNUEDITPASTE")
+				tlbBtnDelete.Image = .Images("IDM_MNUEDITDEL")
+				
+				tlbBtnViewTopPage.Image = .Images("IDM_MNUVIEWTOP")
+				tlbBtnViewPrevPage.Image = .Images("IDM_MNUVIEWPREV")
+				tlbBtnViewNextPage.Image = .Images("IDM_MNUVIEWNEXT")
+				tlbBtnViewLastPage.Image = .Images("IDM_MNUVIEWLAST")
+				
+				tlbBtnInsertPage.Image = .Images("IDM_MNUINSPAGE")
+				tlbBtnAddPage.Image = .Images("IDM_MNUINSADDPAGE")
+				tlbBtnDeletePage.Image = .Images("IDM_MNUEDITPAGEDEL")
+			End With
+		Catch ex As Exception
+		End Try
+	End Sub
+	
+	'コンテキストメニューの初期化
+	Private Sub InitContMnu()
+		Try
+			With frmIcon.imglstMain256
+				contMnuCut.Image = .Images("IDM_MNUEDITCUT")
+				contMnuCopy.Image = .Images("IDM_MNUEDITCOPY")
+				contMnuPaste.Image = .Images("IDM_MNUEDITPASTE")
+				contMnuDelete.Image = .Images("IDM_MNUEDITDEL")
+			End With
+		Catch ex As Exception
+		End Try
+	End Sub
+	
+	'シートパネルを初期化する
+	Private Sub InitPnlSheet()
+		pnlBase.Dock = DockStyle.Fill				'ベースパネルをフォームサイズに合わせる
+		Me.WindowState = FormWindowState.Maximized
+		pnlBase.AutoScroll = False
+		
+		With pnlSheet
+			If pnlBase.Width > .Width + 40 Then		'ベースが大きい時水平中央に
+				.Left = (pnlBase.Width - .Width) \ 2
+			Else
+				.Left = 20
+			End If
+			If pnlBase.Height > .Height + 40 Then	'垂直中央に
+				.Top = (pnlBase.Height - .Height) \ 2
+			Else
+				.Top = 20
+			End If
+			If .Left > 20 And .Top = 20 Then .Left = .Left - 8
+			If .Left = 20 And .Top > 20 Then .Top = .Top - 8
+			If .Left = 20 And .Top = 20 Then
+				.Left = 10
+				.Top = 10
+			End If
+			pnlShadow.Size = .Size
+			pnlShadow.Left = .Left + 10
+			pnlShadow.Top = .Top + 10
+		End With
+		'タイトルを設定
+		With lblTitle
+			.Text = sDlgTitle
+			If pnlSheet.Width > .Width Then
+				.Left = (pnlSheet.Width - .Width) \ 2
+			Else
+				.Left = 20
+			End If
+			.Top = 25
+			pnlTitleBack.SetBounds(.Left + 5, .Top + 5, .Width, .Height)
+		End With
+		
+		pnlBase.AutoScroll = True
+	End Sub
+	
+	'期間計算グリッドの初期化：業種（コンボ）と日付の列の組を ColCode の順に並べ、KikanRow を組の数で割った行を置く
+	Private Sub InitDgvKikanKeisan()
+		Dim i As Integer
+		Dim col As DataGridViewColumn
+		Dim dGyoshu As DataTable
+		Dim g As Graphics
+		
+		Try
+			Cursor.Current = Cursors.WaitCursor
+			
+			'業種コードと略称（0 は空欄）
+			dGyoshu = New DataTable("Gyoshu")
+			dGyoshu.Columns.Add("Display", GetType(System.String))
+			dGyoshu.Columns.Add("Value", GetType(System.Int32))
+			For i = 0 To 30
+				dGyoshu.Rows.Add(New Object() {GetGyoshuNameShort(i), i})
+			Next
+			
+			With dgvKikanKeisan
+				.AutoGenerateColumns = False
+				.ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+				.RowHeadersVisible = False
+				.EnableHeadersVisualStyles = False
+				.GridColor = Color.Black
+				.ColumnHeadersBorderStyle = DataGridViewHeaderBorderStyle.Single
+				.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
+				.ScrollBars = ScrollBars.None
+				
+				For i = 0 To MaxColNum - 1
+					If ColCode(i) = KikanKeisanColCode.colGyosyu Then
+						Dim cboCol As New DataGridViewComboBoxColumn
+						cboCol.DataSource = dGyoshu
+						cboCol.ValueMember = "Value"
+						cboCol.DisplayMember = "Display"
+						cboCol.ValueType = GetType(System.Int32)
+						cboCol.DisplayStyleForCurrentCellOnly = True
+						col = cboCol
+					Else
+						col = New DataGridViewTextBoxColumn
+					End If
+					col.Name = CStr(ColCode(i))
+					col.HeaderText = GetKikanColName(ColCode(i))
+					col.Width = GetKikanColWidth(ColCode(i))
+					col.SortMode = DataGridViewColumnSortMode.NotSortable
+					col.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+					.Columns.Add(col)
+					.Columns(.Columns.Count - 1).Resizable = DataGridViewTriState.False
+				Next
+				
+				.Rows.Add(KikanRow \ (MaxColNum \ 2))
+				
+				'セルのサイズを解像度に合わせる
+				g = CreateGraphics()
+				.RowTemplate.Height = CInt(.RowTemplate.Height * (g.DpiY / 96))
+				For i = 0 To .Rows.Count - 1
+					.Rows(i).Height = CInt(.Rows(i).Height * (g.DpiY / 96))
+				Next
+				For i = 0 To .Columns.Count - 1
+					.Columns(i).Width = CInt(.Columns(i).Width * (g.DpiX / 96))
+				Next
+				g.Dispose()
+				
+				DgvWidth = 0
+				For i = 0 To .Columns.Count - 1
+					DgvWidth = DgvWidth + .Columns(i).Width
+				Next
+			End With
+			Cursor.Current = Cursors.Default
+		Catch ex As Exception
+			Cursor.Current = Cursors.Default
+		End Try
+	End Sub
+	
+	'氏名コンボボックス（職員名簿から。入力もできる）
+	Private Sub InitCboName(ByVal cbo As ComboBox, ByVal mode As Integer, Optional ByVal mode2 As Integer = -1)
+		Try
+			cbo.DropDownStyle = ComboBoxStyle.DropDown
+			cbo.Items.Clear()
+			For Each sName As String In LoadShokuinRecData(mode, mode2)
+				If Len(sName) > 0 Then cbo.Items.Add(sName)
+			Next
+		Catch ex As Exception
+		End Try
+	End Sub
+	
+	'経営業務の管理責任者
+	Private Sub InitCboKeikan()
+		InitCboName(cboKeikan, 3)
+	End Sub
+	
+	'専任技術者
+	Private Sub InitCboSennin()
+		InitCboName(cboSennin, 1)
+	End Sub
+	
+	'補佐（財務管理・労務管理・業務運営）：役員・令3条使用人
+	Private Sub InitCboHosa()
+		InitCboName(cboHosaZaiName, 2, 12)
+		InitCboName(cboHosaRouName, 2, 12)
+		InitCboName(cboHosaGyoName, 2, 12)
 	End Sub
 End Class

@@ -5,6 +5,12 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 
 Module mdlCheckListSizuoka
+	'表示モード（MakeCheckListSizuoka の SetViewMode）
+	Public Enum enumCheckListViewMode
+		ViewMode_Shinseisya = 0     '申請者用
+		ViewMode_Todokedesya = 1    '届出者用
+	End Enum
+	
 	'チェックリストシート列番号
 	Public Enum KikanKeisanColCode
 		colGyosyu = 0
