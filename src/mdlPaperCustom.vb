@@ -136,7 +136,7 @@ Module mdlPaperCustom
 			Case 6
 				MakeKanriJukoMeibo(CustID, PaperName)
 			Case 1901
-				NotYet(PaperName)
+				MakeKengyoSeiriList(CustID, PaperName)
 			Case 7
 				MakeKikaiIchiran(CustID, PrefCode, PaperName)
 			Case 10601, 2601, 2701, 3301, 3303, 3601
@@ -171,7 +171,7 @@ Module mdlPaperCustom
 				If PrefCode = 21 Then PaperName = "役員等確認表"
 				MakeYakuNameIchiran(CustID, PrefCode, PaperName)
 			Case 1211
-				NotYet(PaperName)
+				MakeKeishinTeishutsuhyo(CustID, PrefCode, PaperName)
 			Case 1301, 1304
 				Dim frm As New frmBetsutojiHyoshi
 				frm.SetPrefCode = PrefCode
