@@ -117,7 +117,7 @@ Public Class StartTests
     '書類番号から書類名（写真帳票の題名に使われる番号と、無い番号）
     <Theory>
     <InlineData(10601, "建設機械の写真")>
-    <InlineData(3303, "建設機械の写真（２）")>
+    <InlineData(3303, "保有建設機械（大型ダンプ車）の写真")>
     <InlineData(9999, "")>
     Public Sub PaperNameByNumber(ByVal PaperNo As Integer, ByVal expected As String)
         Assert.Equal(expected, GetPaperName(PaperNo))
