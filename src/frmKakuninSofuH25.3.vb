@@ -163,12 +163,14 @@ Partial Public Class frmKakuninSofuH25
             With splContBase.Panel2
                 .AutoScrollPosition = New System.Drawing.Point(0, 0)
 
-                '申請日の設定
+                '申請日の設定（表示のみ、編集扱いにしない）
+                bShow = True
                 If ShuEigyoshoRec.EigyoshoData(0).dSubmitDate <> Date.MinValue Then
                     txtSubmitDate.Text = ConvertToDateFromNum(ShuEigyoshoRec.EigyoshoData(0).dSubmitDate, False, False, False)
                 Else
                     txtSubmitDate.Text = ""
                 End If
+                bShow = False
 
                 '申請日の印刷設定
                 Dim pbPrtSetting As Boolean = mdlPrtSubmitDate.LoadPrtSubmitDate(cboPrtShinseiDate, Me.CustID)
