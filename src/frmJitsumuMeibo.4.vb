@@ -408,7 +408,7 @@ Partial Public Class frmJitsumuMeibo
             Dim KeyName As String = DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS
 
             '印刷時省略表示
-            SetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER, KeyName, "JitsumuMeiboPrintEllipsis", chkPrintEllipsis.Checked, RegistryValueKind.String)
+            SetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER, KeyName, "JitsumuMeiboPrintEllipsis", CStr(chkPrintEllipsis.Checked), RegistryValueKind.String)
 
             Cursor.Current = Cursors.Default
 

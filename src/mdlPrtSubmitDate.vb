@@ -91,7 +91,7 @@ Module mdlPrtSubmitDate
             ' The index is stored as a string value. With nothing selected, -1 is written.
             SetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER,
                         DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS, "PrtShinseidate",
-                        cboBox.SelectedIndex, RegistryValueKind.String)
+                        CStr(cboBox.SelectedIndex), RegistryValueKind.String)
             SavePrtSubmitDate = True
         Catch ex As Exception
             SavePrtSubmitDate = False

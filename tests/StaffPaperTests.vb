@@ -96,7 +96,7 @@ Public Class StaffPaperTests
                                          Dim fld = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                          messages.Add(f.Text & ": " & If(fld Is Nothing, "", CStr(fld.GetValue(f))))
                                          Dim buttons = AllControls(f).OfType(Of Button)().ToList()
-                                         Dim btn = buttons.FirstOrDefault(Function(b) b.DialogResult = answer)
+                                         Dim btn = buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "").StartsWith(answer.ToString()))
                                          If btn Is Nothing Then btn = buttons.LastOrDefault()
                                          If btn IsNot Nothing Then btn.PerformClick() Else f.Close()
                                      ElseIf TypeOf f Is frmSelectShokuin Then
@@ -144,7 +144,7 @@ Public Class StaffPaperTests
     End Function
 
     Private Shared Function GridText(ByVal dgv As DataGridView, ByVal iRow As Integer, ByVal iCol As Integer) As String
-        Return CStr(dgv(CStr(iCol), iRow).Value)
+        Return CStr(dgv(CStr(iCol), iRow).Value) & ""
     End Function
 
     ' The print stand-in's log line for this paper (it runs as its own process).
@@ -190,6 +190,326 @@ Public Class StaffPaperTests
                                                frm.Close()
                                            End Sub)
             Assert.Empty(msgs)
+        End Using
+    End Sub
+
+
+    ' 実務経験者名簿: the first opening takes the roster's experienced staff through the picker: 001 as イ with
+    ' school and major from the staff record, 002 as ロ, experience-only staff by their trade; the
+    ' months in office follow the period; the rows and the print-ellipsis setting come back on reopening.
+    <Fact>
+    Public Sub JitsumuMeiboTakesExperiencedStaffAndReopens()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim msgs = OpenPaperWith(4500, 45, Sub(f)
+                                                   Dim frm = CType(f, frmJitsumuMeibo)
+                                                   Dim dgv = frm.dgvJitsumuMeiboData
+                                                   Assert.Equal({"山田　太郎", "鈴木　花子", "田中　三郎"}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 0)))
+                                                   Assert.Equal({"ロ", "イ", ""}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 3)))
+                                                   Assert.Equal({"土", "電", "大"}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 2)))
+                                                   Assert.Equal("鈴木工業高校 土木科", GridText(dgv, 1, 4))
+                                                   dgv("6", 0).Value = "R05/04"
+                                                   dgv("7", 0).Value = "R06/03"
+                                                   Assert.Equal("12", GridText(dgv, 0, 8))
+                                                   frm.chkPrintEllipsis.Checked = False
+                                                   frm.tlbBtnSave.PerformClick()
+                                                   PrintAndClose(frm, frm.tlbBtnPreview)
+                                               End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*実務経験者名簿*#*実務経験者名簿*#0#0", WaitPrintLog(env))
+
+            Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS, True)
+                Assert.Equal("False", key.GetValue(REGKEY_JITSUMUMEIBO_PRINTELLIPSIS))
+            End Using
+            msgs = OpenPaperWith(4500, 45, Sub(f)
+                                               Dim frm = CType(f, frmJitsumuMeibo)
+                                               Assert.Equal("山田　太郎", GridText(frm.dgvJitsumuMeiboData, 0, 0))
+                                               Assert.Equal("R05/04", GridText(frm.dgvJitsumuMeiboData, 0, 6))
+                                               Assert.Equal("12", GridText(frm.dgvJitsumuMeiboData, 0, 8))
+                                               Assert.Equal("", GridText(frm.dgvJitsumuMeiboData, 3, 0))
+                                               Assert.False(frm.chkPrintEllipsis.Checked)
+                                               frm.Close()
+                                           End Sub)
+            Assert.Empty(msgs)
+            Using key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS, True)
+                key.DeleteValue(REGKEY_JITSUMUMEIBO_PRINTELLIPSIS, False)
+            End Using
+        End Using
+    End Sub
+
+    ' The months in office (在籍期間の月数) count both end months, across an era change too, and stay blank
+    ' while either end is missing or the period runs backwards.
+    <Theory>
+    <InlineData("R05/04", "R06/03", "12")>
+    <InlineData("H31/04", "R01/05", "2")>
+    <InlineData("R05/04", "R05/04", "1")>
+    <InlineData("R05/04", "", "")>
+    <InlineData("R06/03", "R05/04", "")>
+    Public Sub MonthsInOfficeCountTheWholePeriod(ByVal sFrom As String, ByVal sTo As String, ByVal expected As String)
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMeibo)
+                                        frm.dgvJitsumuMeiboData("7", 0).Value = sTo
+                                        frm.dgvJitsumuMeiboData("6", 0).Value = sFrom
+                                        Assert.Equal(expected, GridText(frm.dgvJitsumuMeiboData, 0, 8))
+                                        frm.tlbBtnSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
+    ' 実務経験による主任技術者の届出書: a page's entries are saved and come back on reopening.
+    <Fact>
+    Public Sub JitsumuSyuninPageIsSavedAndReopened()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim msgs = OpenPaperWith(1902, 19, Sub(f)
+                                                   Dim frm = CType(f, frmJitsumuSyunin)
+                                                   frm.cboKubun.SelectedIndex = 2
+                                                   frm.cboName1.Text = "山田　太郎"
+                                                   frm.txtBirthday1.Text = "S45/04/01"
+                                                   frm.tlbBtnSave.PerformClick()
+                                                   PrintAndClose(frm, frm.tlbBtnPrint)
+                                               End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*実務経験による主任技術者の届出書*#*実務経験による主任技術者の届出書*#1#0", WaitPrintLog(env))
+            OpenPaperWith(1902, 19, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuSyunin)
+                                        Assert.Equal(2, frm.cboKubun.SelectedIndex)
+                                        Assert.Equal("山田　太郎", frm.cboName1.Text)
+                                        Assert.Equal(New Date(1970, 4, 1), CDate2(frm.txtBirthday1.Text))
+                                        frm.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
+    ' 001及び002資格の技術職員名簿一覧表: the first opening lists the roster's 001/002/099 engineers with their
+    ' roster page and number, school, trade and qualification codes; a typed remark is saved and comes back.
+    <Fact>
+    Public Sub GijutsuShokuinIchiranListsQualifiedEngineersAndReopens()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim msgs = OpenPaperWith(10302, 103, Sub(f)
+                                                     Dim frm = CType(f, frmGijutsuShokuinIchiran)
+                                                     Dim dgv = frm.dgvGijutsuShokuinData
+                                                     Assert.Equal({"山田　太郎", "鈴木　花子", ""}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 2)))
+                                                     Assert.Equal({"1", "1", "1", "2"}, {GridText(dgv, 0, 0), GridText(dgv, 0, 1), GridText(dgv, 1, 0), GridText(dgv, 1, 1)})
+                                                     Assert.Equal({"01", "002", "08", "001"}, {GridText(dgv, 0, 8), GridText(dgv, 0, 9), GridText(dgv, 1, 8), GridText(dgv, 1, 9)})
+                                                     Assert.Equal("山田工業高校 土木科", GridText(dgv, 0, 4))
+                                                     dgv("14", 0).Value = "備考あり"
+                                                     dgv("6", 1).Value = "1"
+                                                     frm.tlbBtnSave.PerformClick()
+                                                     PrintAndClose(frm, frm.tlbBtnPrint)
+                                                 End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*技術職員名簿一覧表*#*技術職員名簿一覧表*#1#1", WaitPrintLog(env))
+            OpenPaperWith(10302, 103, Sub(f)
+                                          Dim frm = CType(f, frmGijutsuShokuinIchiran)
+                                          Assert.Equal("備考あり", GridText(frm.dgvGijutsuShokuinData, 0, 14))
+                                          Assert.Equal("1", GridText(frm.dgvGijutsuShokuinData, 1, 6))
+                                          Assert.Equal("2", GridText(frm.dgvGijutsuShokuinData, 0, 6))
+                                          Assert.Equal("サンプル建設株式会社", frm.txtCorpName.Text)
+                                          frm.Close()
+                                      End Sub)
+        End Using
+    End Sub
+
+
+    ' １級監理受講者名簿: the first opening lists the roster's engineers with 講習受講 1 who have been in office
+    ' three months at the review date (渡辺, hired two months before, is left out), with the age at the
+    ' review date and the certificate number. When the yearly update is pending, the update dialog
+    ' replaces the list from the roster, or keeps it and marks the update handled.
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub KanriJukoMeiboListsCourseTakersAndTheUpdateDialogReplacesOrKeeps(ByVal bReplace As Boolean)
+        Using env As New TestEnv()
+            SetWorkFile()
+            SetRosterPerson(4, "渡辺", "四郎", "ワタナベ シロウ", "1985/05/05", {"002"}, {"1"}, {"1"})
+            ShokuinRec = ShokuinRec.Concat({NewShokuin("渡辺", "四郎", "1985/05/05", "2023/02/01")}).ToArray()
+            Dim msgs = OpenPaperWith(6, 0, Sub(f)
+                                               Dim frm = CType(f, frmKanriJukoMeibo)
+                                               Dim dgv = frm.dgvKanriJukoData
+                                               Assert.Equal({"山田　太郎", ""}, {GridText(dgv, 0, 3), GridText(dgv, 1, 3)})
+                                               Assert.Equal({"53", "01", "002", "1", "K1"}, {GridText(dgv, 0, 5), GridText(dgv, 0, 6), GridText(dgv, 0, 7), GridText(dgv, 0, 8), GridText(dgv, 0, 12)})
+                                               Assert.Equal({"02", "113"}, {GridText(dgv, 0, 9), GridText(dgv, 0, 10)})
+                                               Assert.Equal(30, dgv.Rows.Count)
+                                               frm.tlbBtnSave.PerformClick()
+                                               PrintAndClose(frm, frm.tlbBtnPrint)
+                                           End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*１級監理受講者名簿*#*1級監理受講者名簿*#1#1", WaitPrintLog(env))
+
+            ' A year later the roster has one more course taker and the update is pending.
+            SetRosterPerson(5, "伊藤", "五郎", "イトウ ゴロウ", "1960/10/10", {"002"}, {"9"}, {"1"})
+            OpenDBPrefCustom()
+            CNPrefCustom.Execute("UPDATE t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN SET KoshinFlag = 1")
+            CloseDBPrefCustom()
+            Dim bAsked As Boolean = False
+            OpenPaperWith(6, 0, Sub(f)
+                                    If TypeOf f Is frmKanriJukoMeiboKoshin Then
+                                        bAsked = True
+                                        If bReplace Then CType(f, frmKanriJukoMeiboKoshin).btnUpdate.PerformClick() Else CType(f, frmKanriJukoMeiboKoshin).btnNotUpdate.PerformClick()
+                                        Exit Sub
+                                    End If
+                                    Dim dgv = CType(f, frmKanriJukoMeibo).dgvKanriJukoData
+                                    Assert.Equal(If(bReplace, "伊藤　五郎", ""), GridText(dgv, 1, 3))
+                                    f.Close()
+                                End Sub)
+            Assert.True(bAsked)
+            OpenDBPrefCustom()
+            Dim rs As New ADODB.Recordset
+            rs.Open("SELECT KoshinFlag FROM t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN", CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+            Assert.Equal(If(bReplace, 1, 0), CInt(rs.Fields("KoshinFlag").Value))
+            rs.Close()
+            CloseDBPrefCustom()
+        End Using
+    End Sub
+
+    ' 技術者経歴書: the first opening lists every engineer of the roster with the staff record's school,
+    ' career and licences; the licence button opens the licence dialog, whose lines replace the licence
+    ' columns; all of it comes back on reopening.
+    <Fact>
+    Public Sub GijutsushaKeirekiTakesTheRosterAndTheLicenceDialog()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim msgs = OpenPaperWith(1, 0, Sub(f)
+                                               If TypeOf f Is frmInputLicense Then
+                                                   Dim lic = CType(f, frmInputLicense)
+                                                   Assert.Equal("１級土木施工管理技士", lic.txtLicenseName0.Text)
+                                                   lic.txtLicenseName1.Text = "監理技術者資格者証"
+                                                   lic.txtLicenseDate1.Text = "H20/04/01"
+                                                   lic.btnOK.PerformClick()
+                                                   Exit Sub
+                                               End If
+                                               Dim frm = CType(f, frmGijutsushaKeireki)
+                                               Dim dgv = frm.dgvGijutsushaKeirekiData
+                                               Assert.Equal({"山田　太郎", "鈴木　花子", "田中　三郎", ""}, Enumerable.Range(0, 4).Select(Function(r) GridText(dgv, r, 0)))
+                                               Assert.Equal({"山田工業高校", "土木科", "山田建設で施工管理", "20年", "H10/04/01"}, {GridText(dgv, 0, 2), GridText(dgv, 0, 3), GridText(dgv, 0, 5), GridText(dgv, 0, 6), GridText(dgv, 0, 8)})
+                                               Assert.True(IsNumeric(GridText(dgv, 0, 1)))
+                                               Dim tmr As New Timer With {.Interval = 300}
+                                               AddHandler tmr.Tick, Sub()
+                                                                        tmr.Stop()
+                                                                        Assert.Equal("１級土木施工管理技士" & vbCrLf & "監理技術者資格者証", GridText(dgv, 0, 7))
+                                                                        frm.tlbBtnSave.PerformClick()
+                                                                        PrintAndClose(frm, frm.tlbBtnPrint)
+                                                                    End Sub
+                                               tmr.Start()
+                                               dgv.CurrentCell = dgv("4", 0)
+                                               frm.GetType().GetMethod("dgvGijutsushaKeirekiData_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {dgv, New DataGridViewCellEventArgs(dgv.Columns("4").Index, 0)})
+                                           End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*技術者経歴書*#*技術者経歴書*#1#0", WaitPrintLog(env))
+            OpenPaperWith(1, 0, Sub(f)
+                                    Dim dgv = CType(f, frmGijutsushaKeireki).dgvGijutsushaKeirekiData
+                                    Assert.Equal("１級土木施工管理技士" & vbCrLf & "監理技術者資格者証", GridText(dgv, 0, 7))
+                                    Assert.Equal("H10/04/01" & vbCrLf & "H20/04/01", GridText(dgv, 0, 8))
+                                    f.Close()
+                                End Sub)
+        End Using
+    End Sub
+
+    ' 技術職員名簿確認: the first opening lists the roster's engineers with the hire date of their staff
+    ' record; the typed validity periods are saved and come back.
+    <Fact>
+    Public Sub GmeiboKakuninTakesHireDatesAndReopens()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim msgs = OpenPaperWith(2, 0, Sub(f)
+                                               Dim frm = CType(f, frmGmeiboKakunin)
+                                               Dim dgv = frm.dgvGmeiboKakuninData
+                                               Assert.Equal({"山田　太郎", "鈴木　花子", "田中　三郎"}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 0)))
+                                               Assert.Equal(New Date(2000, 4, 1), CDate2(GridText(dgv, 0, 1)))
+                                               dgv("2", 0).Value = "R04/04/01"
+                                               dgv("3", 0).Value = "R09/03/31"
+                                               frm.tlbBtnSave.PerformClick()
+                                               PrintAndClose(frm, frm.tlbBtnPrint)
+                                           End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*技術職員名簿確認*#*技術職員名簿確認*#1#0", WaitPrintLog(env))
+            OpenPaperWith(2, 0, Sub(f)
+                                    Dim dgv = CType(f, frmGmeiboKakunin).dgvGmeiboKakuninData
+                                    Assert.Equal({"R04/04/01", "R09/03/31", ""}, {GridText(dgv, 0, 2), GridText(dgv, 0, 3), GridText(dgv, 3, 0)})
+                                    f.Close()
+                                End Sub)
+        End Using
+    End Sub
+
+    ' 役員等の氏名一覧: the first opening lists the staff records marked as officers with kana, birthday and
+    ' sex; the rows are saved and come back.
+    <Fact>
+    Public Sub ShokaiIchiranTakesOfficersAndReopens()
+        Using env As New TestEnv()
+            SetWorkFile()
+            ShokuinRec(0).Namae(2) = "ヤマダ"
+            ShokuinRec(0).Namae(3) = "タロウ"
+            ShokuinRec(1).Bunrui(12) = "○"
+            ShokuinRec(2).Bunrui(2) = "○"
+            ShokuinRec(2).Bunrui(9) = "○"   '省略した役員
+            Dim msgs = OpenPaperWith(1001, 10, Sub(f)
+                                                   Dim frm = CType(f, frmShokaiIchiran)
+                                                   Dim dgv = frm.dgvShokaiIchiranData
+                                                   Assert.Equal({"山田　太郎", "ヤマダ タロウ", "男", "鈴木　花子", "女", ""}, {GridText(dgv, 0, 0), GridText(dgv, 0, 1), GridText(dgv, 0, 3), GridText(dgv, 1, 0), GridText(dgv, 1, 3), GridText(dgv, 2, 0)})
+                                                   frm.tlbBtnSave.PerformClick()
+                                                   PrintAndClose(frm, frm.tlbBtnPreview)
+                                               End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("0#*役員等の氏名一覧*#*役員等の氏名一覧*#0#0", WaitPrintLog(env))
+            OpenPaperWith(1001, 10, Sub(f)
+                                        Dim dgv = CType(f, frmShokaiIchiran).dgvShokaiIchiranData
+                                        Assert.Equal(New Date(1970, 4, 1), CDate2(GridText(dgv, 0, 2)))
+                                        Assert.Equal("女", GridText(dgv, 1, 3))
+                                        f.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
+    ' ---- the rules the papers rest on ----
+
+    ' The roster pickers: the qualification codes each paper asks for, experience trades where the paper
+    ' counts them, never a person deleted from the roster; Nothing takes everyone.
+    <Theory>
+    <InlineData("002,099", False, "山田　太郎")>
+    <InlineData("001,002", True, "山田　太郎,鈴木　花子,田中　三郎")>
+    <InlineData("001,002,099", False, "山田　太郎,鈴木　花子")>
+    <InlineData("", False, "山田　太郎,鈴木　花子,田中　三郎")>
+    Public Sub RosterPickersTakeTheirQualificationsAndSkipTheDeleted(ByVal sCodes As String, ByVal bKeiken As Boolean, ByVal sExpected As String)
+        SetWorkFile()
+        Dim rec = GetGMeiboShokuinRec(If(sCodes = "", Nothing, Split(sCodes, ",")), bKeiken)
+        ' The last element is the picker's spare slot.
+        Assert.Equal(Split(sExpected, ","), rec.Take(rec.Length - 1).Select(Function(r) r.sName))
+        Assert.Equal("ヤマダ　タロウ", rec(0).sFurigana)
+    End Sub
+
+    ' 申立書 pages: a row inserted into a full page pushes its last row onto a new page of the same
+    ' engineer; both pages are saved and the second shows the pushed row after reopening.
+    <Fact>
+    Public Sub JitsumuMoshitateRowInsertFlowsOntoANewPageOfTheSameEngineer()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(2702, 27, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMoshitate)
+                                        Dim dgv = frm.dgvJitsumuKeikenData
+                                        For r As Integer = 0 To 9
+                                            dgv("9", r).Value = "会社" & CStr(r + 1)
+                                        Next
+                                        dgv.CurrentCell = dgv("9", 0)
+                                        frm.tlbBtnInsertRow.PerformClick()
+                                        Assert.Equal("", GridText(dgv, 0, 9))
+                                        Assert.Equal("会社9", GridText(dgv, 9, 9))
+                                        Assert.EndsWith("（1ページ/2ページ）", frm.lblTitle.Text)
+                                        frm.tlbBtnSave.PerformClick()
+                                        frm.Close()
+                                    End Sub, DialogResult.OK)
+            OpenPaperWith(2702, 27, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMoshitate)
+                                        frm.tlbBtnViewNextPage.PerformClick()
+                                        Assert.Equal("山田　太郎", frm.cboName.Text)
+                                        Assert.Equal("会社10", GridText(frm.dgvJitsumuKeikenData, 0, 9))
+                                        Assert.Equal("", GridText(frm.dgvJitsumuKeikenData, 1, 9))
+                                        frm.Close()
+                                    End Sub)
         End Using
     End Sub
 
