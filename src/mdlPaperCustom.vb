@@ -37,7 +37,7 @@ Module mdlPaperCustom
 		NewPaper(2601, "26", "建設機械の写真"),
 		NewPaper(2701, "27", "建設機械の写真"),
 		NewPaper(3301, "33", "建設機械の写真"),
-		NewPaper(3303, "33", "建設機械の写真（２）"),
+		NewPaper(3303, "33", "保有建設機械（大型ダンプ車）の写真"),
 		NewPaper(3601, "36", "建設機械の写真"),
 		NewPaper(1201, "12", "建設業許可証明書"),
 		NewPaper(4201, "42", "建設業許可証明書交付願"),
@@ -99,25 +99,25 @@ Module mdlPaperCustom
 		Dim PaperName As String = GetPaperName(PaperNo)
 		Select Case PaperNo
 			Case 1206
-				NotYet(PaperName)
+				MakeBuppinGyomuKeireki(CustID, PaperName, BUPPIN)
 			Case 1207
-				NotYet(PaperName)
+				MakeBuppinGyomuKeireki(CustID, PaperName, GYOMU)
 			Case 2201
 				NotYet(PaperName)
 			Case 2202
 				NotYet(PaperName)
 			Case 1401
-				NotYet(PaperName)
+				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1402
-				NotYet(PaperName)
+				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1
 				MakeGijutsushaKeirekisho(CustID, PaperName)
 			Case 2
 				MakeGmeiboKakunin(CustID, PaperName)
 			Case 10501
-				NotYet(PaperName)
+				MakeISOIchiran(CustID, PrefCode, PaperName, ISO9001)
 			Case 10502
-				NotYet(PaperName)
+				MakeISOIchiran(CustID, PrefCode, PaperName, ISO14001)
 			Case 4500
 				MakeJitumuMeibo(CustID, PaperName)
 			Case 2702
@@ -136,39 +136,42 @@ Module mdlPaperCustom
 			Case 6
 				MakeKanriJukoMeibo(CustID, PaperName)
 			Case 1901
-				NotYet(PaperName)
+				MakeKengyoSeiriList(CustID, PaperName)
 			Case 7
-				NotYet(PaperName)
+				MakeKikaiIchiran(CustID, PrefCode, PaperName)
 			Case 10601, 2601, 2701, 3301, 3303, 3601
-				NotYet(PaperName)
+				MakeKikaiShashin(CustID, PrefCode, PaperName, If(PaperNo = 3303, 1, 0))
 			Case 1201
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 4201
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 8
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 1208
-				NotYet(PaperName)
+				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeKeikan)
 			Case 1209
-				NotYet(PaperName)
+				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeRei3)
 			Case 1210
-				NotYet(PaperName)
+				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeSennin)
 			Case 1205
-				NotYet(PaperName)
+				MakeSenninRyakureki(CustID, PaperName)
 			Case 4200
-				NotYet(PaperName)
+				MakeShiyoninRyakureki(CustID, PaperName)
 			Case 1001
 				MakeShokaiIchiran(CustID, PaperName)
 			Case 2001
-				NotYet(PaperName)
+				MakeSonotaShokuinHyo(CustID, PaperName)
 			Case 10602
-				NotYet(PaperName)
+				MakeTeiseiTodokede_Garvitra(CustID, PaperName)
 			Case 2703
-				NotYet(PaperName)
+				MakeTeiseiTodokedesho(CustID, PaperName)
 			Case 1101
-				NotYet(PaperName)
+				'印刷様式の名前（14:氏名記入用紙、21:確認表）
+				If PrefCode = 14 Then PaperName = "役員等の氏名記入用紙"
+				If PrefCode = 21 Then PaperName = "役員等確認表"
+				MakeYakuNameIchiran(CustID, PrefCode, PaperName)
 			Case 1211
-				NotYet(PaperName)
+				MakeKeishinTeishutsuhyo(CustID, PrefCode, PaperName)
 			Case 1301, 1304
 				Dim frm As New frmBetsutojiHyoshi
 				frm.SetPrefCode = PrefCode
@@ -203,23 +206,80 @@ Module mdlPaperCustom
 			Case 2706
 				ShowPaper(New frmKessanHenkoOsaka, PaperName, CustID)
 			Case 2803
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2707
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshiOsaka
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2708
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshi_Etsuranhuka
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 3302
-				NotYet(PaperName)
-			Case 2804, 2801
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShinseiHenkoHyoshi
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.SetPrefCode = PrefCode
+					.ShowDialog()
+					.Dispose()
+				End With
+			Case 2804
+				Dim frm As New frmKyokaShomeiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
+			Case 2801
+				Dim frm As New frmShomeiNegaiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 4202
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiNagasaki
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2904
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiNara
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 1303
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiTokyo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 10
-				NotYet(PaperName)
+				MakeShinkoTekiyo(CustID, PrefCode, PaperName)
 		End Select
 	End Sub
 
