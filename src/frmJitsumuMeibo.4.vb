@@ -457,17 +457,7 @@ Partial Public Class frmJitsumuMeibo
     ''' </summary>
     ''' <returns>最終行(1スタート)、入力がなければ 0</returns>
     Private Function GetLastInputRow() As Integer
-        Try
-            For i As Integer = dgvJitsumuMeiboData.Rows.Count - 1 To 0 Step -1
-                For j As Integer = 0 To dgvJitsumuMeiboData.Columns.Count - 1
-                    If (Not dgvJitsumuMeiboData.Item(j, i).Value Is Nothing) AndAlso dgvJitsumuMeiboData.Item(j, i).Value.ToString.Length > 0 Then
-                        Return i + 1
-                    End If
-                Next
-            Next
-        Catch ex As Exception
-        End Try
-        Return 0
+        Return GetListLastInputRow(dgvJitsumuMeiboData)
     End Function
 
     ''' <summary>
