@@ -39,8 +39,6 @@ Partial Public Class frmKakuninSofuH25
         Try
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-            ' The form stays hidden until loading finishes; the wait form is shown in its place.
-            Me.Visible = False
 
             'データ読込中メッセージフォーム表示
             Dim fWait As New frmWait
@@ -138,7 +136,6 @@ Partial Public Class frmKakuninSofuH25
             End If
 
             bLoad = False
-            Me.Visible = True
 
             '従たる営業所が無い場合は自社情報から入力
             If lstJuEigyosho.Items.Count <= 0 Then
@@ -166,12 +163,14 @@ Partial Public Class frmKakuninSofuH25
             With splContBase.Panel2
                 .AutoScrollPosition = New System.Drawing.Point(0, 0)
 
-                '申請日の設定
+                '申請日の設定（表示のみ、編集扱いにしない）
+                bShow = True
                 If ShuEigyoshoRec.EigyoshoData(0).dSubmitDate <> Date.MinValue Then
                     txtSubmitDate.Text = ConvertToDateFromNum(ShuEigyoshoRec.EigyoshoData(0).dSubmitDate, False, False, False)
                 Else
                     txtSubmitDate.Text = ""
                 End If
+                bShow = False
 
                 '申請日の印刷設定
                 Dim pbPrtSetting As Boolean = mdlPrtSubmitDate.LoadPrtSubmitDate(cboPrtShinseiDate, Me.CustID)
