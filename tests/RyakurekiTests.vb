@@ -37,6 +37,8 @@ Public Class RyakurekiTests
         ss(0).Sot.Initialize()
         ss(0).Sot.Ken(0) = 1
         ss(0).Sot.Ken(1) = 0
+        ' No 技術職員名簿 (another test may have loaded one)
+        Meibo_Maxpage(0) = 0
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
