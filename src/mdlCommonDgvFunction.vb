@@ -101,24 +101,29 @@ Module mdlCommonDgvFunction
 #End Region
 
 #Region " セルの移動 "
+    ' The callers move the grid one cell themselves after these (the grid's own key handling after
+    ' KeyDown, or a re-sent arrow key after SelectionChanged), so these put the current cell one step
+    ' before the next visible, editable cell in that direction. bEditing: the grid has already moved
+    ' one cell, so the search starts from the cell it came from.
+
     'dgv の右の、表示されていて編集できるセルへ移る（行末なら次の行の先頭へ）
     Public Sub MoveCellRight(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellStep(dgv, 1)
+        MoveCellStep(dgv, 1, bEditing)
     End Sub
 
     'dgv の左の、表示されていて編集できるセルへ移る（行頭なら前の行の末尾へ）
     Public Sub MoveCellLeft(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellStep(dgv, -1)
+        MoveCellStep(dgv, -1, bEditing)
     End Sub
 
     'dgv の上の、編集できるセルへ移る
     Public Sub MoveCellAbove(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellRow(dgv, -1)
+        MoveCellRow(dgv, -1, bEditing)
     End Sub
 
     'dgv の下の、編集できるセルへ移る
     Public Sub MoveCellBelow(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellRow(dgv, 1)
+        MoveCellRow(dgv, 1, bEditing)
     End Sub
 
     '現在のセルが見えるようにスクロールする
@@ -137,12 +142,16 @@ Module mdlCommonDgvFunction
         Return dgv.Columns(iCol).Visible AndAlso dgv.Rows(iRow).Visible AndAlso Not dgv(iCol, iRow).ReadOnly
     End Function
 
-    Private Sub MoveCellStep(ByVal dgv As DataGridView, ByVal iStep As Integer)
+    Private Sub MoveCellStep(ByVal dgv As DataGridView, ByVal iStep As Integer, ByVal bEditing As Boolean)
         Try
             If dgv.CurrentCell Is Nothing Then Exit Sub
             Dim iCol As Integer = dgv.CurrentCell.ColumnIndex
             Dim iRow As Integer = dgv.CurrentCell.RowIndex
+            If bEditing AndAlso iCol - iStep >= 0 AndAlso iCol - iStep < dgv.ColumnCount Then iCol -= iStep
+            Dim iPrevCol, iPrevRow As Integer
             Do
+                iPrevCol = iCol
+                iPrevRow = iRow
                 iCol += iStep
                 If iCol >= dgv.ColumnCount Then
                     iCol = 0
@@ -153,19 +162,20 @@ Module mdlCommonDgvFunction
                 End If
                 If iRow < 0 OrElse iRow >= dgv.RowCount Then Exit Sub
             Loop Until IsCellTarget(dgv, iCol, iRow)
-            dgv.CurrentCell = dgv(iCol, iRow)
+            If dgv.CurrentCell.ColumnIndex <> iPrevCol OrElse dgv.CurrentCell.RowIndex <> iPrevRow Then dgv.CurrentCell = dgv(iPrevCol, iPrevRow)
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub MoveCellRow(ByVal dgv As DataGridView, ByVal iStep As Integer)
+    Private Sub MoveCellRow(ByVal dgv As DataGridView, ByVal iStep As Integer, ByVal bEditing As Boolean)
         Try
             If dgv.CurrentCell Is Nothing Then Exit Sub
             Dim iCol As Integer = dgv.CurrentCell.ColumnIndex
-            Dim iRow As Integer = dgv.CurrentCell.RowIndex + iStep
-            Do While iRow >= 0 AndAlso iRow < dgv.RowCount
-                If IsCellTarget(dgv, iCol, iRow) Then
-                    dgv.CurrentCell = dgv(iCol, iRow)
+            Dim iRow As Integer = dgv.CurrentCell.RowIndex
+            If bEditing AndAlso iRow - iStep >= 0 AndAlso iRow - iStep < dgv.RowCount Then iRow -= iStep
+            Do While iRow + iStep >= 0 AndAlso iRow + iStep < dgv.RowCount
+                If IsCellTarget(dgv, iCol, iRow + iStep) Then
+                    If dgv.CurrentCell.RowIndex <> iRow Then dgv.CurrentCell = dgv(iCol, iRow)
                     Exit Sub
                 End If
                 iRow += iStep
