@@ -88,7 +88,7 @@ Public Class KakuninSofuTests
                                                        f.mnuFileSave.PerformClick()
                                                        f.mnuFilePrint.PerformClick()
                                                    End Sub)
-            Assert.Equal({"主たる営業所", "東京営業所"}, names)
+            Assert.Equal({"主たる営業所", "東京営業所", "神戸営業所"}, names)
             Dim shown As New List(Of String)
             OpenAndDo(Of frmKakuninSofuH26)(4, 27, Sub(f)
                                                        shown.Add(f.txtSubmitDate.Text & "|" & f.txtAccepteDate.Text & "|" & f.chkShu0.Checked & "|" & f.chkShu1.Checked)
@@ -96,7 +96,7 @@ Public Class KakuninSofuTests
                                                            shown.Add(CStr(r.Cells(1).Value) & "|" & CStr(r.Cells(5).Value))
                                                        Next
                                                    End Sub)
-            Assert.Equal({"令和06年07月01日|令和06年07月05日|False|True", "主たる営業所|False", "東京営業所|True"}, shown)
+            Assert.Equal({"令和06年07月01日|令和06年07月05日|False|True", "主たる営業所|False", "東京営業所|True", "神戸営業所|False"}, shown)
             Assert.Equal("0#*許可申請書*確認資料*#*建設業許可*確認資料*#1#1" & vbLf, PrintLog(env).Replace(vbCrLf, vbLf))
         End Using
     End Sub
@@ -115,7 +115,7 @@ Public Class KakuninSofuTests
                                                         f.mnuFilePrint.PerformClick()
                                                     End Sub)
             OpenAndDo(Of frmKakuninSofuH25)(3, 109, Sub(f) shown.Add(f.cboSekininshaName.Text & "|" & f.txtSekininshaBirthday.Text))
-            Assert.Equal({"本店|大阪府知事許可|123456|登記簿謄本等", "東京営業所", "見本　太郎|昭和35年05月10日"}, shown)
+            Assert.Equal({"本店|大阪府知事許可|123456|登記簿謄本等", "東京営業所,神戸営業所", "見本　太郎|昭和35年05月10日"}, shown)
             Assert.Contains("*許可申請書*確認資料*#*建設業許可*確認資料*#1#1", PrintLog(env))
         End Using
     End Sub
@@ -134,7 +134,7 @@ Public Class KakuninSofuTests
                                                     f.mnuFilePrint.PerformClick()
                                                 End Sub)
             OpenAndDo(Of frmKakuninSofu)(5, 27, Sub(f) shown.Add(f.txtAcceptDate.Text & "|" & f.lstJuEigyosho.Items.Count))
-            Assert.Equal({"本店|大阪府知事許可|06-6000-1234", "東京営業所", "令和06年08月20日|1"}, shown)
+            Assert.Equal({"本店|大阪府知事許可|06-6000-1234", "東京営業所,神戸営業所", "令和06年08月20日|2"}, shown)
             Assert.Contains("*許可申請書*確認資料*#*建設業許可*確認資料*#1#1", PrintLog(env))
         End Using
     End Sub
@@ -156,7 +156,7 @@ Public Class KakuninSofuTests
                                                            names.Add(CStr(r.Cells(1).Value) & "|" & CStr(r.Cells(2).Value))
                                                        Next
                                                    End Sub, DialogResult.OK, DialogResult.No)
-            Assert.Equal({"主たる営業所|", "東京　営業所|営業所", "名古屋営業所|営業所"}, names)
+            Assert.Equal({"主たる営業所|", "東京　営業所|営業所", "神戸営業所|営業所", "名古屋営業所|営業所"}, names)
         End Using
     End Sub
 
@@ -175,7 +175,7 @@ Public Class KakuninSofuTests
                                                         f.mnuFileSave.PerformClick()
                                                     End Sub)
             Assert.Equal({"1|本店", "2|本店別館"}, Rows("SELECT page, OfficeName FROM tKAN_KAKUNINSOFU_MAIN WHERE disabled = 0 ORDER BY page"))
-            Assert.Equal({"1|1|東京営業所", "1|2|"}, Rows("SELECT page, vno, OfficeName FROM tKAN_KAKUNINSOFU_SUB WHERE disabled = 0 ORDER BY page, vno"))
+            Assert.Equal({"1|1|東京営業所", "1|2|", "2|1|神戸営業所"}, Rows("SELECT page, vno, OfficeName FROM tKAN_KAKUNINSOFU_SUB WHERE disabled = 0 ORDER BY page, vno"))
             Dim offices As Integer = 0
             OpenAndDo(Of frmKakuninSofuH25)(3, 103, Sub(f)
                                                         offices = f.lstJuEigyosho.Items.Count
@@ -183,7 +183,7 @@ Public Class KakuninSofuTests
                                                         f.mnuPEditDeletePage.PerformClick()
                                                         f.mnuFileSave.PerformClick()
                                                     End Sub, DialogResult.OK)
-            Assert.Equal(1, offices)
+            Assert.Equal(2, offices)
             Assert.Equal({"1|0|本店", "2|1|本店別館"}, Rows("SELECT page, disabled, OfficeName FROM tKAN_KAKUNINSOFU_MAIN ORDER BY page"))
         End Using
     End Sub
