@@ -183,7 +183,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             CountSelectedColumns(dgv, c1, c2)
             For r As Integer = r1 To r2
                 For c As Integer = c1 To c2
-                    sCell = CStr(dgv(c, r).Value)
+                    sCell = CStr(If(dgv(c, r).Value, ""))
                     Select Case dgv.Columns(c).Name
                         Case "3", "6", "7", "8", "9", "10"
                             If Len(sCell) > 0 AndAlso CBool(dgv(c, r).Value) Then sCell = "○" Else sCell = ""

@@ -254,6 +254,37 @@ Public Class RyakurekiTests
         Assert.Equal("令和05年03月31日|0|1|0|1|2|山田　太郎|公認会計士等|鈴木　花子|True|True", seen)
     End Sub
 
+    ' Copy writes a ticked box as ○ and paste reads it back; leaving a grid clears its current cell,
+    ' so a row command acts on the grid in use. (Mono's clipboard keeps only ASCII text.)
+    <Fact>
+    Public Sub SonotaEditCommandsActOnTheGridInUse()
+        Dim seen As String = ""
+        Open(2001, 2,
+             [On](Of frmSonotaShokuinKakuninHyo)(Sub(f)
+                                                     Dim acc As DataGridView = f.dgvAccMeibo, oth As DataGridView = f.dgvOthersMeibo
+                                                     acc.Focus()
+                                                     acc.CurrentCell = acc("0", 0)
+                                                     oth.Focus()
+                                                     oth("4", 0).Value = "Suzuki"
+                                                     oth("6", 0).Value = False
+                                                     oth("7", 0).Value = True
+                                                     oth.CurrentCell = oth("4", 0)
+                                                     For Each c As DataGridViewColumn In oth.Columns
+                                                         oth(c.Index, 0).Selected = True
+                                                     Next
+                                                     f.tlbBtnCopy.PerformClick()
+                                                     oth.CurrentCell = oth("4", 1)
+                                                     f.tlbBtnPaste.PerformClick()
+                                                     Dim iAcc As Integer = acc.Rows.Count, iOth As Integer = oth.Rows.Count
+                                                     f.tlbBtnAddRow.PerformClick()
+                                                     seen = String.Join("|", acc.CurrentCell Is Nothing, Cell(oth, "4", 1), Cell(oth, "6", 1), Cell(oth, "7", 1), acc.Rows.Count - iAcc, oth.Rows.Count - iOth)
+                                                     f.Close()
+                                                 End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal("True|Suzuki|False|True|0|1", seen)
+    End Sub
+
     ' Before printing, the 公認会計士等 / 二級 counts are compared with その他の審査項目 of the work
     ' file: a difference asks, and only OK prints.
     <Theory>
