@@ -101,24 +101,29 @@ Module mdlCommonDgvFunction
 #End Region
 
 #Region " セルの移動 "
+    ' The callers move the grid one cell themselves after these (the grid's own key handling after
+    ' KeyDown, or a re-sent arrow key after SelectionChanged), so these put the current cell one step
+    ' before the next visible, editable cell in that direction. bEditing: the grid has already moved
+    ' one cell, so the search starts from the cell it came from.
+
     'dgv の右の、表示されていて編集できるセルへ移る（行末なら次の行の先頭へ）
     Public Sub MoveCellRight(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellStep(dgv, 1)
+        MoveCellStep(dgv, 1, bEditing)
     End Sub
 
     'dgv の左の、表示されていて編集できるセルへ移る（行頭なら前の行の末尾へ）
     Public Sub MoveCellLeft(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellStep(dgv, -1)
+        MoveCellStep(dgv, -1, bEditing)
     End Sub
 
     'dgv の上の、編集できるセルへ移る
     Public Sub MoveCellAbove(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellRow(dgv, -1)
+        MoveCellRow(dgv, -1, bEditing)
     End Sub
 
     'dgv の下の、編集できるセルへ移る
     Public Sub MoveCellBelow(ByVal dgv As DataGridView, Optional ByVal bEditing As Boolean = False)
-        MoveCellRow(dgv, 1)
+        MoveCellRow(dgv, 1, bEditing)
     End Sub
 
     '現在のセルが見えるようにスクロールする
@@ -137,12 +142,16 @@ Module mdlCommonDgvFunction
         Return dgv.Columns(iCol).Visible AndAlso dgv.Rows(iRow).Visible AndAlso Not dgv(iCol, iRow).ReadOnly
     End Function
 
-    Private Sub MoveCellStep(ByVal dgv As DataGridView, ByVal iStep As Integer)
+    Private Sub MoveCellStep(ByVal dgv As DataGridView, ByVal iStep As Integer, ByVal bEditing As Boolean)
         Try
             If dgv.CurrentCell Is Nothing Then Exit Sub
             Dim iCol As Integer = dgv.CurrentCell.ColumnIndex
             Dim iRow As Integer = dgv.CurrentCell.RowIndex
+            If bEditing AndAlso iCol - iStep >= 0 AndAlso iCol - iStep < dgv.ColumnCount Then iCol -= iStep
+            Dim iPrevCol, iPrevRow As Integer
             Do
+                iPrevCol = iCol
+                iPrevRow = iRow
                 iCol += iStep
                 If iCol >= dgv.ColumnCount Then
                     iCol = 0
@@ -153,25 +162,66 @@ Module mdlCommonDgvFunction
                 End If
                 If iRow < 0 OrElse iRow >= dgv.RowCount Then Exit Sub
             Loop Until IsCellTarget(dgv, iCol, iRow)
-            dgv.CurrentCell = dgv(iCol, iRow)
+            If dgv.CurrentCell.ColumnIndex <> iPrevCol OrElse dgv.CurrentCell.RowIndex <> iPrevRow Then dgv.CurrentCell = dgv(iPrevCol, iPrevRow)
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub MoveCellRow(ByVal dgv As DataGridView, ByVal iStep As Integer)
+    Private Sub MoveCellRow(ByVal dgv As DataGridView, ByVal iStep As Integer, ByVal bEditing As Boolean)
         Try
             If dgv.CurrentCell Is Nothing Then Exit Sub
             Dim iCol As Integer = dgv.CurrentCell.ColumnIndex
-            Dim iRow As Integer = dgv.CurrentCell.RowIndex + iStep
-            Do While iRow >= 0 AndAlso iRow < dgv.RowCount
-                If IsCellTarget(dgv, iCol, iRow) Then
-                    dgv.CurrentCell = dgv(iCol, iRow)
+            Dim iRow As Integer = dgv.CurrentCell.RowIndex
+            If bEditing AndAlso iRow - iStep >= 0 AndAlso iRow - iStep < dgv.RowCount Then iRow -= iStep
+            Do While iRow + iStep >= 0 AndAlso iRow + iStep < dgv.RowCount
+                If IsCellTarget(dgv, iCol, iRow + iStep) Then
+                    If dgv.CurrentCell.RowIndex <> iRow Then dgv.CurrentCell = dgv(iCol, iRow)
                     Exit Sub
                 End If
                 iRow += iStep
             Loop
         Catch ex As Exception
         End Try
+    End Sub
+#End Region
+
+#Region " グリッドの共通イベント処理 "
+    '押したのと同じコンボボックスのセルで左ボタンを離したらドロップダウンを開く（F4。開いたら bUsedF4 = True）
+    Public Sub DropDownClickedCombo(ByVal dgv As DataGridView, ByVal e As DataGridViewCellMouseEventArgs, _
+                                    ByVal iClickedRow As Integer, ByVal iClickedColumn As Integer, ByRef bUsedF4 As Boolean)
+        Try
+            If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
+                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
+                        AndAlso TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
+                    SendKeys.Send("{F4}")
+                    bUsedF4 = True
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    'フォーカスが離れるとき、編集を確定して現在のセルを外す
+    Public Sub EndEditAndLeave(ByVal dgv As DataGridView)
+        Try
+            If dgv.CurrentCell IsNot Nothing Then
+                dgv.EndEdit()
+                dgv.CurrentCell = Nothing
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    '編集中に押されたキーの番号（Tab = 5、Shift + Tab = 6、ほかは 0）
+    Public Function GetTabPressKey(ByVal e As PreviewKeyDownEventArgs) As Integer
+        If e.KeyCode <> Keys.Tab Then Return 0
+        If e.Shift Then Return 6
+        Return 5
+    End Function
+
+    '数字とBackSpaceのほかは入力させない
+    Public Sub AcceptDigitsOnly(ByVal e As KeyPressEventArgs)
+        If (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) AndAlso e.KeyChar <> ControlChars.Back Then e.Handled = True
     End Sub
 #End Region
 
