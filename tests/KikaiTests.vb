@@ -170,6 +170,7 @@ Public Class KikaiTests
                             Assert.Equal("コマツ", g(CStr(KikaiShashinColCode.ColMaker), 0).Value)
                             g(CStr(KikaiShashinColCode.ColCheckSubmitPic), 0).Value = "1"
                             g(CStr(KikaiShashinColCode.ColTakePicDate), 0).Value = "R05/06/01"
+                            g(CStr(KikaiShashinColCode.ColMachineNum), 0).Value = "札幌100あ1234"
                             s.tlbBtnSave.PerformClick()
                             s.tlbBtnPreview.PerformClick() : WaitPrinted(s)
                             WhenShown(Of frmKikaiIchiran)(Sub(l) bBack = True)
@@ -177,17 +178,17 @@ Public Class KikaiTests
                         End Sub)
                     f.btnMakeKikaiShashin.PerformClick()
                 End Sub)
-            MakeKikaiIchiran(1, 27, "建設機械の保有状況一覧表")
+            MakeKikaiIchiran(1, 106, "建設機械の保有状況一覧表")
             Assert.True(bBack)
             Assert.Single(boxes)    '「保存してから写真の入力画面を開きますか」: Yes
 
             WhenShown(Of frmKikaiShashin)(
                 Sub(s)
                     Dim g = s.dgvKikaiShashinData
-                    Assert.Equal({"1", "R05/06/01", "コマツ"}, {KikaiShashinColCode.ColCheckSubmitPic, KikaiShashinColCode.ColTakePicDate, KikaiShashinColCode.ColMaker}.Select(Function(c) CStr(g(CStr(c), 0).Value)))
+                    Assert.Equal({"1", "R05/06/01", "札幌100あ1234", "コマツ"}, {KikaiShashinColCode.ColCheckSubmitPic, KikaiShashinColCode.ColTakePicDate, KikaiShashinColCode.ColMachineNum, KikaiShashinColCode.ColMaker}.Select(Function(c) CStr(g(CStr(c), 0).Value)))
                 End Sub)
-            MakeKikaiShashin(1, 27, GetPaperName(2701))
-            Assert.Contains("1#*建設機械の写真*#*建設機械の写真*#0#0", PrintLog(env))
+            OpenPaper(10601, 106, 1)
+            Assert.Contains("1#*建設機械の写真*#*建設機械の写真*#0#1", PrintLog(env))
         End Using
     End Sub
 
