@@ -351,6 +351,13 @@ Partial Public Class frmKikaiIchiran
             Dim sColName As String = dgv.Columns(e.ColumnIndex).Name
             bUsedF4 = False
 
+            ' A chosen combo entry is kept as its value (Mono commits the entry's display text).
+            If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn AndAlso TypeOf dgv(e.ColumnIndex, e.RowIndex).Value Is String Then
+                For Each row As DataRow In CType(CType(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).DataSource, DataTable).Rows
+                    If CStr(row("Display")) = CStr(dgv(e.ColumnIndex, e.RowIndex).Value) Then dgv(e.ColumnIndex, e.RowIndex).Value = row("Value")
+                Next
+            End If
+
             '入力された日付を変換（貼り付けと同じ）
             If bKeyPress Then
                 With dgv(e.ColumnIndex, e.RowIndex)

@@ -110,6 +110,15 @@ Public Class KikaiTests
         g.EndEdit()
     End Sub
 
+    ' Picks the n-th entry of a combo cell the way the user does.
+    Private Shared Sub Choose(ByVal g As DataGridView, ByVal col As String, ByVal row As Integer, ByVal n As Integer)
+        g.CurrentCell = g(col, row)
+        g.BeginEdit(True)
+        CType(g.EditingControl, ComboBox).SelectedIndex = n
+        g.NotifyCurrentCellDirty(True)
+        g.EndEdit()
+    End Sub
+
     ' The list takes machines (type, maker, lease/own, dates), saves, reopens with them and greys the
     ' dates the lease/own choice rules out; the list and (for 12) the lease papers reach the print program.
     <Theory>
@@ -122,9 +131,11 @@ Public Class KikaiTests
                 Sub(f)
                     Dim g = f.dgvKikaiIchiranData
                     f.txtCorpName.Text = "機械建設"
-                    g("1", 0).Value = 1 : g("2", 0).Value = "コマツ" : g("3", 0).Value = "PC200" : g("4", 0).Value = "12345"
-                    g("5", 0).Value = 2 : g("7", 0).Value = "R05/04/01" : g("8", 0).Value = "R08/03/31"
-                    g("1", 1).Value = 2 : g("5", 1).Value = 1 : g("6", 1).Value = "R02/01/10"
+                    Choose(g, "1", 0, 1) : Choose(g, "5", 0, 2)
+                    g("2", 0).Value = "コマツ" : g("3", 0).Value = "PC200" : g("4", 0).Value = "12345"
+                    g("7", 0).Value = "R05/04/01" : g("8", 0).Value = "R08/03/31"
+                    Choose(g, "1", 1, 2) : Choose(g, "5", 1, 1)
+                    g("6", 1).Value = "R02/01/10"
                     f.tlbBtnSave.PerformClick()
                     f.tlbBtnPreview.PerformClick() : WaitPrinted(f)
                     f.btnPreviewMoshidesyo.PerformClick() : WaitPrinted(f)
