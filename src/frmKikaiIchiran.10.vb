@@ -351,11 +351,16 @@ Partial Public Class frmKikaiIchiran
             Dim sColName As String = dgv.Columns(e.ColumnIndex).Name
             bUsedF4 = False
 
-            ' A chosen combo entry is kept as its value (Mono commits the entry's display text).
+            ' A chosen combo entry is kept as its value and a check box as its "1"/"2" (Mono commits the
+            ' entry's display text and True/False).
             If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn AndAlso TypeOf dgv(e.ColumnIndex, e.RowIndex).Value Is String Then
                 For Each row As DataRow In CType(CType(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).DataSource, DataTable).Rows
                     If CStr(row("Display")) = CStr(dgv(e.ColumnIndex, e.RowIndex).Value) Then dgv(e.ColumnIndex, e.RowIndex).Value = row("Value")
                 Next
+            ElseIf TypeOf dgv(e.ColumnIndex, e.RowIndex).Value Is Boolean Then
+                With CType(dgv.Columns(e.ColumnIndex), DataGridViewCheckBoxColumn)
+                    dgv(e.ColumnIndex, e.RowIndex).Value = If(CBool(dgv(e.ColumnIndex, e.RowIndex).Value), .TrueValue, .FalseValue)
+                End With
             End If
 
             '入力された日付を変換（貼り付けと同じ）

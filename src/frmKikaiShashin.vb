@@ -460,6 +460,10 @@ Public Class frmKikaiShashin
     End Sub
 
     Private Sub dgvKikaiShashinData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiShashinData.CellValueChanged
+        'チェックボックスは "1"/"2" で持つ（Mono は True/False で確定する）
+        If e.RowIndex >= 0 AndAlso TypeOf dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value Is Boolean Then
+            dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value = If(CBool(dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value), "1", "2")
+        End If
         If Not bLoad Then bEdit = True
     End Sub
 
