@@ -44,6 +44,8 @@ Partial Public Class frmBuppinGyomuKeireki
         Dim ExcObj As Excel.Application = Nothing
         Dim ExcSheet As Excel.Worksheet = Nothing
         Dim ExcCol As Integer
+        Dim ExcRow As Integer
+        Dim bData As Boolean
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -58,10 +60,21 @@ Partial Public Class frmBuppinGyomuKeireki
                     If .Columns(c).Visible Then
                         ExcCol += 1
                         ExcSheet.Cells(1, ExcCol) = Replace(.Columns(c).HeaderText, vbCrLf, "")
-                        Dim ExcRow As Integer = 1
-                        For r As Integer = 0 To .Rows.Count - 2
-                            If .Rows(r).Visible Then
-                                ExcRow += 1
+                    End If
+                Next
+                '表示されていて入力のある行
+                ExcRow = 1
+                For r As Integer = 0 To .Rows.Count - 2
+                    bData = False
+                    For c As Integer = 0 To .Columns.Count - 1
+                        If .Columns(c).Visible AndAlso Not TypeOf .Columns(c) Is DataGridViewCheckBoxColumn AndAlso Len(CStr(.Item(c, r).Value)) > 0 Then bData = True
+                    Next
+                    If .Rows(r).Visible AndAlso bData Then
+                        ExcRow += 1
+                        ExcCol = 0
+                        For c As Integer = 0 To .Columns.Count - 1
+                            If .Columns(c).Visible Then
+                                ExcCol += 1
                                 If TypeOf .Columns(c) Is DataGridViewCheckBoxColumn Then
                                     ExcSheet.Cells(ExcRow, ExcCol) = If(CStr(.Item(c, r).Value) = "1", "○", "")
                                 Else

@@ -33,11 +33,11 @@ Public Class frmSelectMode
     ''' </summary>
     Private Sub btnMode1_Click(sender As Object, e As EventArgs) Handles btnMode1.Click
         SelectedMode = iMode1
-        Hide()
+        DialogResult = DialogResult.OK
     End Sub
 
     Private Sub btnMode2_Click(sender As Object, e As EventArgs) Handles btnMode2.Click
         SelectedMode = iMode2
-        Hide()
+        DialogResult = DialogResult.OK
     End Sub
 End Class

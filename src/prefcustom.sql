@@ -73,6 +73,61 @@ CREATE TABLE t99_PRINT_CUSTOMERDATA (
 
 
 -- == 物品納入/業務委託経歴書, 工事進行基準, 念書 (frmBuppinGyomuKeireki, frmShinkoTekiyo, frmNensyo) ==
+-- 物品納入経歴書 (frmBuppinGyomuKeireki sheet 1): rows in vno order, ItakuPrice in thousand yen (fractions kept),
+-- ContractDate is date text (written CStr(CDate2(...)), repaired by ConvertDateString), CheckPrint 1/2, NoDayFlag 1/2
+CREATE TABLE t12_BUPPINNONYU (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Orderer TEXT, Kenmei TEXT, PrefName TEXT, ItakuPrice REAL,
+    SupplyDate DATETIME, ContractDate TEXT, CheckPrint INTEGER, SupplyDateNoDayFlag INTEGER,
+    ContractDateNoDayFlag INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 業務委託経歴書 (frmBuppinGyomuKeireki sheet 2): as t12_BUPPINNONYU with 着工 and 完成 dates
+CREATE TABLE t12_GYOMUITAKU (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Orderer TEXT, Kenmei TEXT, PrefName TEXT, ItakuPrice REAL,
+    ChakkoDate DATETIME, FinishDate DATETIME, ContractDate TEXT, CheckPrint INTEGER, ChakkoDateNoDayFlag INTEGER,
+    FinishDateNoDayFlag INTEGER, ContractDateNoDayFlag INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- one row a data file, shared: 表示期間 and 入力単位 (1 千円, 2 円) of both 経歴書 (frmBuppinGyomuKeireki),
+-- print order of 使用人略歴書 (frmShiyoninRyakureki)
+CREATE TABLE t99_SYSTEM_OPTION (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, NagasakiRyakuPrintOrder INTEGER, ChibaBuppinFromDate DATETIME,
+    ChibaBuppinToDate DATETIME, ChibaGyomuFromDate DATETIME, ChibaGyomuToDate DATETIME, ChibaBuppinYenUnit INTEGER,
+    ChibaGyomuYenUnit INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 工事進行基準適用工事一覧表 (frmShinkoTekiyo): 審査基準日 and 入力/表示金額 (1-4), one row a data file
+CREATE TABLE t99_SHINKOTEKIYO_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, ReviewDate DATETIME, InputMode INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- its rows: Kijun 0/1/2 (工事進行/部分完成), SyuruiNo 業種 code 0-29, amounts in thousand yen (…K = 税込),
+-- ChakkoDate/FinishDate era year-month text (R05/03)
+CREATE TABLE t99_SHINKOTEKIYO_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Kijun INTEGER, SyuruiNo INTEGER, Tyumon TEXT, KojiName TEXT,
+    Daikin REAL, DaikinK REAL, ZenZenkiDaikin REAL, ZenZenkiDaikinK REAL, ZenkiDaikin REAL, ZenkiDaikinK REAL,
+    OldPeriodDaikin REAL, OldPeriodDaikinK REAL, TokiDaikin REAL, TokiDaikinK REAL, MiKeijoDaikin REAL,
+    MiKeijoDaikinK REAL, ChakkoDate TEXT, FinishDate TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 念書 (frmNensyo): 申請日, one row a data file and PaperType (1 経営業務, 2 令3条使用人, 3 専任技術者)
+CREATE TABLE t12_NENSYO_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, SubmitDate DATETIME, PaperType INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- its rows a PaperType: Print 1/2, YakuType 0/1/2 (常勤役員等 / …を直接に補佐する者), ShinType 0/1/2 (申請者 / 届出者)
+CREATE TABLE t12_NENSYO_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, PaperType INTEGER, Print INTEGER, Name TEXT, Address TEXT,
+    Seiyaku DATETIME, Jyokin DATETIME, Eigyosyo TEXT, YakuType INTEGER, YakuSeiyaku DATETIME, YakuAddr TEXT,
+    YakuName TEXT, ShinType INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
 
 
 -- == 確認資料の送付 (frmKakuninSofu, frmKakuninSofuH25, frmKakuninSofuH26) ==

@@ -168,7 +168,7 @@ Namespace Microsoft.Office.Interop.Excel
                 sb.Append(String.Join(vbTab, cols)).Append(vbCrLf)
             Next
             Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), Name & "_" & Now.ToString("yyyyMMddHHmmssfff") & ".tsv")
-            IO.File.WriteAllText(path, sb.ToString(), System.Text.Encoding.UTF8)
+            IO.File.WriteAllText(path, sb.ToString(), New System.Text.UTF8Encoding(False))
             Return path
         End Function
     End Class

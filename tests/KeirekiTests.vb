@@ -1,0 +1,154 @@
+Imports System.Linq
+Imports System.IO
+
+' 物品納入経歴書 (1206) / 業務委託経歴書 (1207): frmBuppinGyomuKeireki opened from the catalogue as the menu does.
+Public Class KeirekiTests
+
+    Private Shared Sub FillRow(ByVal dgv As DataGridView, ByVal row As Integer, ByVal ParamArray cells() As Object)
+        For i As Integer = 0 To cells.Length - 1 Step 2
+            dgv(CStr(cells(i)), row).Value = cells(i + 1)
+        Next
+    End Sub
+
+    Private Shared Function Shown(ByVal dgv As DataGridView, ByVal row As Integer, ByVal ParamArray cols() As String) As String()
+        Return cols.Select(Function(c) CStr(dgv(c, row).FormattedValue)).ToArray()
+    End Function
+
+    ' A row entered in the goods list saves, comes back on reopening, and printing hands the paper's
+    ' pattern to the print program.
+    <Fact>
+    Public Sub BuppinRowSavesReopensAndPrints()
+        Using env As New TestEnv()
+            PaperDriver.UsePrintProgramBesideTests()
+            Dim got() As String = Nothing
+            Dim sPrint As String = ""
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "0", "千葉市", "1", "機器納入", "2", "千葉県", "3", 1234.5D, "4", "R05/03/15", "5", "R05/02/01", "6", "1")
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1206, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    got = Shown(f.dgvBuppinGyomuKeirekiData, 0, "0", "1", "2", "3", "4", "5", "6")
+                    f.tlbBtnPrint.PerformClick()
+                    sPrint = PaperDriver.WaitPrintLog(env, f)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal({"千葉市", "機器納入", "千葉県", "1,235", "R05/03/15", "R05/02/01", "1"}, got)
+            Assert.Equal("1#*物品納入経歴書*#*物品納入経歴書*#1#0", sPrint)
+        End Using
+    End Sub
+
+    ' The commissioned-work list keeps its own columns; a date marked year-month only shows as era year/month.
+    <Fact>
+    Public Sub GyomuRowSavesAndReopens()
+        Using env As New TestEnv()
+            Dim got() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "9", "県土木", "10", "測量業務", "11", "東京都", "12", 500D,
+                            "13", "R05/04/01", "17", "1", "14", "R06/03/31", "15", "R05/03/20", "16", "1")
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1207, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    got = Shown(f.dgvBuppinGyomuKeirekiData, 0, "9", "10", "11", "12", "13", "14", "15", "16")
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1207, 12, 1))
+            Assert.Equal({"県土木", "測量業務", "東京都", "500", "R05/04", "R06/03/31", "R05/03/20", "1"}, got)
+        End Using
+    End Sub
+
+    ' The 実績調書 export writes one row a printed, shown grid row: era period (year-month when so marked),
+    ' the amount split into its two cells by the 千円/円 choice, the contract month in five cells.
+    <Theory>
+    <InlineData(False, "1,235", ",000円")>
+    <InlineData(True, "1,234", ",567円")>
+    Public Sub JissekiExportWritesThePrintedRows(ByVal bYen As Boolean, ByVal sMan As String, ByVal sSen As String)
+        Using env As New TestEnv()
+            Dim lines() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "0", "千葉市", "1", "機器納入", "3", 1234.567D, "4", "R05/03/01", "7", "1", "5", "R05/02/01", "6", "1")
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 1, "0", "市川市", "1", "印刷しない", "3", 10D, "6", "2")
+                    f.rdoYen.Checked = bYen
+                    lines = PaperDriver.CaptureExcel(Sub() f.btnOutputExcel.PerformClick())
+                    f.Close()
+                End Sub).On(Of frmSelectMode)(Sub(m) m.btnMode2.PerformClick()).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal(2, lines.Length)
+            Assert.Equal(String.Join(vbTab, {"千葉市", "機器納入", "令和05年03月", "～", "令和05年03月", sMan, sSen, "令和", "5", "年", "02", "月"}), lines(1))
+        End Using
+    End Sub
+
+    ' Amounts are kept in thousand yen: typed in 円 they are divided by 1000 and shown back in 円; text
+    ' that is no amount is cleared.
+    <Theory>
+    <InlineData(False, "1,234", "1234", "1,234")>
+    <InlineData(True, "1234567", "1234.567", "1,234,567")>
+    <InlineData(True, "abc", "", "")>
+    Public Sub AmountIsKeptInThousandYen(ByVal bYen As Boolean, ByVal typed As String, ByVal stored As String, ByVal shown As String)
+        Using env As New TestEnv()
+            Dim v As Object = Nothing, s As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    f.rdoYen.Checked = bYen
+                    PaperDriver.TypeInto(f.dgvBuppinGyomuKeirekiData, "3", 0, typed)
+                    v = f.dgvBuppinGyomuKeirekiData("3", 0).Value
+                    s = CStr(f.dgvBuppinGyomuKeirekiData("3", 0).FormattedValue)
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal(stored, CStr(v))
+            Assert.Equal(shown, s)
+        End Using
+    End Sub
+
+    ' The period boxes hide rows dated outside them; a row marked year-month only is compared by month.
+    <Theory>
+    <InlineData("2", "R05/03/20", "", False)>
+    <InlineData("1", "R05/03/20", "", True)>
+    <InlineData("2", "", "R05/03/10", False)>
+    <InlineData("1", "", "R05/03/10", True)>
+    <InlineData("2", "R05/03/01", "R05/03/31", True)>
+    Public Sub PeriodHidesRowsOutsideIt(ByVal sNoDay As String, ByVal sFrom As String, ByVal sTo As String, ByVal bVisible As Boolean)
+        Using env As New TestEnv()
+            Dim bShown As Boolean
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "0", "千葉市", "4", "R05/03/15", "7", sNoDay)
+                    f.txtFromDate.Text = sFrom
+                    f.txtToDate.Text = sTo
+                    PaperDriver.CallPrivate(f, "ShowKeirekiInPeriod")
+                    bShown = f.dgvBuppinGyomuKeirekiData.Rows(0).Visible
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal(bVisible, bShown)
+        End Using
+    End Sub
+
+    ' Sorting from the menu: with the first key cleared, the second key (契約金額, descending) alone orders
+    ' the rows.
+    <Fact>
+    Public Sub SortByTheKeysLeftInTheDialog()
+        Using env As New TestEnv()
+            Dim order() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "0", "A", "3", 100D)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 1, "0", "B", "3", 300D)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 2, "0", "C", "3", 200D)
+                    f.mnuToolSort.PerformClick()
+                    order = Enumerable.Range(0, 3).Select(Function(r) CStr(f.dgvBuppinGyomuKeirekiData("0", r).Value)).ToArray()
+                    f.Close()
+                End Sub).On(Of frmSortBuppinGyomu)(
+                Sub(d)
+                    d.btnClear.PerformClick()
+                    d.cboKey1.SelectedIndex = 1
+                    d.rdoDescending1.Checked = True
+                    d.btnSort.PerformClick()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal({"B", "C", "A"}, order)
+        End Using
+    End Sub
+End Class
