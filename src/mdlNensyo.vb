@@ -135,7 +135,7 @@ Friend Module mdlNensyo
                 Case NensyoColCode.colEigyosyo
                     TitleName = "営業所名"
 
-                ' colPaperType has no heading and, in GetNensyoColWidth, a width of 0.
+                ' colPaperType has no heading and, in GetNensyoColWidth, the grid's minimum width (the load hides it).
                 Case NensyoColCode.colPaperType
                     TitleName = ""
 
@@ -273,7 +273,7 @@ Friend Module mdlNensyo
     End Enum
 
     ''' <summary>
-    ''' Each of the three lists totals 0+25+90+120+400+120+200+120+400+120 = 1595. colYakuType and
+    ''' Each of the three lists totals 5+25+90+120+400+120+200+120+400+120 = 1600. colYakuType and
     ''' colEigyosyo are both 200, so swapping them keeps that total.
     ''' </summary>
     Public Enum NensyoColCodeWidth
@@ -283,7 +283,7 @@ Friend Module mdlNensyo
         colSeiyakuWidth = 120
         colJyokinWidth = 120
         colEigyosyoWidth = 200
-        colPaperTypeWidth = 0
+        colPaperTypeWidth = 5   '列幅の最小値（0 は設定できない）
         colYakuTypeWidth = 200
         colYakuSeiyakuWidth = 120
         colYakuAddrWidth = 400

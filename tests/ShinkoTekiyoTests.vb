@@ -1,0 +1,101 @@
+Imports System.Linq
+
+' 工事進行基準適用工事一覧表 (10): frmShinkoTekiyo opened from the catalogue with the 申請先 code the menu passes.
+Public Class ShinkoTekiyoTests
+
+    ' What the work file gives the form: the 決算 period end is the default 審査基準日.
+    Private Shared Sub WorkFileDates()
+        Bun(0).Initialize()
+        KessanDate.Initialize()
+        KessanDate.DateTo(0) = "2024/03/31"
+    End Sub
+
+    ' A work typed into the list (the 税込 amount worked out from the 税抜 one) saves and reopens, in the
+    ' column set of each code (107 has no 注文者 or 前々期).
+    <Theory>
+    <InlineData(107, 13)>
+    <InlineData(109, 16)>
+    Public Sub WorkSavesAndReopens(ByVal PrefCode As Long, ByVal nCols As Integer)
+        Using env As New TestEnv()
+            WorkFileDates()
+            Dim got() As String = Nothing
+            Dim sDate As String = ""
+            Dim n As Integer
+            Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    With f.dgvKojiIchiranData
+                        .Item("0", 0).Value = 1
+                        .Item("1", 0).Value = "土"
+                        .Item("3", 0).Value = "県道改良工事"
+                        PaperDriver.TypeInto(f.dgvKojiIchiranData, "4", 0, "1000")
+                        PaperDriver.TypeInto(f.dgvKojiIchiranData, "12", 0, "400")
+                        PaperDriver.TypeInto(f.dgvKojiIchiranData, "16", 0, "R5.4")
+                        .Item("17", 0).Value = "R06/03"
+                    End With
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(10, PrefCode, 1))
+            Call New PaperDriver().On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    With f.dgvKojiIchiranData
+                        n = .Columns.Count
+                        got = {"0", "1", "3", "4", "5", "12", "13", "16", "17"}.Select(Function(c) CStr(.Item(c, 0).Value)).ToArray()
+                    End With
+                    sDate = f.txtReviewDate.Text
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(10, PrefCode, 1))
+            Assert.Equal(nCols, n)
+            Assert.Equal({"1", "土", "県道改良工事", "1000", "1050", "400", "420", "R05/04", "R06/03"}, got)
+            Assert.Equal("令和06年03月31日", sDate)
+        End Using
+    End Sub
+
+    ' An amount typed in the columns of the chosen input mode is kept in thousand yen, and SetDaikin
+    ' fills its pair at 5%: 税抜 to 税込 in modes 1/2, 税込 to 税抜 in modes 3/4.
+    <Theory>
+    <InlineData(1, "4", "1000", "1000", "5", "1050")>
+    <InlineData(2, "4", "1000000", "1000", "5", "1050")>
+    <InlineData(3, "5", "1050", "1050", "4", "1000")>
+    <InlineData(4, "5", "", "", "4", "")>
+    Public Sub AmountFillsItsTaxPair(ByVal mode As Integer, ByVal col As String, ByVal typed As String, ByVal stored As String, ByVal pair As String, ByVal pairValue As String)
+        Using env As New TestEnv()
+            WorkFileDates()
+            Dim got() As String = Nothing
+            Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    f.cboInputMode.SelectedIndex = mode - 1
+                    f.dgvKojiIchiranData(pair, 0).Value = 9D
+                    PaperDriver.TypeInto(f.dgvKojiIchiranData, col, 0, typed)
+                    got = {CStr(f.dgvKojiIchiranData(col, 0).Value), CStr(f.dgvKojiIchiranData(pair, 0).Value)}
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(10, 109, 1))
+            Assert.Equal({stored, pairValue}, got)
+        End Using
+    End Sub
+
+    ' Sorting from the menu with the code's default keys (業種, 完成予定年月, 代金 descending), three keys
+    ' deep in the sort dialog.
+    <Fact>
+    Public Sub SortUsesThreeKeys()
+        Using env As New TestEnv()
+            WorkFileDates()
+            Dim order() As String = Nothing
+            Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    With f.dgvKojiIchiranData
+                        For Each r In {({"建", "R06/03", "100", "A"}), ({"土", "R06/03", "100", "B"}), ({"土", "R06/03", "300", "C"}), ({"土", "R05/12", "100", "D"})}
+                            Dim i As Integer = .Rows.Add()
+                            .Item("1", i).Value = r(0)
+                            .Item("17", i).Value = r(1)
+                            .Item("5", i).Value = CDec(r(2))
+                            .Item("3", i).Value = r(3)
+                        Next
+                        f.mnuToolSort.PerformClick()
+                        order = Enumerable.Range(0, 4).Select(Function(i) CStr(.Item("3", i).Value)).ToArray()
+                    End With
+                    f.Close()
+                End Sub).On(Of frmSortShinkoTekiyo)(Sub(d) d.btnSort.PerformClick()).Answer(DialogResult.No).Run(Sub() OpenPaper(10, 109, 1))
+            Assert.Equal({"D", "C", "B", "A"}, order)
+        End Using
+    End Sub
+End Class
