@@ -37,7 +37,7 @@ Module mdlPaperCustom
 		NewPaper(2601, "26", "建設機械の写真"),
 		NewPaper(2701, "27", "建設機械の写真"),
 		NewPaper(3301, "33", "建設機械の写真"),
-		NewPaper(3303, "33", "建設機械の写真（２）"),
+		NewPaper(3303, "33", "保有建設機械（大型ダンプ車）の写真"),
 		NewPaper(3601, "36", "建設機械の写真"),
 		NewPaper(1201, "12", "建設業許可証明書"),
 		NewPaper(4201, "42", "建設業許可証明書交付願"),
@@ -107,21 +107,21 @@ Module mdlPaperCustom
 			Case 2202
 				NotYet(PaperName)
 			Case 1401
-				NotYet(PaperName)
+				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1402
-				NotYet(PaperName)
+				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1
-				NotYet(PaperName)
+				MakeGijutsushaKeirekisho(CustID, PaperName)
 			Case 2
-				NotYet(PaperName)
+				MakeGmeiboKakunin(CustID, PaperName)
 			Case 10501
-				NotYet(PaperName)
+				MakeISOIchiran(CustID, PrefCode, PaperName, ISO9001)
 			Case 10502
-				NotYet(PaperName)
+				MakeISOIchiran(CustID, PrefCode, PaperName, ISO14001)
 			Case 4500
-				NotYet(PaperName)
+				MakeJitumuMeibo(CustID, PaperName)
 			Case 2702
-				NotYet(PaperName)
+				MakeJitsumuMoshitate(CustID, PaperName)
 			Case 3
 				MakeKakuninSofuH25(CustID, PrefCode, PaperName)
 			Case 4
@@ -134,19 +134,19 @@ Module mdlPaperCustom
 				frm.ShowDialog()
 				frm.Dispose()
 			Case 6
-				NotYet(PaperName)
+				MakeKanriJukoMeibo(CustID, PaperName)
 			Case 1901
-				NotYet(PaperName)
+				MakeKengyoSeiriList(CustID, PaperName)
 			Case 7
-				NotYet(PaperName)
+				MakeKikaiIchiran(CustID, PrefCode, PaperName)
 			Case 10601, 2601, 2701, 3301, 3303, 3601
-				NotYet(PaperName)
+				MakeKikaiShashin(CustID, PrefCode, PaperName, If(PaperNo = 3303, 1, 0))
 			Case 1201
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 4201
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 8
-				NotYet(PaperName)
+				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 1208
 				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeKeikan)
 			Case 1209
@@ -154,28 +154,31 @@ Module mdlPaperCustom
 			Case 1210
 				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeSennin)
 			Case 1205
-				NotYet(PaperName)
+				MakeSenninRyakureki(CustID, PaperName)
 			Case 4200
-				NotYet(PaperName)
+				MakeShiyoninRyakureki(CustID, PaperName)
 			Case 1001
-				NotYet(PaperName)
+				MakeShokaiIchiran(CustID, PaperName)
 			Case 2001
-				NotYet(PaperName)
+				MakeSonotaShokuinHyo(CustID, PaperName)
 			Case 10602
-				NotYet(PaperName)
+				MakeTeiseiTodokede_Garvitra(CustID, PaperName)
 			Case 2703
-				NotYet(PaperName)
+				MakeTeiseiTodokedesho(CustID, PaperName)
 			Case 1101
-				NotYet(PaperName)
+				'印刷様式の名前（14:氏名記入用紙、21:確認表）
+				If PrefCode = 14 Then PaperName = "役員等の氏名記入用紙"
+				If PrefCode = 21 Then PaperName = "役員等確認表"
+				MakeYakuNameIchiran(CustID, PrefCode, PaperName)
 			Case 1211
-				NotYet(PaperName)
+				MakeKeishinTeishutsuhyo(CustID, PrefCode, PaperName)
 			Case 1301, 1304
 				Dim frm As New frmBetsutojiHyoshi
 				frm.SetPrefCode = PrefCode
 				frm.SetIsDaijin = (PaperNo = 1304)
 				ShowPaper(frm, PaperName, CustID)
 			Case 10302
-				NotYet(PaperName)
+				MakeGijutsuShokuinIchiran(CustID, PrefCode, PaperName)
 			Case 1302
 				ShowPaper(New frmHenkoTeisei, PaperName, CustID)
 			Case 2802
@@ -185,7 +188,7 @@ Module mdlPaperCustom
 			Case 2704
 				ShowPaper(New frmHenkoTodokeOsaka, PaperName, CustID)
 			Case 1902
-				NotYet(PaperName)
+				ShowPaper(New frmJitsumuSyunin, PaperName, CustID)
 			Case 9
 				Dim frm As New frmKeiriKakunin
 				frm.SetPrefCode = PrefCode
@@ -203,21 +206,78 @@ Module mdlPaperCustom
 			Case 2706
 				ShowPaper(New frmKessanHenkoOsaka, PaperName, CustID)
 			Case 2803
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2707
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshiOsaka
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2708
-				NotYet(PaperName)
+				Dim frm As New frmKyokaHyoshi_Etsuranhuka
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 3302
-				NotYet(PaperName)
-			Case 2804, 2801
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShinseiHenkoHyoshi
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.SetPrefCode = PrefCode
+					.ShowDialog()
+					.Dispose()
+				End With
+			Case 2804
+				Dim frm As New frmKyokaShomeiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
+			Case 2801
+				Dim frm As New frmShomeiNegaiHyogo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 4202
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiNagasaki
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 2904
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiNara
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 1303
-				NotYet(PaperName)
+				Dim frm As New frmKyokaShomeiTokyo
+				With frm
+					.Text = PaperName
+					.SetCustID = CustID
+					.ShowDialog()
+					.Dispose()
+				End With
 			Case 10
 				MakeShinkoTekiyo(CustID, PrefCode, PaperName)
 		End Select
