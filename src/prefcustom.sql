@@ -142,15 +142,6 @@ CREATE TABLE t12_GYOMUITAKU (
     FinishDateNoDayFlag INTEGER, ContractDateNoDayFlag INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
--- one row a data file, shared: 表示期間 and 入力単位 (1 千円, 2 円) of both 経歴書 (frmBuppinGyomuKeireki),
--- print order of 使用人略歴書 (frmShiyoninRyakureki)
-CREATE TABLE t99_SYSTEM_OPTION (
-    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
-    DataFileIDStr_KY TEXT, NagasakiRyakuPrintOrder INTEGER, ChibaBuppinFromDate DATETIME,
-    ChibaBuppinToDate DATETIME, ChibaGyomuFromDate DATETIME, ChibaGyomuToDate DATETIME, ChibaBuppinYenUnit INTEGER,
-    ChibaGyomuYenUnit INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
-);
-
 -- 工事進行基準適用工事一覧表 (frmShinkoTekiyo): 審査基準日 and 入力/表示金額 (1-4), one row a data file
 CREATE TABLE t99_SHINKOTEKIYO_MAIN (
     disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
@@ -437,7 +428,7 @@ CREATE TABLE t99_SYSTEM_OPTION (
     disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
     DataFileIDStr_KY TEXT, NagasakiRyakuPrintOrder INTEGER, ChibaBuppinFromDate DATETIME,
     ChibaBuppinToDate DATETIME, ChibaGyomuFromDate DATETIME, ChibaGyomuToDate DATETIME, ChibaBuppinYenUnit INTEGER,
-    ChibaGyomuYenUnit INTEGER
+    ChibaGyomuYenUnit INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 -- その他職員等確認票 (2): one row a data file, counts are whole numbers

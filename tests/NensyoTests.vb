@@ -3,27 +3,19 @@ Imports System.Linq
 ' 念書 (1208 経営業務の管理責任者, 1209 令3条使用人, 1210 専任技術者): frmNensyo opened from the catalogue.
 Public Class NensyoTests
 
-    Private Shared Function Person(ByVal sei As String, ByVal mei As String, ByVal role As Integer, Optional ByVal bExcluded As Boolean = False) As SHOKUIN_DATA_REC_G6
-        Dim p As New SHOKUIN_DATA_REC_G6
-        p.Initialize()
-        p.Namae(0) = sei
-        p.Namae(1) = mei
-        p.Bunrui(role) = "○"
-        If bExcluded Then p.Bunrui(9) = "○"
-        p.Jusyo = sei & "の住所"
-        p.Eigyo = "本店"
-        Return p
-    End Function
-
-    ' A new 念書 takes the people of its role from the work file's staff (not the excluded ones), and
-    ' with the 申請日 they save and come back on reopening.
+    ' A new 念書 takes the people of its role from the work file's staff (those not excluded: 模範 is marked
+    ' 除外 here), and with the 申請日 they save and come back on reopening.
     <Theory>
-    <InlineData(1208, "経営　太郎")>
-    <InlineData(1209, "令三　花子")>
-    <InlineData(1210, "専任　次郎")>
-    Public Sub StaffOfTheRoleAreTakenSavedAndReopened(ByVal PaperNo As Integer, ByVal sName As String)
+    <InlineData(1208, "1|見本　太郎|大阪府大阪市西区新町五丁目6番7号|")>
+    <InlineData(1209, "1|標本　三郎|東京都港区芝公園一丁目2番3号|東京営業所")>
+    <InlineData(1210, "1|例示　次郎|大阪府堺市堺区南瓦町一丁目1番1号|本店;1|標本　三郎|東京都港区芝公園一丁目2番3号|東京営業所")>
+    Public Sub StaffOfTheRoleAreTakenSavedAndReopened(ByVal PaperNo As Integer, ByVal sRows As String)
         Using env As New TestEnv()
-            ShokuinRec = {Person("経営", "太郎", 3), Person("令三", "花子", 12), Person("専任", "次郎", 1), Person("退職", "三郎", 3, True), Person("退職", "四郎", 12, True), Person("退職", "五郎", 1, True)}
+            Assert.True(StartTests.LoadSampleWorkFile())
+            For Each i As Integer In {1, 3, 12}
+                ShokuinRec(5).Bunrui(i) = "○"
+            Next
+            ShokuinRec(5).Bunrui(9) = "○"
             Dim first() As String = Nothing, again() As String = Nothing
             Dim sDate As String = ""
             Call New PaperDriver().On(Of frmNensyo)(
@@ -39,8 +31,7 @@ Public Class NensyoTests
                     sDate = f.txtSubmitDate.Text
                     f.Close()
                 End Sub).Run(Sub() OpenPaper(PaperNo, 12, 1))
-            Dim sEigyo As String = If(PaperNo = 1208, "", "本店")
-            Assert.Equal({"1|" & sName & "|" & Split(sName, "　")(0) & "の住所|" & sEigyo}, first)
+            Assert.Equal(Split(sRows, ";"), first)
             Assert.Equal(first, again)
             Assert.Equal("令和06年04月01日", sDate)
         End Using

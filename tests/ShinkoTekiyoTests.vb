@@ -3,21 +3,14 @@ Imports System.Linq
 ' 工事進行基準適用工事一覧表 (10): frmShinkoTekiyo opened from the catalogue with the 申請先 code the menu passes.
 Public Class ShinkoTekiyoTests
 
-    ' What the work file gives the form: the 決算 period end is the default 審査基準日.
-    Private Shared Sub WorkFileDates()
-        Bun(0).Initialize()
-        KessanDate.Initialize()
-        KessanDate.DateTo(0) = "2024/03/31"
-    End Sub
-
     ' A work typed into the list (the 税込 amount worked out from the 税抜 one) saves and reopens, in the
-    ' column set of each code (107 has no 注文者 or 前々期).
+    ' column set of each code (107 has no 注文者 or 前々期); the 審査基準日 defaults to the work file's.
     <Theory>
     <InlineData(107, 13)>
     <InlineData(109, 16)>
     Public Sub WorkSavesAndReopens(ByVal PrefCode As Long, ByVal nCols As Integer)
         Using env As New TestEnv()
-            WorkFileDates()
+            Assert.True(StartTests.LoadSampleWorkFile())
             Dim got() As String = Nothing
             Dim sDate As String = ""
             Dim n As Integer
@@ -59,7 +52,7 @@ Public Class ShinkoTekiyoTests
     <InlineData(4, "5", "", "", "4", "")>
     Public Sub AmountFillsItsTaxPair(ByVal mode As Integer, ByVal col As String, ByVal typed As String, ByVal stored As String, ByVal pair As String, ByVal pairValue As String)
         Using env As New TestEnv()
-            WorkFileDates()
+            Assert.True(StartTests.LoadSampleWorkFile())
             Dim got() As String = Nothing
             Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
                 Sub(f)
@@ -78,7 +71,7 @@ Public Class ShinkoTekiyoTests
     <Fact>
     Public Sub SortUsesThreeKeys()
         Using env As New TestEnv()
-            WorkFileDates()
+            Assert.True(StartTests.LoadSampleWorkFile())
             Dim order() As String = Nothing
             Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
                 Sub(f)
