@@ -217,7 +217,7 @@ Partial Public Class frmBuppinGyomuKeireki
         If bDrag AndAlso (e.RowIndex <> iClickedRow OrElse e.ColumnIndex <> iClickedColumn) Then bPressCellCheck = True
     End Sub
 
-    '印刷欄はセルのどこを押しても切り替え、都道府県欄は一覧を開く
+    '印刷欄はセルのどこを押しても切り替える
     Private Sub dgvBuppinGyomuKeirekiData_CellMouseUp(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvBuppinGyomuKeirekiData.CellMouseUp
         Try
             bDrag = False
@@ -230,11 +230,6 @@ Partial Public Class frmBuppinGyomuKeireki
                         If Not bPressCellCheck Then
                             .EndEdit()
                             .Item(e.ColumnIndex, e.RowIndex).Value = If(CStr(.Item(e.ColumnIndex, e.RowIndex).Value) = "1", "2", "1")
-                        End If
-                    Case COL_GYOUMUKEIREKI_RENBAN, COL_SEQ_GYOUMUKEIREKI_RENBAN
-                        If Not bUsedF4 Then
-                            System.Windows.Forms.SendKeys.Send("{F4}")
-                            bUsedF4 = True
                         End If
                 End Select
             End With

@@ -202,7 +202,7 @@ Partial Public Class frmNensyo
                     If bNameFind = False Then
                         ' A new row gets COL_ISSUE = 1. That value by itself makes GetLastInputRow
                         ' treat the row as filled.
-                        dgvNensyoData.Item(COL_ISSUE, intmax).Value = 1
+                        dgvNensyoData.Item(COL_ISSUE, intmax).Value = "1"
                     End If
 
                     '名前を転記

@@ -467,14 +467,8 @@ Partial Public Class frmShinkoTekiyo
         iClickedColumn = e.ColumnIndex
     End Sub
 
-    '基準・業種は押した同じセルで離すと一覧を開く
     Private Sub dgvKojiIchiranData_CellMouseUp(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvKojiIchiranData.CellMouseUp
         bDrag = False
-        If e.Button <> MouseButtons.Left OrElse e.RowIndex < 0 OrElse e.RowIndex <> iClickedRow OrElse e.ColumnIndex <> iClickedColumn Then Exit Sub
-        If TypeOf dgvKojiIchiranData.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn AndAlso Not bUsedF4 Then
-            System.Windows.Forms.SendKeys.Send("{F4}")
-            bUsedF4 = True
-        End If
     End Sub
 
     Private Sub dgvKojiIchiranData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKojiIchiranData.CellValueChanged

@@ -54,11 +54,14 @@ Friend Class PaperDriver
             If f.Visible Then shown.Add(f)
         Next
         If Now > mDeadline Then
-            mTimer.Stop()
-            Unexpected.Add("timed out")
-            For i As Integer = shown.Count - 1 To 0 Step -1
-                If IsMessageBox(shown(i)) Then shown(i).DialogResult = DialogResult.Cancel Else shown(i).Close()
-            Next
+            '時間切れ（またはステップの失敗）：一番上から閉じていく（保存の確認には「いいえ」）
+            If Errors.Count = 0 AndAlso Not Unexpected.Contains("timed out") Then Unexpected.Add("timed out")
+            If shown.Count > 0 Then
+                Dim top As Form = shown(shown.Count - 1)
+                mTimer.Stop()
+                StartTimer()
+                If IsMessageBox(top) Then top.DialogResult = DialogResult.No Else top.Close()
+            End If
             Exit Sub
         End If
         If mSteps.Count > 0 Then
