@@ -271,6 +271,15 @@ Partial Public Class frmKyokaKakuninShomei
     ''' <param name="e">イベントデータを格納しているオブジェクト</param>
     ''' <remarks></remarks>
     Private Sub dgvKyokaGyoshuData_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvKyokaGyoshuData.CellPainting
+        'チェック列のセル：値 "1"/"2" からチェックを描く（Mono は文字列の TrueValue を描かない）
+        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso TypeOf dgvKyokaGyoshuData.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
+            e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+            Dim sz As Size = CheckBoxRenderer.GetGlyphSize(e.Graphics, VisualStyles.CheckBoxState.UncheckedNormal)
+            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.CellBounds.X + (e.CellBounds.Width - sz.Width) \ 2, e.CellBounds.Y + (e.CellBounds.Height - sz.Height) \ 2), _
+                                          If(CStr(e.Value) = "1", VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
+            e.Handled = True
+        End If
+
         '列ヘッダー（１〜５行目）の描画時
         If e.ColumnIndex >= 0 And e.RowIndex < 0 Then
 
@@ -906,6 +915,11 @@ Partial Public Class frmKyokaKakuninShomei
     Private Sub dgvKyokaGyoshuData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvKyokaGyoshuData.CellBeginEdit
         Try
             Dim dgv As DataGridView = DirectCast(sender, DataGridView)
+            'チェック列は CellMouseUp・KeyDown で "1"/"2" を切り替える（セル自身の編集は値を True/False にする）
+            If TypeOf dgv(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
+                e.Cancel = True
+                Exit Sub
+            End If
             'パネルの内容をCurrentPointの位置で表示
             With pnlBase
                 ' Starting an edit puts the panel back at the last position DispCell saved.
@@ -993,27 +1007,12 @@ Partial Public Class frmKyokaKakuninShomei
         Call DispCell(DirectCast(sender, DataGridView), False, False)
     End Sub
 
-    Private Sub dgvKyokaGyoshuData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKyokaGyoshuData.CellContentClick
-        'チェックボックス自体がクリックされた（MouseUpで二重に切り替えない）
-        bPressCellCheck = True
-    End Sub
-
     Private Sub dgvKyokaGyoshuData_CellMouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKyokaGyoshuData.CellMouseDown
         If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
 
         bDrag = True
         iClickedRow = e.RowIndex
         iClickedColumn = e.ColumnIndex
-
-        'チェックボックス列のチェックを外すときに使用
-        If bPressCellCheck = True AndAlso TypeOf dgvKyokaGyoshuData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
-            bPressCellCheck = False
-            dgvKyokaGyoshuData.EndEdit()
-        End If
-    End Sub
-
-    Private Sub dgvKyokaGyoshuData_CellMouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKyokaGyoshuData.CellMouseMove
-        bPressCellCheck = True
     End Sub
 
     Private Sub dgvKyokaGyoshuData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvKyokaGyoshuData.CellMouseUp
@@ -1032,20 +1031,10 @@ Partial Public Class frmKyokaKakuninShomei
                 End If
 
             ElseIf TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
-                If bPressCellCheck = True Then
-                    bPressCellCheck = False
-                    dgv.EndEdit()
-                    Exit Sub
+                '押したセルで離したらチェックを切り替える
+                If e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn Then
+                    ToggleCheckCell(dgv(e.ColumnIndex, e.RowIndex))
                 End If
-                'セル内のチェックボックス以外をクリックした場合は値を切り替える
-                With dgv(e.ColumnIndex, e.RowIndex)
-                    If CStr(.Value) = "1" Then
-                        .Value = "2"
-                    Else
-                        .Value = "1"
-                    End If
-                End With
-                dgv.EndEdit()
             End If
 
         Catch ex As Exception
@@ -1083,7 +1072,48 @@ Partial Public Class frmKyokaKakuninShomei
                 dgvKyokaGyoshuData.BeginEdit(True)
             Case Keys.F4
                 bUsedF4 = True
+            Case Keys.Space
+                If TypeOf dgvKyokaGyoshuData.CurrentCell Is DataGridViewCheckBoxCell Then
+                    ToggleCheckCell(dgvKyokaGyoshuData.CurrentCell)
+                    e.Handled = True
+                End If
         End Select
+    End Sub
+
+    'チェック列の値（"1"：あり／"2"：なし）を切り替える
+    Private Sub ToggleCheckCell(ByVal cell As DataGridViewCell)
+        If CStr(cell.Value) = "1" Then
+            cell.Value = "2"
+        Else
+            cell.Value = "1"
+        End If
+    End Sub
+
+    '選択リストで選んだ表示名を値に戻せなかった場合（Mono は表示名を値に変換しない）、選択リストから値を引いて設定する
+    Private Sub dgvKyokaGyoshuData_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvKyokaGyoshuData.DataError
+        Dim cbo As DataGridViewComboBoxColumn = TryCast(dgvKyokaGyoshuData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        e.ThrowException = False
+        If cbo Is Nothing OrElse Not TypeOf cbo.DataSource Is DataTable OrElse dgvKyokaGyoshuData.EditingControl Is Nothing Then Exit Sub
+        For Each r As DataRow In CType(cbo.DataSource, DataTable).Rows
+            If CStr(r(cbo.DisplayMember)) = dgvKyokaGyoshuData.EditingControl.Text Then
+                dgvKyokaGyoshuData.CancelEdit()
+                dgvKyokaGyoshuData(e.ColumnIndex, e.RowIndex).Value = r(cbo.ValueMember)
+                Exit For
+            End If
+        Next
+    End Sub
+
+    '許可申請先の列：値（0/1/2）の表示名を選択リストから引く（Mono は表示名に置き換えない）
+    Private Sub dgvKyokaGyoshuData_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvKyokaGyoshuData.CellFormatting
+        Dim cbo As DataGridViewComboBoxColumn = TryCast(dgvKyokaGyoshuData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If cbo Is Nothing OrElse Not TypeOf cbo.DataSource Is DataTable OrElse e.Value Is Nothing Then Exit Sub
+        For Each r As DataRow In CType(cbo.DataSource, DataTable).Rows
+            If CStr(r(cbo.ValueMember)) = CStr(e.Value) Then
+                e.Value = r(cbo.DisplayMember)
+                e.FormattingApplied = True
+                Exit For
+            End If
+        Next
     End Sub
 
     Private Sub dgvKyokaGyoshuData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKyokaGyoshuData.Leave

@@ -261,9 +261,8 @@ CREATE TABLE t10_SHOKAI_ICHIRAN_SUB (
 
 
 -- == permit papers (frmKyokaKakuninShomei, frmKyokaShomeiHyogo, frmShomeiNegaiHyogo, frmKyokaShomeiNagasaki/Nara/Tokyo, 表紙, frmEtsurantaisyogai) ==
--- ID is the AutoNumber key (Tokyo's INSERT leaves it out and reads it back for its UPDATE).
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
   KakuninShomei INTEGER, NeedNum INTEGER, SubmitDate DATETIME,
   KyokaCorpName TEXT, KyokaApfName TEXT, KyokaAddress TEXT, PrintRyakugo INTEGER, WithRound INTEGER,
@@ -274,7 +273,7 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
 );
 
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
   MinCode INTEGER, PmtDate DATETIME, PmtType TEXT, PmtYear TEXT, PmtNo TEXT,
   Doboku INTEGER, Kenchiku INTEGER, Daiku INTEGER, Sakan INTEGER, TobiDoko INTEGER, Ishi INTEGER, Yane INTEGER, Denki INTEGER, Kan INTEGER, Tile INTEGER,
@@ -284,14 +283,14 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
 );
 
 CREATE TABLE t28_SHOMEI_NEGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER,
   SubmitDate DATETIME, ShiyoMokuteki TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   Shinki INTEGER, KyokaGaeShinki INTEGER, HanTokuShinki INTEGER, GyoshuTsuika INTEGER, Koshin INTEGER,
   HanToku_Gyoshu INTEGER, HanToku_Koshin INTEGER, Gyoshu_Koshin INTEGER, HanToku_Gyoshu_Koshin INTEGER,
   Doboku_Han INTEGER, Doboku_Toku INTEGER, Kenchiku_Han INTEGER, Kenchiku_Toku INTEGER, Daiku_Han INTEGER, Daiku_Toku INTEGER, Sakan_Han INTEGER, Sakan_Toku INTEGER, TobiDoko_Han INTEGER, TobiDoko_Toku INTEGER,
@@ -304,7 +303,7 @@ CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
 );
 
 CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   ShoriJiko0 TEXT, ShoriJiko1 TEXT, ShoriJiko2 TEXT, ShoriJiko3 TEXT,
   ShoriDate0 DATETIME, ShoriDate1 DATETIME, ShoriDate2 DATETIME, ShoriDate3 DATETIME, ShoriDate4 DATETIME,
   ShoriKeika0 TEXT, ShoriKeika1 TEXT, ShoriKeika2 TEXT, ShoriKeika3 TEXT, ShoriKeika4 TEXT,
@@ -313,7 +312,7 @@ CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
 );
 
 CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   Keikan INTEGER, Keikan_Betsu INTEGER, Sennin INTEGER, Sennin_Syosyo INTEGER, Jitsumu INTEGER, Shido INTEGER, Kokka INTEGER,
   Shinseisya INTEGER, Shiyonin INTEGER, Tokijiko_Koken INTEGER, ShityosonSyomei INTEGER, Kabunushi INTEGER, SyogyoTokibo INTEGER,
   Tokijiko_Dairi INTEGER, Nozei INTEGER, OfficeMap INTEGER, OfficePhoto INTEGER, Ininjyo INTEGER, Doc7no3 INTEGER,
@@ -321,20 +320,20 @@ CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
 );
 
 CREATE TABLE t33_KYOKA_SHINSEI_HENKO_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   vno INTEGER,
   Todoke1 INTEGER, Todoke2 INTEGER, Todoke3 INTEGER, Todoke4 INTEGER, Todoke5 INTEGER, Todoke6 INTEGER, Todoke7 INTEGER,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t14_KYOKA_SHINSEI_HYOSHI_ETSURANTAISHOGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   ShinseiTitle TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t14_KYOKA_HENKO_HYOSHI_ETSURANTAISHOGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   HenkotodokeTitle TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
