@@ -713,10 +713,9 @@ Partial Public Class frmKyokaShomeiHyogo
             Exit Sub
         End If
 
-        ' This form closes before the certificate request form opens. On the No path bEdit is
-        ' already False, so there is no save prompt.
-        Me.Close()
-        Me.Dispose()
+        ' This form is hidden while the certificate request form is open and closes after it. On the
+        ' No path bEdit is already False, so there is no save prompt.
+        Me.Hide()
 
         Dim shomeiNegaiHyogo As New frmShomeiNegaiHyogo
         With shomeiNegaiHyogo
@@ -734,6 +733,7 @@ Partial Public Class frmKyokaShomeiHyogo
             .ShowDialog()
             .Dispose()
         End With
+        Me.Close()
     End Sub
 
 End Class
