@@ -23,9 +23,9 @@ Public Class frmSelectGyoshuSanshoMode
                            MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> DialogResult.OK _
                            Then Exit Sub
         SelectedMode = 1
-        ' Hide ends ShowDialog but keeps the instance alive, so the caller can still read
-        ' GetSelectedMode.
-        Me.Hide()
+        ' Close ends ShowDialog; a modal form is only hidden, not disposed, so the caller can still
+        ' read GetSelectedMode (Hide would leave the owner disabled under Mono).
+        Me.Close()
     End Sub
 
     Private Sub btnAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdd.Click
@@ -34,12 +34,12 @@ Public Class frmSelectGyoshuSanshoMode
                            MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> DialogResult.OK _
                            Then Exit Sub
         SelectedMode = 2
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         SelectedMode = 0
-        Me.Hide()
+        Me.Close()
     End Sub
 
 End Class

@@ -24,8 +24,8 @@ Public Class frmSelectPrintModeNagasaki
             SelectedMode = 3    ' 入力順
         End If
 
-        ' Hiding ends the dialog but keeps GetSelectedMode readable.
-        Me.Hide()
+        ' Closing ends the dialog but keeps GetSelectedMode readable (a modal form is not disposed).
+        Me.Close()
     End Sub
 
     Private Sub btnKeirekiOrder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKeirekiOrder.Click
@@ -36,6 +36,6 @@ Public Class frmSelectPrintModeNagasaki
             SelectedMode = 4    ' 経歴順
         End If
 
-        Me.Hide()
+        Me.Close()
     End Sub
 End Class
