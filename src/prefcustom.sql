@@ -261,6 +261,8 @@ CREATE TABLE t10_SHOKAI_ICHIRAN_SUB (
 
 
 -- == permit papers (frmKyokaKakuninShomei, frmKyokaShomeiHyogo, frmShomeiNegaiHyogo, frmKyokaShomeiNagasaki/Nara/Tokyo, 表紙, frmEtsurantaisyogai) ==
+-- 許可証明の書類の見出し: one row a page for frmKyokaKakuninShomei, the first row read and written by the Hyogo,
+-- Nagasaki, Nara and Tokyo forms. Flags PrintRyakugo/WithRound are 1/2, KakuninShomei 0/1/2, KyokaGyoshu codes joined by #.
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
   ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
@@ -272,6 +274,7 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
+-- 許可業種の行: four rows a page (page, vno), MinCode 0/1/2, the trade flags 1/2.
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
   ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
@@ -282,6 +285,7 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
+-- 証明願 (frmShomeiNegaiHyogo): one row a data file, filled from 許可証明願 by its 証明願 button.
 CREATE TABLE t28_SHOMEI_NEGAI (
   ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER,
