@@ -70,8 +70,8 @@ CREATE TABLE t99_PRINT_CUSTOMERDATA (
 
 
 -- == machinery and ISO (frmKikaiIchiran, frmKikaiShashin, frmISOIchiran) ==
--- 建設機械の保有状況一覧表 (frmKikaiIchiran; ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
--- two digits ("-01" none); PmtYear/PmtNo keep their leading zeros.
+-- 建設機械の保有状況一覧表 (frmKikaiIchiran, ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
+-- two digits ("-01" none), PmtYear/PmtNo keep their leading zeros.
 CREATE TABLE t99_KIKAIICHIRAN_MAIN (
     ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, CorpName0 TEXT, ApfName0 TEXT, Post0 TEXT, addr1 TEXT,
@@ -82,7 +82,7 @@ CREATE TABLE t99_KIKAIICHIRAN_MAIN (
     ISO14001_ValidEnd DATETIME, RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 -- Its rows (frmKikaiIchiran, and TakePicDate/MachineNum/CheckSubmitPic from frmKikaiShashin). CheckPeriod holds an era
--- date string or free text; HaiGas the label; the *NoDayFlag columns 1/2/3.
+-- date string or free text, HaiGas the label, the *NoDayFlag columns 1/2/3.
 CREATE TABLE t99_KIKAIICHIRAN_SUB (
     ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER, No INTEGER, MachineType INTEGER, MachineTypeStr TEXT,
@@ -128,7 +128,7 @@ CREATE TABLE t99_ISO14001ICHIRAN_SUB (
 
 
 -- == 確認資料の送付 (frmKakuninSofu, frmKakuninSofuH25, frmKakuninSofuH26) ==
--- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page); MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
+-- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page), MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
 CREATE TABLE tKAN_KAKUNINSOFU_MAIN (
     disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
     DataFileIDStr_KY TEXT, page INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER, PmtCheck1 INTEGER,
