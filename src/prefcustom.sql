@@ -70,8 +70,8 @@ CREATE TABLE t99_PRINT_CUSTOMERDATA (
 
 
 -- == machinery and ISO (frmKikaiIchiran, frmKikaiShashin, frmISOIchiran) ==
--- 建設機械の保有状況一覧表 (frmKikaiIchiran; ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
--- two digits ("-01" none); PmtYear/PmtNo keep their leading zeros.
+-- 建設機械の保有状況一覧表 (frmKikaiIchiran, ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
+-- two digits ("-01" none), PmtYear/PmtNo keep their leading zeros.
 CREATE TABLE t99_KIKAIICHIRAN_MAIN (
     ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, CorpName0 TEXT, ApfName0 TEXT, Post0 TEXT, addr1 TEXT,
@@ -82,7 +82,7 @@ CREATE TABLE t99_KIKAIICHIRAN_MAIN (
     ISO14001_ValidEnd DATETIME, RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 -- Its rows (frmKikaiIchiran, and TakePicDate/MachineNum/CheckSubmitPic from frmKikaiShashin). CheckPeriod holds an era
--- date string or free text; HaiGas the label; the *NoDayFlag columns 1/2/3.
+-- date string or free text, HaiGas the label, the *NoDayFlag columns 1/2/3.
 CREATE TABLE t99_KIKAIICHIRAN_SUB (
     ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER, No INTEGER, MachineType INTEGER, MachineTypeStr TEXT,
@@ -174,7 +174,7 @@ CREATE TABLE t12_NENSYO_SUB (
 
 
 -- == 確認資料の送付 (frmKakuninSofu, frmKakuninSofuH25, frmKakuninSofuH26) ==
--- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page); MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
+-- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page), MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
 CREATE TABLE tKAN_KAKUNINSOFU_MAIN (
     disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
     DataFileIDStr_KY TEXT, page INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER, PmtCheck1 INTEGER,
@@ -307,9 +307,10 @@ CREATE TABLE t10_SHOKAI_ICHIRAN_SUB (
 
 
 -- == permit papers (frmKyokaKakuninShomei, frmKyokaShomeiHyogo, frmShomeiNegaiHyogo, frmKyokaShomeiNagasaki/Nara/Tokyo, 表紙, frmEtsurantaisyogai) ==
--- ID is the AutoNumber key (Tokyo's INSERT leaves it out and reads it back for its UPDATE).
+-- 許可証明の書類の見出し: one row a page for frmKyokaKakuninShomei, the first row read and written by the Hyogo,
+-- Nagasaki, Nara and Tokyo forms. Flags PrintRyakugo/WithRound are 1/2, KakuninShomei 0/1/2, KyokaGyoshu codes joined by #.
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
   KakuninShomei INTEGER, NeedNum INTEGER, SubmitDate DATETIME,
   KyokaCorpName TEXT, KyokaApfName TEXT, KyokaAddress TEXT, PrintRyakugo INTEGER, WithRound INTEGER,
@@ -319,8 +320,9 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
+-- 許可業種の行: four rows a page (page, vno), MinCode 0/1/2, the trade flags 1/2.
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
   MinCode INTEGER, PmtDate DATETIME, PmtType TEXT, PmtYear TEXT, PmtNo TEXT,
   Doboku INTEGER, Kenchiku INTEGER, Daiku INTEGER, Sakan INTEGER, TobiDoko INTEGER, Ishi INTEGER, Yane INTEGER, Denki INTEGER, Kan INTEGER, Tile INTEGER,
@@ -329,15 +331,16 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
+-- 証明願 (frmShomeiNegaiHyogo): one row a data file, filled from 許可証明願 by its 証明願 button.
 CREATE TABLE t28_SHOMEI_NEGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER,
   SubmitDate DATETIME, ShiyoMokuteki TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   Shinki INTEGER, KyokaGaeShinki INTEGER, HanTokuShinki INTEGER, GyoshuTsuika INTEGER, Koshin INTEGER,
   HanToku_Gyoshu INTEGER, HanToku_Koshin INTEGER, Gyoshu_Koshin INTEGER, HanToku_Gyoshu_Koshin INTEGER,
   Doboku_Han INTEGER, Doboku_Toku INTEGER, Kenchiku_Han INTEGER, Kenchiku_Toku INTEGER, Daiku_Han INTEGER, Daiku_Toku INTEGER, Sakan_Han INTEGER, Sakan_Toku INTEGER, TobiDoko_Han INTEGER, TobiDoko_Toku INTEGER,
@@ -350,7 +353,7 @@ CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
 );
 
 CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   ShoriJiko0 TEXT, ShoriJiko1 TEXT, ShoriJiko2 TEXT, ShoriJiko3 TEXT,
   ShoriDate0 DATETIME, ShoriDate1 DATETIME, ShoriDate2 DATETIME, ShoriDate3 DATETIME, ShoriDate4 DATETIME,
   ShoriKeika0 TEXT, ShoriKeika1 TEXT, ShoriKeika2 TEXT, ShoriKeika3 TEXT, ShoriKeika4 TEXT,
@@ -359,7 +362,7 @@ CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
 );
 
 CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   Keikan INTEGER, Keikan_Betsu INTEGER, Sennin INTEGER, Sennin_Syosyo INTEGER, Jitsumu INTEGER, Shido INTEGER, Kokka INTEGER,
   Shinseisya INTEGER, Shiyonin INTEGER, Tokijiko_Koken INTEGER, ShityosonSyomei INTEGER, Kabunushi INTEGER, SyogyoTokibo INTEGER,
   Tokijiko_Dairi INTEGER, Nozei INTEGER, OfficeMap INTEGER, OfficePhoto INTEGER, Ininjyo INTEGER, Doc7no3 INTEGER,
@@ -367,20 +370,20 @@ CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
 );
 
 CREATE TABLE t33_KYOKA_SHINSEI_HENKO_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   vno INTEGER,
   Todoke1 INTEGER, Todoke2 INTEGER, Todoke3 INTEGER, Todoke4 INTEGER, Todoke5 INTEGER, Todoke6 INTEGER, Todoke7 INTEGER,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t14_KYOKA_SHINSEI_HYOSHI_ETSURANTAISHOGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   ShinseiTitle TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t14_KYOKA_HENKO_HYOSHI_ETSURANTAISHOGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   HenkotodokeTitle TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
