@@ -9,8 +9,6 @@ Public Class KakuninSofuTests
     ' 使えるようになってから）。途中のメッセージには answers を順に返し、想定外のものは No で閉じて失敗とする。
     Private Shared Sub OpenAndDo(Of T As Form)(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal act As Action(Of T),
                                               ByVal ParamArray answers() As DialogResult)
-        '印刷の代わりはプログラムの横（AppPath）にある：ここではテストの出力フォルダ
-        GetType(mdlPathFunction).GetField("mstrAppPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
         Dim queue As New Queue(Of DialogResult)(answers)
         Dim unexpected As New List(Of String)
         Dim state As Integer = 0 '0 表示待ち、1 act 中、2 act 済み、3 閉じた

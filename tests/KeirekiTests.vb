@@ -19,7 +19,6 @@ Public Class KeirekiTests
     <Fact>
     Public Sub BuppinRowSavesReopensAndPrints()
         Using env As New TestEnv()
-            PaperDriver.UsePrintProgramBesideTests()
             Dim got() As String = Nothing
             Dim sPrint As String = ""
             Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(

@@ -10,8 +10,6 @@ Public Class KyokaTests
     ' それ以外の画面（業種参照の選択、証明願）は出るたびに other に渡す。
     Private Shared Sub OpenAndDo(Of T As Form)(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal act As Action(Of T),
                                               ByVal other As Action(Of Form), ByVal ParamArray answers() As DialogResult)
-        '印刷の代わりはプログラムの横（AppPath）にある：ここではテストの出力フォルダ
-        GetType(mdlPathFunction).GetField("mstrAppPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
         Dim queue As New Queue(Of DialogResult)(answers)
         Dim unexpected As New List(Of String)
         Dim seen As New HashSet(Of Form)

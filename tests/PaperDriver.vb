@@ -89,11 +89,6 @@ Friend Class PaperDriver
         Next
     End Sub
 
-    '印刷プログラムの代役はテストの出力フォルダにある
-    Public Shared Sub UsePrintProgramBesideTests()
-        GetType(mdlPathFunction).GetField("mstrAppPath", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
-    End Sub
-
     'Waits (the form's messages still run) until the print program has logged a line and ended (the form is enabled again)
     Public Shared Function WaitPrintLog(ByVal env As TestEnv, ByVal f As Form) As String
         Dim sLog As String = Path.Combine(env.DataFolder, "print.log")

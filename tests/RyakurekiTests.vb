@@ -12,7 +12,6 @@ Public Class RyakurekiTests
 
     Public Sub New()
         ' The print program stand-in is built beside the tests.
-        GetType(mdlPathFunction).GetField("mstrAppPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c))
         YearMonthStyle = False
         ReDim ShokuinRec(2)
         For i As Integer = 0 To 2

@@ -51,7 +51,6 @@ Public Class StaffPaperTests
     ' 2023/03/31), roster (page 1) and staff records.
     Private Shared Sub SetWorkFile()
         ' The program's folder (AppPath, where the print stand-in is) is the test runner's here.
-        GetType(mdlPathFunction).GetField("mstrAppPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
         KihonWisRec2004.Initialize()
         KihonWisRec2004.Kaisha(0) = "サンプル建設株式会社"
         KessanDate.Initialize()

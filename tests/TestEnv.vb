@@ -7,7 +7,8 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' A temp data folder holding a prefcustom.dat made from the shipped schema, the registry value the
-''' program reads for its data folder (DataFolderPath) pointed at it, and DataFileIDStr set. Dispose
+''' program reads for its data folder (DataFolderPath) pointed at it, DataFileIDStr set, and AppPath at the
+''' tests' output folder, where the print stand-in is built. Dispose
 ''' closes the database, puts the registry value back and removes the folder.
 ''' </summary>
 Public Class TestEnv
@@ -27,6 +28,8 @@ Public Class TestEnv
         End Using
         ForgetDataFolder()
         DataFileIDStr = sDataFileID
+        'AppPath (where the print stand-in lies) is the test runner's folder under the runner: point it at the tests' output
+        GetType(mdlPathFunction).GetField("mstrAppPath", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c, "\"c))
     End Sub
 
     ' DataFolderPath keeps the first folder it read from the registry.
