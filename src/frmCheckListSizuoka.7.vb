@@ -127,11 +127,12 @@ Partial Public Class frmCheckListSizuoka
 
     End Sub
     ''' <summary>
-    ''' Changes made while bLoad is set come from loading, not the user, and must not mark the data
-    ''' as edited.
+    ''' Changes made while bLoad or bShow is set come from loading or showing a page, not the user,
+    ''' and must not mark the data as edited.
     ''' </summary>
     Private Sub txtBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSubmitDate.TextChanged, txtGoukeiTuki1.TextChanged, txtGoukeiNen1.TextChanged, txtGoukeiTuki2.TextChanged, txtGoukeiNen2.TextChanged, txtGoukeiTuki3.TextChanged, txtGoukeiNen3.TextChanged
         If bLoad = True Then Exit Sub
+        If bShow = True Then Exit Sub
         bEdit = True
     End Sub
 

@@ -490,11 +490,10 @@ Partial Public Class frmKengyoSeiriList
         End Try
     End Sub
 
-    'Enter：下の入力できるセルへ
+    'Enter：下の入力できるセルへ（最後の一つはグリッド自身が動かす）
     Private Sub DataGridView_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dgvUriageKubunData.KeyDown, dgvHiyoKubunData.KeyDown, dgvKankoGenkaData.KeyDown
         If e.KeyCode = Keys.Enter And e.Shift = False Then
             Call MoveCellBelow(CType(sender, DataGridView), False)
-            e.Handled = True
         End If
     End Sub
 

@@ -102,10 +102,8 @@ Module mdlPaperCustom
 				MakeBuppinGyomuKeireki(CustID, PaperName, BUPPIN)
 			Case 1207
 				MakeBuppinGyomuKeireki(CustID, PaperName, GYOMU)
-			Case 2201
-				NotYet(PaperName)
-			Case 2202
-				NotYet(PaperName)
+			Case 2201, 2202
+				MakeCheckListSizuoka(CustID, PaperName)
 			Case 1401
 				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1402

@@ -1,0 +1,346 @@
+Imports System.Linq
+
+' チェックリスト 静岡, 兼業費用等整理表, 経審提出票, 審査調書, 大阪・兵庫・奈良の表紙, 経理処理確認, 変更届出書の訂正, 別とじ用表紙:
+' 書類はメニューと同じ OpenPaper で開き、出た画面をタイマーから操作して保存・再表示を確かめる。
+Public Class MiscPaperTests
+
+    ' チェックリスト（申請者用 / 届出者用）：初めて開くと許可業種は作業ファイルから。区分・業種または土木事務所、提出日、
+    ' 経管、期間計算、合計年数と 2 ページ目の専任技術者を保存し、開き直すと同じものが出る
+    <Theory>
+    <InlineData(2201, "申請者用チェックリスト（1ページ/2ページ）|True True|令和05年04月01日|見本　太郎|1 平成31年04月01日|3 6|例示　次郎")>
+    <InlineData(2202, "届出者用チェックリスト（1ページ/2ページ）|静岡土木事務所|令和05年04月01日|見本　太郎|1 平成31年04月01日|3 6|例示　次郎")>
+    Public Sub CheckListSavesItsPagesAndReopens(ByVal PaperNo As Integer, ByVal expected As String)
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sText As String = ""
+            Dim bKyoka As Boolean
+            Dim others = RunPaper(Of frmCheckListSizuoka)(PaperNo, 22,
+                Sub(f)
+                    sText = f.Text
+                    bKyoka = f.chkKenchiku_Han.Checked
+                    If PaperNo = 2201 Then
+                        f.chkShinki.Checked = True
+                        f.chkDoboku_Toku.Checked = True
+                    Else
+                        f.cboDoboku.Text = "静岡土木事務所"
+                    End If
+                    f.txtSubmitDate.Text = "令和05年04月01日"
+                    f.cboKeikan.Text = "見本　太郎"
+                    f.dgvKikanKeisan(0, 0).Value = 1
+                    TypeCell(f.dgvKikanKeisan, 1, 0, "310401")
+                    f.txtGoukeiNen1.Text = "3"
+                    f.txtGoukeiTuki1.Text = "6"
+                    f.tlbBtnAddPage.PerformClick()
+                    f.tlbBtnViewNextPage.PerformClick()
+                    f.cboSennin.Text = "例示　次郎"
+                    f.tlbBtnSave.PerformClick()
+                End Sub)
+            Dim got As New List(Of String)
+            others.AddRange(RunPaper(Of frmCheckListSizuoka)(PaperNo, 22,
+                Sub(f)
+                    got.Add(f.lblTitle.Text)
+                    got.Add(If(PaperNo = 2201, f.chkShinki.Checked & " " & f.chkDoboku_Toku.Checked, f.cboDoboku.Text))
+                    got.Add(f.txtSubmitDate.Text)
+                    got.Add(f.cboKeikan.Text)
+                    got.Add(f.dgvKikanKeisan(0, 0).Value & " " & f.dgvKikanKeisan(1, 0).Value)
+                    got.Add(f.txtGoukeiNen1.Text & " " & f.txtGoukeiTuki1.Text)
+                    f.tlbBtnViewNextPage.PerformClick()
+                    got.Add(f.cboSennin.Text)
+                    '届出者用は隠れた許可業種を開くたびに作業ファイルから付け直して編集中になる
+                    f.tlbBtnSave.PerformClick()
+                End Sub))
+            Assert.Contains("株式会社見本建設", sText)
+            Assert.True(bKyoka)
+            Assert.Equal(expected, String.Join("|", got))
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    ' 期間計算の日付欄：入力は和暦の年月日に直り、日付にならない入力は前の値に戻る
+    <Theory>
+    <InlineData("310401", "平成31年04月01日")>
+    <InlineData("R5.4.1", "令和05年04月01日")>
+    <InlineData("13/45/99", "平成20年01月01日")>
+    Public Sub CheckListPeriodDateCell(ByVal input As String, ByVal expected As String)
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sGot As String = ""
+            Dim others = RunPaper(Of frmCheckListSizuoka)(2201, 22,
+                Sub(f)
+                    TypeCell(f.dgvKikanKeisan, 3, 2, "H20/1/1")
+                    TypeCell(f.dgvKikanKeisan, 3, 2, input)
+                    sGot = CStr(f.dgvKikanKeisan(3, 2).Value)
+                    f.tlbBtnSave.PerformClick()
+                End Sub)
+            Assert.Equal(expected, sGot)
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    ' 兼業費用等整理表：三つの表の金額・科目と「合計を自動計算する」を保存し、開き直すと同じ
+    <Fact>
+    Public Sub KengyoSeiriListSavesItsGridsAndReopens()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim others = RunPaper(Of frmKengyoSeiriList)(1901, 19,
+                Sub(f)
+                    TypeCell(f.dgvUriageKubunData, 0, 0, "1000")
+                    TypeCell(f.dgvHiyoKubunData, 1, 0, "材料費")
+                    TypeCell(f.dgvHiyoKubunData, 2, 0, "250")
+                    TypeCell(f.dgvKankoGenkaData, 0, 0, "1200")
+                    f.chkAutoSum.Checked = False
+                    f.tlbBtnSave.PerformClick()
+                End Sub)
+            Dim got As String = ""
+            others.AddRange(RunPaper(Of frmKengyoSeiriList)(1901, 19,
+                Sub(f)
+                    got = String.Join("|", f.dgvUriageKubunData(0, 0).Value, f.dgvUriageKubunData(0, 2).Value,
+                                      f.dgvHiyoKubunData(1, 0).Value, f.dgvHiyoKubunData(2, 0).Value, f.dgvHiyoKubunData(0, 0).Value,
+                                      f.dgvKankoGenkaData(0, 0).Value, f.dgvKankoGenkaData(3, 0).Value, f.chkAutoSum.Checked)
+                End Sub))
+            Assert.Equal("1,000|1,000|材料費|250|250|1,200|1,200|False", got)
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    ' 兼業の合計：費用区分は行ごとに（6・8 行目は下の行と合わせて）、完成工事原価は 1 + 2 - 3、列の合計は
+    ' 最終行へ（完成工事原価の 4 行目「うち人件費」は除く）。自動計算を外すと列の合計は変わらず、合計行に入力できる
+    <Theory>
+    <InlineData("U", True, "0,0=1000;0,1=234", "0,2=1,234")>
+    <InlineData("U", False, "0,0=1000;0,1=234", "0,2=")>
+    <InlineData("H", True, "2,0=100;3,0=200;4,0=300;2,1=5", "0,0=600;0,1=5;0,26=605;2,26=105")>
+    <InlineData("H", True, "2,6=100;2,7=50", "0,7=150;0,26=150")>
+    <InlineData("K", True, "0,0=1000;1,0=200;2,0=300;0,4=50", "3,0=900;3,4=50;3,5=900;0,5=1,000")>
+    Public Sub KengyoSeiriListTotals(ByVal grid As String, ByVal autoSum As Boolean, ByVal inputs As String, ByVal checks As String)
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim got As New List(Of String)
+            Dim bTotalEditable As Boolean
+            Dim others = RunPaper(Of frmKengyoSeiriList)(1901, 19,
+                Sub(f)
+                    Dim dgv As DataGridView = If(grid = "U", f.dgvUriageKubunData, If(grid = "H", f.dgvHiyoKubunData, f.dgvKankoGenkaData))
+                    f.chkAutoSum.Checked = autoSum
+                    For Each s As String In inputs.Split(";"c)
+                        Dim p() As String = s.Split(","c, "="c)
+                        TypeCell(dgv, CInt(p(0)), CInt(p(1)), p(2))
+                    Next
+                    For Each s As String In checks.Split(";"c)
+                        Dim p() As String = s.Split(","c, "="c)
+                        got.Add(p(0) & "," & p(1) & "=" & CStr(dgv(CInt(p(0)), CInt(p(1))).Value))
+                    Next
+                    bTotalEditable = Not dgv(0, dgv.Rows.Count - 1).ReadOnly
+                    f.tlbBtnSave.PerformClick()
+                End Sub)
+            Assert.Equal(checks, String.Join(";", got))
+            Assert.Equal(Not autoSum AndAlso grid = "U", bTotalEditable)
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    ' 経営規模等評価申請等提出票（千葉・愛知）：会社と許可番号は作業ファイルから、千葉は代表者欄なし。審査基準日・
+    ' 申請の種類・対象業種・工事積上を保存し、開き直すと同じ
+    <Theory>
+    <InlineData(12, "株式会社見本建設|False|123456|令和05年06月01日|True|True|True")>
+    <InlineData(23, "株式会社見本建設|True|123456|令和05年06月01日|True|True|True")>
+    Public Sub KeishinTeishutsuhyoSavesAndReopens(ByVal PrefCode As Long, ByVal expected As String)
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim others = RunPaper(Of frmKeishinTeishutsuhyo)(1211, PrefCode,
+                Sub(f)
+                    f.txtReviewDate.Text = "令和05年06月01日"
+                    f.rdoHyokaShinsei.Checked = True
+                    f.chkKenchiku.Checked = True
+                    f.rdoAri.Checked = True
+                    f.tlbBtnSave.PerformClick()
+                End Sub)
+            Dim got As String = ""
+            others.AddRange(RunPaper(Of frmKeishinTeishutsuhyo)(1211, PrefCode,
+                Sub(f)
+                    got = String.Join("|", f.txtCorpName.Text, f.txtApfName.Visible, f.txtPmtNo.Text, f.txtReviewDate.Text,
+                                      f.rdoHyokaShinsei.Checked, f.chkKenchiku.Checked, f.rdoAri.Checked)
+                End Sub))
+            Assert.Equal(expected, got)
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    ' 表紙などの書類：題に会社名、入力を保存し、開き直すと同じ（日付は和暦の年月日で戻る）
+    <Theory>
+    <InlineData(2902, 29, "1 False")>
+    <InlineData(2903, 29, "2 備考の欄")>
+    <InlineData(2705, 27, "True")>
+    <InlineData(2706, 27, "True True")>
+    <InlineData(9, 13, "株式会社見本建設 5 令和05年04月01日 令和06年03月31日 見本　太郎 令和06年05月10日")>
+    <InlineData(1302, 13, "令和06年05月10日 True 一行目" & vbCrLf & "二行目 2")>
+    <InlineData(2802, 28, "令和06年05月10日 True")>
+    <InlineData(2901, 29, "みほん　たろう 1")>
+    <InlineData(2704, 27, "True True")>
+    <InlineData(1301, 13, "True True")>
+    <InlineData(1304, 22, "True 令和06年05月10日")>
+    Public Sub CoverPaperSavesAndReopens(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal expected As String)
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sText As String = ""
+            Dim others = RunPaperOf(PaperType(PaperNo), PaperNo, PrefCode,
+                Sub(f)
+                    sText = f.Text
+                    EditCover(f)
+                    CType(f.GetType().GetProperty("tlbBtnSave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripButton).PerformClick()
+                End Sub)
+            Dim got As String = ""
+            others.AddRange(RunPaperOf(PaperType(PaperNo), PaperNo, PrefCode, Sub(f) got = ReadCover(f)))
+            Assert.Contains("株式会社見本建設", sText)
+            Assert.Equal(expected, got)
+            Assert.Empty(others)
+        End Using
+    End Sub
+
+    Private Shared Function PaperType(ByVal PaperNo As Integer) As Type
+        Select Case PaperNo
+            Case 2902, 2903 : Return GetType(frmKeishinChosho)
+            Case 2705 : Return GetType(frmKeishinHyoshiOsaka)
+            Case 2706 : Return GetType(frmKessanHenkoOsaka)
+            Case 9 : Return GetType(frmKeiriKakunin)
+            Case 1302 : Return GetType(frmHenkoTeisei)
+            Case 2802 : Return GetType(frmHenkoTodokeHyogo)
+            Case 2901 : Return GetType(frmHenkoTodokeNara)
+            Case 2704 : Return GetType(frmHenkoTodokeOsaka)
+            Case Else : Return GetType(frmBetsutojiHyoshi)
+        End Select
+    End Function
+
+    Private Shared Sub EditCover(ByVal f As Form)
+        If TypeOf f Is frmKeishinChosho Then
+            With CType(f, frmKeishinChosho)
+                If .txtBiko.Visible Then
+                    .dgvKeishinChoshoData("ColCheck", 1).Value = 2
+                    .txtBiko.Text = "備考の欄"
+                Else
+                    .dgvKeishinChoshoData("ColCheck", 1).Value = 1
+                End If
+            End With
+        ElseIf TypeOf f Is frmKeishinHyoshiOsaka Then
+            CType(f, frmKeishinHyoshiOsaka).rdoAri.Checked = True
+        ElseIf TypeOf f Is frmKessanHenkoOsaka Then
+            CType(f, frmKessanHenkoOsaka).chkTeikan.Checked = True
+            CType(f, frmKessanHenkoOsaka).rdoKeishinAri.Checked = True
+        ElseIf TypeOf f Is frmKeiriKakunin Then
+            With CType(f, frmKeiriKakunin)
+                .txtAcPeriod.Text = "5"
+                .txtAcDateS.Text = "令和05年04月01日"
+                .txtAcDateE.Text = "令和06年03月31日"
+                .txtConfName.Text = "見本　太郎"
+                .txtConfDate.Text = "令和06年05月10日"
+            End With
+        ElseIf TypeOf f Is frmHenkoTeisei Then
+            With CType(f, frmHenkoTeisei)
+                .txtSubmitDate.Text = "令和06年05月10日"
+                .chkZaimu.Checked = True
+                .txtTaishakuTeisei.Text = "一行目" & vbCrLf & "二行目"
+                .numTaishakuTeisei.Value = 2
+            End With
+        ElseIf TypeOf f Is frmHenkoTodokeHyogo Then
+            CType(f, frmHenkoTodokeHyogo).txtSubmitDate.Text = "令和06年05月10日"
+            CType(f, frmHenkoTodokeHyogo).chkFormat7.Checked = True
+        ElseIf TypeOf f Is frmHenkoTodokeNara Then
+            CType(f, frmHenkoTodokeNara).dgvHenkoJikoData("ColCheck", 1).Value = "1"
+        ElseIf TypeOf f Is frmHenkoTodokeOsaka Then
+            CType(f, frmHenkoTodokeOsaka).chkShogo.Checked = True
+            CType(f, frmHenkoTodokeOsaka).chkHaigyo.Checked = True
+        ElseIf TypeOf f Is frmBetsutojiHyoshi Then
+            With CType(f, frmBetsutojiHyoshi)
+                .chkKoshin.Checked = True
+                If .txtReceptDate.Visible Then .txtReceptDate.Text = "令和06年05月10日" Else .chkYakuin.Checked = True
+            End With
+        End If
+    End Sub
+
+    Private Shared Function ReadCover(ByVal f As Form) As String
+        If TypeOf f Is frmKeishinChosho Then
+            With CType(f, frmKeishinChosho)
+                Return .dgvKeishinChoshoData("ColCheck", 1).Value & " " & If(.txtBiko.Visible, .txtBiko.Text, "False")
+            End With
+        ElseIf TypeOf f Is frmKeishinHyoshiOsaka Then
+            Return CStr(CType(f, frmKeishinHyoshiOsaka).rdoAri.Checked)
+        ElseIf TypeOf f Is frmKessanHenkoOsaka Then
+            Return CType(f, frmKessanHenkoOsaka).chkTeikan.Checked & " " & CType(f, frmKessanHenkoOsaka).rdoKeishinAri.Checked
+        ElseIf TypeOf f Is frmKeiriKakunin Then
+            With CType(f, frmKeiriKakunin)
+                Return String.Join(" ", .txtCorpName.Text, .txtAcPeriod.Text, .txtAcDateS.Text, .txtAcDateE.Text, .txtConfName.Text, .txtConfDate.Text)
+            End With
+        ElseIf TypeOf f Is frmHenkoTeisei Then
+            With CType(f, frmHenkoTeisei)
+                Return String.Join(" ", .txtSubmitDate.Text, .chkZaimu.Checked, .txtTaishakuTeisei.Text, .numTaishakuTeisei.Value)
+            End With
+        ElseIf TypeOf f Is frmHenkoTodokeHyogo Then
+            Return CType(f, frmHenkoTodokeHyogo).txtSubmitDate.Text & " " & CType(f, frmHenkoTodokeHyogo).chkFormat7.Checked
+        ElseIf TypeOf f Is frmHenkoTodokeNara Then
+            Return CType(f, frmHenkoTodokeNara).txtApfName_Furigana.Text & " " & CType(f, frmHenkoTodokeNara).dgvHenkoJikoData("ColCheck", 1).Value
+        ElseIf TypeOf f Is frmHenkoTodokeOsaka Then
+            Return CType(f, frmHenkoTodokeOsaka).chkShogo.Checked & " " & CType(f, frmHenkoTodokeOsaka).chkHaigyo.Checked
+        Else
+            With CType(f, frmBetsutojiHyoshi)
+                Return .chkKoshin.Checked & " " & If(.txtReceptDate.Visible, .txtReceptDate.Text, CStr(.chkYakuin.Checked))
+            End With
+        End If
+    End Function
+
+
+    ' OpenPaper で書類を開き、T の画面が出たら act を一度呼んで閉じる。ほかに出た画面（メッセージ）は題を others に
+    ' 記録して「いいえ」か閉じるで答え、それでも残る T の画面は破棄して記録する。act で起きた例外は開き終えてから投げ直す。
+    Private Shared Function RunPaper(Of T As Form)(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal act As Action(Of T)) As List(Of String)
+        Return RunPaperOf(GetType(T), PaperNo, PrefCode, Sub(f) act(CType(f, T)))
+    End Function
+
+    Private Shared Function RunPaperOf(ByVal tPaper As Type, ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal act As Action(Of Form)) As List(Of String)
+        Dim others As New List(Of String)
+        Dim state As Integer = 0        '0 まだ, 1 操作中, 2 済み
+        Dim err As Exception = Nothing
+        Dim tmr As New Timer With {.Interval = 200}
+        AddHandler tmr.Tick, Sub()
+                                 Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+                                 Dim other As Form = forms.FirstOrDefault(Function(f) Not tPaper.IsInstanceOfType(f) AndAlso Not TypeOf f Is frmSelect)
+                                 If other IsNot Nothing Then
+                                     '問い合わせには「いいえ」
+                                     others.Add(other.Text)
+                                     Dim btnNo As Button = other.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.StartsWith("No") OrElse b.Text.StartsWith("いいえ"))
+                                     If btnNo IsNot Nothing Then btnNo.PerformClick() Else other.Close()
+                                     Exit Sub
+                                 End If
+                                 Dim paper As Form = forms.FirstOrDefault(Function(f) tPaper.IsInstanceOfType(f))
+                                 If paper Is Nothing OrElse state = 1 Then Exit Sub
+                                 If state = 2 Then
+                                     others.Add("閉じない: " & paper.Text)
+                                     paper.Dispose()
+                                     Exit Sub
+                                 End If
+                                 '操作は時計の外で（その中で出るメッセージの間も時計が進むように）
+                                 state = 1
+                                 paper.BeginInvoke(New MethodInvoker(Sub()
+                                                                         Try
+                                                                             act(paper)
+                                                                         Catch ex As Exception
+                                                                             err = ex
+                                                                         End Try
+                                                                         state = 2
+                                                                         paper.Close()
+                                                                     End Sub))
+                             End Sub
+        tmr.Start()
+        OpenPaper(PaperNo, PrefCode, 0)
+        tmr.Stop()
+        tmr.Dispose()
+        If err IsNot Nothing Then Throw New Exception("操作中の例外", err)
+        Return others
+    End Function
+
+    ' 一覧表のセルに入力したとおり：編集を始め、文字を入れて確定する
+    Private Shared Sub TypeCell(ByVal dgv As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal text As String)
+        dgv.Focus()
+        dgv.CurrentCell = dgv(col, row)
+        dgv.BeginEdit(True)
+        dgv.EditingControl.Text = text
+        dgv.EndEdit()
+    End Sub
+
+End Class
