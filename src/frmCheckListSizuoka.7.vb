@@ -1134,6 +1134,22 @@ Partial Public Class frmCheckListSizuoka
         If bLoad = False And bShow = False Then bEdit = True
     End Sub
 
+    '業種の列：コードを略称で見せ、選んだ略称をコードに戻す（Mono のコンボセルは表示名と値を変換しない）
+    Private Sub dgvKikanKeisan_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvKikanKeisan.CellFormatting
+        If e.RowIndex >= 0 AndAlso dgvKikanKeisan.Columns(e.ColumnIndex).Name = CStr(KikanKeisanColCode.colGyosyu) AndAlso IsNumeric(e.Value) Then
+            e.Value = GetGyoshuNameShort(CInt(e.Value))
+            e.FormattingApplied = True
+        End If
+    End Sub
+
+    Private Sub dgvKikanKeisan_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgvKikanKeisan.DataError
+        e.ThrowException = False
+        If dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colGyosyu) OrElse dgvKikanKeisan.EditingControl Is Nothing Then Exit Sub
+        Dim sName As String = dgvKikanKeisan.EditingControl.Text
+        dgvKikanKeisan.CancelEdit()
+        dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value = GetGyoshuCode(sName)
+    End Sub
+
     '業種は選んだときに確定する
     Private Sub dgvKikanKeisan_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvKikanKeisan.EditingControlShowing
         If TypeOf e.Control Is ComboBox Then

@@ -7,8 +7,8 @@ Public Class MiscPaperTests
     ' チェックリスト（申請者用 / 届出者用）：初めて開くと許可業種は作業ファイルから。区分・業種または土木事務所、提出日、
     ' 経管、期間計算、合計年数と 2 ページ目の専任技術者を保存し、開き直すと同じものが出る
     <Theory>
-    <InlineData(2201, "申請者用チェックリスト（1ページ/2ページ）|True True|令和05年04月01日|見本　太郎|1 平成31年04月01日|3 6|例示　次郎")>
-    <InlineData(2202, "届出者用チェックリスト（1ページ/2ページ）|静岡土木事務所|令和05年04月01日|見本　太郎|1 平成31年04月01日|3 6|例示　次郎")>
+    <InlineData(2201, "申請者用チェックリスト（1ページ/2ページ）|True True|令和05年04月01日|見本　太郎|2 建 平成31年04月01日|3 6|例示　次郎")>
+    <InlineData(2202, "届出者用チェックリスト（1ページ/2ページ）|静岡土木事務所|令和05年04月01日|見本　太郎|2 建 平成31年04月01日|3 6|例示　次郎")>
     Public Sub CheckListSavesItsPagesAndReopens(ByVal PaperNo As Integer, ByVal expected As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
@@ -26,7 +26,7 @@ Public Class MiscPaperTests
                     End If
                     f.txtSubmitDate.Text = "令和05年04月01日"
                     f.cboKeikan.Text = "見本　太郎"
-                    f.dgvKikanKeisan(0, 0).Value = 1
+                    PickCell(f.dgvKikanKeisan, 0, 0, 2)
                     TypeCell(f.dgvKikanKeisan, 1, 0, "310401")
                     f.txtGoukeiNen1.Text = "3"
                     f.txtGoukeiTuki1.Text = "6"
@@ -42,7 +42,7 @@ Public Class MiscPaperTests
                     got.Add(If(PaperNo = 2201, f.chkShinki.Checked & " " & f.chkDoboku_Toku.Checked, f.cboDoboku.Text))
                     got.Add(f.txtSubmitDate.Text)
                     got.Add(f.cboKeikan.Text)
-                    got.Add(f.dgvKikanKeisan(0, 0).Value & " " & f.dgvKikanKeisan(1, 0).Value)
+                    got.Add(f.dgvKikanKeisan(0, 0).Value & " " & f.dgvKikanKeisan(0, 0).FormattedValue & " " & f.dgvKikanKeisan(1, 0).Value)
                     got.Add(f.txtGoukeiNen1.Text & " " & f.txtGoukeiTuki1.Text)
                     f.tlbBtnViewNextPage.PerformClick()
                     got.Add(f.cboSennin.Text)
@@ -166,8 +166,8 @@ Public Class MiscPaperTests
 
     ' 表紙などの書類：題に会社名、入力を保存し、開き直すと同じ（日付は和暦の年月日で戻る）
     <Theory>
-    <InlineData(2902, 29, "1 False")>
-    <InlineData(2903, 29, "2 備考の欄")>
+    <InlineData(2902, 29, "1○ False")>
+    <InlineData(2903, 29, "2× 備考の欄")>
     <InlineData(2705, 27, "True")>
     <InlineData(2706, 27, "True True")>
     <InlineData(9, 13, "株式会社見本建設 5 令和05年04月01日 令和06年03月31日 見本　太郎 令和06年05月10日")>
@@ -258,7 +258,7 @@ Public Class MiscPaperTests
     Private Shared Function ReadCover(ByVal f As Form) As String
         If TypeOf f Is frmKeishinChosho Then
             With CType(f, frmKeishinChosho)
-                Return .dgvKeishinChoshoData("ColCheck", 1).Value & " " & If(.txtBiko.Visible, .txtBiko.Text, "False")
+                Return .dgvKeishinChoshoData("ColCheck", 1).Value & .dgvKeishinChoshoData("ColCheck", 1).FormattedValue & " " & If(.txtBiko.Visible, .txtBiko.Text, "False")
             End With
         ElseIf TypeOf f Is frmKeishinHyoshiOsaka Then
             Return CStr(CType(f, frmKeishinHyoshiOsaka).rdoAri.Checked)
@@ -333,6 +333,15 @@ Public Class MiscPaperTests
         If err IsNot Nothing Then Throw New Exception("操作中の例外", err)
         Return others
     End Function
+
+    ' 一覧表のコンボセルで一覧の index 番目を選び、隣のセルへ移って確定する
+    Private Shared Sub PickCell(ByVal dgv As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal index As Integer)
+        dgv.Focus()
+        dgv.CurrentCell = dgv(col, row)
+        dgv.BeginEdit(True)
+        CType(dgv.EditingControl, ComboBox).SelectedIndex = index
+        dgv.CurrentCell = dgv(col + 1, row)
+    End Sub
 
     ' 一覧表のセルに入力したとおり：編集を始め、文字を入れて確定する
     Private Shared Sub TypeCell(ByVal dgv As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal text As String)
