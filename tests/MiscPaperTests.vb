@@ -1,20 +1,21 @@
 Imports System.Linq
 
 ' チェックリスト 静岡, 兼業費用等整理表, 経審提出票, 審査調書, 大阪・兵庫・奈良の表紙, 経理処理確認, 変更届出書の訂正, 別とじ用表紙:
-' 書類はメニューと同じ OpenPaper で開き、出た画面をタイマーから操作して保存・再表示を確かめる。
+' 書類はメニューと同じ OpenPaper で開き、PaperDriver で操作して保存・再表示・印刷を確かめる。
 Public Class MiscPaperTests
 
     ' チェックリスト（申請者用 / 届出者用）：初めて開くと許可業種は作業ファイルから。区分・業種または土木事務所、提出日、
-    ' 経管、期間計算、合計年数と 2 ページ目の専任技術者を保存し、開き直すと同じものが出る
+    ' 経管、期間計算（業種は一覧から選ぶ）、合計年数と 2 ページ目の専任技術者を保存し、開き直すと同じものが出る。印刷へ
     <Theory>
-    <InlineData(2201, "申請者用チェックリスト（1ページ/2ページ）|True True|令和05年04月01日|見本　太郎|2 建 平成31年04月01日|3 6|例示　次郎")>
-    <InlineData(2202, "届出者用チェックリスト（1ページ/2ページ）|静岡土木事務所|令和05年04月01日|見本　太郎|2 建 平成31年04月01日|3 6|例示　次郎")>
-    Public Sub CheckListSavesItsPagesAndReopens(ByVal PaperNo As Integer, ByVal expected As String)
+    <InlineData(2201, "申請者用チェックリスト（1ページ/2ページ）|True True|令和05年04月01日|見本　太郎|2 建 平成31年04月01日|3 6|例示　次郎", "*建設業許可　申請者用チェックリスト*")>
+    <InlineData(2202, "届出者用チェックリスト（1ページ/2ページ）|静岡土木事務所|令和05年04月01日|見本　太郎|2 建 平成31年04月01日|3 6|例示　次郎", "*建設業許可　届出者用チェックリスト*")>
+    Public Sub CheckListSavesItsPagesAndReopens(ByVal PaperNo As Integer, ByVal expected As String, ByVal pattern As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
+            PaperDriver.UsePrintProgramBesideTests()
             Dim sText As String = ""
             Dim bKyoka As Boolean
-            Dim others = RunPaper(Of frmCheckListSizuoka)(PaperNo, 22,
+            Call New PaperDriver().On(Of frmCheckListSizuoka)(
                 Sub(f)
                     sText = f.Text
                     bKyoka = f.chkKenchiku_Han.Checked
@@ -34,9 +35,11 @@ Public Class MiscPaperTests
                     f.tlbBtnViewNextPage.PerformClick()
                     f.cboSennin.Text = "例示　次郎"
                     f.tlbBtnSave.PerformClick()
-                End Sub)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 22, 0))
             Dim got As New List(Of String)
-            others.AddRange(RunPaper(Of frmCheckListSizuoka)(PaperNo, 22,
+            Dim sPrint As String = ""
+            Call New PaperDriver().On(Of frmCheckListSizuoka)(
                 Sub(f)
                     got.Add(f.lblTitle.Text)
                     got.Add(If(PaperNo = 2201, f.chkShinki.Checked & " " & f.chkDoboku_Toku.Checked, f.cboDoboku.Text))
@@ -48,11 +51,14 @@ Public Class MiscPaperTests
                     got.Add(f.cboSennin.Text)
                     '届出者用は隠れた許可業種を開くたびに作業ファイルから付け直して編集中になる
                     f.tlbBtnSave.PerformClick()
-                End Sub))
+                    f.tlbBtnPrint.PerformClick()
+                    sPrint = PaperDriver.WaitPrintLog(env, f)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 22, 0))
             Assert.Contains("株式会社見本建設", sText)
             Assert.True(bKyoka)
             Assert.Equal(expected, String.Join("|", got))
-            Assert.Empty(others)
+            Assert.Contains("#" & pattern & "#", sPrint)
         End Using
     End Sub
 
@@ -65,24 +71,25 @@ Public Class MiscPaperTests
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
             Dim sGot As String = ""
-            Dim others = RunPaper(Of frmCheckListSizuoka)(2201, 22,
+            Call New PaperDriver().On(Of frmCheckListSizuoka)(
                 Sub(f)
                     TypeCell(f.dgvKikanKeisan, 3, 2, "H20/1/1")
                     TypeCell(f.dgvKikanKeisan, 3, 2, input)
                     sGot = CStr(f.dgvKikanKeisan(3, 2).Value)
                     f.tlbBtnSave.PerformClick()
-                End Sub)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(2201, 22, 0))
             Assert.Equal(expected, sGot)
-            Assert.Empty(others)
         End Using
     End Sub
 
-    ' 兼業費用等整理表：三つの表の金額・科目と「合計を自動計算する」を保存し、開き直すと同じ
+    ' 兼業費用等整理表：三つの表の金額・科目と「合計を自動計算する」を保存し、開き直すと同じ。印刷へ
     <Fact>
     Public Sub KengyoSeiriListSavesItsGridsAndReopens()
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            Dim others = RunPaper(Of frmKengyoSeiriList)(1901, 19,
+            PaperDriver.UsePrintProgramBesideTests()
+            Call New PaperDriver().On(Of frmKengyoSeiriList)(
                 Sub(f)
                     TypeCell(f.dgvUriageKubunData, 0, 0, "1000")
                     TypeCell(f.dgvHiyoKubunData, 1, 0, "材料費")
@@ -90,16 +97,21 @@ Public Class MiscPaperTests
                     TypeCell(f.dgvKankoGenkaData, 0, 0, "1200")
                     f.chkAutoSum.Checked = False
                     f.tlbBtnSave.PerformClick()
-                End Sub)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1901, 19, 0))
             Dim got As String = ""
-            others.AddRange(RunPaper(Of frmKengyoSeiriList)(1901, 19,
+            Dim sPrint As String = ""
+            Call New PaperDriver().On(Of frmKengyoSeiriList)(
                 Sub(f)
                     got = String.Join("|", f.dgvUriageKubunData(0, 0).Value, f.dgvUriageKubunData(0, 2).Value,
                                       f.dgvHiyoKubunData(1, 0).Value, f.dgvHiyoKubunData(2, 0).Value, f.dgvHiyoKubunData(0, 0).Value,
                                       f.dgvKankoGenkaData(0, 0).Value, f.dgvKankoGenkaData(3, 0).Value, f.chkAutoSum.Checked)
-                End Sub))
+                    f.tlbBtnPrint.PerformClick()
+                    sPrint = PaperDriver.WaitPrintLog(env, f)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1901, 19, 0))
             Assert.Equal("1,000|1,000|材料費|250|250|1,200|1,200|False", got)
-            Assert.Empty(others)
+            Assert.Contains("#*兼業費用等整理表*#", sPrint)
         End Using
     End Sub
 
@@ -116,7 +128,7 @@ Public Class MiscPaperTests
         Using env As New TestEnv
             Dim got As New List(Of String)
             Dim bTotalEditable As Boolean
-            Dim others = RunPaper(Of frmKengyoSeiriList)(1901, 19,
+            Call New PaperDriver().On(Of frmKengyoSeiriList)(
                 Sub(f)
                     Dim dgv As DataGridView = If(grid = "U", f.dgvUriageKubunData, If(grid = "H", f.dgvHiyoKubunData, f.dgvKankoGenkaData))
                     f.chkAutoSum.Checked = autoSum
@@ -130,84 +142,105 @@ Public Class MiscPaperTests
                     Next
                     bTotalEditable = Not dgv(0, dgv.Rows.Count - 1).ReadOnly
                     f.tlbBtnSave.PerformClick()
-                End Sub)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1901, 19, 0))
             Assert.Equal(checks, String.Join(";", got))
             Assert.Equal(Not autoSum AndAlso grid = "U", bTotalEditable)
-            Assert.Empty(others)
         End Using
     End Sub
 
     ' 経営規模等評価申請等提出票（千葉・愛知）：会社と許可番号は作業ファイルから、千葉は代表者欄なし。審査基準日・
-    ' 申請の種類・対象業種・工事積上を保存し、開き直すと同じ
+    ' 申請の種類・対象業種・工事積上を保存し、開き直すと同じ。印刷へ
     <Theory>
     <InlineData(12, "株式会社見本建設|False|123456|令和05年06月01日|True|True|True")>
     <InlineData(23, "株式会社見本建設|True|123456|令和05年06月01日|True|True|True")>
     Public Sub KeishinTeishutsuhyoSavesAndReopens(ByVal PrefCode As Long, ByVal expected As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            Dim others = RunPaper(Of frmKeishinTeishutsuhyo)(1211, PrefCode,
+            PaperDriver.UsePrintProgramBesideTests()
+            Call New PaperDriver().On(Of frmKeishinTeishutsuhyo)(
                 Sub(f)
                     f.txtReviewDate.Text = "令和05年06月01日"
                     f.rdoHyokaShinsei.Checked = True
                     f.chkKenchiku.Checked = True
                     f.rdoAri.Checked = True
                     f.tlbBtnSave.PerformClick()
-                End Sub)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1211, PrefCode, 0))
             Dim got As String = ""
-            others.AddRange(RunPaper(Of frmKeishinTeishutsuhyo)(1211, PrefCode,
+            Dim sPrint As String = ""
+            Call New PaperDriver().On(Of frmKeishinTeishutsuhyo)(
                 Sub(f)
                     got = String.Join("|", f.txtCorpName.Text, f.txtApfName.Visible, f.txtPmtNo.Text, f.txtReviewDate.Text,
                                       f.rdoHyokaShinsei.Checked, f.chkKenchiku.Checked, f.rdoAri.Checked)
-                End Sub))
+                    f.tlbBtnPrint.PerformClick()
+                    sPrint = PaperDriver.WaitPrintLog(env, f)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1211, PrefCode, 0))
             Assert.Equal(expected, got)
-            Assert.Empty(others)
+            Assert.Contains("#*経営規模等評価申請等提出票*#", sPrint)
         End Using
     End Sub
 
-    ' 表紙などの書類：題に会社名、入力を保存し、開き直すと同じ（日付は和暦の年月日で戻る）
+    ' 表紙などの書類：題に会社名、入力を保存し、開き直すと同じ（日付は和暦の年月日で戻る）。印刷へ（その書類の名で）
     <Theory>
-    <InlineData(2902, 29, "1○ False")>
-    <InlineData(2903, 29, "2× 備考の欄")>
-    <InlineData(2705, 27, "True")>
-    <InlineData(2706, 27, "True True")>
-    <InlineData(9, 13, "株式会社見本建設 5 令和05年04月01日 令和06年03月31日 見本　太郎 令和06年05月10日")>
-    <InlineData(1302, 13, "令和06年05月10日 True 一行目" & vbCrLf & "二行目 2")>
-    <InlineData(2802, 28, "令和06年05月10日 True")>
-    <InlineData(2901, 29, "みほん　たろう 1")>
-    <InlineData(2704, 27, "True True")>
-    <InlineData(1301, 13, "True True")>
-    <InlineData(1304, 22, "True 令和06年05月10日")>
-    Public Sub CoverPaperSavesAndReopens(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal expected As String)
+    <InlineData(2902, 29, "1○ False", "*経営規模等評価申請書審査調書【再審査用】*")>
+    <InlineData(2903, 29, "2× 備考の欄", "*経営規模等評価申請書審査調書（知事許可用）*")>
+    <InlineData(2705, 27, "True", "*経営規模等評価申請書　表紙*")>
+    <InlineData(2706, 27, "True True", "*決算変更届　表紙*")>
+    <InlineData(9, 13, "株式会社見本建設 5 令和05年04月01日 令和06年03月31日 見本　太郎 令和06年05月10日", "*経理処理の適正*")>
+    <InlineData(1302, 13, "令和06年05月10日 True 一行目" & vbCrLf & "二行目 2", "*変更届出書*の訂正について*")>
+    <InlineData(2802, 28, "令和06年05月10日 True", "*変更届*表紙*")>
+    <InlineData(2901, 29, "みほん　たろう 1", "*変更届*表紙*")>
+    <InlineData(2704, 27, "True True", "変更届　表紙*")>
+    <InlineData(1301, 13, "True True", "*別とじ用表紙*")>
+    <InlineData(1304, 22, "True 令和06年05月10日", "*別とじ用表紙*")>
+    Public Sub CoverPaperSavesAndReopens(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal expected As String, ByVal pattern As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            Dim sText As String = ""
-            Dim others = RunPaperOf(PaperType(PaperNo), PaperNo, PrefCode,
-                Sub(f)
-                    sText = f.Text
-                    EditCover(f)
-                    CType(f.GetType().GetProperty("tlbBtnSave", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripButton).PerformClick()
-                End Sub)
+            PaperDriver.UsePrintProgramBesideTests()
             Dim got As String = ""
-            others.AddRange(RunPaperOf(PaperType(PaperNo), PaperNo, PrefCode, Sub(f) got = ReadCover(f)))
-            Assert.Contains("株式会社見本建設", sText)
-            Assert.Equal(expected, got)
-            Assert.Empty(others)
+            Select Case PaperNo
+                Case 2902, 2903 : got = Cover(Of frmKeishinChosho)(env, PaperNo, PrefCode)
+                Case 2705 : got = Cover(Of frmKeishinHyoshiOsaka)(env, PaperNo, PrefCode)
+                Case 2706 : got = Cover(Of frmKessanHenkoOsaka)(env, PaperNo, PrefCode)
+                Case 9 : got = Cover(Of frmKeiriKakunin)(env, PaperNo, PrefCode)
+                Case 1302 : got = Cover(Of frmHenkoTeisei)(env, PaperNo, PrefCode)
+                Case 2802 : got = Cover(Of frmHenkoTodokeHyogo)(env, PaperNo, PrefCode)
+                Case 2901 : got = Cover(Of frmHenkoTodokeNara)(env, PaperNo, PrefCode)
+                Case 2704 : got = Cover(Of frmHenkoTodokeOsaka)(env, PaperNo, PrefCode)
+                Case Else : got = Cover(Of frmBetsutojiHyoshi)(env, PaperNo, PrefCode)
+            End Select
+            Dim lines() As String = got.Split("|"c)
+            Assert.Contains("株式会社見本建設", lines(0))
+            Assert.Equal(expected, lines(1))
+            Assert.Contains("#" & pattern & "#", lines(2))
         End Using
     End Sub
 
-    Private Shared Function PaperType(ByVal PaperNo As Integer) As Type
-        Select Case PaperNo
-            Case 2902, 2903 : Return GetType(frmKeishinChosho)
-            Case 2705 : Return GetType(frmKeishinHyoshiOsaka)
-            Case 2706 : Return GetType(frmKessanHenkoOsaka)
-            Case 9 : Return GetType(frmKeiriKakunin)
-            Case 1302 : Return GetType(frmHenkoTeisei)
-            Case 2802 : Return GetType(frmHenkoTodokeHyogo)
-            Case 2901 : Return GetType(frmHenkoTodokeNara)
-            Case 2704 : Return GetType(frmHenkoTodokeOsaka)
-            Case Else : Return GetType(frmBetsutojiHyoshi)
-        End Select
+    ' 開いて EditCover・保存・閉じる、開き直して ReadCover・印刷・閉じる：題|読んだ値|印刷の記録
+    Private Shared Function Cover(Of T As Form)(ByVal env As TestEnv, ByVal PaperNo As Integer, ByVal PrefCode As Long) As String
+        Dim sText As String = "", got As String = "", sPrint As String = ""
+        Call New PaperDriver().On(Of T)(
+            Sub(f)
+                sText = f.Text
+                EditCover(f)
+                ClickTool(f, "tlbBtnSave")
+                f.Close()
+            End Sub).Run(Sub() OpenPaper(PaperNo, PrefCode, 0))
+        Call New PaperDriver().On(Of T)(
+            Sub(f)
+                got = ReadCover(f)
+                ClickTool(f, "tlbBtnPrint")
+                sPrint = PaperDriver.WaitPrintLog(env, f)
+                f.Close()
+            End Sub).Run(Sub() OpenPaper(PaperNo, PrefCode, 0))
+        Return sText & "|" & got & "|" & sPrint
     End Function
+
+    Private Shared Sub ClickTool(ByVal f As Form, ByVal name As String)
+        CType(f.GetType().GetProperty(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripButton).PerformClick()
+    End Sub
 
     Private Shared Sub EditCover(ByVal f As Form)
         If TypeOf f Is frmKeishinChosho Then
@@ -285,55 +318,6 @@ Public Class MiscPaperTests
         End If
     End Function
 
-
-    ' OpenPaper で書類を開き、T の画面が出たら act を一度呼んで閉じる。ほかに出た画面（メッセージ）は題を others に
-    ' 記録して「いいえ」か閉じるで答え、それでも残る T の画面は破棄して記録する。act で起きた例外は開き終えてから投げ直す。
-    Private Shared Function RunPaper(Of T As Form)(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal act As Action(Of T)) As List(Of String)
-        Return RunPaperOf(GetType(T), PaperNo, PrefCode, Sub(f) act(CType(f, T)))
-    End Function
-
-    Private Shared Function RunPaperOf(ByVal tPaper As Type, ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal act As Action(Of Form)) As List(Of String)
-        Dim others As New List(Of String)
-        Dim state As Integer = 0        '0 まだ, 1 操作中, 2 済み
-        Dim err As Exception = Nothing
-        Dim tmr As New Timer With {.Interval = 200}
-        AddHandler tmr.Tick, Sub()
-                                 Dim forms As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
-                                 Dim other As Form = forms.FirstOrDefault(Function(f) Not tPaper.IsInstanceOfType(f) AndAlso Not TypeOf f Is frmSelect)
-                                 If other IsNot Nothing Then
-                                     '問い合わせには「いいえ」
-                                     others.Add(other.Text)
-                                     Dim btnNo As Button = other.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.StartsWith("No") OrElse b.Text.StartsWith("いいえ"))
-                                     If btnNo IsNot Nothing Then btnNo.PerformClick() Else other.Close()
-                                     Exit Sub
-                                 End If
-                                 Dim paper As Form = forms.FirstOrDefault(Function(f) tPaper.IsInstanceOfType(f))
-                                 If paper Is Nothing OrElse state = 1 Then Exit Sub
-                                 If state = 2 Then
-                                     others.Add("閉じない: " & paper.Text)
-                                     paper.Dispose()
-                                     Exit Sub
-                                 End If
-                                 '操作は時計の外で（その中で出るメッセージの間も時計が進むように）
-                                 state = 1
-                                 paper.BeginInvoke(New MethodInvoker(Sub()
-                                                                         Try
-                                                                             act(paper)
-                                                                         Catch ex As Exception
-                                                                             err = ex
-                                                                         End Try
-                                                                         state = 2
-                                                                         paper.Close()
-                                                                     End Sub))
-                             End Sub
-        tmr.Start()
-        OpenPaper(PaperNo, PrefCode, 0)
-        tmr.Stop()
-        tmr.Dispose()
-        If err IsNot Nothing Then Throw New Exception("操作中の例外", err)
-        Return others
-    End Function
-
     ' 一覧表のコンボセルで一覧の index 番目を選び、隣のセルへ移って確定する
     Private Shared Sub PickCell(ByVal dgv As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal index As Integer)
         dgv.Focus()
@@ -343,7 +327,7 @@ Public Class MiscPaperTests
         dgv.CurrentCell = dgv(col + 1, row)
     End Sub
 
-    ' 一覧表のセルに入力したとおり：編集を始め、文字を入れて確定する
+    ' 一覧表のセルに列番号で入力する（期間計算の列名は組ごとに重なる）
     Private Shared Sub TypeCell(ByVal dgv As DataGridView, ByVal col As Integer, ByVal row As Integer, ByVal text As String)
         dgv.Focus()
         dgv.CurrentCell = dgv(col, row)
