@@ -127,11 +127,12 @@ Partial Public Class frmCheckListSizuoka
 
     End Sub
     ''' <summary>
-    ''' Changes made while bLoad is set come from loading, not the user, and must not mark the data
-    ''' as edited.
+    ''' Changes made while bLoad or bShow is set come from loading or showing a page, not the user,
+    ''' and must not mark the data as edited.
     ''' </summary>
     Private Sub txtBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSubmitDate.TextChanged, txtGoukeiTuki1.TextChanged, txtGoukeiNen1.TextChanged, txtGoukeiTuki2.TextChanged, txtGoukeiNen2.TextChanged, txtGoukeiTuki3.TextChanged, txtGoukeiNen3.TextChanged
         If bLoad = True Then Exit Sub
+        If bShow = True Then Exit Sub
         bEdit = True
     End Sub
 
@@ -1131,6 +1132,22 @@ Partial Public Class frmCheckListSizuoka
 
     Private Sub dgvKikanKeisan_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKikanKeisan.CellValueChanged
         If bLoad = False And bShow = False Then bEdit = True
+    End Sub
+
+    '業種の列：コードを略称で見せ、選んだ略称をコードに戻す（Mono のコンボセルは表示名と値を変換しない）
+    Private Sub dgvKikanKeisan_CellFormatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs) Handles dgvKikanKeisan.CellFormatting
+        If e.RowIndex >= 0 AndAlso dgvKikanKeisan.Columns(e.ColumnIndex).Name = CStr(KikanKeisanColCode.colGyosyu) AndAlso IsNumeric(e.Value) Then
+            e.Value = GetGyoshuNameShort(CInt(e.Value))
+            e.FormattingApplied = True
+        End If
+    End Sub
+
+    Private Sub dgvKikanKeisan_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgvKikanKeisan.DataError
+        e.ThrowException = False
+        If dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colGyosyu) OrElse dgvKikanKeisan.EditingControl Is Nothing Then Exit Sub
+        Dim sName As String = dgvKikanKeisan.EditingControl.Text
+        dgvKikanKeisan.CancelEdit()
+        dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value = GetGyoshuCode(sName)
     End Sub
 
     '業種は選んだときに確定する
