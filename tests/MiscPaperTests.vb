@@ -12,7 +12,6 @@ Public Class MiscPaperTests
     Public Sub CheckListSavesItsPagesAndReopens(ByVal PaperNo As Integer, ByVal expected As String, ByVal pattern As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            PaperDriver.UsePrintProgramBesideTests()
             Dim sText As String = ""
             Dim bKyoka As Boolean
             Call New PaperDriver().On(Of frmCheckListSizuoka)(
@@ -88,7 +87,6 @@ Public Class MiscPaperTests
     Public Sub KengyoSeiriListSavesItsGridsAndReopens()
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            PaperDriver.UsePrintProgramBesideTests()
             Call New PaperDriver().On(Of frmKengyoSeiriList)(
                 Sub(f)
                     TypeCell(f.dgvUriageKubunData, 0, 0, "1000")
@@ -157,7 +155,6 @@ Public Class MiscPaperTests
     Public Sub KeishinTeishutsuhyoSavesAndReopens(ByVal PrefCode As Long, ByVal expected As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            PaperDriver.UsePrintProgramBesideTests()
             Call New PaperDriver().On(Of frmKeishinTeishutsuhyo)(
                 Sub(f)
                     f.txtReviewDate.Text = "令和05年06月01日"
@@ -198,7 +195,6 @@ Public Class MiscPaperTests
     Public Sub CoverPaperSavesAndReopens(ByVal PaperNo As Integer, ByVal PrefCode As Long, ByVal expected As String, ByVal pattern As String)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv
-            PaperDriver.UsePrintProgramBesideTests()
             Dim got As String = ""
             Select Case PaperNo
                 Case 2902, 2903 : got = Cover(Of frmKeishinChosho)(env, PaperNo, PrefCode)
