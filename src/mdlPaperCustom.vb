@@ -104,9 +104,7 @@ Module mdlPaperCustom
 				MakeBuppinGyomuKeireki(CustID, PaperName, GYOMU)
 			Case 2201, 2202
 				MakeCheckListSizuoka(CustID, PaperName)
-			Case 1401
-				MakeEtsuranTaisyogai(CustID, PaperName)
-			Case 1402
+			Case 1401, 1402
 				MakeEtsuranTaisyogai(CustID, PaperName)
 			Case 1
 				MakeGijutsushaKeirekisho(CustID, PaperName)
@@ -125,12 +123,7 @@ Module mdlPaperCustom
 			Case 4
 				MakeKakuninSofuH26(CustID, PrefCode, PaperName)
 			Case 5
-				Dim frm As New frmKakuninSofu
-				frm.Text = PaperName
-				frm.SetCustID = CustID
-				frm.StartPosition = FormStartPosition.CenterScreen
-				frm.ShowDialog()
-				frm.Dispose()
+				ShowPaper(New frmKakuninSofu, PaperName, CustID)
 			Case 6
 				MakeKanriJukoMeibo(CustID, PaperName)
 			Case 1901
@@ -139,11 +132,7 @@ Module mdlPaperCustom
 				MakeKikaiIchiran(CustID, PrefCode, PaperName)
 			Case 10601, 2601, 2701, 3301, 3303, 3601
 				MakeKikaiShashin(CustID, PrefCode, PaperName, If(PaperNo = 3303, 1, 0))
-			Case 1201
-				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
-			Case 4201
-				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
-			Case 8
+			Case 1201, 4201, 8
 				MakeKyokaKakuninShomei(CustID, PrefCode, PaperName)
 			Case 1208
 				MakeNensyo(CustID, PrefCode, PaperName, NensyoTypeCode.typeKeikan)
@@ -204,78 +193,25 @@ Module mdlPaperCustom
 			Case 2706
 				ShowPaper(New frmKessanHenkoOsaka, PaperName, CustID)
 			Case 2803
-				Dim frm As New frmKyokaHyoshiHyogo
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaHyoshiHyogo, PaperName, CustID)
 			Case 2707
-				Dim frm As New frmKyokaHyoshiOsaka
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaHyoshiOsaka, PaperName, CustID)
 			Case 2708
-				Dim frm As New frmKyokaHyoshi_Etsuranhuka
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaHyoshi_Etsuranhuka, PaperName, CustID)
 			Case 3302
 				Dim frm As New frmKyokaShinseiHenkoHyoshi
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.SetPrefCode = PrefCode
-					.ShowDialog()
-					.Dispose()
-				End With
+				frm.SetPrefCode = PrefCode
+				ShowPaper(frm, PaperName, CustID)
 			Case 2804
-				Dim frm As New frmKyokaShomeiHyogo
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaShomeiHyogo, PaperName, CustID)
 			Case 2801
-				Dim frm As New frmShomeiNegaiHyogo
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmShomeiNegaiHyogo, PaperName, CustID)
 			Case 4202
-				Dim frm As New frmKyokaShomeiNagasaki
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaShomeiNagasaki, PaperName, CustID)
 			Case 2904
-				Dim frm As New frmKyokaShomeiNara
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaShomeiNara, PaperName, CustID)
 			Case 1303
-				Dim frm As New frmKyokaShomeiTokyo
-				With frm
-					.Text = PaperName
-					.SetCustID = CustID
-					.ShowDialog()
-					.Dispose()
-				End With
+				ShowPaper(New frmKyokaShomeiTokyo, PaperName, CustID)
 			Case 10
 				MakeShinkoTekiyo(CustID, PrefCode, PaperName)
 		End Select
@@ -288,10 +224,6 @@ Module mdlPaperCustom
 		frm.StartPosition = FormStartPosition.CenterScreen
 		frm.ShowDialog()
 		frm.Dispose()
-	End Sub
-
-	Private Sub NotYet(ByVal PaperName As String)
-		MsgBox(PaperName & " はまだ開けません。", MsgBoxStyle.Information, PaperName)
 	End Sub
 
 End Module
