@@ -70,8 +70,8 @@ CREATE TABLE t99_PRINT_CUSTOMERDATA (
 
 
 -- == machinery and ISO (frmKikaiIchiran, frmKikaiShashin, frmISOIchiran) ==
--- 建設機械の保有状況一覧表 (frmKikaiIchiran; ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
--- two digits ("-01" none); PmtYear/PmtNo keep their leading zeros.
+-- 建設機械の保有状況一覧表 (frmKikaiIchiran, ISO columns from frmKikaiIchiranISO). MinCode is the permit list index as
+-- two digits ("-01" none), PmtYear/PmtNo keep their leading zeros.
 CREATE TABLE t99_KIKAIICHIRAN_MAIN (
     ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, CorpName0 TEXT, ApfName0 TEXT, Post0 TEXT, addr1 TEXT,
@@ -82,7 +82,7 @@ CREATE TABLE t99_KIKAIICHIRAN_MAIN (
     ISO14001_ValidEnd DATETIME, RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 -- Its rows (frmKikaiIchiran, and TakePicDate/MachineNum/CheckSubmitPic from frmKikaiShashin). CheckPeriod holds an era
--- date string or free text; HaiGas the label; the *NoDayFlag columns 1/2/3.
+-- date string or free text, HaiGas the label, the *NoDayFlag columns 1/2/3.
 CREATE TABLE t99_KIKAIICHIRAN_SUB (
     ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT,
     DataFileID_KY REAL, DataFileIDStr_KY TEXT, vno INTEGER, No INTEGER, MachineType INTEGER, MachineTypeStr TEXT,
@@ -125,10 +125,56 @@ CREATE TABLE t99_ISO14001ICHIRAN_SUB (
 
 
 -- == 物品納入/業務委託経歴書, 工事進行基準, 念書 (frmBuppinGyomuKeireki, frmShinkoTekiyo, frmNensyo) ==
+-- 物品納入経歴書 (frmBuppinGyomuKeireki sheet 1): rows in vno order, ItakuPrice in thousand yen (fractions kept),
+-- ContractDate is date text (written CStr(CDate2(...)), repaired by ConvertDateString), CheckPrint 1/2, NoDayFlag 1/2
+CREATE TABLE t12_BUPPINNONYU (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Orderer TEXT, Kenmei TEXT, PrefName TEXT, ItakuPrice REAL,
+    SupplyDate DATETIME, ContractDate TEXT, CheckPrint INTEGER, SupplyDateNoDayFlag INTEGER,
+    ContractDateNoDayFlag INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 業務委託経歴書 (frmBuppinGyomuKeireki sheet 2): as t12_BUPPINNONYU with 着工 and 完成 dates
+CREATE TABLE t12_GYOMUITAKU (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Orderer TEXT, Kenmei TEXT, PrefName TEXT, ItakuPrice REAL,
+    ChakkoDate DATETIME, FinishDate DATETIME, ContractDate TEXT, CheckPrint INTEGER, ChakkoDateNoDayFlag INTEGER,
+    FinishDateNoDayFlag INTEGER, ContractDateNoDayFlag INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 工事進行基準適用工事一覧表 (frmShinkoTekiyo): 審査基準日 and 入力/表示金額 (1-4), one row a data file
+CREATE TABLE t99_SHINKOTEKIYO_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, ReviewDate DATETIME, InputMode INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- its rows: Kijun 0/1/2 (工事進行/部分完成), SyuruiNo 業種 code 0-29, amounts in thousand yen (…K = 税込),
+-- ChakkoDate/FinishDate era year-month text (R05/03)
+CREATE TABLE t99_SHINKOTEKIYO_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, Kijun INTEGER, SyuruiNo INTEGER, Tyumon TEXT, KojiName TEXT,
+    Daikin REAL, DaikinK REAL, ZenZenkiDaikin REAL, ZenZenkiDaikinK REAL, ZenkiDaikin REAL, ZenkiDaikinK REAL,
+    OldPeriodDaikin REAL, OldPeriodDaikinK REAL, TokiDaikin REAL, TokiDaikinK REAL, MiKeijoDaikin REAL,
+    MiKeijoDaikinK REAL, ChakkoDate TEXT, FinishDate TEXT, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- 念書 (frmNensyo): 申請日, one row a data file and PaperType (1 経営業務, 2 令3条使用人, 3 専任技術者)
+CREATE TABLE t12_NENSYO_MAIN (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, SubmitDate DATETIME, PaperType INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
+
+-- its rows a PaperType: Print 1/2, YakuType 0/1/2 (常勤役員等 / …を直接に補佐する者), ShinType 0/1/2 (申請者 / 届出者)
+CREATE TABLE t12_NENSYO_SUB (
+    disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
+    DataFileIDStr_KY TEXT, vno INTEGER, PaperType INTEGER, Print INTEGER, Name TEXT, Address TEXT,
+    Seiyaku DATETIME, Jyokin DATETIME, Eigyosyo TEXT, YakuType INTEGER, YakuSeiyaku DATETIME, YakuAddr TEXT,
+    YakuName TEXT, ShinType INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
+);
 
 
 -- == 確認資料の送付 (frmKakuninSofu, frmKakuninSofuH25, frmKakuninSofuH26) ==
--- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page); MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
+-- 主たる営業所: frmKakuninSofu (1 row), frmKakuninSofuH25 (1 row a page), MinCode is the authority text (…知事許可), PrintRyakugo/WithRound 1/2
 CREATE TABLE tKAN_KAKUNINSOFU_MAIN (
     disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
     DataFileIDStr_KY TEXT, page INTEGER, SubmitDate DATETIME, MinCode TEXT, PmtCheck0 INTEGER, PmtCheck1 INTEGER,
@@ -261,9 +307,10 @@ CREATE TABLE t10_SHOKAI_ICHIRAN_SUB (
 
 
 -- == permit papers (frmKyokaKakuninShomei, frmKyokaShomeiHyogo, frmShomeiNegaiHyogo, frmKyokaShomeiNagasaki/Nara/Tokyo, 表紙, frmEtsurantaisyogai) ==
--- ID is the AutoNumber key (Tokyo's INSERT leaves it out and reads it back for its UPDATE).
+-- 許可証明の書類の見出し: one row a page for frmKyokaKakuninShomei, the first row read and written by the Hyogo,
+-- Nagasaki, Nara and Tokyo forms. Flags PrintRyakugo/WithRound are 1/2, KakuninShomei 0/1/2, KyokaGyoshu codes joined by #.
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
   KakuninShomei INTEGER, NeedNum INTEGER, SubmitDate DATETIME,
   KyokaCorpName TEXT, KyokaApfName TEXT, KyokaAddress TEXT, PrintRyakugo INTEGER, WithRound INTEGER,
@@ -273,8 +320,9 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_MAIN (
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
+-- 許可業種の行: four rows a page (page, vno), MinCode 0/1/2, the trade flags 1/2.
 CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER, vno INTEGER,
   MinCode INTEGER, PmtDate DATETIME, PmtType TEXT, PmtYear TEXT, PmtNo TEXT,
   Doboku INTEGER, Kenchiku INTEGER, Daiku INTEGER, Sakan INTEGER, TobiDoko INTEGER, Ishi INTEGER, Yane INTEGER, Denki INTEGER, Kan INTEGER, Tile INTEGER,
@@ -283,15 +331,16 @@ CREATE TABLE t99_KYOKA_KAKUNINSHOMEI_SUB (
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
+-- 証明願 (frmShomeiNegaiHyogo): one row a data file, filled from 許可証明願 by its 証明願 button.
 CREATE TABLE t28_SHOMEI_NEGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   page INTEGER,
   SubmitDate DATETIME, ShiyoMokuteki TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   Shinki INTEGER, KyokaGaeShinki INTEGER, HanTokuShinki INTEGER, GyoshuTsuika INTEGER, Koshin INTEGER,
   HanToku_Gyoshu INTEGER, HanToku_Koshin INTEGER, Gyoshu_Koshin INTEGER, HanToku_Gyoshu_Koshin INTEGER,
   Doboku_Han INTEGER, Doboku_Toku INTEGER, Kenchiku_Han INTEGER, Kenchiku_Toku INTEGER, Daiku_Han INTEGER, Daiku_Toku INTEGER, Sakan_Han INTEGER, Sakan_Toku INTEGER, TobiDoko_Han INTEGER, TobiDoko_Toku INTEGER,
@@ -304,7 +353,7 @@ CREATE TABLE t27_KYOKA_SHINSEI_HYOSHI (
 );
 
 CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   ShoriJiko0 TEXT, ShoriJiko1 TEXT, ShoriJiko2 TEXT, ShoriJiko3 TEXT,
   ShoriDate0 DATETIME, ShoriDate1 DATETIME, ShoriDate2 DATETIME, ShoriDate3 DATETIME, ShoriDate4 DATETIME,
   ShoriKeika0 TEXT, ShoriKeika1 TEXT, ShoriKeika2 TEXT, ShoriKeika3 TEXT, ShoriKeika4 TEXT,
@@ -313,7 +362,7 @@ CREATE TABLE t28_KYOKA_SHINSEI_HYOSHI (
 );
 
 CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   Keikan INTEGER, Keikan_Betsu INTEGER, Sennin INTEGER, Sennin_Syosyo INTEGER, Jitsumu INTEGER, Shido INTEGER, Kokka INTEGER,
   Shinseisya INTEGER, Shiyonin INTEGER, Tokijiko_Koken INTEGER, ShityosonSyomei INTEGER, Kabunushi INTEGER, SyogyoTokibo INTEGER,
   Tokijiko_Dairi INTEGER, Nozei INTEGER, OfficeMap INTEGER, OfficePhoto INTEGER, Ininjyo INTEGER, Doc7no3 INTEGER,
@@ -321,20 +370,20 @@ CREATE TABLE tKYOKA_SHINSEI_HYOSHI_ETSURANHUKA (
 );
 
 CREATE TABLE t33_KYOKA_SHINSEI_HENKO_HYOSHI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   vno INTEGER,
   Todoke1 INTEGER, Todoke2 INTEGER, Todoke3 INTEGER, Todoke4 INTEGER, Todoke5 INTEGER, Todoke6 INTEGER, Todoke7 INTEGER,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t14_KYOKA_SHINSEI_HYOSHI_ETSURANTAISHOGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   ShinseiTitle TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 CREATE TABLE t14_KYOKA_HENKO_HYOSHI_ETSURANTAISHOGAI (
-  ID INTEGER PRIMARY KEY, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
+  ID INTEGER, disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL, DataFileIDStr_KY TEXT,
   HenkotodokeTitle TEXT,
   RecordUpdate DATETIME, InetCheckDate DATETIME
 );
@@ -382,7 +431,7 @@ CREATE TABLE t99_SYSTEM_OPTION (
     disabled INTEGER, CustomerID INTEGER, DataFileID REAL, DataFileIDStr TEXT, DataFileID_KY REAL,
     DataFileIDStr_KY TEXT, NagasakiRyakuPrintOrder INTEGER, ChibaBuppinFromDate DATETIME,
     ChibaBuppinToDate DATETIME, ChibaGyomuFromDate DATETIME, ChibaGyomuToDate DATETIME, ChibaBuppinYenUnit INTEGER,
-    ChibaGyomuYenUnit INTEGER
+    ChibaGyomuYenUnit INTEGER, RecordUpdate DATETIME, InetCheckDate DATETIME
 );
 
 -- その他職員等確認票 (2): one row a data file, counts are whole numbers
