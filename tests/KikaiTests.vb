@@ -3,68 +3,10 @@ Imports System.Drawing
 Imports System.Linq
 
 ' 建設機械の保有状況一覧表 (+ ISO dialog, lease papers), 建設機械の写真 and the ISO9001/14001 lists, opened
-' through their starters as the menu opens them; the modal forms are driven from a timer.
+' through their starters as the menu opens them and driven with PaperDriver.
 Public Class KikaiTests
-    Implements IDisposable
 
-    ' A failed assertion inside a driven form would be swallowed by the starter's Catch: kept here and
-    ' reported when the test ends.
-    Private ReadOnly mActErrors As New List(Of Exception)
-
-    ' The print stand-in sits beside the program; under the test runner the program's own folder is this one.
-    Public Sub New()
-        GetType(mdlPathFunction).GetField("mstrAppPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, AppDomain.CurrentDomain.BaseDirectory)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If mActErrors.Count > 0 Then Throw New AggregateException(mActErrors)
-    End Sub
-
-    ' Runs act on the open form of type T once its starter has shown it, then closes it. A message box
-    ' that opens meanwhile (also inside act) is answered with its default button and its text kept in
-    ' the returned list.
-    Private Function WhenShown(Of T As Form)(ByVal act As Action(Of T)) As List(Of String)
-        Dim boxes As New List(Of String)
-        Dim tmr As New Timer With {.Interval = 100}
-        Dim tmrBox As New Timer With {.Interval = 100}
-        Dim done As Boolean = False
-        Dim finished As Boolean = False
-        AddHandler tmrBox.Tick, Sub()
-                                    Dim box As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.GetType().Name.Contains("MessageBox"))
-                                    If box IsNot Nothing Then
-                                        boxes.Add(String.Join("|", box.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-                                        box.AcceptButton.PerformClick()
-                                    ElseIf finished Then
-                                        tmrBox.Stop()
-                                    End If
-                                End Sub
-        AddHandler tmr.Tick, Sub()
-                                 Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault()
-                                 If f IsNot Nothing AndAlso Not done Then
-                                     done = True
-                                     tmr.Stop()
-                                     Try
-                                         act(f)
-                                     Catch ex As Exception
-                                         mActErrors.Add(ex)
-                                     End Try
-                                     If Not f.IsDisposed Then f.Close()
-                                     finished = True
-                                 End If
-                             End Sub
-        tmr.Start()
-        tmrBox.Start()
-        Return boxes
-    End Function
-
-    ' Lets the print stand-in started by a preview end (the form is disabled until it has).
-    Private Shared Sub WaitPrinted(ByVal f As Form)
-        Dim t As Date = Now.AddSeconds(20)
-        Do While Not f.Enabled AndAlso Now < t
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-    End Sub
+    Private Const ListName As String = "建設機械の保有状況一覧表"
 
     Private Shared Function PrintLog(ByVal env As TestEnv) As String
         Dim sFile As String = Path.Combine(env.DataFolder, "print.log")
@@ -72,15 +14,9 @@ Public Class KikaiTests
     End Function
 
     ' A machine row written as the list saves it.
-    Private Shared Sub AddMachine(ByVal vno As Integer, ByVal MachineType As Integer, ByVal ShoyuLease As Integer, _
-                                  ByVal LeaseStart As Object, ByVal LeaseEnd As Object)
-        OpenDBPrefCustom()
-        Dim rs As New ADODB.Recordset
-        rs.Open("SELECT * FROM t99_KIKAIICHIRAN_SUB" & MakeWHERESection(DataFileIDStr), CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        rs.AddNew()
-        rs.Update("disabled", 0)
-        rs.Update("DataFileIDStr_KY", DataFileIDStr)
-        rs.Update("vno", vno)
+    Private Shared Sub AddMachine(ByVal MachineType As Integer, ByVal ShoyuLease As Integer, ByVal LeaseStart As Object, ByVal LeaseEnd As Object)
+        Dim rs As ADODB.Recordset = NewRow("t99_KIKAIICHIRAN_SUB")
+        rs.Update("vno", 1)
         rs.Update("MachineType", MachineType)
         rs.Update("ShoyuLease", ShoyuLease)
         rs.Update("LeaseStart", If(LeaseStart, DBNull.Value))
@@ -89,26 +25,15 @@ Public Class KikaiTests
         CloseDBPrefCustom()
     End Sub
 
-    Private Shared Sub SetReviewDate(ByVal d As Date)
+    Private Shared Function NewRow(ByVal sTable As String) As ADODB.Recordset
         OpenDBPrefCustom()
         Dim rs As New ADODB.Recordset
-        rs.Open("SELECT * FROM t99_KIKAIICHIRAN_MAIN" & MakeWHERESection(DataFileIDStr), CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        rs.Open("SELECT * FROM " & sTable & MakeWHERESection(DataFileIDStr), CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         rs.AddNew()
         rs.Update("disabled", 0)
         rs.Update("DataFileIDStr_KY", DataFileIDStr)
-        rs.Update("ReviewDate", d)
-        rs.Close()
-        CloseDBPrefCustom()
-    End Sub
-
-    ' Types a value into a cell the way the user does, so the grid's edit events run.
-    Private Shared Sub TypeInto(ByVal g As DataGridView, ByVal col As String, ByVal row As Integer, ByVal text As String)
-        g.CurrentCell = g(col, row)
-        g.BeginEdit(True)
-        g.EditingControl.Text = text
-        g.NotifyCurrentCellDirty(True)
-        g.EndEdit()
-    End Sub
+        Return rs
+    End Function
 
     ' Picks the n-th entry of a combo cell the way the user does.
     Private Shared Sub Choose(ByVal g As DataGridView, ByVal col As String, ByVal row As Integer, ByVal n As Integer)
@@ -127,7 +52,7 @@ Public Class KikaiTests
     <InlineData(12, 3)>
     Public Sub MachineListKeepsItsMachinesAndPrints(ByVal PrefCode As Integer, ByVal nPrints As Integer)
         Using env As New TestEnv()
-            Dim boxes = WhenShown(Of frmKikaiIchiran)(
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
                 Sub(f)
                     Dim g = f.dgvKikaiIchiranData
                     f.txtCorpName.Text = "機械建設"
@@ -137,14 +62,14 @@ Public Class KikaiTests
                     Choose(g, "1", 1, 2) : Choose(g, "5", 1, 1)
                     g("6", 1).Value = "R02/01/10"
                     f.tlbBtnSave.PerformClick()
-                    f.tlbBtnPreview.PerformClick() : WaitPrinted(f)
-                    f.btnPreviewMoshidesyo.PerformClick() : WaitPrinted(f)
-                    f.btnPreviewSeiyakusyo.PerformClick() : WaitPrinted(f)
-                End Sub)
-            MakeKikaiIchiran(1, PrefCode, "建設機械の保有状況一覧表")
-            Assert.Empty(boxes)
+                    For Each btn As Object In {f.tlbBtnPreview, f.btnPreviewMoshidesyo, f.btnPreviewSeiyakusyo}
+                        btn.PerformClick()
+                        PaperDriver.WaitPrintLog(env, f)
+                    Next
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, PrefCode, ListName))
 
-            WhenShown(Of frmKikaiIchiran)(
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
                 Sub(f)
                     Dim g = f.dgvKikaiIchiranData
                     Assert.Equal("機械建設", f.txtCorpName.Text)
@@ -153,8 +78,8 @@ Public Class KikaiTests
                     Assert.Equal({"2", "1", "R02/01/10"}, {"1", "5", "6"}.Select(Function(c) CStr(g(c, 1).Value)))
                     Assert.Equal(SystemColors.AppWorkspace, g("6", 0).Style.BackColor)
                     Assert.Equal(SystemColors.AppWorkspace, g("7", 1).Style.BackColor)
-                End Sub)
-            MakeKikaiIchiran(1, PrefCode, "建設機械の保有状況一覧表")
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, PrefCode, ListName))
 
             Dim sLog As String = PrintLog(env)
             Assert.Equal(nPrints, sLog.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length)
@@ -166,40 +91,37 @@ Public Class KikaiTests
         End Using
     End Sub
 
-    ' The photo sheet opens from the list (saving its edits), keeps a photo date and number on the
-    ' machine's row, prints, and goes back to the list.
+    ' The photo sheet opens from the list (saving its edits), keeps a photo mark, date and vehicle number
+    ' on the machine's row, prints, and goes back to the list.
     <Fact>
     Public Sub PhotoSheetKeepsDateAndNumberAndGoesBack()
         Using env As New TestEnv()
-            Dim bBack As Boolean = False
-            Dim boxes = WhenShown(Of frmKikaiIchiran)(
+            Dim sPrint As String = ""
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
                 Sub(f)
                     f.dgvKikaiIchiranData("2", 0).Value = "コマツ"
-                    WhenShown(Of frmKikaiShashin)(
-                        Sub(s)
-                            Dim g = s.dgvKikaiShashinData
-                            Assert.Equal("コマツ", g(CStr(KikaiShashinColCode.ColMaker), 0).Value)
-                            g(CStr(KikaiShashinColCode.ColCheckSubmitPic), 0).Value = "1"
-                            g(CStr(KikaiShashinColCode.ColTakePicDate), 0).Value = "R05/06/01"
-                            g(CStr(KikaiShashinColCode.ColMachineNum), 0).Value = "札幌100あ1234"
-                            s.tlbBtnSave.PerformClick()
-                            s.tlbBtnPreview.PerformClick() : WaitPrinted(s)
-                            WhenShown(Of frmKikaiIchiran)(Sub(l) bBack = True)
-                            s.btnMakeKikaiIchiran.PerformClick()
-                        End Sub)
                     f.btnMakeKikaiShashin.PerformClick()
-                End Sub)
-            MakeKikaiIchiran(1, 106, "建設機械の保有状況一覧表")
-            Assert.True(bBack)
-            Assert.Single(boxes)    '「保存してから写真の入力画面を開きますか」: Yes
-
-            WhenShown(Of frmKikaiShashin)(
+                End Sub).Answer(DialogResult.Yes).On(Of frmKikaiShashin)(
                 Sub(s)
                     Dim g = s.dgvKikaiShashinData
-                    Assert.Equal({"1", "R05/06/01", "札幌100あ1234", "コマツ"}, {KikaiShashinColCode.ColCheckSubmitPic, KikaiShashinColCode.ColTakePicDate, KikaiShashinColCode.ColMachineNum, KikaiShashinColCode.ColMaker}.Select(Function(c) CStr(g(CStr(c), 0).Value)))
-                End Sub)
-            OpenPaper(10601, 106, 1)
-            Assert.Contains("1#*建設機械の写真*#*建設機械の写真*#0#1", PrintLog(env))
+                    Assert.Equal("コマツ", g(CStr(KikaiShashinColCode.ColMaker), 0).Value)
+                    g(CStr(KikaiShashinColCode.ColCheckSubmitPic), 0).Value = "1"
+                    g(CStr(KikaiShashinColCode.ColTakePicDate), 0).Value = "R05/06/01"
+                    g(CStr(KikaiShashinColCode.ColMachineNum), 0).Value = "札幌100あ1234"
+                    s.tlbBtnSave.PerformClick()
+                    s.tlbBtnPreview.PerformClick()
+                    sPrint = PaperDriver.WaitPrintLog(env, s)
+                    s.btnMakeKikaiIchiran.PerformClick()
+                End Sub).On(Of frmKikaiIchiran)(Sub(f) f.Close()).Run(Sub() MakeKikaiIchiran(1, 106, ListName))
+
+            Dim got As IEnumerable(Of String) = Nothing
+            Call New PaperDriver().On(Of frmKikaiShashin)(
+                Sub(s)
+                    got = {KikaiShashinColCode.ColCheckSubmitPic, KikaiShashinColCode.ColTakePicDate, KikaiShashinColCode.ColMachineNum, KikaiShashinColCode.ColMaker}.Select(Function(c) CStr(s.dgvKikaiShashinData(CStr(c), 0).Value)).ToArray()
+                    s.Close()
+                End Sub).Run(Sub() OpenPaper(10601, 106, 1))
+            Assert.Equal({"1", "R05/06/01", "札幌100あ1234", "コマツ"}, got)
+            Assert.Equal("1#*建設機械の写真*#*建設機械の写真*#0#1", sPrint)
         End Using
     End Sub
 
@@ -208,28 +130,25 @@ Public Class KikaiTests
     <Fact>
     Public Sub IsoDialogEntriesAreSavedWithTheList()
         Using env As New TestEnv()
-            WhenShown(Of frmKikaiIchiran)(
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f) f.btnInputISOData.PerformClick()).On(Of frmKikaiIchiranISO)(
+                Sub(d)
+                    Dim g = d.dgvKikaiIchiranISOData
+                    g("ColNinsho", 0).Value = "JQA"
+                    PaperDriver.TypeInto(g, "ColValidStart", 0, "R05/04/01")
+                    Clipboard.SetText("""本社" & vbLf & "工場""")
+                    g.Focus()
+                    g.CurrentCell = g("ColOffice", 0)
+                    d.contMnuPaste.PerformClick()
+                    d.btnOK.PerformClick()
+                End Sub).On(Of frmKikaiIchiran)(
                 Sub(f)
-                    WhenShown(Of frmKikaiIchiranISO)(
-                        Sub(d)
-                            Dim g = d.dgvKikaiIchiranISOData
-                            g("ColNinsho", 0).Value = "JQA"
-                            TypeInto(g, "ColValidStart", 0, "R05/04/01")
-                            Clipboard.SetText("""本社" & vbLf & "工場""")
-                            g.Focus()
-                            g.CurrentCell = g("ColOffice", 0)
-                            d.contMnuPaste.PerformClick()
-                            d.btnOK.PerformClick()
-                        End Sub)
-                    f.btnInputISOData.PerformClick()
                     f.tlbBtnSave.PerformClick()
-                End Sub)
-            MakeKikaiIchiran(1, 109, "建設機械の保有状況一覧表")
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, 109, ListName))
             gKikaiIchiranISORec = Nothing
 
-            WhenShown(Of frmKikaiIchiran)(Sub(f)
-                                          End Sub)
-            MakeKikaiIchiran(1, 109, "建設機械の保有状況一覧表")
+            Call New PaperDriver().On(Of frmKikaiIchiran)(Sub(f) f.Close()).Run(Sub() MakeKikaiIchiran(1, 109, ListName))
             Assert.Equal("JQA", gKikaiIchiranISORec.sISO9001_Ninsho)
             Assert.Equal("本社" & vbCrLf & "工場", gKikaiIchiranISORec.sISO9001_Office)
             Assert.Equal(New Date(2023, 4, 1), gKikaiIchiranISORec.dISO9001_ValidStart)
@@ -243,24 +162,29 @@ Public Class KikaiTests
     <InlineData(10502, 10501)>
     Public Sub IsoListKeepsItsRows(ByVal PaperNo As Integer, ByVal OtherPaperNo As Integer)
         Using env As New TestEnv()
-            WhenShown(Of frmISOIchiran)(
+            Dim sPrint As String = ""
+            Call New PaperDriver().On(Of frmISOIchiran)(
                 Sub(f)
                     Dim g = f.dgvISOIchiranData
                     g("1", 0).Value = "本店" : g("2", 0).Value = "本社" : g("3", 0).Value = "土木" : g("4", 0).Value = "JQA-1"
                     g("7", 0).Value = "R05/04/01" : g("8", 0).Value = "R08/03/31" : g("9", 0).Value = "JQA"
                     f.tlbBtnSave.PerformClick()
-                    f.tlbBtnPreview.PerformClick() : WaitPrinted(f)
-                End Sub)
-            OpenPaper(PaperNo, 105, 1)
+                    f.tlbBtnPreview.PerformClick()
+                    sPrint = PaperDriver.WaitPrintLog(env, f)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 105, 1))
 
             Dim rows As New Dictionary(Of Integer, String())
             For Each n In {PaperNo, OtherPaperNo}
-                WhenShown(Of frmISOIchiran)(Sub(f) rows(n) = {"1", "2", "3", "4", "7", "8", "9"}.Select(Function(c) CStr(f.dgvISOIchiranData(c, 0).Value) & "").ToArray())
-                OpenPaper(n, 105, 1)
+                Call New PaperDriver().On(Of frmISOIchiran)(
+                    Sub(f)
+                        rows(n) = {"1", "2", "3", "4", "7", "8", "9"}.Select(Function(c) CStr(f.dgvISOIchiranData(c, 0).Value) & "").ToArray()
+                        f.Close()
+                    End Sub).Run(Sub() OpenPaper(n, 105, 1))
             Next
             Assert.Equal({"本店", "本社", "土木", "JQA-1", "R05/04/01", "R08/03/31", "JQA"}, rows(PaperNo))
             Assert.Equal({"", "", "", "", "", "", ""}, rows(OtherPaperNo))
-            Assert.Contains("1#*取得状況一覧表*#*取得状況一覧表*#0#1", PrintLog(env))
+            Assert.Equal("1#*取得状況一覧表*#*取得状況一覧表*#0#1", sPrint)
         End Using
     End Sub
 
@@ -274,11 +198,16 @@ Public Class KikaiTests
     <InlineData(1, "2022/04/01", "2023/03/30", "（上記の  行目）")>
     Public Sub LeaseEndingBefore19MonthsIsListed(ByVal ShoyuLease As Integer, ByVal sStart As String, ByVal sEnd As String, ByVal expected As String)
         Using env As New TestEnv()
-            SetReviewDate(New Date(2023, 3, 31))
-            AddMachine(1, 1, ShoyuLease, CDate(sStart), CDate(sEnd))
+            Dim rs As ADODB.Recordset = NewRow("t99_KIKAIICHIRAN_MAIN")
+            rs.Update("ReviewDate", New Date(2023, 3, 31))
+            rs.Close()
+            AddMachine(1, ShoyuLease, CDate(sStart), CDate(sEnd))
             Dim sLabel As String = ""
-            WhenShown(Of frmKikaiIchiran)(Sub(f) sLabel = f.lblIchiranNum.Text)
-            MakeKikaiIchiran(1, 27, "建設機械の保有状況一覧表")
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    sLabel = f.lblIchiranNum.Text
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, 27, ListName))
             Assert.Equal(expected, sLabel)
         End Using
     End Sub
@@ -295,16 +224,17 @@ Public Class KikaiTests
     <InlineData(27, 1, 1, "8", True)>
     Public Sub TypeAndLeaseGreyTheCellsThatDoNotApply(ByVal PrefCode As Integer, ByVal MachineType As Integer, ByVal ShoyuLease As Integer, ByVal col As String, ByVal bGrey As Boolean)
         Using env As New TestEnv()
-            AddMachine(1, MachineType, ShoyuLease, Nothing, Nothing)
+            AddMachine(MachineType, ShoyuLease, Nothing, Nothing)
             Dim bGreyed, bEditable As Boolean
-            WhenShown(Of frmKikaiIchiran)(Sub(f)
-                                              Dim g = f.dgvKikaiIchiranData
-                                              bGreyed = (g(col, 0).Style.BackColor = SystemColors.AppWorkspace)
-                                              g.CurrentCell = g(col, 0)
-                                              bEditable = g.BeginEdit(True)
-                                              g.CancelEdit()
-                                          End Sub)
-            MakeKikaiIchiran(1, PrefCode, "建設機械の保有状況一覧表")
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    Dim g = f.dgvKikaiIchiranData
+                    bGreyed = (g(col, 0).Style.BackColor = SystemColors.AppWorkspace)
+                    g.CurrentCell = g(col, 0)
+                    bEditable = g.BeginEdit(True)
+                    g.CancelEdit()
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, PrefCode, ListName))
             Assert.Equal(bGrey, bGreyed)
             Assert.Equal(Not bGrey, bEditable)
         End Using
@@ -319,13 +249,14 @@ Public Class KikaiTests
     Public Sub IsoValidityFillsTheOtherEnd(ByVal col As String, ByVal text As String, ByVal other As String, ByVal otherCol As String, ByVal expected As String)
         Using env As New TestEnv()
             Dim sOther As String = ""
-            WhenShown(Of frmISOIchiran)(Sub(f)
-                                            Dim g = f.dgvISOIchiranData
-                                            g(otherCol, 0).Value = other
-                                            TypeInto(g, col, 0, text)
-                                            sOther = CStr(g(otherCol, 0).Value)
-                                        End Sub)
-            OpenPaper(10501, 21, 1)
+            Call New PaperDriver().On(Of frmISOIchiran)(
+                Sub(f)
+                    Dim g = f.dgvISOIchiranData
+                    g(otherCol, 0).Value = other
+                    PaperDriver.TypeInto(g, col, 0, text)
+                    sOther = CStr(g(otherCol, 0).Value)
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(10501, 21, 1))
             Assert.Equal(expected, sOther)
         End Using
     End Sub
@@ -342,16 +273,16 @@ Public Class KikaiTests
     Public Sub PasteConvertsToTheListsValues(ByVal text As String, ByVal col As String, ByVal expected As String)
         Using env As New TestEnv()
             Dim sValue As String = ""
-            WhenShown(Of frmKikaiIchiran)(Sub(f)
-                                              Dim g = f.dgvKikaiIchiranData
-                                              Clipboard.SetText(text)
-                                              g.Focus()
-                                              g.CurrentCell = g(col, 0)
-                                              f.mnuEditPaste.PerformClick()
-                                              sValue = CStr(g(col, 0).Value)
-                                              f.dgvKikaiIchiranData.EndEdit()
-                                          End Sub)
-            MakeKikaiIchiran(1, 27, "建設機械の保有状況一覧表")
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    Dim g = f.dgvKikaiIchiranData
+                    Clipboard.SetText(text)
+                    g.Focus()
+                    g.CurrentCell = g(col, 0)
+                    f.mnuEditPaste.PerformClick()
+                    sValue = CStr(g(col, 0).Value)
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() MakeKikaiIchiran(1, 27, ListName))
             Assert.Equal(expected, sValue)
         End Using
     End Sub
