@@ -8,6 +8,11 @@ Public Class KikaiTests
 
     Private Const ListName As String = "建設機械の保有状況一覧表"
 
+    ' The sample company's work file: a paper with no saved header takes it from there (and counts as edited).
+    Public Sub New()
+        Assert.True(StartTests.LoadSampleWorkFile())
+    End Sub
+
     Private Shared Function PrintLog(ByVal env As TestEnv) As String
         Dim sFile As String = Path.Combine(env.DataFolder, "print.log")
         Return If(File.Exists(sFile), File.ReadAllText(sFile), "")
@@ -175,13 +180,16 @@ Public Class KikaiTests
                 End Sub).Run(Sub() OpenPaper(PaperNo, 105, 1))
 
             Dim rows As New Dictionary(Of Integer, String())
-            For Each n In {PaperNo, OtherPaperNo}
-                Call New PaperDriver().On(Of frmISOIchiran)(
-                    Sub(f)
-                        rows(n) = {"1", "2", "3", "4", "7", "8", "9"}.Select(Function(c) CStr(f.dgvISOIchiranData(c, 0).Value) & "").ToArray()
-                        f.Close()
-                    End Sub).Run(Sub() OpenPaper(n, 105, 1))
-            Next
+            Call New PaperDriver().On(Of frmISOIchiran)(
+                Sub(f)
+                    rows(PaperNo) = {"1", "2", "3", "4", "7", "8", "9"}.Select(Function(c) CStr(f.dgvISOIchiranData(c, 0).Value) & "").ToArray()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 105, 1))
+            Call New PaperDriver().On(Of frmISOIchiran)(
+                Sub(f)
+                    rows(OtherPaperNo) = {"1", "2", "3", "4", "7", "8", "9"}.Select(Function(c) CStr(f.dgvISOIchiranData(c, 0).Value) & "").ToArray()
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(OtherPaperNo, 105, 1))
             Assert.Equal({"本店", "本社", "土木", "JQA-1", "R05/04/01", "R08/03/31", "JQA"}, rows(PaperNo))
             Assert.Equal({"", "", "", "", "", "", ""}, rows(OtherPaperNo))
             Assert.Equal("1#*取得状況一覧表*#*取得状況一覧表*#0#1", sPrint)
@@ -234,7 +242,7 @@ Public Class KikaiTests
                     bEditable = g.BeginEdit(True)
                     g.CancelEdit()
                     f.Close()
-                End Sub).Run(Sub() MakeKikaiIchiran(1, PrefCode, ListName))
+                End Sub).Answer(DialogResult.No).Run(Sub() MakeKikaiIchiran(1, PrefCode, ListName))
             Assert.Equal(bGrey, bGreyed)
             Assert.Equal(Not bGrey, bEditable)
         End Using
