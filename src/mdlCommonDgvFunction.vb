@@ -186,14 +186,16 @@ Module mdlCommonDgvFunction
 #End Region
 
 #Region " グリッドの共通イベント処理 "
-    '押したのと同じコンボボックスのセルで左ボタンを離したらドロップダウンを開く（F4。開いたら bUsedF4 = True）
+    '押したのと同じコンボボックスのセルで左ボタンを離したらドロップダウンを開く（開いたら bUsedF4 = True）
+    '（F4 を送る SendKeys は Mono では何もしないので、編集を始めて一覧を開く）
     Public Sub DropDownClickedCombo(ByVal dgv As DataGridView, ByVal e As DataGridViewCellMouseEventArgs, _
                                     ByVal iClickedRow As Integer, ByVal iClickedColumn As Integer, ByRef bUsedF4 As Boolean)
         Try
             If e.Button = MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
                 If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
                         AndAlso TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                    SendKeys.Send("{F4}")
+                    dgv.BeginEdit(False)
+                    If TypeOf dgv.EditingControl Is ComboBox Then CType(dgv.EditingControl, ComboBox).DroppedDown = True
                     bUsedF4 = True
                 End If
             End If
@@ -223,6 +225,103 @@ Module mdlCommonDgvFunction
     Public Sub AcceptDigitsOnly(ByVal e As KeyPressEventArgs)
         If (e.KeyChar < "0"c OrElse e.KeyChar > "9"c) AndAlso e.KeyChar <> ControlChars.Back Then e.Handled = True
     End Sub
+#End Region
+
+#Region " チェックボックス・コンボボックスのセル（Mono） "
+    ' Mono の DataGridView は、チェックボックスのセルの文字列の値（TrueValue "1" など）を読まずに描き、押すといつも
+    ' チェックを付け、True/False で確定する（CurrentCellDirtyStateChanged も起こさない）。コンボボックスのセル
+    ' （DataSource の選択リスト）は値をそのまま見せ、編集を空で始め、選んだ表示名で確定する。
+    ' フォームは自分のイベント処理からこれらを呼び、値はこれまでどおり TrueValue/FalseValue と選択リストの値で持つ。
+
+    'CellPainting：チェックボックスのセルを値（編集中は編集中のチェック）から描く
+    Public Sub PaintCheckCell(ByVal dgv As DataGridView, ByVal e As DataGridViewCellPaintingEventArgs)
+        If e.Handled OrElse e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+        Dim cell As DataGridViewCheckBoxCell = TryCast(dgv(e.ColumnIndex, e.RowIndex), DataGridViewCheckBoxCell)
+        If cell Is Nothing OrElse cell.TrueValue Is Nothing Then Exit Sub
+        Dim bOn As Boolean = IsCheckCellOn(cell, If(cell.IsInEditMode, cell.EditingCellFormattedValue, e.Value))
+        e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
+        Dim sz As Size = CheckBoxRenderer.GetGlyphSize(e.Graphics, VisualStyles.CheckBoxState.UncheckedNormal)
+        CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.CellBounds.X + (e.CellBounds.Width - sz.Width) \ 2, e.CellBounds.Y + (e.CellBounds.Height - sz.Height) \ 2), _
+                                      If(bOn, VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
+        e.Handled = True
+    End Sub
+
+    'CellBeginEdit：チェックボックスのセルの今のチェックを編集に渡す（押すと、これを切り替える）
+    Public Sub BeginEditCheckCell(ByVal dgv As DataGridView, ByVal e As DataGridViewCellCancelEventArgs)
+        Dim cell As DataGridViewCheckBoxCell = TryCast(dgv(e.ColumnIndex, e.RowIndex), DataGridViewCheckBoxCell)
+        If cell Is Nothing OrElse cell.TrueValue Is Nothing Then Exit Sub
+        cell.EditingCellFormattedValue = IsCheckCellOn(cell, cell.Value)
+        cell.EditingCellValueChanged = True
+    End Sub
+
+    'CellValueChanged：確定した値を持つ形に戻す（チェックボックスの True/False は TrueValue/FalseValue に、
+    'コンボボックスの表示名は選択リストの値に）
+    Public Sub KeepCellValue(ByVal dgv As DataGridView, ByVal e As DataGridViewCellEventArgs)
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+        Dim cell As DataGridViewCell = dgv(e.ColumnIndex, e.RowIndex)
+        Dim bOn As Boolean
+        Dim value As Object = Nothing
+        If TypeOf cell Is DataGridViewCheckBoxCell AndAlso Boolean.TryParse(Convert.ToString(cell.Value), bOn) Then
+            With CType(cell, DataGridViewCheckBoxCell)
+                If .TrueValue IsNot Nothing Then cell.Value = If(bOn, .TrueValue, .FalseValue)
+            End With
+        ElseIf TypeOf cell Is DataGridViewComboBoxCell AndAlso TypeOf cell.Value Is String Then
+            If FindComboValue(CType(cell, DataGridViewComboBoxCell), CStr(cell.Value), value) Then cell.Value = value
+        End If
+    End Sub
+
+    'CellFormatting：コンボボックスのセルの値を選択リストの表示名で見せる
+    Public Sub FormatComboCell(ByVal dgv As DataGridView, ByVal e As DataGridViewCellFormattingEventArgs)
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 OrElse e.Value Is Nothing Then Exit Sub
+        Dim cell As DataGridViewComboBoxCell = TryCast(dgv(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell)
+        If cell Is Nothing OrElse Not TypeOf cell.DataSource Is DataTable Then Exit Sub
+        For Each r As DataRow In CType(cell.DataSource, DataTable).Rows
+            If CStr(r(cell.ValueMember)) = CStr(e.Value) Then
+                e.Value = r(cell.DisplayMember)
+                e.FormattingApplied = True
+                Exit Sub
+            End If
+        Next
+    End Sub
+
+    'EditingControlShowing：コンボボックスのセルの今の値を選んで編集を始める
+    Public Sub SelectComboCellValue(ByVal dgv As DataGridView, ByVal e As DataGridViewEditingControlShowingEventArgs)
+        Dim cbo As ComboBox = TryCast(e.Control, ComboBox)
+        If cbo Is Nothing OrElse cbo.DataSource Is Nothing OrElse dgv.CurrentCell Is Nothing Then Exit Sub
+        cbo.SelectedValue = dgv.CurrentCell.Value
+    End Sub
+
+    'DataError：コンボボックスで選んだ表示名が値の型に合わず確定できないとき、選択リストの値で確定する
+    Public Sub ComboCellDataError(ByVal dgv As DataGridView, ByVal e As DataGridViewDataErrorEventArgs)
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
+        Dim cell As DataGridViewComboBoxCell = TryCast(dgv(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell)
+        Dim value As Object = Nothing
+        If cell Is Nothing OrElse dgv.EditingControl Is Nothing OrElse Not FindComboValue(cell, dgv.EditingControl.Text, value) Then Exit Sub
+        e.ThrowException = False
+        dgv.CancelEdit()
+        cell.Value = value
+    End Sub
+
+    Private Function IsCheckCellOn(ByVal cell As DataGridViewCheckBoxCell, ByVal value As Object) As Boolean
+        If TypeOf value Is Boolean Then Return CBool(value)
+        Return Convert.ToString(value) = Convert.ToString(cell.TrueValue)
+    End Function
+
+    '選択リスト（DataSource の DataTable）で表示名が sDisplay の項目の値（sDisplay が値のどれかなら探さない）
+    Private Function FindComboValue(ByVal cell As DataGridViewComboBoxCell, ByVal sDisplay As String, ByRef value As Object) As Boolean
+        Dim dt As DataTable = TryCast(cell.DataSource, DataTable)
+        If dt Is Nothing Then Return False
+        For Each r As DataRow In dt.Rows
+            If CStr(r(cell.ValueMember)) = sDisplay Then Return False
+        Next
+        For Each r As DataRow In dt.Rows
+            If CStr(r(cell.DisplayMember)) = sDisplay Then
+                value = r(cell.ValueMember)
+                Return True
+            End If
+        Next
+        Return False
+    End Function
 #End Region
 
 End Module
