@@ -646,7 +646,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         PrintRootForm = Me
         PrintCustID = CustID
         '印刷
-        PrintPreview(True, "*建設業に係る訂正等の届出書*", "*建設業に係る訂正等の届出書*", True)
+        PrintPreview(True, "*建設業に係る訂正等の届出書*", "*建設業に係る訂正等の届出書*", PrefCode >= 100 AndAlso PrefCode <= 109)
     End Sub
     '印刷プレビュー
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
@@ -664,7 +664,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         PrintRootForm = Me
         PrintCustID = CustID
         '印刷
-        PrintPreview(False, "*建設業に係る訂正等の届出書*", "*建設業に係る訂正等の届出書*", True)
+        PrintPreview(False, "*建設業に係る訂正等の届出書*", "*建設業に係る訂正等の届出書*", PrefCode >= 100 AndAlso PrefCode <= 109)
     End Sub
 
     'ページ編集>ページの挿入押下

@@ -337,7 +337,7 @@ Public Class RyakurekiTests
 
     ' 訂正等の届出書 from both starters (大阪 106 and 27): the checked panel opens for input, the
     ' 様式番号 takes the 第○号 form, a second page is added, both pages are saved and read back, and
-    ' printing passes the minister flag.
+    ' the preview passes the minister flag for 106 only.
     <Theory>
     <InlineData(10602, 106)>
     <InlineData(2703, 27)>
@@ -369,7 +369,20 @@ Public Class RyakurekiTests
         Assert.Empty(Unexpected)
         Assert.Equal("False|True", opened)
         Assert.Equal("True|令和06年02月01日|True|商号|第 1 号|True|その他の内容", seen)
-        Assert.Equal("7#*建設業に係る訂正等の届出書*#*建設業に係る訂正等の届出書*#0#1", PrintLog())
+        Assert.Equal("7#*建設業に係る訂正等の届出書*#*建設業に係る訂正等の届出書*#0#" & If(PrefCode = 106, 1, 0), PrintLog())
+    End Sub
+
+    ' The 27 訂正届出書 (not a minister's paper) prints without the minister flag.
+    <Fact>
+    Public Sub TeiseiTodokede27PrintsWithoutMinister()
+        Dim sPrint As String = ""
+        Open(2703, 27, [On](Of frmTeiseiTodokede_Garvitra)(Sub(f)
+                                                               f.tlbBtnPrint.PerformClick()
+                                                               sPrint = PaperDriver.WaitPrintLog(env, f)
+                                                               f.Close()
+                                                           End Sub))
+        Assert.Empty(Unexpected)
+        Assert.Equal("7#*建設業に係る訂正等の届出書*#*建設業に係る訂正等の届出書*#1#0", sPrint)
     End Sub
 
     ' Page commands: a page added after the picked person's page takes its own rows; deleting the
