@@ -113,6 +113,23 @@ Friend Class PaperDriver
         dgv.EndEdit()
     End Sub
 
+    'Clicks a check-box cell as Mono's grid does (begin edit, toggle, CellContentClick), then leaves the edit
+    Public Shared Sub ClickCheckCell(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer)
+        dgv.CurrentCell = dgv(col, row)
+        GetType(DataGridView).GetMethod("OnCellContentClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dgv, New Object() {New DataGridViewCellEventArgs(dgv.Columns(col).Index, row)})
+        dgv.EndEdit()
+    End Sub
+
+    'Picks an entry of a combo cell by its shown text, as the user does (begin edit, choose, end edit)
+    Public Shared Sub PickCombo(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer, ByVal display As String)
+        dgv.CurrentCell = dgv(col, row)
+        dgv.BeginEdit(False)
+        With CType(dgv.EditingControl, ComboBox)
+            .SelectedIndex = .FindStringExact(display)
+        End With
+        dgv.EndEdit()
+    End Sub
+
     'The text the stand-in Excel wrote when the export made it visible (the path is printed on the console)
     Public Shared Function CaptureExcel(ByVal act As Action) As String()
         Dim sw As New StringWriter
