@@ -435,6 +435,48 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 技術職員名簿確認: a double-clicked date cell (in edit, as the click leaves it) takes the date
+    ' dialog's answer: 講習修了 (自) gets the period's start and (至) its end, 採用日 its new date; saved and reopened.
+    <Fact>
+    Public Sub GmeiboKakuninDoubleClickTakesTheDialogDates()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim type6 = Sub(boxes() As TextBox, s As String)
+                            For k As Integer = 0 To 5
+                                boxes(k).Text = s.Substring(k, 1)
+                            Next
+                        End Sub
+            Dim dblClick = Sub(f As frmGmeiboKakunin, col As String)
+                               Dim dgv = f.dgvGmeiboKakuninData
+                               dgv.CurrentCell = dgv(col, 0)
+                               dgv.BeginEdit(True)
+                               PaperDriver.CallPrivate(f, "dgvGmeiboKakuninData_CellDoubleClick", dgv, New DataGridViewCellEventArgs(dgv.Columns(col).Index, 0))
+                           End Sub
+            Call New PaperDriver().On(Of frmGmeiboKakunin)(
+                Sub(f)
+                    dblClick(f, "4")
+                    dblClick(f, "1")
+                    f.tlbBtnSave.PerformClick()
+                    f.Close()
+                End Sub).On(Of frmInputDatePeriod)(
+                Sub(d)
+                    type6({d.txtDate1, d.txtDate2, d.txtDate3, d.txtDate4, d.txtDate5, d.txtDate6}, "050401")
+                    type6({d.txtDate7, d.txtDate8, d.txtDate9, d.txtDate10, d.txtDate11, d.txtDate12}, "100331")
+                    d.btnOK.PerformClick()
+                End Sub).On(Of frmInputDate)(
+                Sub(d)
+                    d.lstNengo.SelectedIndex = 0
+                    type6({d.txtDate1, d.txtDate2, d.txtDate3, d.txtDate4, d.txtDate5, d.txtDate6}, "020401")
+                    d.btnOK.PerformClick()
+                End Sub).Run(Sub() OpenPaper(2, 0, 0))
+            OpenPaperWith(2, 0, Sub(f)
+                                    Dim dgv = CType(f, frmGmeiboKakunin).dgvGmeiboKakuninData
+                                    Assert.Equal({"R02/04/01", "R05/04/01", "R10/03/31"}, {GridText(dgv, 0, 1), GridText(dgv, 0, 4), GridText(dgv, 0, 5)})
+                                    f.Close()
+                                End Sub)
+        End Using
+    End Sub
+
     ' 役員等の氏名一覧: the first opening lists the staff records marked as officers with kana, birthday and
     ' sex; the rows are saved and come back.
     <Fact>
