@@ -327,6 +327,8 @@ Partial Public Class frmJitsumuMeibo
 
         Try
             With dgvJitsumuMeiboData
+                '入れ替え途中の行から在籍月数を再計算しないよう、入れ替えの間は CellValueChanged を止める
+                bLoad = True
                 .Rows.Add()
                 For i = 0 To MaxColNum - 1
                     dgvJitsumuMeiboData.Item(i, .Rows.Count - 2).Value = dgvJitsumuMeiboData.Item(i, currentLine).Value
@@ -334,6 +336,8 @@ Partial Public Class frmJitsumuMeibo
                     dgvJitsumuMeiboData.Item(i, targetLine).Value = dgvJitsumuMeiboData.Item(i, .Rows.Count - 2).Value
                 Next
                 .Rows.RemoveAt(.Rows.Count - 2)
+                bLoad = False
+                bEdit = True
             End With
         Catch ex As Exception
             MessageBox.Show(ex.Message, sDlgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -258,6 +258,33 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' ▲ moves a row with its months in office: the dated row goes down with its 12 months, the undated one
+    ' comes up with none, on screen and after reopening.
+    <Fact>
+    Public Sub MonthsInOfficeMoveWithTheirRow()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim check = Sub(dgv As DataGridView)
+                            Assert.Equal({"鈴木　花子", "", ""}, {GridText(dgv, 0, 0), GridText(dgv, 0, 6), GridText(dgv, 0, 8)})
+                            Assert.Equal({"山田　太郎", "R05/04", "12"}, {GridText(dgv, 1, 0), GridText(dgv, 1, 6), GridText(dgv, 1, 8)})
+                        End Sub
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMeibo)
+                                        frm.dgvJitsumuMeiboData("6", 0).Value = "R05/04"
+                                        frm.dgvJitsumuMeiboData("7", 0).Value = "R06/03"
+                                        frm.dgvJitsumuMeiboData.CurrentCell = frm.dgvJitsumuMeiboData("0", 1)
+                                        frm.btnUp.PerformClick()
+                                        check(frm.dgvJitsumuMeiboData)
+                                        frm.tlbBtnSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+            OpenPaperWith(4500, 45, Sub(f)
+                                        check(CType(f, frmJitsumuMeibo).dgvJitsumuMeiboData)
+                                        f.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
     ' 実務経験による主任技術者の届出書: a page's entries are saved and come back on reopening.
     <Fact>
     Public Sub JitsumuSyuninPageIsSavedAndReopened()
