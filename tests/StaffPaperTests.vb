@@ -285,6 +285,24 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' A row picked in the grid is still the one ▲ moves once the button has taken the focus (leaving the grid
+    ' ends the current cell, and under Mono that also dropped the selection, so ▲ moved nothing).
+    <Fact>
+    Public Sub UpButtonMovesTheRowPickedInTheGrid()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMeibo)
+                                        frm.dgvJitsumuMeiboData.Focus()
+                                        frm.dgvJitsumuMeiboData.CurrentCell = frm.dgvJitsumuMeiboData("0", 1)
+                                        frm.btnUp.Focus()
+                                        frm.btnUp.PerformClick()
+                                        Assert.Equal("鈴木　花子", GridText(frm.dgvJitsumuMeiboData, 0, 0))
+                                        frm.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
     ' 実務経験による主任技術者の届出書: a page's entries are saved and come back on reopening.
     <Fact>
     Public Sub JitsumuSyuninPageIsSavedAndReopened()
