@@ -942,11 +942,8 @@ Partial Public Class frmJitsumuMeibo
     End Sub
 
     Private Sub dgvJitsumuMeiboData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuMeiboData.Leave
-        'フォーカスの解除（Mono は CurrentCell = Nothing で選択も消すので、▲▼が動かす行の選択は戻す）
-        Dim selCells(dgvJitsumuMeiboData.SelectedCells.Count - 1) As DataGridViewCell
-        dgvJitsumuMeiboData.SelectedCells.CopyTo(selCells, 0)
+        'フォーカスの解除
         EndEditAndLeave(dgvJitsumuMeiboData)
-        For Each c As DataGridViewCell In selCells : c.Selected = True : Next
     End Sub
 
     Private Sub dgvJitsumuMeiboData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvJitsumuMeiboData.SelectionChanged

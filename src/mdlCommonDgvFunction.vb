@@ -203,12 +203,15 @@ Module mdlCommonDgvFunction
         End Try
     End Sub
 
-    'フォーカスが離れるとき、編集を確定して現在のセルを外す
+    'フォーカスが離れるとき、編集を確定して現在のセルを外す（選んだセルは選んだまま：Mono は CurrentCell = Nothing で選択も消す）
     Public Sub EndEditAndLeave(ByVal dgv As DataGridView)
         Try
             If dgv.CurrentCell IsNot Nothing Then
                 dgv.EndEdit()
+                Dim selCells(dgv.SelectedCells.Count - 1) As DataGridViewCell
+                dgv.SelectedCells.CopyTo(selCells, 0)
                 dgv.CurrentCell = Nothing
+                For Each c As DataGridViewCell In selCells : c.Selected = True : Next
             End If
         Catch ex As Exception
         End Try
