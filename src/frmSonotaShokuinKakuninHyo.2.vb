@@ -74,6 +74,11 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             sDlgTitle = Me.Text
             Me.Text = Me.Text & GetFileInfoString()
 
+            ' Mono makes the form's BindingContext on first use and every grid then rebinds, ending
+            ' the edit under way: the first edit of a 保有資格 cell (whose Items asks for it) would
+            ' end at once, with no editing control and its empty text committed. Made here instead.
+            Me.BindingContext = New BindingContext()
+
             '各項目の初期化
             InitContMnu()
             InitMnu()

@@ -253,6 +253,29 @@ Public Class RyakurekiTests
         Assert.Equal("令和05年03月31日|0|1|0|1|2|山田　太郎|公認会計士等|鈴木　花子|True|True", seen)
     End Sub
 
+    ' The first edit of a 保有資格 cell gets its drop-down (Mono made the form's BindingContext in
+    ' the middle of it and ended the edit, so EditingControlShowing got no control and threw), and
+    ' the qualification picked there is counted by 人数更新.
+    <Fact>
+    Public Sub SonotaQualificationCellEditsOnFirstTry()
+        Dim seen As String = ""
+        Open(2001, 2,
+             [On](Of frmSonotaShokuinKakuninHyo)(Sub(f)
+                                                     Dim acc As DataGridView = f.dgvAccMeibo
+                                                     TypeInto(acc, "0", 0, "Yamada")
+                                                     acc.CurrentCell = acc("2", 0)
+                                                     acc.BeginEdit(True)
+                                                     CType(acc.EditingControl, ComboBox).SelectedItem = "公認会計士等"
+                                                     acc.EndEdit()
+                                                     f.btnNinzu1.PerformClick()
+                                                     seen = Cell(acc, "2", 0) & "|" & f.txtCPANum.Text
+                                                     f.Close()
+                                                 End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal("公認会計士等|1", seen)
+    End Sub
+
     ' Copy writes a ticked box as ○ and paste reads it back; leaving a grid clears its current cell,
     ' so a row command acts on the grid in use. (Mono's clipboard keeps only ASCII text.)
     <Fact>
