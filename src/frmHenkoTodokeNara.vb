@@ -742,6 +742,8 @@ Public Class frmHenkoTodokeNara
                 lngBrush.Dispose()
             End Try
         End If
+        ' チェックボックスのセルは値（"1"/"2"）から描く（Mono は文字列の値を読まない）
+        PaintCheckCell(dgvHenkoJikoData, e)
     End Sub
 
     Private Sub dgvHenkoJikoData_CellEnter(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvHenkoJikoData.CellEnter
@@ -922,6 +924,8 @@ Public Class frmHenkoTodokeNara
     Private Sub dgvHenkoJikoData_CellBeginEdit(sender As Object, e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvHenkoJikoData.CellBeginEdit
         ' スクロール位置の復元
         pnlBase.AutoScrollPosition = New Point(m_pointDisp.X * -1, m_pointDisp.Y * -1)
+        ' チェックボックスのセルは今のチェックから編集を始める（押すとこれが切り替わる）
+        BeginEditCheckCell(dgvHenkoJikoData, e)
     End Sub
 
     Private Sub dgvHenkoJikoData_Leave(sender As Object, e As System.EventArgs) Handles dgvHenkoJikoData.Leave
@@ -1260,6 +1264,8 @@ Public Class frmHenkoTodokeNara
         If m_bLoad = False Then
             m_bEdit = True
         End If
+        ' 確定した True/False は "1"/"2" に戻す
+        KeepCellValue(dgvHenkoJikoData, e)
     End Sub
 
     Private Sub dgvHenkoJikoData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvHenkoJikoData.CurrentCellDirtyStateChanged

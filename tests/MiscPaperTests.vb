@@ -214,6 +214,35 @@ Public Class MiscPaperTests
         End Using
     End Sub
 
+    ' 変更届の表紙（奈良）：変更事項のチェックボックスは押すたびに切り替わって 1/2 で保存され、開き直すとそのまま
+    ' （開き直して押すと外れる）
+    <Fact>
+    Public Sub HenkoTodokeNaraCheckCellTogglesAndKeeps()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim got As New List(Of String)
+            For Each clicks As Integer() In {New Integer() {1, 2, 2}, New Integer() {1, 2}}
+                Call New PaperDriver().On(Of frmHenkoTodokeNara)(
+                    Sub(f)
+                        got.Add(f.dgvHenkoJikoData("ColCheck", 1).Value & f.dgvHenkoJikoData("ColCheck", 2).Value)
+                        For Each r As Integer In clicks
+                            PaperDriver.ClickCheckCell(f.dgvHenkoJikoData, "ColCheck", r)
+                        Next
+                        got.Add(f.dgvHenkoJikoData("ColCheck", 1).Value & f.dgvHenkoJikoData("ColCheck", 2).Value)
+                        f.tlbBtnSave.PerformClick()
+                        f.Close()
+                    End Sub).Run(Sub() OpenPaper(2901, 29, 0))
+                Assert.True(OpenDBPrefCustom())
+                Dim rs As New ADODB.Recordset
+                rs.Open("SELECT Shogo, Eigyosho FROM t29_HENKOTODOKE", CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                got.Add(rs.Fields("Shogo").Value & "" & rs.Fields("Eigyosho").Value)
+                rs.Close()
+                CloseDBPrefCustom()
+            Next
+            Assert.Equal("22 12 12 12 21 21", String.Join(" ", got))
+        End Using
+    End Sub
+
     ' 開いて EditCover・保存・閉じる、開き直して ReadCover・印刷・閉じる：題|読んだ値|印刷の記録
     Private Shared Function Cover(Of T As Form)(ByVal env As TestEnv, ByVal PaperNo As Integer, ByVal PrefCode As Long) As String
         Dim sText As String = "", got As String = "", sPrint As String = ""
