@@ -90,6 +90,10 @@ Partial Public Class frmKanriJukoMeibo
             'コンテキストメニュー初期化
             Call InitContMnu()
 
+            ' Mono はコンボボックスのセルの Items を初めて読むとき（最初の編集の開始時）にフォームの BindingContext を作り、
+            ' そのときグリッドの編集を空の値で確定して業種コードを消すので、先に作っておく
+            Dim bc As BindingContext = Me.BindingContext
+
             Call InitPnlSheet()
 
             ' Date conversion runs for this CustID on both tables before either table is loaded.

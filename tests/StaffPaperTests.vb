@@ -366,6 +366,32 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' １級監理受講者名簿: a filled 業種コード cell begun and left without a pick keeps its code (Mono made the form's
+    ' BindingContext on the first read of a combo cell's list and ended that edit empty); a picked code is saved and
+    ' shown on reopening.
+    <Fact>
+    Public Sub KanriJukoMeiboKeepsTheGyoshuCodeLeftWithoutAPickAndSavesAPickedOne()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(6, 0, Sub(f)
+                                    Dim frm = CType(f, frmKanriJukoMeibo)
+                                    Dim dgv = frm.dgvKanriJukoData
+                                    dgv.CurrentCell = dgv("6", 0)
+                                    dgv.BeginEdit(False)
+                                    dgv.EndEdit()
+                                    Assert.Equal("01", GridText(dgv, 0, 6))
+                                    PaperDriver.PickCombo(dgv, "9", 0, "05")
+                                    frm.tlbBtnSave.PerformClick()
+                                    f.Close()
+                                End Sub)
+            OpenPaperWith(6, 0, Sub(f)
+                                    Dim dgv = CType(f, frmKanriJukoMeibo).dgvKanriJukoData
+                                    Assert.Equal({"01", "05"}, {GridText(dgv, 0, 6), GridText(dgv, 0, 9)})
+                                    f.Close()
+                                End Sub)
+        End Using
+    End Sub
+
     ' 技術者経歴書: the first opening lists every engineer of the roster with the staff record's school,
     ' career and licences; the licence button opens the licence dialog, whose lines replace the licence
     ' columns; all of it comes back on reopening.
