@@ -92,7 +92,7 @@ Partial Public Class frmKanriJukoMeibo
 
             ' Mono はコンボボックスのセルの Items を初めて読むとき（最初の編集の開始時）にフォームの BindingContext を作り、
             ' そのときグリッドの編集を空の値で確定して業種コードを消すので、先に作っておく
-            Dim bc As BindingContext = Me.BindingContext
+            Me.BindingContext = New BindingContext()
 
             Call InitPnlSheet()
 
