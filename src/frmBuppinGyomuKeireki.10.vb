@@ -5,15 +5,21 @@ Partial Public Class frmBuppinGyomuKeireki
     Inherits System.Windows.Forms.Form
 
 #Region "ボタン"
-    '全部印刷する／全部印刷しない（表示されている行の印刷欄）
+    '全部印刷する／全部印刷しない（表示されている行の印刷欄。印刷するのは入力のある行だけ）
     Private Sub btnPrintAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintAll.Click, btnNotPrintAll.Click
         Dim sFlag As String = If(sender Is btnPrintAll, "1", "2")
         Dim sCol As String = If(MakeSheet = 1, COL_SYSTEM_KBN, COL_SEQ_SYSTEM_KBN)
+        Dim bData As Boolean
 
         With dgvBuppinGyomuKeirekiData
             .EndEdit()
             For i As Integer = 0 To .Rows.Count - 2
-                If .Rows(i).Visible Then .Item(sCol, i).Value = sFlag
+                '入力のある行か（Excel出力(入力画面の形式)と同じ見方）
+                bData = False
+                For c As Integer = 0 To .Columns.Count - 1
+                    If .Columns(c).Visible AndAlso Not TypeOf .Columns(c) Is DataGridViewCheckBoxColumn AndAlso Len(CStr(.Item(c, i).Value)) > 0 Then bData = True
+                Next
+                If .Rows(i).Visible AndAlso (bData OrElse sFlag = "2") Then .Item(sCol, i).Value = sFlag
             Next
         End With
         bEdit = True

@@ -81,6 +81,48 @@ Public Class KeirekiTests
         End Using
     End Sub
 
+    ' 全部印刷する marks only the rows that hold data: the 実績調書 export writes no empty rows and the
+    ' ascending sort leaves no blank row above the data.
+    <Fact>
+    Public Sub PrintAllMarksOnlyRowsWithData()
+        Using env As New TestEnv()
+            Dim lines() As String = Nothing, sFirst As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 3, "0", "千葉市", "1", "機器納入", "4", "R05/03/15")
+                    f.btnPrintAll.PerformClick()
+                    lines = PaperDriver.CaptureExcel(Sub() f.btnOutputExcel.PerformClick())
+                    f.mnuToolSort.PerformClick()
+                    sFirst = CStr(f.dgvBuppinGyomuKeirekiData("0", 0).Value)
+                    f.Close()
+                End Sub).On(Of frmSelectMode)(Sub(m) m.btnMode2.PerformClick()).On(Of frmSortBuppinGyomu)(Sub(d) d.btnSort.PerformClick()).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal(2, lines.Length)
+            Assert.Equal("千葉市", sFirst)
+        End Using
+    End Sub
+
+    ' The first edit of a prefecture cell stays in its cell (Mono rebound the grid when the form's
+    ' binding context was first made and moved the current cell to the top left, so what was typed next
+    ' overwrote the first row's first cells).
+    <Fact>
+    Public Sub FirstPrefectureEditStaysInItsCell()
+        Using env As New TestEnv()
+            Dim sAt As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    With f.dgvBuppinGyomuKeirekiData
+                        PaperDriver.TypeInto(f.dgvBuppinGyomuKeirekiData, "0", 2, "千葉市")
+                        .CurrentCell = .Item("2", 2)
+                        .BeginEdit(True)
+                        sAt = .CurrentCell.OwningColumn.Name & "," & .CurrentCell.RowIndex
+                        .CancelEdit()
+                    End With
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal("2,2", sAt)
+        End Using
+    End Sub
+
     ' Amounts are kept in thousand yen: typed in 円 they are divided by 1000 and shown back in 円; text
     ' that is no amount is cleared.
     <Theory>
