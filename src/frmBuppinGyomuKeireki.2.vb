@@ -89,6 +89,10 @@ Partial Public Class frmBuppinGyomuKeireki
                 End If
             End If
 
+            ' Mono makes the form's BindingContext only when it is first asked for (by the first
+            ' prefecture cell edited) and then rebinds the grid, which moves the current cell to the
+            ' top left, so the typing that follows overwrote the first row. It is made here instead.
+            Me.BindingContext = New BindingContext()
             dgvBuppinGyomuKeirekiData.CurrentCell = Nothing
 
             If LoadViewPeriod_YenUnit() = False Then
