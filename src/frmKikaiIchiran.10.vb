@@ -243,6 +243,9 @@ Partial Public Class frmKikaiIchiran
     '
     '**************************************************
     Private Sub dgvKikaiIchiranData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiIchiranData.CellValueChanged
+        ' A chosen combo entry is kept as its value and a check box as its "1"/"2" (Mono commits the
+        ' entry's display text and True/False).
+        KeepCellValue(dgvKikaiIchiranData, e)
         ' Values written while bLoad is True do not count as user edits.
         If bLoad = False Then
             bEdit = True  '編集済フラグON
@@ -329,6 +332,7 @@ Partial Public Class frmKikaiIchiran
                 e.Cancel = True
                 Exit Sub
             End If
+            BeginEditCheckCell(dgv, e)
             bKeyPress = False
             Select Case dgv.Columns(e.ColumnIndex).Name
                 Case "6", "7", "8", "9", "14", "35", "50", "51"
@@ -350,18 +354,6 @@ Partial Public Class frmKikaiIchiran
             Dim dgv As DataGridView = CType(sender, DataGridView)
             Dim sColName As String = dgv.Columns(e.ColumnIndex).Name
             bUsedF4 = False
-
-            ' A chosen combo entry is kept as its value and a check box as its "1"/"2" (Mono commits the
-            ' entry's display text and True/False).
-            If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn AndAlso TypeOf dgv(e.ColumnIndex, e.RowIndex).Value Is String Then
-                For Each row As DataRow In CType(CType(dgv.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).DataSource, DataTable).Rows
-                    If CStr(row("Display")) = CStr(dgv(e.ColumnIndex, e.RowIndex).Value) Then dgv(e.ColumnIndex, e.RowIndex).Value = row("Value")
-                Next
-            ElseIf TypeOf dgv(e.ColumnIndex, e.RowIndex).Value Is Boolean Then
-                With CType(dgv.Columns(e.ColumnIndex), DataGridViewCheckBoxColumn)
-                    dgv(e.ColumnIndex, e.RowIndex).Value = If(CBool(dgv(e.ColumnIndex, e.RowIndex).Value), .TrueValue, .FalseValue)
-                End With
-            End If
 
             '入力された日付を変換（貼り付けと同じ）
             If bKeyPress Then
@@ -408,6 +400,18 @@ Partial Public Class frmKikaiIchiran
             bKeyPress = False
         Catch ex As Exception
         End Try
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - DataError
+    '
+    '処理概要：コンボボックスで選んだ表示名が確定できないときは選択リストの値で確定し、
+    '          編集を終えたときと同じく行の状態を設定する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvKikaiIchiranData.DataError
+        Dim bEditing As Boolean = dgvKikaiIchiranData.IsCurrentCellInEditMode
+        ComboCellDataError(dgvKikaiIchiranData, e)
+        If bEditing AndAlso Not dgvKikaiIchiranData.IsCurrentCellInEditMode Then dgvKikaiIchiranData_CellEndEdit(sender, New DataGridViewCellEventArgs(e.ColumnIndex, e.RowIndex))
     End Sub
 
     '**************************************************

@@ -102,6 +102,8 @@ Partial Public Class frmKikaiIchiran
             End Using
         End If
 
+        'チェックボックスのセルは値（"1"/"2"）から描く
+        PaintCheckCell(dgvKikaiIchiranData, e)
     End Sub
 
 
@@ -110,11 +112,7 @@ Partial Public Class frmKikaiIchiran
         Dim dt As Date
         Try
             ' A combo cell shows its entry's display text (Mono formats the stored code itself).
-            If TypeOf dgvKikaiIchiranData.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn AndAlso e.Value IsNot Nothing Then
-                For Each row As DataRow In CType(CType(dgvKikaiIchiranData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).DataSource, DataTable).Rows
-                    If CStr(row("Value")) = CStr(e.Value) Then e.Value = row("Display") : e.FormattingApplied = True
-                Next
-            End If
+            FormatComboCell(dgvKikaiIchiranData, e)
 
             ' Codes 12 and 10 share the year/month format for these columns.
             If PrefCode = 12 Or PrefCode = 10 Then

@@ -176,6 +176,7 @@ Partial Public Class frmKikaiIchiran
                     AddHandler .PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
                 End With
             End If
+            SelectComboCellValue(dgvKikaiIchiranData, e)
         Catch ex As Exception
             'エラー処理なし
         End Try

@@ -437,6 +437,7 @@ Public Class frmKikaiShashin
 #Region "データグリッドビュー"
     Private Sub dgvKikaiShashinData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles dgvKikaiShashinData.CellBeginEdit
         sOldDate = CStr(dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value)
+        BeginEditCheckCell(dgvKikaiShashinData, e)
     End Sub
 
     Private Sub dgvKikaiShashinData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiShashinData.CellEndEdit
@@ -461,15 +462,23 @@ Public Class frmKikaiShashin
 
     Private Sub dgvKikaiShashinData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiShashinData.CellValueChanged
         'チェックボックスは "1"/"2" で持つ（Mono は True/False で確定する）
-        If e.RowIndex >= 0 AndAlso TypeOf dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value Is Boolean Then
-            dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value = If(CBool(dgvKikaiShashinData(e.ColumnIndex, e.RowIndex).Value), "1", "2")
-        End If
+        KeepCellValue(dgvKikaiShashinData, e)
         If Not bLoad Then bEdit = True
     End Sub
 
     Private Sub dgvKikaiShashinData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKikaiShashinData.CurrentCellDirtyStateChanged
         'チェックボックスは押した時に値を確定する
         If TypeOf dgvKikaiShashinData.CurrentCell Is DataGridViewCheckBoxCell Then dgvKikaiShashinData.CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    Private Sub dgvKikaiShashinData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiShashinData.CellContentClick
+        'チェックボックスは押した時に値を確定する（Mono は CurrentCellDirtyStateChanged を起こさない）
+        If e.RowIndex >= 0 AndAlso TypeOf dgvKikaiShashinData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then dgvKikaiShashinData.EndEdit()
+    End Sub
+
+    Private Sub dgvKikaiShashinData_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvKikaiShashinData.CellPainting
+        'チェックボックスは値（"1"/"2"）から描く
+        PaintCheckCell(dgvKikaiShashinData, e)
     End Sub
 #End Region
 

@@ -130,6 +130,36 @@ Public Class KikaiTests
         End Using
     End Sub
 
+    ' A photo mark saved as 1 is ticked after reopening: a click takes it off (2), the next puts it back
+    ' (1), and the sheet saves what the clicks left.
+    <Fact>
+    Public Sub PhotoSheetClickTogglesTheSavedMark()
+        Using env As New TestEnv()
+            Dim rs As ADODB.Recordset = NewRow("t99_KIKAIICHIRAN_SUB")
+            rs.Update("vno", 1)
+            rs.Update("CheckSubmitPic", 1)
+            rs.Close()
+            CloseDBPrefCustom()
+            Dim col As String = CStr(KikaiShashinColCode.ColCheckSubmitPic)
+            Dim got As New List(Of String)
+            Call New PaperDriver().On(Of frmKikaiShashin)(
+                Sub(s)
+                    For i As Integer = 1 To 3
+                        PaperDriver.ClickCheckCell(s.dgvKikaiShashinData, col, 0)
+                        got.Add(CStr(s.dgvKikaiShashinData(col, 0).Value))
+                    Next
+                    s.tlbBtnSave.PerformClick()
+                    s.Close()
+                End Sub).Run(Sub() OpenPaper(10601, 106, 1))
+            Call New PaperDriver().On(Of frmKikaiShashin)(
+                Sub(s)
+                    got.Add(CStr(s.dgvKikaiShashinData(col, 0).Value))
+                    s.Close()
+                End Sub).Run(Sub() OpenPaper(10601, 106, 1))
+            Assert.Equal({"2", "1", "2", "2"}, got)
+        End Using
+    End Sub
+
     ' The ISO dialog's entries (a start date filling the end three years on, a pasted multi-line cell)
     ' are saved with the list.
     <Fact>
@@ -245,6 +275,35 @@ Public Class KikaiTests
                 End Sub).Answer(DialogResult.No).Run(Sub() MakeKikaiIchiran(1, PrefCode, ListName))
             Assert.Equal(bGrey, bGreyed)
             Assert.Equal(Not bGrey, bEditable)
+        End Using
+    End Sub
+
+    ' A machine type and lease/own picked on a row loaded from the file are kept as their values, grey
+    ' the cells that do not apply, are saved as the values and can be picked again after reopening.
+    <Fact>
+    Public Sub ComboPickOnALoadedRowIsKeptAndSaved()
+        Using env As New TestEnv()
+            AddMachine(1, 1, Nothing, Nothing)
+            Dim got As Object() = Nothing
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    Dim g = f.dgvKikaiIchiranData
+                    PaperDriver.PickCombo(g, "1", 0, "大型ダンプ車")
+                    PaperDriver.PickCombo(g, "5", 0, "リース")
+                    got = {g("1", 0).Value, g("5", 0).Value, g("45", 0).Style.BackColor = SystemColors.AppWorkspace}
+                    f.tlbBtnSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, 33, ListName))
+            Assert.Equal({CObj(5), CObj(2), CObj(False)}, got)
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    Dim g = f.dgvKikaiIchiranData
+                    got = {g("1", 0).Value, g("5", 0).Value, g("4", 0).Style.BackColor = SystemColors.AppWorkspace}
+                    PaperDriver.PickCombo(g, "1", 0, "ブルドーザー")
+                    got = got.Concat({g("1", 0).Value}).ToArray()
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() MakeKikaiIchiran(1, 33, ListName))
+            Assert.Equal({CObj(5), CObj(2), CObj(True), CObj(2)}, got)
         End Using
     End Sub
 
