@@ -428,12 +428,13 @@ Partial Public Class frmKikaiIchiran
     '**************************************************
     'dgvKikaiIchiranData - CellContentClick
     '
-    '処理概要：チェックボックスそのものが押された（CellMouseUp で二重に切り替えない）
+    '処理概要：チェックボックスそのものが押された（押した値をすぐ確定し、CellMouseUp で二重に切り替えない）
     '**************************************************
     Private Sub dgvKikaiIchiranData_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKikaiIchiranData.CellContentClick
         If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
         If TypeOf dgvKikaiIchiranData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
             bPressCellCheck = True
+            dgvKikaiIchiranData.EndEdit()
         End If
     End Sub
 
@@ -469,14 +470,13 @@ Partial Public Class frmKikaiIchiran
             With dgv(e.ColumnIndex, e.RowIndex)
                 If .Style.BackColor = System.Drawing.SystemColors.AppWorkspace OrElse .ReadOnly Then Exit Sub
                 If TypeOf dgv.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                    If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn Then
-                        SendKeys.Send("{F4}")
-                        bUsedF4 = True
-                    End If
+                    DropDownClickedCombo(dgv, e, iClickedRow, iClickedColumn, bUsedF4)
                 ElseIf TypeOf dgv(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then
                     If bPressCellCheck Then
                         bPressCellCheck = False
                         dgv.EndEdit()
+                    ElseIf .ContentBounds.Contains(e.Location) Then
+                        ' Mono raises CellContentClick after this, and the grid toggles a press on the box itself there.
                     ElseIf CStr(.Value) = "1" Then
                         .Value = "2"
                     Else

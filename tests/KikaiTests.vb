@@ -307,6 +307,28 @@ Public Class KikaiTests
         End Using
     End Sub
 
+    ' A 新車 mark loaded as 1 is ticked: a click takes it off (2) and opens the inspection period again.
+    <Fact>
+    Public Sub CheckClickOnALoadedRowTogglesItsMark()
+        Using env As New TestEnv()
+            Dim rs As ADODB.Recordset = NewRow("t99_KIKAIICHIRAN_SUB")
+            rs.Update("vno", 1)
+            rs.Update("MachineType", 1)
+            rs.Update("Shinsya", 1)
+            rs.Close()
+            CloseDBPrefCustom()
+            Dim got As Object() = Nothing
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    Dim g = f.dgvKikaiIchiranData
+                    PaperDriver.ClickCheckCell(g, "49", 0)
+                    got = {g("49", 0).Value, g("9", 0).Style.BackColor = SystemColors.AppWorkspace}
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() MakeKikaiIchiran(1, 33, ListName))
+            Assert.Equal({CObj("2"), CObj(False)}, got)
+        End Using
+    End Sub
+
     ' A validity start typed into the ISO list fills the end three years on less a day, an end fills
     ' the start; a filled other end is kept.
     <Theory>
