@@ -174,8 +174,6 @@ Partial Public Class frmKikaiIchiran
                 With CType(e.Control, DataGridViewComboBoxEditingControl)
                     RemoveHandler .PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
                     AddHandler .PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
-                    RemoveHandler .SelectionChangeCommitted, AddressOf dgvComboBoxEditingControl_SelectionChangeCommitted
-                    AddHandler .SelectionChangeCommitted, AddressOf dgvComboBoxEditingControl_SelectionChangeCommitted
                 End With
             End If
             SelectComboCellValue(dgvKikaiIchiranData, e)
@@ -244,11 +242,6 @@ Partial Public Class frmKikaiIchiran
             'KeyCode ではわからない半角全角があるので、ここで判定しないと最新の文字が取得されない
             bKeyPress = True
         End If
-    End Sub
-
-    'コンボボックスは選んだ時に値を確定する（Mono は CurrentCellDirtyStateChanged を起こさない）
-    Private Sub dgvComboBoxEditingControl_SelectionChangeCommitted(ByVal sender As Object, ByVal e As System.EventArgs)
-        dgvKikaiIchiranData.EndEdit()
     End Sub
 
     '編集処理でキー操作をした時に発生するイベント

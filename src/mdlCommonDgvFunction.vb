@@ -287,11 +287,18 @@ Module mdlCommonDgvFunction
         Next
     End Sub
 
-    'EditingControlShowing：コンボボックスのセルの今の値を選んで編集を始める
+    'EditingControlShowing：コンボボックスのセルの今の値を選んで（空なら何も選ばずに）編集を始め、選んだら確定する
+    '（表示名を確定できなかったとき、Mono は編集の終わりに押したマウスのクリックを捨てる）
     Public Sub SelectComboCellValue(ByVal dgv As DataGridView, ByVal e As DataGridViewEditingControlShowingEventArgs)
         Dim cbo As ComboBox = TryCast(e.Control, ComboBox)
         If cbo Is Nothing OrElse cbo.DataSource Is Nothing OrElse dgv.CurrentCell Is Nothing Then Exit Sub
-        cbo.SelectedValue = dgv.CurrentCell.Value
+        If IsDBNull(dgv.CurrentCell.Value) OrElse dgv.CurrentCell.Value Is Nothing Then cbo.SelectedIndex = -1 Else cbo.SelectedValue = dgv.CurrentCell.Value
+        RemoveHandler cbo.SelectionChangeCommitted, AddressOf ComboCell_SelectionChangeCommitted
+        AddHandler cbo.SelectionChangeCommitted, AddressOf ComboCell_SelectionChangeCommitted
+    End Sub
+
+    Private Sub ComboCell_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+        CType(sender, DataGridViewComboBoxEditingControl).EditingControlDataGridView.EndEdit()
     End Sub
 
     'DataError：コンボボックスで選んだ表示名が値の型に合わず確定できないとき、選択リストの値で確定する
