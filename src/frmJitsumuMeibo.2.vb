@@ -57,6 +57,10 @@ Partial Public Class frmJitsumuMeibo
             ' error messages.
             Me.Text = Me.Text & mdlInputShinseisha.GetFileInfoString()
 
+            ' フォームの BindingContext はここで作る（Mono は業種・区分のセルの最初の編集中に作り、一覧表を
+            ' 結び直してその編集を終えてしまう：一覧は開かず、空の値が確定していた）
+            Me.BindingContext = New BindingContext()
+
             ' メニューの初期化
             InitMnu()
 

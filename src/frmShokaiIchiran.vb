@@ -76,6 +76,9 @@ Partial Public Class frmShokaiIchiran
             Me.Text = Me.Text & GetFileInfoString()
             SetListImages(mnuShokaiIchiran, tlbShokaiIchiran, contMnuShokaiIchiran)
             lblTitle.Text = sDlgTitle
+            ' フォームの BindingContext はここで作る（Mono は性別のセルの最初の編集中に作り、一覧表を結び直して
+            ' その編集を終えてしまう：一覧は開かず、空の値が確定していた）
+            Me.BindingContext = New BindingContext()
             InitDgvShokaiIchiranData()
             Me.WindowState = FormWindowState.Maximized
 

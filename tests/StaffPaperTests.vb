@@ -303,6 +303,30 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 実務経験者名簿: the first pick in a combo cell is taken (Mono made the form's BindingContext in the middle of
+    ' that edit, rebound the grid and ended the edit with an empty value), a filled cell left without a pick keeps
+    ' its entry, and both come back on reopening.
+    <Fact>
+    Public Sub JitsumuMeiboFirstComboPickIsKept()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim dgv = CType(f, frmJitsumuMeibo).dgvJitsumuMeiboData
+                                        PaperDriver.PickCombo(dgv, "2", 0, "建")
+                                        dgv.CurrentCell = dgv("3", 1)
+                                        dgv.BeginEdit(False)
+                                        dgv.EndEdit()
+                                        CType(f, frmJitsumuMeibo).tlbBtnSave.PerformClick()
+                                        f.Close()
+                                    End Sub)
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim dgv = CType(f, frmJitsumuMeibo).dgvJitsumuMeiboData
+                                        Assert.Equal("建|イ", GridText(dgv, 0, 2) & "|" & GridText(dgv, 1, 3))
+                                        f.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
     ' 実務経験による主任技術者の届出書: a page's entries are saved and come back on reopening.
     <Fact>
     Public Sub JitsumuSyuninPageIsSavedAndReopened()
@@ -546,6 +570,31 @@ Public Class StaffPaperTests
                                         Dim dgv = CType(f, frmShokaiIchiran).dgvShokaiIchiranData
                                         Assert.Equal(New Date(1970, 4, 1), CDate2(GridText(dgv, 0, 2)))
                                         Assert.Equal("女", GridText(dgv, 1, 3))
+                                        f.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
+    ' 役員等の氏名一覧: the first pick in a 性別 cell is taken (Mono made the form's BindingContext in the middle of
+    ' that edit, rebound the grid and ended the edit with an empty value), a filled cell left without a pick keeps
+    ' its entry, and both come back on reopening.
+    <Fact>
+    Public Sub ShokaiIchiranFirstSexPickIsKept()
+        Using env As New TestEnv()
+            SetWorkFile()
+            ShokuinRec(1).Bunrui(12) = "○"
+            OpenPaperWith(1001, 10, Sub(f)
+                                        Dim dgv = CType(f, frmShokaiIchiran).dgvShokaiIchiranData
+                                        PaperDriver.PickCombo(dgv, "3", 0, "女")
+                                        dgv.CurrentCell = dgv("3", 1)
+                                        dgv.BeginEdit(False)
+                                        dgv.EndEdit()
+                                        CType(f, frmShokaiIchiran).tlbBtnSave.PerformClick()
+                                        f.Close()
+                                    End Sub)
+            OpenPaperWith(1001, 10, Sub(f)
+                                        Dim dgv = CType(f, frmShokaiIchiran).dgvShokaiIchiranData
+                                        Assert.Equal("女|女", GridText(dgv, 0, 3) & "|" & GridText(dgv, 1, 3))
                                         f.Close()
                                     End Sub)
         End Using
