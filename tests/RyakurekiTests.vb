@@ -335,6 +335,38 @@ Public Class RyakurekiTests
         Assert.Equal("7#*" & sName & "*#*" & sName & "*#1#0", PrintLog())
     End Sub
 
+    ' 役員等確認表: the 性別 combo shows 男/女 for its values 1/2, a filled and an empty cell take a
+    ' pick, kept as its value, closing the list ends the edit and keeps the value (or none), saved and
+    ' shown on reopening.
+    <Fact>
+    Public Sub YakuNameIchiranGenderShowsItsNameAndKeepsThePick()
+        Dim seen As New List(Of String)
+        Open(1101, 21,
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             Dim dgv As DataGridView = f.dgvYakuNameIchiranData
+                                             seen.Add(CStr(dgv("3", 0).FormattedValue))
+                                             PaperDriver.PickCombo(dgv, "3", 0, "男")
+                                             PaperDriver.PickCombo(dgv, "3", 1, "女")
+                                             ' its list opened and closed without a pick: the edit ends there
+                                             For Each r As Integer In {0, 2}
+                                                 dgv.CurrentCell = dgv("3", r)
+                                                 dgv.BeginEdit(False)
+                                                 GetType(ComboBox).GetMethod("OnDropDownClosed", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgv.EditingControl, {EventArgs.Empty})
+                                                 seen.Add(CStr(dgv.IsCurrentCellInEditMode))
+                                             Next
+                                             seen.Add(Cell(dgv, "3", 0) & Cell(dgv, "3", 1) & "|" & CStr(dgv("3", 2).FormattedValue))
+                                             f.tlbBtnSave.PerformClick()
+                                             f.Close()
+                                         End Sub))
+        Open(1101, 21, [On](Of frmYakuNameIchiran)(Sub(f)
+                                                       seen.Add(CStr(f.dgvYakuNameIchiranData("3", 0).FormattedValue))
+                                                       f.Close()
+                                                   End Sub))
+        Assert.Empty(Unexpected)
+        Assert.Equal({"女", "False", "False", "12|", "男"}, seen)
+        Assert.Equal({"1", "2"}, Column("SELECT Seibetu FROM tKYOKA_YAKUINNAME_ITIRAN_SUB WHERE disabled = 0 AND vno <= 2 ORDER BY vno"))
+    End Sub
+
     ' 訂正等の届出書 from both starters (大阪 106 and 27): the checked panel opens for input, the
     ' 様式番号 takes the 第○号 form, a second page is added, both pages are saved and read back, and
     ' the preview passes the minister flag for 106 only.
