@@ -270,23 +270,8 @@ Partial Public Class frmYakuNameIchiran
         ' The editing control is reused between cells, so the handler is removed before it is added.
         RemoveHandler e.Control.PreviewKeyDown, AddressOf EditingControl_PreviewKeyDown
         AddHandler e.Control.PreviewKeyDown, AddressOf EditingControl_PreviewKeyDown
-        If TypeOf e.Control Is ComboBox Then
-            '性別は今の値を選んで編集を始める（Mono は空で始める）。値のないセルは何も選ばない（Mono の SelectedValue は
-            'Nothing で例外になり、使い回す編集コントロールには前のセルの選択が残る）
-            If dgvYakuNameIchiranData.CurrentCell.Value IsNot Nothing Then
-                SelectComboCellValue(dgvYakuNameIchiranData, e)
-            Else
-                CType(e.Control, ComboBox).SelectedIndex = -1
-            End If
-            '性別は一覧を閉じたら確定する（値の入ったセルの選択は Mono では DataError を経て確定し、そのときの次の
-            'クリックは捨てられる：チェックボックスのクリックでは性別の編集に戻り、チェックは確定しない）
-            RemoveHandler CType(e.Control, ComboBox).DropDownClosed, AddressOf EditingCombo_DropDownClosed
-            AddHandler CType(e.Control, ComboBox).DropDownClosed, AddressOf EditingCombo_DropDownClosed
-        End If
-    End Sub
-
-    Private Sub EditingCombo_DropDownClosed(ByVal sender As Object, ByVal e As System.EventArgs)
-        dgvYakuNameIchiranData.EndEdit()
+        '性別は今の値を選んで編集を始め、一覧を閉じたら確定する（Mono）
+        SelectComboCellValue(dgvYakuNameIchiranData, e)
     End Sub
 
     Private Sub EditingControl_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs)

@@ -287,17 +287,17 @@ Module mdlCommonDgvFunction
         Next
     End Sub
 
-    'EditingControlShowing：コンボボックスのセルの今の値を選んで（空なら何も選ばずに）編集を始め、選んだら確定する
-    '（表示名を確定できなかったとき、Mono は編集の終わりに押したマウスのクリックを捨てる）
+    'EditingControlShowing：コンボボックスのセルの今の値を選んで（空なら何も選ばずに）編集を始め、一覧を閉じたら確定する
+    '（表示名を確定できなかったとき、Mono は編集を終わらせたマウスのクリックを捨てる）
     Public Sub SelectComboCellValue(ByVal dgv As DataGridView, ByVal e As DataGridViewEditingControlShowingEventArgs)
         Dim cbo As ComboBox = TryCast(e.Control, ComboBox)
         If cbo Is Nothing OrElse cbo.DataSource Is Nothing OrElse dgv.CurrentCell Is Nothing Then Exit Sub
         If IsDBNull(dgv.CurrentCell.Value) OrElse dgv.CurrentCell.Value Is Nothing Then cbo.SelectedIndex = -1 Else cbo.SelectedValue = dgv.CurrentCell.Value
-        RemoveHandler cbo.SelectionChangeCommitted, AddressOf ComboCell_SelectionChangeCommitted
-        AddHandler cbo.SelectionChangeCommitted, AddressOf ComboCell_SelectionChangeCommitted
+        RemoveHandler cbo.DropDownClosed, AddressOf ComboCell_DropDownClosed
+        AddHandler cbo.DropDownClosed, AddressOf ComboCell_DropDownClosed
     End Sub
 
-    Private Sub ComboCell_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub ComboCell_DropDownClosed(ByVal sender As Object, ByVal e As EventArgs)
         CType(sender, DataGridViewComboBoxEditingControl).EditingControlDataGridView.EndEdit()
     End Sub
 
