@@ -413,11 +413,12 @@ Partial Public Class frmShinkoTekiyo
 #Region "数値のフォーマットに関する処理"
     ''' <summary>
     ''' Changes only the displayed text; the cell value is left as it is. Nothing, non-numeric
-    ''' values and columns outside the twelve quantity columns keep default formatting. Errors are
-    ''' ignored.
+    ''' values and columns outside the twelve quantity columns keep default formatting, except that
+    ''' the 基準 combo shows the list name of its value. Errors are ignored.
     ''' </summary>
     Private Sub dgvKojiIchiranData_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvKojiIchiranData.CellFormatting
         Try
+            FormatComboCell(dgvKojiIchiranData, e) '基準は値（0,1,2）を選択リストの表示名で見せる（Mono は値をそのまま見せる）
             If Not e.Value Is Nothing Then
                 If IsNumeric(e.Value) Then ' 数値の場合
                     With dgvKojiIchiranData.Columns(e.ColumnIndex) ' 数値の場合の動作 
@@ -524,6 +525,7 @@ Partial Public Class frmShinkoTekiyo
 
                 RemoveHandler dgvComboBox.PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
                 AddHandler dgvComboBox.PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
+                SelectComboCellValue(dgvKojiIchiranData, e) '基準は今の値を選んで編集を始める（Mono は空で始める）
 
                 ' Only the gskClass combo is switched to DropDown, which lets the user type text
                 ' as well as pick from the list.

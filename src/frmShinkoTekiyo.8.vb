@@ -473,6 +473,12 @@ Partial Public Class frmShinkoTekiyo
 
     Private Sub dgvKojiIchiranData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKojiIchiranData.CellValueChanged
         If Not bLoad Then bEdit = True
+        KeepCellValue(dgvKojiIchiranData, e) '基準で選んだ表示名（Mono）は選択リストの値で持つ
+    End Sub
+
+    '基準で選んだ表示名が値（Int32）として確定できないとき（Mono）、選択リストの値で確定する
+    Private Sub dgvKojiIchiranData_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgvKojiIchiranData.DataError
+        ComboCellDataError(dgvKojiIchiranData, e)
     End Sub
 
     Private Sub dgvKojiIchiranData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvKojiIchiranData.CurrentCellDirtyStateChanged

@@ -43,6 +43,31 @@ Public Class ShinkoTekiyoTests
         End Using
     End Sub
 
+    ' A 基準 picked from its list by its name (部分完成) is saved as its value 2 and shows its name again on reopening,
+    ' where the filled cell can be picked again (工事進行 = 1).
+    <Fact>
+    Public Sub KijunPickKeepsItsValue()
+        Using env As New TestEnv()
+            Assert.True(StartTests.LoadSampleWorkFile())
+            Dim got As String = ""
+            Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    f.dgvKojiIchiranData.Item("3", 0).Value = "県道改良工事"
+                    PaperDriver.PickCombo(f.dgvKojiIchiranData, "0", 0, "部分完成")
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(10, 109, 1))
+            Call New PaperDriver().On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    got = f.dgvKojiIchiranData.Item("0", 0).Value & " " & f.dgvKojiIchiranData.Item("0", 0).FormattedValue
+                    PaperDriver.PickCombo(f.dgvKojiIchiranData, "0", 0, "工事進行")
+                    got &= " " & f.dgvKojiIchiranData.Item("0", 0).Value
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(10, 109, 1))
+            Assert.Equal("2 部分完成 1", got)
+        End Using
+    End Sub
+
     ' An amount typed in the columns of the chosen input mode is kept in thousand yen, and SetDaikin
     ' fills its pair at 5%: 税抜 to 税込 in modes 1/2, 税込 to 税抜 in modes 3/4.
     <Theory>
