@@ -531,6 +531,7 @@ Partial Public Class frmShinkoTekiyo
                 ' as well as pick from the list.
                 If dgvKojiIchiranData.CurrentCell.OwningColumn.Name = CStr(IchiranColumnCode.gskClass) Then
                     dgvComboBox.DropDownStyle = ComboBoxStyle.DropDown
+                    dgvComboBox.SelectAll() '打ったコードで今の業種を置き換える（Mono は文字を選ばずに編集を始める）
                 End If
 
             End If

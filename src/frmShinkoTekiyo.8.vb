@@ -402,6 +402,13 @@ Partial Public Class frmShinkoTekiyo
                             .Value = ChangeJpDateYearMonthShort(CStr(.Value))
                             If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
                         End If
+                    Case CStr(IchiranColumnCode.gskClass)
+                        'Mono は CellValidating で略称にそろえる前の文字で確定するので、確定した値もそろえる
+                        If IsNumeric(.Value) Then
+                            .Value = GetGyoshuNameShort(CInt(.Value))
+                        ElseIf Len(CStr(.Value)) > 0 Then
+                            .Value = ConvertGyoshuNameShort(CStr(.Value))
+                        End If
                     Case Else
                         If IsDaikinCol(.OwningColumn.Name) Then
                             bEditPrice = False

@@ -68,6 +68,31 @@ Public Class ShinkoTekiyoTests
         End Using
     End Sub
 
+    ' A 業種 typed over a filled cell (the typed text replaces what the editor has selected) as its code (3) or its
+    ' name (大工) is kept as the short name of the list (大).
+    <Theory>
+    <InlineData("3")>
+    <InlineData("大工")>
+    Public Sub GyoshuTypedKeepsShortName(ByVal typed As String)
+        Using env As New TestEnv()
+            Assert.True(StartTests.LoadSampleWorkFile())
+            Dim got As String = ""
+            Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    With f.dgvKojiIchiranData
+                        .Item("1", 0).Value = "他"
+                        .CurrentCell = .Item("1", 0)
+                        .BeginEdit(False)
+                        CType(.EditingControl, ComboBox).SelectedText = typed
+                        .EndEdit()
+                        got = CStr(.Item("1", 0).Value)
+                    End With
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(10, 109, 1))
+            Assert.Equal("大", got)
+        End Using
+    End Sub
+
     ' An amount typed in the columns of the chosen input mode is kept in thousand yen, and SetDaikin
     ' fills its pair at 5%: 税抜 to 税込 in modes 1/2, 税込 to 税抜 in modes 3/4.
     <Theory>
