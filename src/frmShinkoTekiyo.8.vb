@@ -402,6 +402,13 @@ Partial Public Class frmShinkoTekiyo
                             .Value = ChangeJpDateYearMonthShort(CStr(.Value))
                             If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
                         End If
+                    Case CStr(IchiranColumnCode.gskClass)
+                        'Mono は CellValidating で略称にそろえる前の文字で確定するので、確定した値もそろえる
+                        If IsNumeric(.Value) Then
+                            .Value = GetGyoshuNameShort(CInt(.Value))
+                        ElseIf Len(CStr(.Value)) > 0 Then
+                            .Value = ConvertGyoshuNameShort(CStr(.Value))
+                        End If
                     Case Else
                         If IsDaikinCol(.OwningColumn.Name) Then
                             bEditPrice = False
@@ -473,6 +480,12 @@ Partial Public Class frmShinkoTekiyo
 
     Private Sub dgvKojiIchiranData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvKojiIchiranData.CellValueChanged
         If Not bLoad Then bEdit = True
+        KeepCellValue(dgvKojiIchiranData, e) '基準で選んだ表示名（Mono）は選択リストの値で持つ
+    End Sub
+
+    '基準で選んだ表示名が値（Int32）として確定できないとき（Mono）、選択リストの値で確定する
+    Private Sub dgvKojiIchiranData_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs) Handles dgvKojiIchiranData.DataError
+        ComboCellDataError(dgvKojiIchiranData, e)
     End Sub
 
     Private Sub dgvKojiIchiranData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dgvKojiIchiranData.CurrentCellDirtyStateChanged
