@@ -133,6 +133,8 @@ Partial Public Class frmBuppinGyomuKeireki
             End If
         End With
         Me.pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        '印刷欄は今のチェックから編集を始める（押すとこれが切り替わる）
+        BeginEditCheckCell(dgvBuppinGyomuKeirekiData, e)
     End Sub
 
     Private Sub dgvBuppinGyomuKeirekiData_CellEndEdit(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvBuppinGyomuKeirekiData.CellEndEdit
@@ -203,8 +205,9 @@ Partial Public Class frmBuppinGyomuKeireki
     End Sub
 
     Private Sub dgvBuppinGyomuKeirekiData_CellContentClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvBuppinGyomuKeirekiData.CellContentClick
-        'チェックボックス自体が押された（セルが自分で切り替える）
+        'チェックボックス自体が押された（セルが自分で切り替え、すぐ値にする）
         bPressCellCheck = True
+        If TypeOf dgvBuppinGyomuKeirekiData(e.ColumnIndex, e.RowIndex) Is DataGridViewCheckBoxCell Then dgvBuppinGyomuKeirekiData.EndEdit()
     End Sub
 
     Private Sub dgvBuppinGyomuKeirekiData_CellMouseDown(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dgvBuppinGyomuKeirekiData.CellMouseDown
@@ -246,6 +249,8 @@ Partial Public Class frmBuppinGyomuKeireki
 
     Private Sub dgvBuppinGyomuKeirekiData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvBuppinGyomuKeirekiData.CellValueChanged
         If Not bLoad Then bEdit = True
+        '確定した True/False は "1"/"2" に戻す
+        KeepCellValue(dgvBuppinGyomuKeirekiData, e)
     End Sub
 
     'チェックボックスとコンボボックスは選んだらすぐ値にする

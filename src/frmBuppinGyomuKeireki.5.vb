@@ -782,6 +782,8 @@ Partial Public Class frmBuppinGyomuKeireki
             Exit Sub
         End If
 
+        '印刷欄は値（"1"/"2"）から描く（Mono は文字列の値を読まない）
+        PaintCheckCell(dgvBuppinGyomuKeirekiData, e)
     End Sub
 
 End Class

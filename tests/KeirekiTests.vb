@@ -101,6 +101,37 @@ Public Class KeirekiTests
         End Using
     End Sub
 
+    ' A click on the 印刷 box toggles it and keeps "1"/"2" (Mono drew "1" unticked, always ticked and
+    ' committed True/False, saved as 2, so the 実績調書 export found no row); the ticked row is exported
+    ' and the ticks come back on reopening.
+    <Theory>
+    <InlineData(1206, "0", "6")>
+    <InlineData(1207, "9", "16")>
+    Public Sub PrintCheckClickTogglesSavesAndExports(ByVal PaperNo As Integer, ByVal sName As String, ByVal sCheck As String)
+        Using env As New TestEnv()
+            Dim lines() As String = Nothing, got() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, sName, "千葉市")
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 1, sName, "市川市")
+                    PaperDriver.ClickCheckCell(f.dgvBuppinGyomuKeirekiData, sCheck, 0)
+                    PaperDriver.ClickCheckCell(f.dgvBuppinGyomuKeirekiData, sCheck, 1)
+                    PaperDriver.ClickCheckCell(f.dgvBuppinGyomuKeirekiData, sCheck, 1)
+                    lines = PaperDriver.CaptureExcel(Sub() f.btnOutputExcel.PerformClick())
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).On(Of frmSelectMode)(Sub(m) m.btnMode2.PerformClick()).Run(Sub() OpenPaper(PaperNo, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    got = {CStr(f.dgvBuppinGyomuKeirekiData(sCheck, 0).Value), CStr(f.dgvBuppinGyomuKeirekiData(sCheck, 1).Value)}
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 12, 1))
+            Assert.Equal(2, lines.Length)
+            Assert.StartsWith("千葉市" & vbTab, lines(1))
+            Assert.Equal({"1", "2"}, got)
+        End Using
+    End Sub
+
     ' The first edit of a prefecture cell stays in its cell (Mono rebound the grid when the form's
     ' binding context was first made and moved the current cell to the top left, so what was typed next
     ' overwrote the first row's first cells).
