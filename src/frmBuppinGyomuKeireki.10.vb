@@ -164,6 +164,9 @@ Partial Public Class frmBuppinGyomuKeireki
                         CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, e.ColumnIndex, e.RowIndex)
                         ShowKeirekiInPeriod()
                     End If
+                ElseIf .OwningColumn.Name = COL_GYOUMUKEIREKI_RENBAN OrElse .OwningColumn.Name = COL_SEQ_GYOUMUKEIREKI_RENBAN Then
+                    '都道府県は番号でも名前でも入力でき、確定した値を都道府県名にする（空・該当なしは空白）
+                    .Value = If(IsNumeric(.Value), ConvertPrefName(CLng(.Value)), ConvertPrefName(CStr(.Value)))
                 End If
             End With
             bUsedF4 = False

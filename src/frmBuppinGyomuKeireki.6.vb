@@ -291,40 +291,6 @@ Partial Public Class frmBuppinGyomuKeireki
         End Try
 
     End Sub
-    Private Sub dgvBuppinGyomuKeirekiData_CellValidating(ByVal sender As Object, _
-        ByVal e As DataGridViewCellValidatingEventArgs) _
-        Handles dgvBuppinGyomuKeirekiData.CellValidating
-
-        Try
-            'バリデート中のDataGridView
-            Dim dgv As DataGridView = CType(sender, DataGridView)
-            'バリデート中の列
-            Dim col As DataGridViewColumn = dgv.Columns(e.ColumnIndex)
-
-            Dim sekkeisyaname As String
-
-            ' Prefecture columns accept either a number or a name, and the cell Value is set from
-            ' ConvertPrefName. A number too large for Long makes CLng throw; the exception is
-            ' caught here and no value is set. e.Cancel is never set, so this never keeps focus in
-            ' the cell.
-            Select Case col.Name
-
-                Case Galnoro130.BuppinGyomuKeirekiData.所在地県名, Galnoro130.SonotaBuppinGyomuKeirekiData.その他所在地県名
-
-                    sekkeisyaname = CStr(e.FormattedValue)
-
-                    If IsNumeric(sekkeisyaname) Then
-                        dgvBuppinGyomuKeirekiData(e.ColumnIndex, e.RowIndex).Value = ConvertPrefName(CLng(sekkeisyaname))
-                    Else
-                        dgvBuppinGyomuKeirekiData(e.ColumnIndex, e.RowIndex).Value = ConvertPrefName(sekkeisyaname)
-                    End If
-
-            End Select
-
-        Catch ex As Exception
-        End Try
-
-    End Sub
 
 #Region "  Controll  "
     ''=============================================================================================================

@@ -154,6 +154,30 @@ Public Class KeirekiTests
         End Using
     End Sub
 
+    ' A prefecture typed as its number is kept as the name (the name set in CellValidating was overwritten by
+    ' the typed text when the edit was committed); a picked one is kept; both come back on reopening.
+    <Theory>
+    <InlineData(1206, "2")>
+    <InlineData(1207, "11")>
+    Public Sub PrefectureTypedAsNumberIsKeptAsName(ByVal PaperNo As Integer, ByVal sPref As String)
+        Using env As New TestEnv()
+            Dim got() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    PaperDriver.TypeInto(f.dgvBuppinGyomuKeirekiData, sPref, 0, "12")
+                    PaperDriver.PickCombo(f.dgvBuppinGyomuKeirekiData, sPref, 1, "東京都")
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    got = {Shown(f.dgvBuppinGyomuKeirekiData, 0, sPref)(0), Shown(f.dgvBuppinGyomuKeirekiData, 1, sPref)(0)}
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(PaperNo, 12, 1))
+            Assert.Equal({"千葉県", "東京都"}, got)
+        End Using
+    End Sub
+
     ' Amounts are kept in thousand yen: typed in 円 they are divided by 1000 and shown back in 円; text
     ' that is no amount is cleared.
     <Theory>
