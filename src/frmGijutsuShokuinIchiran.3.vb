@@ -791,6 +791,8 @@ Partial Public Class frmGijutsuShokuinIchiran
                 sb.Dispose()
             End Try
         End If
+        'チェックボックスのセルは値（"1"/"2"）から描く
+        PaintCheckCell(dgvGijutsuShokuinData, e)
     End Sub
 
     Private Sub dgvGijutsuShokuinData_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellEnter
@@ -812,6 +814,8 @@ Partial Public Class frmGijutsuShokuinIchiran
         sOldNum = sOldDate
         sOldGyoshuCode = sOldDate
         pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
+        'チェックボックスのセルは今のチェックから切り替える
+        BeginEditCheckCell(dgvGijutsuShokuinData, e)
     End Sub
 
     Private Sub dgvGijutsuShokuinData_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellClick
@@ -912,6 +916,8 @@ Partial Public Class frmGijutsuShokuinIchiran
 
     Private Sub dgvGijutsuShokuinData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvGijutsuShokuinData.CellValueChanged
         If bLoad = False Then bEdit = True
+        'チェックボックスの True/False は "1"/"2" で持つ
+        KeepCellValue(dgvGijutsuShokuinData, e)
     End Sub
 
     Private Sub dgvGijutsuShokuinData_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvGijutsuShokuinData.EditingControlShowing

@@ -314,6 +314,52 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 001及び002資格の技術職員名簿一覧表: a click on a 専門課程修了 box ticks it (kept as "1"); after saving and
+    ' reopening the box holds the tick and a click takes it off (kept as "2"), which is saved and comes back.
+    <Fact>
+    Public Sub GijutsuShokuinIchiranCheckClickTogglesThroughSaveAndReopen()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim sSaved As String = ""
+            For Each sClicked As String In {"1", "2", ""}
+                OpenPaperWith(10302, 103, Sub(f)
+                                              Dim frm = CType(f, frmGijutsuShokuinIchiran)
+                                              Assert.Equal(sSaved, GridText(frm.dgvGijutsuShokuinData, 0, 6))
+                                              If sClicked <> "" Then
+                                                  PaperDriver.ClickCheckCell(frm.dgvGijutsuShokuinData, "6", 0)
+                                                  Assert.Equal(sClicked, GridText(frm.dgvGijutsuShokuinData, 0, 6))
+                                                  frm.tlbBtnSave.PerformClick()
+                                              End If
+                                              frm.Close()
+                                          End Sub)
+                sSaved = sClicked
+            Next
+        End Using
+    End Sub
+
+    ' 001及び002資格の技術職員名簿一覧表: a trade code picked in a filled combo cell (the first pick since the form
+    ' opened) is kept in that cell and saved; after reopening it shows and can be picked again.
+    <Fact>
+    Public Sub GijutsuShokuinIchiranComboPickKeepsTheCodeThroughSaveAndReopen()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim sSaved As String = "01"
+            For Each sPicked As String In {"03", "05", ""}
+                OpenPaperWith(10302, 103, Sub(f)
+                                              Dim frm = CType(f, frmGijutsuShokuinIchiran)
+                                              Assert.Equal(sSaved, GridText(frm.dgvGijutsuShokuinData, 0, 8))
+                                              If sPicked <> "" Then
+                                                  PaperDriver.PickCombo(frm.dgvGijutsuShokuinData, "8", 0, sPicked)
+                                                  Assert.Equal(sPicked, GridText(frm.dgvGijutsuShokuinData, 0, 8))
+                                                  frm.tlbBtnSave.PerformClick()
+                                              End If
+                                              frm.Close()
+                                          End Sub)
+                sSaved = sPicked
+            Next
+        End Using
+    End Sub
+
 
     ' １級監理受講者名簿: the first opening lists the roster's engineers with 講習受講 1 who have been in office
     ' three months at the review date (渡辺, hired two months before, is left out), with the age at the
