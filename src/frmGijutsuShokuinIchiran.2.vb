@@ -54,7 +54,7 @@ Partial Public Class frmGijutsuShokuinIchiran
             InitPnlSheet()
             ' Mono はフォームの BindingContext を最初にコンボボックスのセルを編集するときに作り、そのとき一覧表が
             ' 編集中のセルを空で確定して先頭のセルに移るので、一覧表を使う前に作っておく
-            BindingContext = New BindingContext()
+            Me.BindingContext = New BindingContext()
 
             Using convDate As New ConvertErrorDate
                 convDate.CustID = CustID
