@@ -2089,27 +2089,12 @@ Public Class frmKeishinChosho
 
     '確認欄のコンボ：値 0～3 を記号で見せ、選んだ記号を値に戻す（Mono のコンボセルは表示名と値を変換しない）
     Private Sub dgvKeishinChoshoData_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvKeishinChoshoData.CellFormatting
-        Dim cbo As DataGridViewComboBoxColumn = TryCast(dgvKeishinChoshoData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-        If cbo Is Nothing OrElse e.RowIndex < 0 OrElse e.Value Is Nothing Then Exit Sub
-        For Each r As DataRow In CType(cbo.DataSource, DataTable).Rows
-            If CStr(r(cbo.ValueMember)) = CStr(e.Value) Then
-                e.Value = r(cbo.DisplayMember)
-                e.FormattingApplied = True
-            End If
-        Next
+        FormatComboCell(dgvKeishinChoshoData, e)
     End Sub
 
     Private Sub dgvKeishinChoshoData_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvKeishinChoshoData.DataError
         e.ThrowException = False
-        Dim cbo As DataGridViewComboBoxColumn = TryCast(dgvKeishinChoshoData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-        If cbo Is Nothing OrElse dgvKeishinChoshoData.EditingControl Is Nothing Then Exit Sub
-        For Each r As DataRow In CType(cbo.DataSource, DataTable).Rows
-            If CStr(r(cbo.DisplayMember)) = dgvKeishinChoshoData.EditingControl.Text Then
-                dgvKeishinChoshoData.CancelEdit()
-                dgvKeishinChoshoData(e.ColumnIndex, e.RowIndex).Value = r(cbo.ValueMember)
-                Exit For
-            End If
-        Next
+        ComboCellDataError(dgvKeishinChoshoData, e)
     End Sub
 
     Private Sub dgvKeishinChoshoData_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKeishinChoshoData.CurrentCellDirtyStateChanged

@@ -272,13 +272,7 @@ Partial Public Class frmKyokaKakuninShomei
     ''' <remarks></remarks>
     Private Sub dgvKyokaGyoshuData_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles dgvKyokaGyoshuData.CellPainting
         'チェック列のセル：値 "1"/"2" からチェックを描く（Mono は文字列の TrueValue を描かない）
-        If e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 AndAlso TypeOf dgvKyokaGyoshuData.Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then
-            e.Paint(e.ClipBounds, DataGridViewPaintParts.All And Not DataGridViewPaintParts.ContentForeground)
-            Dim sz As Size = CheckBoxRenderer.GetGlyphSize(e.Graphics, VisualStyles.CheckBoxState.UncheckedNormal)
-            CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.CellBounds.X + (e.CellBounds.Width - sz.Width) \ 2, e.CellBounds.Y + (e.CellBounds.Height - sz.Height) \ 2), _
-                                          If(CStr(e.Value) = "1", VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
-            e.Handled = True
-        End If
+        PaintCheckCell(dgvKyokaGyoshuData, e)
 
         '列ヘッダー（１〜５行目）の描画時
         If e.ColumnIndex >= 0 And e.RowIndex < 0 Then
@@ -1091,29 +1085,13 @@ Partial Public Class frmKyokaKakuninShomei
 
     '選択リストで選んだ表示名を値に戻せなかった場合（Mono は表示名を値に変換しない）、選択リストから値を引いて設定する
     Private Sub dgvKyokaGyoshuData_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgvKyokaGyoshuData.DataError
-        Dim cbo As DataGridViewComboBoxColumn = TryCast(dgvKyokaGyoshuData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
         e.ThrowException = False
-        If cbo Is Nothing OrElse Not TypeOf cbo.DataSource Is DataTable OrElse dgvKyokaGyoshuData.EditingControl Is Nothing Then Exit Sub
-        For Each r As DataRow In CType(cbo.DataSource, DataTable).Rows
-            If CStr(r(cbo.DisplayMember)) = dgvKyokaGyoshuData.EditingControl.Text Then
-                dgvKyokaGyoshuData.CancelEdit()
-                dgvKyokaGyoshuData(e.ColumnIndex, e.RowIndex).Value = r(cbo.ValueMember)
-                Exit For
-            End If
-        Next
+        ComboCellDataError(dgvKyokaGyoshuData, e)
     End Sub
 
     '許可申請先の列：値（0/1/2）の表示名を選択リストから引く（Mono は表示名に置き換えない）
     Private Sub dgvKyokaGyoshuData_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvKyokaGyoshuData.CellFormatting
-        Dim cbo As DataGridViewComboBoxColumn = TryCast(dgvKyokaGyoshuData.Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-        If cbo Is Nothing OrElse Not TypeOf cbo.DataSource Is DataTable OrElse e.Value Is Nothing Then Exit Sub
-        For Each r As DataRow In CType(cbo.DataSource, DataTable).Rows
-            If CStr(r(cbo.ValueMember)) = CStr(e.Value) Then
-                e.Value = r(cbo.DisplayMember)
-                e.FormattingApplied = True
-                Exit For
-            End If
-        Next
+        FormatComboCell(dgvKyokaGyoshuData, e)
     End Sub
 
     Private Sub dgvKyokaGyoshuData_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvKyokaGyoshuData.Leave
