@@ -410,6 +410,8 @@ Partial Public Class frmNensyo
                 TextRenderer.DrawText(e.Graphics, (e.RowIndex + 1).ToString(), e.CellStyle.Font, rct, e.CellStyle.ForeColor, TextFormatFlags.Right Or TextFormatFlags.VerticalCenter)
                 e.Handled = True
             End If
+            ' 印刷のチェックボックスは値（"1"/"2"）から描く（Mono は文字列の値を読まない）
+            PaintCheckCell(dgvNensyoData, e)
         Catch ex As Exception
         End Try
     End Sub
@@ -429,6 +431,8 @@ Partial Public Class frmNensyo
 
     Private Sub dgvNensyoData_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvNensyoData.CellBeginEdit
         sOldDate = CStr(dgvNensyoData(e.ColumnIndex, e.RowIndex).Value)
+        ' 印刷のチェックボックスは今のチェックから編集を始める（押すとこれが切り替わる）
+        BeginEditCheckCell(dgvNensyoData, e)
     End Sub
 
     '日付の列は和暦に直す（読めなければ元に戻す）
@@ -467,6 +471,8 @@ Partial Public Class frmNensyo
 
     Private Sub dgvNensyoData_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvNensyoData.CellValueChanged
         If Not bLoad Then bEdit = True
+        ' 確定した True/False は "1"/"2" に戻す
+        KeepCellValue(dgvNensyoData, e)
     End Sub
 
     Private Sub dgvNensyoData_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvNensyoData.EditingControlShowing

@@ -37,6 +37,37 @@ Public Class NensyoTests
         End Using
     End Sub
 
+    ' The 印刷 check box toggles with each click and saves as 1/2; reopened it keeps the tick (a click there takes
+    ' it off again). Per opening: row 1 and 2 before the clicks, after them, and in t12_NENSYO_SUB.
+    <Fact>
+    Public Sub PrintCheckCellTogglesAndKeeps()
+        Using env As New TestEnv()
+            Assert.True(StartTests.LoadSampleWorkFile())
+            Dim got As New List(Of String)
+            For Each clicks As Integer() In {New Integer() {0, 1, 1, 1}, New Integer() {0}}
+                Call New PaperDriver().On(Of frmNensyo)(
+                    Sub(f)
+                        got.Add(f.dgvNensyoData("0", 0).Value & "/" & f.dgvNensyoData("0", 1).Value)
+                        For Each r As Integer In clicks
+                            PaperDriver.ClickCheckCell(f.dgvNensyoData, "0", r)
+                        Next
+                        got.Add(f.dgvNensyoData("0", 0).Value & "/" & f.dgvNensyoData("0", 1).Value)
+                        f.mnuFileSave.PerformClick()
+                        f.Close()
+                    End Sub).Run(Sub() OpenPaper(1208, 12, 1))
+                Assert.True(OpenDBPrefCustom())
+                Dim rs As New ADODB.Recordset
+                rs.Open("SELECT Print FROM t12_NENSYO_SUB WHERE disabled = 0 ORDER BY vno", CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+                got.Add(rs.Fields("Print").Value & "/")
+                rs.MoveNext()
+                got(got.Count - 1) &= rs.Fields("Print").Value
+                rs.Close()
+                CloseDBPrefCustom()
+            Next
+            Assert.Equal("1/ 2/1 2/1 2/1 1/1 1/1", String.Join(" ", got))
+        End Using
+    End Sub
+
     'Rows with a name: print flag, name, address, office
     Private Shared Function RowTexts(ByVal dgv As DataGridView) As String()
         Return Enumerable.Range(0, dgv.Rows.Count - 1).Where(Function(r) Len(CStr(dgv("1", r).Value)) > 0).
