@@ -553,6 +553,8 @@ Partial Public Class frmJitsumuMoshitate
                 RemoveHandler dgvCbEdit.PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
                 AddHandler dgvCbEdit.PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
             End If
+            ' コンボボックスはセルの値を選んで編集を始める（Mono は何も選ばずに始め、選ばずに離れると空で確定する）
+            SelectComboCellValue(dgvJitsumuKeikenData, e)
         Catch ex As Exception
         End Try
     End Sub

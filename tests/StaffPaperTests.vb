@@ -599,4 +599,42 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 申立書 combo cells: a picked 業種コード and 年号 are saved and show again on reopening, where editing them
+    ' and leaving without a pick keeps them (Mono began the edit with nothing selected and committed ""), and
+    ' a new pick replaces the 年号.
+    <Fact>
+    Public Sub JitsumuMoshitateComboCellsKeepTheirEntry()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim seen As String = ""
+            OpenPaperWith(2702, 27, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMoshitate)
+                                        PaperDriver.PickCombo(frm.dgvJitsumuKeikenData, "0", 0, "01")
+                                        PaperDriver.PickCombo(frm.dgvJitsumuKeikenData, "1", 0, "平成")
+                                        frm.tlbBtnSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+            OpenPaperWith(2702, 27, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMoshitate)
+                                        Dim dgv = frm.dgvJitsumuKeikenData
+                                        For Each c As String In {"0", "1"}
+                                            dgv.CurrentCell = dgv(c, 0)
+                                            dgv.BeginEdit(False)
+                                            dgv.EndEdit()
+                                        Next
+                                        seen = GridText(dgv, 0, 0) & "|" & GridText(dgv, 0, 1)
+                                        PaperDriver.PickCombo(dgv, "1", 0, "令和")
+                                        frm.tlbBtnSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+            Assert.True(OpenDBPrefCustom())
+            Dim rs As New ADODB.Recordset
+            rs.Open("SELECT GyoshuCode, FromNengo FROM t27_JITSUMU_MOSHITATE_SUB WHERE disabled = 0 ORDER BY page, vno", CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+            seen &= " " & rs.Fields("GyoshuCode").Value & "|" & rs.Fields("FromNengo").Value
+            rs.Close()
+            CloseDBPrefCustom()
+            Assert.Equal("01|平成 01|令和", seen)
+        End Using
+    End Sub
+
 End Class
