@@ -348,34 +348,10 @@ Partial Public Class frmShiyoninRyakureki
                 Dim cb As DataGridViewComboBoxEditingControl = CType(e.Control, DataGridViewComboBoxEditingControl)
                 RemoveHandler cb.PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
                 AddHandler cb.PreviewKeyDown, AddressOf dgvComboBoxEditingControl_PreviewKeyDown
-                ' DropDown style lets the user type a code or a name, and CellValidating turns
+                ' DropDown style lets the user type a code or a name, and CellEndEdit turns
                 ' either into the stored name.
                 cb.DropDownStyle = ComboBoxStyle.DropDown
             End If
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    'データグリッドビューセル検証イベント
-    Private Sub dgvShokurekiData_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles dgvShokurekiData.CellValidating
-        Try
-            Dim dgv As DataGridView = CType(sender, DataGridView)
-            Dim dgvCol As DataGridViewColumn = dgv.Columns(e.ColumnIndex)
-            Select Case dgvCol.Name
-                Case CType(4, String)
-                    ' Numeric text is taken as an industry code, and other text is matched by
-                    ' name. Example: typing 3 stores GetGyoshuName(3), the same text as list
-                    ' position 3.
-                    Dim s As String = CType(e.FormattedValue, String)
-                    If IsNumeric(s) Then
-                        dgvShokurekiData(e.ColumnIndex, e.RowIndex).Value = _
-                            mdlGyoshuFunction.GetGyoshuName(CInt(s))
-                    Else
-                        dgvShokurekiData(e.ColumnIndex, e.RowIndex).Value = _
-                            mdlGyoshuFunction.ConvertGyoshuName(s)
-                    End If
-            End Select
-            dgvCol = Nothing
         Catch ex As Exception
         End Try
     End Sub
@@ -582,6 +558,16 @@ Partial Public Class frmShiyoninRyakureki
                     If Len(sWork) > 0 AndAlso Not (IsNumeric(sWork) AndAlso CInt(sWork) >= 0 AndAlso CInt(sWork) < 13) Then
                         dgv(e.ColumnIndex, e.RowIndex).Value = sOldNum
                     End If
+                Case CType(4, String)
+                    ' Numeric text is taken as an industry code, and other text is matched by
+                    ' name. Example: typing 3 stores GetGyoshuName(3), the same text as list
+                    ' position 3. Done once the edit is committed: Mono commits the typed text
+                    ' after CellValidating, over a value set there.
+                    If IsNumeric(sWork) Then
+                        dgv(e.ColumnIndex, e.RowIndex).Value = mdlGyoshuFunction.GetGyoshuName(CInt(sWork))
+                    Else
+                        dgv(e.ColumnIndex, e.RowIndex).Value = mdlGyoshuFunction.ConvertGyoshuName(sWork)
+                    End If
             End Select
             bKeyPress = False
             bUsedF4 = False
@@ -625,18 +611,9 @@ Partial Public Class frmShiyoninRyakureki
     End Sub
 
     Private Sub dgvShokurekiData_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dgvShokurekiData.CellMouseUp
-        Try
-            bDrag = False
-            ' 同じコンボボックスセルで押して離したら一覧を開く
-            If e.Button = Windows.Forms.MouseButtons.Left AndAlso e.ColumnIndex >= 0 AndAlso e.RowIndex >= 0 Then
-                If bUsedF4 = False AndAlso e.RowIndex = iClickedRow AndAlso e.ColumnIndex = iClickedColumn _
-                        AndAlso TypeOf dgvShokurekiData.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
-                    SendKeys.Send("{F4}")
-                    bUsedF4 = True
-                End If
-            End If
-        Catch ex As Exception
-        End Try
+        bDrag = False
+        ' 同じコンボボックスセルで押して離したら一覧を開く（SendKeys の F4 は Mono では何もしないので、編集を始めて開く）
+        DropDownClickedCombo(dgvShokurekiData, e, iClickedRow, iClickedColumn, bUsedF4)
     End Sub
 
     Private Sub dgvShokurekiData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellValueChanged

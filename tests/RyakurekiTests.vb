@@ -222,6 +222,45 @@ Public Class RyakurekiTests
         Assert.Equal({sFlag}, Column("SELECT ToDateNoDayFlag FROM t42_SHIYONIN_RYAKUREKI_SUB WHERE page = 1 AND vno = 1"))
     End Sub
 
+    ' A click on a 建設工事種類 cell opens its list (the form sent F4, which does nothing under Mono).
+    <Fact>
+    Public Sub ShiyoninGyoshuCellOpensItsListOnClick()
+        Dim seen As String = ""
+        Open(4200, 42,
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmShiyoninRyakureki)(Sub(f)
+                                               Dim dgv As DataGridView = f.dgvShokurekiData
+                                               dgv.CurrentCell = dgv("4", 0)
+                                               For Each sEvent As String In {"OnCellMouseDown", "OnCellMouseUp"}
+                                                   PaperDriver.CallPrivate(dgv, sEvent, New DataGridViewCellMouseEventArgs(dgv.Columns("4").Index, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+                                               Next
+                                               Dim cbo As ComboBox = TryCast(dgv.EditingControl, ComboBox)
+                                               seen = (cbo IsNot Nothing AndAlso cbo.DroppedDown).ToString()
+                                               If cbo IsNot Nothing Then cbo.DroppedDown = False
+                                               dgv.EndEdit()
+                                               f.Close()
+                                           End Sub))
+        Assert.Equal("True", seen)
+    End Sub
+
+    ' A 建設工事種類 typed as its code is kept and saved as that trade (Mono committed the typed "3" after
+    ' CellValidating had set the name, and "3" was saved as 29 その他).
+    <Fact>
+    Public Sub ShiyoninGyoshuCellTakesATypedCode()
+        Dim seen As String = ""
+        Open(4200, 42,
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmShiyoninRyakureki)(Sub(f)
+                                               TypeInto(f.dgvShokurekiData, "4", 0, "3")
+                                               seen = Cell(f.dgvShokurekiData, "4", 0)
+                                               f.tlbBtnSave.PerformClick()
+                                               f.Close()
+                                           End Sub))
+        Assert.Empty(Unexpected)
+        Assert.Equal(GetGyoshuName(3), seen)
+        Assert.Equal({"3"}, Column("SELECT SyuruiNo FROM t42_SHIYONIN_RYAKUREKI_SUB WHERE page = 1 AND vno = 1"))
+    End Sub
+
     ' その他職員等確認票: the 経理 and その他 staff picked into their grids, the counts worked out,
     ' saved and read back with the review date from the work file.
     <Fact>
