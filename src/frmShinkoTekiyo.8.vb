@@ -403,7 +403,7 @@ Partial Public Class frmShinkoTekiyo
                             If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
                         End If
                     Case CStr(IchiranColumnCode.gskClass)
-                        'Mono は CellValidating で略称にそろえる前の文字で確定するので、確定した値もそろえる
+                        '業種は番号や名前で入力されたものを一覧の略称にそろえる（確定した後で：Mono は入力した文字で確定する）
                         If IsNumeric(.Value) Then
                             .Value = GetGyoshuNameShort(CInt(.Value))
                         ElseIf Len(CStr(.Value)) > 0 Then
@@ -426,22 +426,6 @@ Partial Public Class frmShinkoTekiyo
                 End Select
             End With
             bUsedF4 = False
-        Catch ex As Exception
-        End Try
-    End Sub
-
-    '業種は番号や名前で入力されたものを一覧の略称にそろえる
-    Private Sub dgvKojiIchiranData_CellValidating(ByVal sender As Object, ByVal e As DataGridViewCellValidatingEventArgs) Handles dgvKojiIchiranData.CellValidating
-        Try
-            If dgvKojiIchiranData.Columns(e.ColumnIndex).Name = CStr(IchiranColumnCode.gskClass) AndAlso dgvKojiIchiranData.IsCurrentCellInEditMode Then
-                Dim sName As String = CStr(e.FormattedValue)
-                If IsNumeric(sName) Then
-                    sName = GetGyoshuNameShort(CInt(sName))
-                Else
-                    sName = ConvertGyoshuNameShort(sName)
-                End If
-                dgvKojiIchiranData.EditingControl.Text = sName
-            End If
         Catch ex As Exception
         End Try
     End Sub
