@@ -831,10 +831,12 @@ Partial Public Class frmGijutsuShokuinIchiran
                     Case WhereJoined
                         '生年月日
                         .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
+                        dgvGijutsuShokuinData.RefreshEdit()
                         dgvGijutsuShokuinData.EndEdit()
                     Case WhenJoinedYM
                         '卒業年月
                         .Value = ChangeJpDateYearMonthShort(SelectDate(CStr(.Value), 0, 2, 0, False))
+                        dgvGijutsuShokuinData.RefreshEdit()
                         dgvGijutsuShokuinData.EndEdit()
                 End Select
             End With

@@ -154,6 +154,7 @@ Partial Public Class frmISOIchiran
                             InputISOValidDate(dgvISOIchiranData, e.ColumnIndex, e.RowIndex, CDate2(.Value))
                         End If
                     End With
+                    dgvISOIchiranData.RefreshEdit()
                     dgvISOIchiranData.EndEdit()
                     pnlBase.AutoScrollPosition = New Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
             End Select

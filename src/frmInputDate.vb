@@ -187,8 +187,9 @@ Public Class frmInputDate
 
 	End Sub
 
-	Private Sub frmInputDate_Activated(sender As System.Object, e As System.EventArgs) Handles MyBase.Activated
-		' ShowDate runs only on the first activation. Returning to the form later does not
+	Private Sub frmInputDate_Activated(sender As System.Object, e As System.EventArgs) Handles MyBase.Activated, MyBase.Shown
+		' ShowDate runs only on the first activation or showing (without a window manager Mono raises
+		' no Activated). Returning to the form later does not
 		' overwrite digits the user has changed.
 		Static bShown As Boolean
 

@@ -463,7 +463,7 @@ Public Class frmInputDatePeriod
     ' 機能：アクティブ時処理
     ' 備考：
     '-------------------------------------------------------------------------------
-    Private Sub frmInputDatePeriod_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+    Private Sub frmInputDatePeriod_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated, Me.Shown
         ' Activated fires again whenever the dialog regains focus, for example after the delete
         ' confirmation box closes. bShown keeps the boxes from being reloaded from mDate1 and
         ' mDate2 each time.

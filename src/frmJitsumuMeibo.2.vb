@@ -799,10 +799,12 @@ Partial Public Class frmJitsumuMeibo
                     Case tdgZaisekiKikan
                         '生年月日
                         .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
+                        dgvJitsumuMeiboData.RefreshEdit()
                         dgvJitsumuMeiboData.EndEdit()
                     Case tdgShokuninKikan_N, tdgShokuninKikan_Y
                         '在籍期間（年月）
                         .Value = ChangeJpDateYearMonthShort(SelectDate(CStr(.Value), 0, 2, 0, False))
+                        dgvJitsumuMeiboData.RefreshEdit()
                         dgvJitsumuMeiboData.EndEdit()
                         CalcZaisekiMonth(e.RowIndex)
                 End Select

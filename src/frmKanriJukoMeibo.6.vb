@@ -337,6 +337,7 @@ Partial Public Class frmKanriJukoMeibo
                     With dgvKanriJukoData(e.ColumnIndex, e.RowIndex)
                         .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
                     End With
+                    dgvKanriJukoData.RefreshEdit()
                     dgvKanriJukoData.EndEdit()
             End Select
         Catch ex As Exception

@@ -174,6 +174,7 @@ Partial Public Class frmKikaiIchiran
                 End If
 
                 '修正20090908
+                dgvKikaiIchiranData.RefreshEdit()
                 dgvKikaiIchiranData.EndEdit()
 
                 '契約満了日　カレンダー表示設定 2007/03/12 ADD START ============================
@@ -215,14 +216,17 @@ Partial Public Class frmKikaiIchiran
                 Else
                     '末日ではなく月末日を入れる
                     CellStyle.Value = ChangeJpDateShort(SelectDate(CellStyle.Value, 0, 0, 0, False))
+                    dgvKikaiIchiranData.RefreshEdit()
                     dgvKikaiIchiranData.EndEdit()
                 End If
 
+                dgvKikaiIchiranData.RefreshEdit()
                 dgvKikaiIchiranData.EndEdit()
                 '2007/03/12 ADD END ==============================================================
 
             ElseIf dgv.Columns(e.ColumnIndex).Name = "51" Then
                 CellStyle.Value = ChangeJpDateShort(SelectDate(CellStyle.Value, 0, 0, 0, False))
+                dgvKikaiIchiranData.RefreshEdit()
                 dgvKikaiIchiranData.EndEdit()
             End If
 

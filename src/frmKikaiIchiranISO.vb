@@ -1045,6 +1045,7 @@ Public Class frmKikaiIchiranISO
                                           mdlInputDate.CDate2(dgv(e.ColumnIndex, e.RowIndex).Value))
                     End If
                     '編集終了
+                    dgvKikaiIchiranISOData.RefreshEdit()
                     dgvKikaiIchiranISOData.EndEdit()
                 End With
                 Exit Sub

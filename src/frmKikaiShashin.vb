@@ -455,6 +455,7 @@ Public Class frmKikaiShashin
             With dgvKikaiShashinData(e.ColumnIndex, e.RowIndex)
                 .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
             End With
+            dgvKikaiShashinData.RefreshEdit()
             dgvKikaiShashinData.EndEdit()
             pnlBase.AutoScrollPosition = New Drawing.Point(CurrentPoint.X * -1, CurrentPoint.Y * -1)
         End If

@@ -50,12 +50,14 @@ Partial Public Class frmSenninRyakureki
                 SelectDate(dgv.Item(e.ColumnIndex, e.RowIndex).Value, 0, 0, 0, False))
                 ' EndEdit commits the picked date so the change is raised through
                 ' CellValueChanged.
+                dgv.RefreshEdit()
                 dgvShokurekiData.EndEdit()
 
             ElseIf dgv.Columns(e.ColumnIndex).Name = CStr(3) Then
 
                 dgv.Item(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort( _
                 SelectDate(dgv.Item(e.ColumnIndex, e.RowIndex).Value, 0, 0, 0, False))
+                dgv.RefreshEdit()
                 dgvShobatsuData.EndEdit()
             End If
 

@@ -594,6 +594,7 @@ Partial Public Class frmShiyoninRyakureki
             YearMonthStyle = (CStr(dgv(sFlagCol, e.RowIndex).Value) = "1")
             dgv(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort(SelectDate(CStr(dgv(e.ColumnIndex, e.RowIndex).Value), 0, 1, 0, False))
             CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
+            dgv.RefreshEdit()
             dgv.EndEdit()
             bDoubleClick = False
 

@@ -287,6 +287,7 @@ Partial Public Class frmShokaiIchiran
                 With dgvShokaiIchiranData(e.ColumnIndex, e.RowIndex)
                     .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
                 End With
+                dgvShokaiIchiranData.RefreshEdit()
                 dgvShokaiIchiranData.EndEdit()
             End If
         Catch ex As Exception

@@ -295,6 +295,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                 Dim c As DataGridViewCell = dgv.Item(e.ColumnIndex, e.RowIndex)
                 c.Value = mdlInputDate.ChangeJpDateShort(mdlInputDate.SelectDate(CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value), 0, 0, 0, False))
                 ' Commit right away so the picked date goes through CellEndEdit validation.
+                dgv.RefreshEdit()
                 dgv.EndEdit()
             End If
 

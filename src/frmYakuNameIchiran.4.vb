@@ -142,6 +142,7 @@ Partial Public Class frmYakuNameIchiran
                 ' The picker opens on the cell's current text, and its result passes through
                 ' ChangeJpDateShort before being written back; EndEdit commits it.
                 dgv.Item(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort(SelectDate(CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value), 0, 0, 0, False))
+                dgv.RefreshEdit()
                 Call dgvYakuNameIchiranData.EndEdit()
             End If
 
