@@ -1157,6 +1157,7 @@ Partial Public Class frmCheckListSizuoka
             RemoveHandler cbo.SelectionChangeCommitted, AddressOf dgvComboBox_SelectionChangeCommitted
             AddHandler cbo.SelectionChangeCommitted, AddressOf dgvComboBox_SelectionChangeCommitted
         End If
+        SelectComboCellValue(dgvKikanKeisan, e) '今の業種を選んで編集を始める（Mono は今の値を選ばずに始める）
     End Sub
 
     Private Sub dgvComboBox_SelectionChangeCommitted(ByVal sender As Object, ByVal e As EventArgs)

@@ -82,6 +82,30 @@ Public Class MiscPaperTests
         End Using
     End Sub
 
+    ' 期間計算の業種欄：選ばずに離れた欄は、業種が入っていればそのまま、空なら空のまま（開き直しても）
+    <Fact>
+    Public Sub CheckListPeriodTradeCellKeepsItsEntry()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim got As New List(Of String)
+            For Each n As Integer In {1, 2}
+                Call New PaperDriver().On(Of frmCheckListSizuoka)(
+                    Sub(f)
+                        If n = 1 Then PickCell(f.dgvKikanKeisan, 0, 0, 2)
+                        For Each r As Integer In {0, 1}
+                            f.dgvKikanKeisan.CurrentCell = f.dgvKikanKeisan(0, r)
+                            f.dgvKikanKeisan.BeginEdit(False)
+                            f.dgvKikanKeisan.EndEdit()
+                            got.Add(CStr(f.dgvKikanKeisan(0, r).Value))
+                        Next
+                        f.tlbBtnSave.PerformClick()
+                        f.Close()
+                    End Sub).Run(Sub() OpenPaper(2201, 22, 0))
+            Next
+            Assert.Equal("2 0 2 0", String.Join(" ", got))
+        End Using
+    End Sub
+
     ' 兼業費用等整理表：三つの表の金額・科目と「合計を自動計算する」を保存し、開き直すと同じ。印刷へ
     <Fact>
     Public Sub KengyoSeiriListSavesItsGridsAndReopens()
