@@ -351,6 +351,7 @@ Partial Public Class frmShiyoninRyakureki
                 ' DropDown style lets the user type a code or a name, and CellEndEdit turns
                 ' either into the stored name.
                 cb.DropDownStyle = ComboBoxStyle.DropDown
+                cb.SelectAll() '打ったコードで今の業種を置き換える（Mono は文字を選ばずに編集を始める）
             End If
         Catch ex As Exception
         End Try

@@ -261,6 +261,30 @@ Public Class RyakurekiTests
         Assert.Equal({"3"}, Column("SELECT SyuruiNo FROM t42_SHIYONIN_RYAKUREKI_SUB WHERE page = 1 AND vno = 1"))
     End Sub
 
+    ' A trade code typed over a filled 建設工事種類 cell opened by a click replaces its trade (Mono began the edit with
+    ' the text not selected, so "3" went before 建築一式 and was ignored).
+    <Fact>
+    Public Sub ShiyoninGyoshuCodeTypedOverATradeReplacesIt()
+        Dim seen As String = ""
+        Open(4200, 42,
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmShiyoninRyakureki)(Sub(f)
+                                               Dim dgv As DataGridView = f.dgvShokurekiData
+                                               TypeInto(dgv, "4", 0, "2")
+                                               For Each sEvent As String In {"OnCellMouseDown", "OnCellMouseUp"}
+                                                   PaperDriver.CallPrivate(dgv, sEvent, New DataGridViewCellMouseEventArgs(dgv.Columns("4").Index, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
+                                               Next
+                                               CType(dgv.EditingControl, ComboBox).SelectedText = "3"
+                                               dgv.EndEdit()
+                                               seen = Cell(dgv, "4", 0)
+                                               f.tlbBtnSave.PerformClick()
+                                               f.Close()
+                                           End Sub))
+        Assert.Empty(Unexpected)
+        Assert.Equal(GetGyoshuName(3), seen)
+        Assert.Equal({"3"}, Column("SELECT SyuruiNo FROM t42_SHIYONIN_RYAKUREKI_SUB WHERE page = 1 AND vno = 1"))
+    End Sub
+
     ' その他職員等確認票: the 経理 and その他 staff picked into their grids, the counts worked out,
     ' saved and read back with the review date from the work file.
     <Fact>
