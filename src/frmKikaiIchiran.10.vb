@@ -357,6 +357,12 @@ Partial Public Class frmKikaiIchiran
         Try
             Dim dgv As DataGridView = CType(sender, DataGridView)
             Dim sColName As String = dgv.Columns(e.ColumnIndex).Name
+            ' Mono ends an edit on the new row (*) before it adds the next new row, and until then the row's
+            ' cells read Nothing: the row is set in UserAddedRow, once it is added.
+            If e.RowIndex = dgv.NewRowIndex Then
+                eNewRowEndEdit = e
+                Exit Sub
+            End If
             bUsedF4 = False
 
             '入力された日付を変換（貼り付けと同じ）
@@ -404,6 +410,19 @@ Partial Public Class frmKikaiIchiran
             bKeyPress = False
         Catch ex As Exception
         End Try
+    End Sub
+
+    '**************************************************
+    'dgvKikaiIchiranData - UserAddedRow
+    '
+    '処理概要：新規行（*）で編集を終えたセルを、次の新規行が足されてから確定した値にし、行の状態を設定する
+    '**************************************************
+    Private Sub dgvKikaiIchiranData_UserAddedRow(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowEventArgs) Handles dgvKikaiIchiranData.UserAddedRow
+        Dim eEndEdit As DataGridViewCellEventArgs = eNewRowEndEdit
+        eNewRowEndEdit = Nothing
+        If eEndEdit Is Nothing OrElse eEndEdit.RowIndex >= e.Row.Index Then Exit Sub
+        KeepCellValue(dgvKikaiIchiranData, eEndEdit)
+        dgvKikaiIchiranData_CellEndEdit(sender, eEndEdit)
     End Sub
 
     '**************************************************

@@ -84,6 +84,8 @@ Partial Public Class frmKikaiIchiran
     Private bKeyPress As Boolean
     ''' チェックボックスが押されたかのフラグ
     Private bPressCellCheck As Boolean
+    ''' 新規行（*）で編集を終えたセル（次の新規行が足されてから行の状態を設定する）
+    Private eNewRowEndEdit As DataGridViewCellEventArgs
 
     '機械写真帳関連 20130914
     Private sKikaiShashin As String

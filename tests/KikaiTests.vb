@@ -307,6 +307,32 @@ Public Class KikaiTests
         End Using
     End Sub
 
+    ' A machine type picked on the new row (*) under 33's 14 blank rows is kept as its value, greys the
+    ' cells that do not apply, is saved as the value and puts the machine on the 大型ダンプ車 photo sheet.
+    <Fact>
+    Public Sub ComboPickOnTheNewRowIsKeptAndSaved()
+        Using env As New TestEnv()
+            Dim got As Object() = Nothing
+            Dim sheet As String() = Nothing
+            Call New PaperDriver().On(Of frmKikaiIchiran)(
+                Sub(f)
+                    Dim g = f.dgvKikaiIchiranData
+                    Dim iNew As Integer = g.NewRowIndex
+                    PaperDriver.PickCombo(g, "1", iNew, "大型ダンプ車")
+                    got = {iNew, g("1", iNew).Value, g("45", iNew).Style.BackColor = SystemColors.AppWorkspace, g("4", iNew).Style.BackColor = SystemColors.AppWorkspace}
+                    f.tlbBtnSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() MakeKikaiIchiran(1, 33, ListName))
+            Call New PaperDriver().On(Of frmKikaiShashin)(
+                Sub(s)
+                    sheet = s.dgvKikaiShashinData.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(CStr(KikaiShashinColCode.ColNo)).Value) & " " & CStr(r.Cells(CStr(KikaiShashinColCode.ColMachineType)).Value)).ToArray()
+                    s.Close()
+                End Sub).Run(Sub() OpenPaper(3303, 33, 1))
+            Assert.Equal({CObj(14), CObj(5), CObj(False), CObj(True)}, got)
+            Assert.Equal({"15 大型ダンプ車"}, sheet)
+        End Using
+    End Sub
+
     ' A 新車 mark loaded as 1 is ticked: a click takes it off (2) and opens the inspection period again.
     <Fact>
     Public Sub CheckClickOnALoadedRowTogglesItsMark()
