@@ -43,6 +43,46 @@ Public Class ShinkoTekiyoTests
         End Using
     End Sub
 
+    ' A 着工予定年月 cell double-clicked opens the year-month dialog showing the cell's year and month (the hidden day
+    ' boxes filled too: Mono raised no Activated, so they stayed empty and OK emptied the cell); typing only the year
+    ' and month gives R06/04, which is saved and comes back.
+    <Fact>
+    Public Sub YearMonthDialogShowsTheCellAndTakesAYearMonth()
+        Using env As New TestEnv()
+            Assert.True(StartTests.LoadSampleWorkFile())
+            Dim shown As String = ""
+            Dim got As String = ""
+            Call New PaperDriver().Answer(DialogResult.No).On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    With f.dgvKojiIchiranData
+                        .Item("3", 0).Value = "県道改良工事"
+                        .Item("16", 0).Value = "R05/04"
+                        .CurrentCell = .Item("16", 0)
+                        .BeginEdit(True)
+                        PaperDriver.CallPrivate(f, "dgvKojiIchiranData_CellDoubleClick", f.dgvKojiIchiranData, New DataGridViewCellEventArgs(.Columns("16").Index, 0))
+                        got = CStr(.Item("16", 0).Value)
+                    End With
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).On(Of frmInputDate)(
+                Sub(d)
+                    shown = d.lstNengo.Text & " " & d.txtDate1.Text & d.txtDate2.Text & "/" & d.txtDate3.Text & d.txtDate4.Text
+                    d.txtDate1.Text = "0"
+                    d.txtDate2.Text = "6"
+                    d.txtDate3.Text = "0"
+                    d.txtDate4.Text = "4"
+                    d.btnOK.PerformClick()
+                End Sub).Run(Sub() OpenPaper(10, 109, 1))
+            Call New PaperDriver().On(Of frmShinkoTekiyo)(
+                Sub(f)
+                    got &= " " & CStr(f.dgvKojiIchiranData.Item("16", 0).Value)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(10, 109, 1))
+            Assert.Equal("令和(R) 05/04", shown)
+            Assert.Equal("R06/04 R06/04", got)
+        End Using
+    End Sub
+
     ' A 基準 picked from its list by its name (部分完成) is saved as its value 2 and shows its name again on reopening,
     ' where the filled cell can be picked again (工事進行 = 1).
     <Fact>

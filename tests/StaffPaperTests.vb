@@ -647,6 +647,41 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 役員等の氏名一覧: a 生年月日 cell double-clicked while in edit (as Mono begins it) holds the date picked in the
+    ' dialog (Mono put the editor's old text back when the edit ended), and the date comes back on reopening.
+    <Fact>
+    Public Sub ShokaiIchiranDoubleClickTakesTheDialogDate()
+        Using env As New TestEnv()
+            SetWorkFile()
+            Dim got As String = ""
+            Call New PaperDriver().On(Of frmShokaiIchiran)(
+                Sub(f)
+                    Dim dgv = f.dgvShokaiIchiranData
+                    dgv.CurrentCell = dgv("2", 0)
+                    dgv.BeginEdit(True)
+                    PaperDriver.CallPrivate(f, "dgvShokaiIchiranData_CellDoubleClick", dgv, New DataGridViewCellEventArgs(2, 0))
+                    got = GridText(dgv, 0, 2)
+                    f.tlbBtnSave.PerformClick()
+                    f.Close()
+                End Sub).On(Of frmInputDate)(
+                Sub(d)
+                    d.lstNengo.SelectedIndex = 2
+                    d.txtDate1.Text = "5"
+                    d.txtDate2.Text = "0"
+                    d.txtDate3.Text = "1"
+                    d.txtDate4.Text = "2"
+                    d.txtDate5.Text = "2"
+                    d.txtDate6.Text = "4"
+                    d.btnOK.PerformClick()
+                End Sub).Run(Sub() OpenPaper(1001, 10, 0))
+            Assert.Equal("S50/12/24", got)
+            OpenPaperWith(1001, 10, Sub(f)
+                                        Assert.Equal("S50/12/24", GridText(CType(f, frmShokaiIchiran).dgvShokaiIchiranData, 0, 2))
+                                        f.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
     ' 役員等の氏名一覧: the first pick in a 性別 cell is taken (Mono made the form's BindingContext in the middle of
     ' that edit, rebound the grid and ended the edit with an empty value), a filled cell left without a pick keeps
     ' its entry, and both come back on reopening.
