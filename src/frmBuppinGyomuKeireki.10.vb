@@ -185,8 +185,9 @@ Partial Public Class frmBuppinGyomuKeireki
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             If Not IsDateCol(dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name) Then Exit Sub
 
-            bDoubleClick = True
+            '編集中の文字は CellEndEdit で日付に直して確定する（Mono は表示の年月「R05/03」をそのまま値にする）
             dgvBuppinGyomuKeirekiData.EndEdit()
+            bDoubleClick = True
             With dgvBuppinGyomuKeirekiData.Item(e.ColumnIndex, e.RowIndex)
                 sDate = SelectDate(CStr(.Value), 0, 1, 0, bCancel)
                 If Not bCancel Then

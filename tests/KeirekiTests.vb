@@ -60,6 +60,32 @@ Public Class KeirekiTests
         End Using
     End Sub
 
+    ' A 納入年月日 marked year-month only, double-clicked while in edit (as Mono begins it) and the date dialog
+    ' cancelled, keeps its date (Mono's EndEdit committed the shown "R05/03" unconverted, read as 2026/05/03).
+    <Fact>
+    Public Sub YearMonthDateKeepsItsDateWhenTheDialogIsCancelled()
+        Using env As New TestEnv()
+            Dim got() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    With f.dgvBuppinGyomuKeirekiData
+                        FillRow(f.dgvBuppinGyomuKeirekiData, 0, "1", "機器納入", "4", "R05/03/15", "7", "1")
+                        .CurrentCell = .Item("4", 0)
+                        .BeginEdit(True)
+                        PaperDriver.CallPrivate(f, "dgvBuppinGyomuKeirekiData_CellDoubleClick", f.dgvBuppinGyomuKeirekiData, New DataGridViewCellEventArgs(.Columns("4").Index, 0))
+                    End With
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).On(Of frmInputDate)(Sub(d) d.btnCancel.PerformClick()).Run(Sub() OpenPaper(1206, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    got = {CStr(f.dgvBuppinGyomuKeirekiData("4", 0).FormattedValue), CDate2(f.dgvBuppinGyomuKeirekiData("4", 0).Value).ToString("yyyy/MM")}
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal({"R05/03", "2023/03"}, got)
+        End Using
+    End Sub
+
     ' The 実績調書 export writes one row a printed, shown grid row: era period (year-month when so marked),
     ' the amount split into its two cells by the 千円/円 choice, the contract month in five cells.
     <Theory>
