@@ -258,8 +258,6 @@ Partial Public Class frmGmeiboKakunin
 
         Try
             If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
-            '編集中の文字は先に確定する（選んだ日付を入れた後で確定すると編集中の文字に戻る）
-            dgvGmeiboKakuninData.EndEdit()
             Select Case CInt(dgvGmeiboKakuninData.Columns(e.ColumnIndex).Name)
                 Case GmeiboKakuninColCode.ColSaiyo
                     With dgvGmeiboKakuninData(e.ColumnIndex, e.RowIndex)
@@ -277,6 +275,8 @@ Partial Public Class frmGmeiboKakunin
                     dgvGmeiboKakuninData(CStr(iStart), e.RowIndex).Value = ChangeJpDateShort(sDate1)
                     dgvGmeiboKakuninData(CStr(iStart + 1), e.RowIndex).Value = ChangeJpDateShort(sDate2)
             End Select
+            dgvGmeiboKakuninData.RefreshEdit()
+            dgvGmeiboKakuninData.EndEdit()
         Catch ex As Exception
         End Try
     End Sub
