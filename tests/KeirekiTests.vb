@@ -68,12 +68,8 @@ Public Class KeirekiTests
             Dim got() As String = Nothing
             Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
                 Sub(f)
-                    With f.dgvBuppinGyomuKeirekiData
-                        FillRow(f.dgvBuppinGyomuKeirekiData, 0, "1", "機器納入", "4", "R05/03/15", "7", "1")
-                        .CurrentCell = .Item("4", 0)
-                        .BeginEdit(True)
-                        PaperDriver.CallPrivate(f, "dgvBuppinGyomuKeirekiData_CellDoubleClick", f.dgvBuppinGyomuKeirekiData, New DataGridViewCellEventArgs(.Columns("4").Index, 0))
-                    End With
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "1", "機器納入", "4", "R05/03/15", "7", "1")
+                    PaperDriver.DoubleClickCell(f.dgvBuppinGyomuKeirekiData, "4", 0)
                     f.mnuFileSave.PerformClick()
                     f.Close()
                 End Sub).On(Of frmInputDate)(Sub(d) d.btnCancel.PerformClick()).Run(Sub() OpenPaper(1206, 12, 1))

@@ -120,6 +120,20 @@ Friend Class PaperDriver
         dgv.EndEdit()
     End Sub
 
+    'Double-clicks a grid cell as Mono's grid does (the cell current and in edit, then CellDoubleClick)
+    Public Shared Sub DoubleClickCell(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer)
+        dgv.CurrentCell = dgv(col, row)
+        dgv.BeginEdit(True)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dgv, New Object() {New DataGridViewCellEventArgs(dgv.Columns(col).Index, row)})
+    End Sub
+
+    'Clicks a grid cell with the left button (mouse down and up on the cell)
+    Public Shared Sub ClickCell(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer)
+        For Each sEvent As String In {"OnCellMouseDown", "OnCellMouseUp"}
+            GetType(DataGridView).GetMethod(sEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(dgv, New Object() {New DataGridViewCellMouseEventArgs(dgv.Columns(col).Index, row, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+        Next
+    End Sub
+
     'Picks an entry of a combo cell by its shown text, as the user does (begin edit, choose, end edit)
     Public Shared Sub PickCombo(ByVal dgv As DataGridView, ByVal col As String, ByVal row As Integer, ByVal display As String)
         dgv.CurrentCell = dgv(col, row)

@@ -231,9 +231,7 @@ Public Class RyakurekiTests
              [On](Of frmShiyoninRyakureki)(Sub(f)
                                                Dim dgv As DataGridView = f.dgvShokurekiData
                                                dgv.CurrentCell = dgv("4", 0)
-                                               For Each sEvent As String In {"OnCellMouseDown", "OnCellMouseUp"}
-                                                   PaperDriver.CallPrivate(dgv, sEvent, New DataGridViewCellMouseEventArgs(dgv.Columns("4").Index, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-                                               Next
+                                               PaperDriver.ClickCell(dgv, "4", 0)
                                                Dim cbo As ComboBox = TryCast(dgv.EditingControl, ComboBox)
                                                seen = (cbo IsNot Nothing AndAlso cbo.DroppedDown).ToString()
                                                If cbo IsNot Nothing Then cbo.DroppedDown = False
@@ -271,9 +269,7 @@ Public Class RyakurekiTests
              [On](Of frmShiyoninRyakureki)(Sub(f)
                                                Dim dgv As DataGridView = f.dgvShokurekiData
                                                TypeInto(dgv, "4", 0, "2")
-                                               For Each sEvent As String In {"OnCellMouseDown", "OnCellMouseUp"}
-                                                   PaperDriver.CallPrivate(dgv, sEvent, New DataGridViewCellMouseEventArgs(dgv.Columns("4").Index, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)))
-                                               Next
+                                               PaperDriver.ClickCell(dgv, "4", 0)
                                                CType(dgv.EditingControl, ComboBox).SelectedText = "3"
                                                dgv.EndEdit()
                                                seen = Cell(dgv, "4", 0)

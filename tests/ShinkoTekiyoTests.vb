@@ -57,9 +57,7 @@ Public Class ShinkoTekiyoTests
                     With f.dgvKojiIchiranData
                         .Item("3", 0).Value = "県道改良工事"
                         .Item("16", 0).Value = "R05/04"
-                        .CurrentCell = .Item("16", 0)
-                        .BeginEdit(True)
-                        PaperDriver.CallPrivate(f, "dgvKojiIchiranData_CellDoubleClick", f.dgvKojiIchiranData, New DataGridViewCellEventArgs(.Columns("16").Index, 0))
+                        PaperDriver.DoubleClickCell(f.dgvKojiIchiranData, "16", 0)
                         got = CStr(.Item("16", 0).Value)
                     End With
                     f.mnuFileSave.PerformClick()

@@ -587,16 +587,10 @@ Public Class StaffPaperTests
                                 boxes(k).Text = s.Substring(k, 1)
                             Next
                         End Sub
-            Dim dblClick = Sub(f As frmGmeiboKakunin, col As String)
-                               Dim dgv = f.dgvGmeiboKakuninData
-                               dgv.CurrentCell = dgv(col, 0)
-                               dgv.BeginEdit(True)
-                               PaperDriver.CallPrivate(f, "dgvGmeiboKakuninData_CellDoubleClick", dgv, New DataGridViewCellEventArgs(dgv.Columns(col).Index, 0))
-                           End Sub
             Call New PaperDriver().On(Of frmGmeiboKakunin)(
                 Sub(f)
-                    dblClick(f, "4")
-                    dblClick(f, "1")
+                    PaperDriver.DoubleClickCell(f.dgvGmeiboKakuninData, "4", 0)
+                    PaperDriver.DoubleClickCell(f.dgvGmeiboKakuninData, "1", 0)
                     f.tlbBtnSave.PerformClick()
                     f.Close()
                 End Sub).On(Of frmInputDatePeriod)(
@@ -657,9 +651,7 @@ Public Class StaffPaperTests
             Call New PaperDriver().On(Of frmShokaiIchiran)(
                 Sub(f)
                     Dim dgv = f.dgvShokaiIchiranData
-                    dgv.CurrentCell = dgv("2", 0)
-                    dgv.BeginEdit(True)
-                    PaperDriver.CallPrivate(f, "dgvShokaiIchiranData_CellDoubleClick", dgv, New DataGridViewCellEventArgs(2, 0))
+                    PaperDriver.DoubleClickCell(dgv, "2", 0)
                     got = GridText(dgv, 0, 2)
                     f.tlbBtnSave.PerformClick()
                     f.Close()
