@@ -36,6 +36,11 @@ Namespace ADODB
         adLongVarWChar = 203
     End Enum
 
+    Public Enum ObjectStateEnum
+        adStateClosed = 0
+        adStateOpen = 1
+    End Enum
+
     Public Class Connection
         Public Property ConnectionString As String
 
@@ -60,6 +65,12 @@ Namespace ADODB
             mCn = New SqliteConnection("Data Source=" & sPath)
             mCn.Open()
         End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(mCn IsNot Nothing AndAlso mCn.State = System.Data.ConnectionState.Open, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
 
         Public Sub Close()
             If mCn Is Nothing Then Exit Sub
@@ -223,6 +234,7 @@ Namespace ADODB
         Private mPos As Integer
         Private mFields As Fields
         Private mNew As Boolean
+        Private mOpen As Boolean
 
         Public Sub Open(ByVal Source As Object, ByVal ActiveConnection As Object, Optional ByVal CursorType As CursorTypeEnum = CursorTypeEnum.adOpenUnspecified, Optional ByVal LockType As LockTypeEnum = LockTypeEnum.adLockUnspecified, Optional ByVal Options As Integer = -1)
             mConn = CType(ActiveConnection, Connection)
@@ -247,7 +259,14 @@ Namespace ADODB
             mFields = New Fields(Me, mNames.Count)
             mPos = 0
             mNew = False
+            mOpen = True
         End Sub
+
+        Public ReadOnly Property State As ObjectStateEnum
+            Get
+                Return If(mOpen, ObjectStateEnum.adStateOpen, ObjectStateEnum.adStateClosed)
+            End Get
+        End Property
 
         ' Mono.Data.Sqlite gives REAL as Single; Jet gave Double. Whole numbers come as Integer
         ' where they fit, as Jet's Long.
@@ -352,6 +371,17 @@ Namespace ADODB
         Public Sub Close()
             mRows.Clear()
             mRowIds.Clear()
+            mNew = False
+            mOpen = False
+        End Sub
+
+        ' Drops a record begun by AddNew that no Update has written yet; a field already set was
+        ' written at once and stays.
+        Public Sub CancelUpdate()
+            If Not mNew Then Exit Sub
+            mRows.RemoveAt(mPos)
+            mRowIds.RemoveAt(mPos)
+            mPos = mRows.Count
             mNew = False
         End Sub
 
