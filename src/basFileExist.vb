@@ -167,6 +167,8 @@ Module basFileExist
                 ' For a local path the first prefix skips the drive: for "C:\a\b" it is "C:\a\".
                 intPos = InStr(1, sPath, "\", CompareMethod.Text)
                 intPos = InStr(intPos + 1, sPath, "\", CompareMethod.Text)
+                If intPos = 0 Then _
+                    intPos = Len(sPath)
             End If
             bExist = False
             objFlg = CreateObject("Scripting.FileSystemObject")
@@ -233,7 +235,7 @@ L_ERR:
         intLen = Len(FileName) - intPos
         If bAddComma Then _
             intLen = intLen + 1
-        If intLen < 0 Then _
+        If intLen < 0 Or intPos <= 0 Then _
             intLen = 0
         GetFileExt = Right(FileName, intLen)
 
