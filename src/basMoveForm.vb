@@ -84,16 +84,16 @@ Module basMoveForm
                     wh = Screen.GetWorkingArea(Target).Height
                     If w > ww Then w = ww
                     If h > wh Then h = wh
-                    If l > ww - w Then l = ww - w
-                    If t > wh - h Then t = wh - h
+                    If l > ww - If(w > 0, w, .Width) Then l = ww - If(w > 0, w, .Width)
+                    If t > wh - If(h > 0, h, .Height) Then t = wh - If(h > 0, h, .Height)
                     If l < 0 Then l = 0
                     If t < 0 Then t = 0
-                    ' The first true case wins, so any height passes both width and height, even
-                    ' when w is 0.
+                    ' The first true case wins, so any height passes both width and height; when
+                    ' w is 0 the current width is kept.
                     Select Case True
                         Case h > 0
                             '幅・高さ指定
-                            .SetDesktopBounds(CInt(l), CInt(t), CInt(w), CInt(h))
+                            .SetDesktopBounds(CInt(l), CInt(t), If(w > 0, CInt(w), .Width), CInt(h))
                         Case w > 0
                             '幅指定
                             .SetDesktopBounds(CInt(l), CInt(t), CInt(w), .Height)
@@ -102,7 +102,7 @@ Module basMoveForm
                             .SetDesktopBounds(CInt(l), CInt(t), .Width, .Height)
                         Case Else
                             '幅・高さ以外指定
-                            .SetDesktopBounds(CInt(l), .Height, .Width, .Height)
+                            .SetDesktopBounds(CInt(l), CInt(t), .Width, .Height)
                     End Select
                 End If
             End With
