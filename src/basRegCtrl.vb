@@ -51,7 +51,7 @@ Module basRegCtrl
             Case EnumRegKeyHandle.HKEY_CURRENT_CONFIG
                 reg = Registry.CurrentConfig.OpenSubKey(KeyPath)
             Case EnumRegKeyHandle.HKEY_DYN_DATA
-                reg = Registry.PerformanceData.OpenSubKey(KeyPath)
+                reg = Registry.DynData.OpenSubKey(KeyPath)
         End Select
         If reg IsNot Nothing Then
             ret = reg.GetValue(ValueName)
@@ -95,14 +95,14 @@ Module basRegCtrl
             Case EnumRegKeyHandle.HKEY_CURRENT_CONFIG
                 reg = Registry.CurrentConfig.CreateSubKey(KeyPath)
             Case EnumRegKeyHandle.HKEY_DYN_DATA
-                reg = Registry.PerformanceData.CreateSubKey(KeyPath)
+                reg = Registry.DynData.CreateSubKey(KeyPath)
         End Select
         ' The value is stored as ValueType, which is String unless given, so Value must convert to
         ' that kind.
         reg.SetValue(ValueName, Value, ValueType)
         reg.Close()
 
-        ret = 1
+        If Err.Number = 0 Then ret = 1
         SetKeyValue = ret
 
         On Error GoTo 0
