@@ -181,8 +181,11 @@ Module basSyokuMaster
 			
 	        ' False overwrites the whole file each time.
 	        wf = New StreamWriter(AppPath & MASTERFILENAME, False, System.Text.Encoding.GetEncoding(932))
-	        wf.Write(OutputData)
-	        wf.Close()
+	        Try
+	            wf.Write(OutputData)
+	        Finally
+	            wf.Close()
+	        End Try
 
 			Return True
 			
