@@ -125,7 +125,10 @@ Partial Public Class frmBetsutojiHyoshi
             Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'データ上書き保存
-                SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
             ElseIf ans = Windows.Forms.DialogResult.Cancel Then
                 'フォームを閉じない
                 e.Cancel = True
