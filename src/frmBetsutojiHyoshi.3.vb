@@ -134,7 +134,7 @@ Partial Public Class frmBetsutojiHyoshi
                         ''チェックボックスを追加する
                         For k = 0 To counti
                             ''足りない行はこの時点で追加
-                            If k < TblPnlShorui.RowCount - 1 Then
+                            If k \ 2 > TblPnlShorui.RowCount - 1 Then
                                 ' Each added row gets an AutoSize style; its height is overwritten
                                 ' with RowHeight after the branches.
                                 TblPnlShorui.RowCount += 1
@@ -150,7 +150,7 @@ Partial Public Class frmBetsutojiHyoshi
 
                         ' TabIndex follows the array index, so tab order matches reading order
                         ' left to right, top to bottom.
-                        For k = 0 To counti - 1
+                        For k = 0 To counti
                             ''タブオーダーの設定
                             chkSyorui(k).TabStop = True ''タブストップをtrueに
                             chkSyorui(k).TabIndex = k
