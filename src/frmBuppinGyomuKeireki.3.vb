@@ -57,7 +57,7 @@ Partial Public Class frmBuppinGyomuKeireki
         If bEdit = True Then
             Dim Ret As DialogResult = _
                 MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                "印刷前データ保存", MessageBoxButtons.YesNo, _
+                                "印刷前データ保存", MessageBoxButtons.YesNoCancel, _
                                 MessageBoxIcon.Exclamation)
             If Ret = Windows.Forms.DialogResult.Yes Then
                 ' If SaveData returns False, printing stops. "No" prints without saving.
@@ -100,7 +100,7 @@ Partial Public Class frmBuppinGyomuKeireki
         If bEdit = True Then
             Dim Ret As DialogResult = _
                 MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, _
+                                "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, _
                                 MessageBoxIcon.Exclamation)
             If Ret = Windows.Forms.DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
@@ -562,6 +562,12 @@ Partial Public Class frmBuppinGyomuKeireki
                             .Borders(lcInsideV).LineStyle = 1
 
                         End With
+                        If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                        WorkRange = Nothing
+                        If Runtime.InteropServices.Marshal.IsComObject(EndRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(EndRange)
+                        EndRange = Nothing
+                        If Runtime.InteropServices.Marshal.IsComObject(StartRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(StartRange)
+                        StartRange = Nothing
 
                     Next
 
@@ -608,6 +614,12 @@ Partial Public Class frmBuppinGyomuKeireki
                             .Borders(lcInsideV).LineStyle = 1
 
                         End With
+                        If Runtime.InteropServices.Marshal.IsComObject(WorkRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(WorkRange)
+                        WorkRange = Nothing
+                        If Runtime.InteropServices.Marshal.IsComObject(EndRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(EndRange)
+                        EndRange = Nothing
+                        If Runtime.InteropServices.Marshal.IsComObject(StartRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(StartRange)
+                        StartRange = Nothing
 
                     Next
 
@@ -668,8 +680,19 @@ Partial Public Class frmBuppinGyomuKeireki
             'マウスポインタを元に戻す
             Cursor.Current = Cursors.Default
 
-            ' Any error ends the export with the cursor restored and no message. Finally still
-            ' releases the COM references.
+            ' Any error ends the export with the cursor restored and a message. A hidden Excel is
+            ' quit. Finally still releases the COM references.
+            MessageBox.Show("Excel出力中にエラーが発生しました。　" & ex.Message, _
+                            "Excel出力", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If ExcObj Is Nothing = False Then
+                Try
+                    If ExcObj.Visible = False Then
+                        ExcObj.DisplayAlerts = False
+                        ExcObj.Quit()
+                    End If
+                Catch
+                End Try
+            End If
             Exit Sub
 
         Finally
@@ -729,7 +752,7 @@ Partial Public Class frmBuppinGyomuKeireki
                     outStr = ""
                 End If
                 'まれに改行コードのキャリッジリターンが入っている場合があるので、チェック
-                If outStr.IndexOf(VB.ControlChars.CrLf) > 0 Then
+                If outStr.IndexOf(VB.ControlChars.CrLf) >= 0 Then
                     ' Excel breaks lines in a cell on LF alone, so CRLF pairs are reduced to LF.
                     outStr = Replace(outStr, VB.ControlChars.CrLf, vbLf)
                 End If
