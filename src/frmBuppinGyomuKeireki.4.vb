@@ -130,6 +130,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         ' and undoes this quoting.
                                         If sValue.IndexOf(vbCrLf) >= 0 Then
                                             sValue = Replace(sValue, vbCrLf, vbLf)
+                                            sValue = Replace(sValue, """", """""")
                                             sList = sList + """" + sValue + """" + vbTab
                                         Else
                                             sList = sList + sValue + vbTab
@@ -311,9 +312,11 @@ Partial Public Class frmBuppinGyomuKeireki
                                 ' then turns doubled quotes back into single ones. For example,
                                 ' the field "a""b" followed by a line feed and c becomes a"b, a
                                 ' CrLf, then c.
-                                sValue = Strings.Right(sValue, Len(sValue) - sValue.IndexOf("") - 1)
-                                sValue = Strings.Left(sValue, sValue.LastIndexOf(""))
-                                sValue = Replace(sValue, """""", """", 1, -1)
+                                If Len(sValue) >= 2 AndAlso sValue.StartsWith("""") AndAlso sValue.EndsWith("""") Then
+                                    sValue = Strings.Right(sValue, Len(sValue) - sValue.IndexOf("""") - 1)
+                                    sValue = Strings.Left(sValue, sValue.LastIndexOf(""""))
+                                    sValue = Replace(sValue, """""", """", 1, -1)
+                                End If
                             End If
 
                             ' The saved flag survives only when the clipboard holds exactly one
@@ -449,6 +452,7 @@ Partial Public Class frmBuppinGyomuKeireki
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Catch excp As Exception
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+            System.Windows.Forms.MessageBox.Show(excp.Message, "貼り付け", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
