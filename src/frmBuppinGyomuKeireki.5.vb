@@ -30,16 +30,16 @@ Partial Public Class frmBuppinGyomuKeireki
             For iRow = iFirstRow To iLastRow
                 With Me.dgvBuppinGyomuKeirekiData
                     If .Rows(iRow).Visible Then
-                        .Rows.Add()
-                    End If
+                        Dim iNewRow As Integer = .Rows.Add()
 
-                    ' "2" is the FalseValue of the check box columns. This starts the last row's
-                    ' box unchecked instead of empty. MakeSheet 1 uses the wagakuni column and
-                    ' MakeSheet 2 uses the kokusai column.
-                    If MakeSheet = 1 Then
-                        Me.dgvBuppinGyomuKeirekiData.Item(CStr(enumBuppinGyomuKeirekiInputColCode.wagakuni_koyuu_gijutsuka), .Rows.Count - 1).Value = "2"
-                    ElseIf MakeSheet = 2 Then
-                        Me.dgvBuppinGyomuKeirekiData.Item(CStr(enumBuppinGyomuKeirekiInputColCode.kokusai_koyuu_gijutsuka), .Rows.Count - 1).Value = "2"
+                        ' "2" is the FalseValue of the check box columns. This starts the added row's
+                        ' box unchecked instead of empty. MakeSheet 1 uses the wagakuni column and
+                        ' MakeSheet 2 uses the kokusai column.
+                        If MakeSheet = 1 Then
+                            Me.dgvBuppinGyomuKeirekiData.Item(CStr(enumBuppinGyomuKeirekiInputColCode.wagakuni_koyuu_gijutsuka), iNewRow).Value = "2"
+                        ElseIf MakeSheet = 2 Then
+                            Me.dgvBuppinGyomuKeirekiData.Item(CStr(enumBuppinGyomuKeirekiInputColCode.kokusai_koyuu_gijutsuka), iNewRow).Value = "2"
+                        End If
                     End If
                 End With
             Next
