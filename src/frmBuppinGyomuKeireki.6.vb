@@ -550,7 +550,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                 Loop
                             End If
 
-                            If j <= dgv.Columns.Count - RightCount Then
+                            If j > dgv.Columns.Count - RightCount Then
                                 If .RowIndex + 1 <= dgv.Rows.Count - 1 Then
                                     rect = dgv.GetCellDisplayRectangle(MinHsrcollValue, .RowIndex + 1, False)
                                     NextRow = True
