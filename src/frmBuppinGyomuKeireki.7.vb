@@ -27,31 +27,31 @@ Partial Public Class frmBuppinGyomuKeireki
             ' value always gives "2".
             Select Case strColName
                 Case "4"
-                    If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+                    If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
                         dgv.Item("7", RowIndex).Value = "1"
                     Else
                         dgv.Item("7", RowIndex).Value = "2"
                     End If
                 Case "5"
-                    If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+                    If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
                         dgv.Item("8", RowIndex).Value = "1"
                     Else
                         dgv.Item("8", RowIndex).Value = "2"
                     End If
                 Case "13"
-                    If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+                    If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
                         dgv.Item("17", RowIndex).Value = "1"
                     Else
                         dgv.Item("17", RowIndex).Value = "2"
                     End If
                 Case "14"
-                    If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+                    If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
                         dgv.Item("18", RowIndex).Value = "1"
                     Else
                         dgv.Item("18", RowIndex).Value = "2"
                     End If
                 Case "15"
-                    If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+                    If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
                         dgv.Item("19", RowIndex).Value = "1"
                     Else
                         dgv.Item("19", RowIndex).Value = "2"
