@@ -312,9 +312,9 @@ Partial Public Class frmBuppinGyomuKeireki
                     If MakeSheet = 1 Then
                         ' Padded rows get the print flag "2", so their flag column is not left
                         ' blank.
-                        dgvBuppinGyomuKeirekiData.Item(CStr(6), .Rows.Count - 1).Value = "2"
+                        dgvBuppinGyomuKeirekiData.Item(CStr(6), .Rows.Count - 2).Value = "2"
                     ElseIf MakeSheet = 2 Then
-                        dgvBuppinGyomuKeirekiData.Item(CStr(16), .Rows.Count - 1).Value = "2"
+                        dgvBuppinGyomuKeirekiData.Item(CStr(16), .Rows.Count - 2).Value = "2"
                     End If
                 End With
             Next j
