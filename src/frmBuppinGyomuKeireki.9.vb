@@ -29,6 +29,7 @@ Partial Public Class frmBuppinGyomuKeireki
         Dim s As String
         Dim lMsgRet As Long
         Dim mr As DialogResult
+        Dim bTrans As Boolean = False
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -84,6 +85,8 @@ Partial Public Class frmBuppinGyomuKeireki
             End If
 
             '全レコード先頭レコードに「使用不可」フラグセット
+            CNPrefCustom.BeginTrans()
+            bTrans = True
             PrevCount = 0
             bUpdate = False
             ' Every existing record is first marked disabled=1. Grid rows then overwrite these
@@ -131,6 +134,7 @@ Partial Public Class frmBuppinGyomuKeireki
                         rs.Update("DataFileID_KY", datfID)
                         rs.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         Cursor.Current = Cursors.Default
@@ -286,6 +290,8 @@ Partial Public Class frmBuppinGyomuKeireki
             End If
 
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
 
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
@@ -294,6 +300,9 @@ Partial Public Class frmBuppinGyomuKeireki
         Catch ex As System.Exception
             ' On any error the database is closed and unlocked, and False is returned. The message
             ' is shown by SaveData.
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
@@ -330,7 +339,7 @@ Partial Public Class frmBuppinGyomuKeireki
                     "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
                 MessageBox.Show("データを保存できませんでした。　", _
-                    "データ保存", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
+                    "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
             SaveData = False
