@@ -14,6 +14,7 @@ Partial Public Class frmCheckListSizuoka
         Dim result As DialogResult
         Dim rsT As ADODB.Recordset
         Dim sqlW As String
+        Dim bTrans As Boolean = False
 
         Try
             ' The wait cursor is set back to default on every return path below.
@@ -82,6 +83,8 @@ Partial Public Class frmCheckListSizuoka
                 Exit Function
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
             iRow = 0
             bEOF = False
             If Not rsT.BOF And Not rsT.EOF Then
@@ -123,6 +126,7 @@ Partial Public Class frmCheckListSizuoka
                         rsT.Update("DataFileID_KY", dDataFileID)
                         rsT.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         Cursor.Current = Cursors.Default
@@ -201,6 +205,8 @@ Partial Public Class frmCheckListSizuoka
                     End With
                 Next
             End If
+            CNPrefCustom.CommitTrans()
+            bTrans = False
             ' The recordset is closed before the database, and the lock is released last.
             rsT.Close()
 
@@ -215,6 +221,12 @@ Partial Public Class frmCheckListSizuoka
         Catch ex As Exception
             ' Any error ends with the database closed, the lock released and False returned. The
             ' exception itself is not reported.
+            If bTrans Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom() 'データベースクローズ
             UnLockPrefCustomMDB()   'データベースロック解除
             Cursor.Current = Cursors.Default
