@@ -665,13 +665,13 @@ Handles chkHanToku_Gyoshu.PreviewKeyDown, chkShinki.PreviewKeyDown, chkHanToku_K
     , txtGoukeiNen3.Enter
 
         '日付項目の場合
-        Dim txt As TextBox
+        Dim txt As Control
 
         Try
 
-            ' The combo boxes are also wired to this handler. For them this cast fails, the Catch
-            ' below drops the error, and neither the IME mode nor the selection is changed.
-            txt = CType(sender, TextBox)
+            ' The combo boxes are also wired to this handler, so the sender is handled as a
+            ' Control and the selection is made through its own type below.
+            txt = CType(sender, Control)
 
             With txt
 
@@ -694,7 +694,11 @@ Handles chkHanToku_Gyoshu.PreviewKeyDown, chkShinki.PreviewKeyDown, chkHanToku_K
                 End If
 
                 '全選択
-                .SelectAll()
+                If TypeOf txt Is TextBoxBase Then
+                    DirectCast(txt, TextBoxBase).SelectAll()
+                ElseIf TypeOf txt Is ComboBox Then
+                    DirectCast(txt, ComboBox).SelectAll()
+                End If
 
             End With
 
