@@ -383,6 +383,7 @@ Partial Public Class frmCheckListSizuoka
                                     ' The paste path relies on this shape.
                                     If sValue.IndexOf(vbCrLf) >= 0 Then
                                         sValue = Replace(sValue, vbCrLf, vbLf)
+                                        sValue = Replace(sValue, """", """""")
                                         sData &= """" & sValue & """" & vbTab
                                     Else
                                         sData &= sValue & vbTab
@@ -505,9 +506,11 @@ Partial Public Class frmCheckListSizuoka
                                 '改行コードをvbCrLfに置き換えてから貼り付ける
                                 sData = Replace(sData, vbLf, vbCrLf)
 
-                                sData = VB.Right(sData, Len(sData) - sData.IndexOf("""") - 1)
-                                sData = VB.Left(sData, sData.LastIndexOf(""""))
-                                sData = Replace(sData, """""", """")
+                                If sData.IndexOf("""") < sData.LastIndexOf("""") Then
+                                    sData = VB.Right(sData, Len(sData) - sData.IndexOf("""") - 1)
+                                    sData = VB.Left(sData, sData.LastIndexOf(""""))
+                                    sData = Replace(sData, """""", """")
+                                End If
                             End If
                             ' The column named "0" holds a trade code, so the pasted short trade
                             ' name is turned back into a code. This mirrors the name written on
