@@ -111,9 +111,9 @@ Public Class frmEtsurantaisyogai
         If bEdit = True Then
             ret = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
-                ' SaveData reports its own failure, and the close still goes ahead after a failed
+                ' SaveData reports its own failure, and the form stays open after a failed
                 ' save.
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then
                 ' Cancel keeps the form open with bEdit still True.
                 e.Cancel = True
