@@ -110,6 +110,7 @@ Partial Public Class frmGijutsuShokuinIchiran
             dgvGijutsuShokuinData.CurrentCell = Nothing
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region
@@ -121,7 +122,9 @@ Partial Public Class frmGijutsuShokuinIchiran
         If bEdit Then
             Dim res As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If res = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf res = Windows.Forms.DialogResult.Cancel Then
                 ' Cancel keeps the form open. No closes it without saving.
                 e.Cancel = True
@@ -327,7 +330,7 @@ Partial Public Class frmGijutsuShokuinIchiran
 
         Dim res As DialogResult
         If bEdit Then
-            res = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            res = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If res = Windows.Forms.DialogResult.Yes Then
                 ' If the save fails, printing does not go ahead.
                 If SaveData() = False Then
