@@ -240,8 +240,8 @@ Partial Public Class frmGijutsuShokuinIchiran
                         'テキストに改行コードが入っている場合は\nを改行コードに戻して貼り付け
                         If inStr.IndexOf(vbLf) >= 0 Then
                             inStr = Replace(inStr, vbLf, vbCrLf)
-                            inStr = Microsoft.VisualBasic.Right(inStr, Len(inStr) - inStr.IndexOf("""""""""""""""""""""""""""""""""") - 1)
-                            inStr = Microsoft.VisualBasic.Left(inStr, inStr.LastIndexOf(""""""""""""""""""""""""""""""""""))
+                            inStr = Microsoft.VisualBasic.Right(inStr, Len(inStr) - inStr.IndexOf("""") - 1)
+                            inStr = Microsoft.VisualBasic.Left(inStr, inStr.LastIndexOf(""""))
                             inStr = Replace(inStr, """""", """")
                         End If
 
