@@ -159,13 +159,13 @@ Public Class frmHenkoTeisei
 
         Dim myDialogReturn As DialogResult
 
-        ' Yes saves and then lets the form close, No closes without saving, and Cancel keeps the
-        ' form open.
+        ' Yes saves and then lets the form close (a failed save keeps it open), No closes without
+        ' saving, and Cancel keeps the form open.
         If Me.bEdit = True Then
             myDialogReturn = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             Select Case myDialogReturn
                 Case Windows.Forms.DialogResult.Yes
-                    Me.SaveData()
+                    If Not Me.SaveData() Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
@@ -877,6 +877,7 @@ Public Class frmHenkoTeisei
         Dim msgResult As DialogResult
         Dim sSql As String = ""
         Dim bRet As Boolean = True
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -920,6 +921,7 @@ Public Class frmHenkoTeisei
 
             'トランザクション開始
             CNPrefCustom.BeginTrans()
+            bTrans = True
 
             '既存のデータを削除する
             sSql = "DELETE FROM " & tblName_HENKOTODOKE_TEISEI & MakeWHERESection(DataFileIDStr)
@@ -1067,6 +1069,12 @@ SAVE_END:
 
             'エラー処理
             Call Error_Trap()
+            If bTrans Then
+                Try
+                    Call CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             'データベースを閉じる
             Call CloseDBPrefCustom()
             'データベースのアンロック
