@@ -96,7 +96,7 @@ Public Class frmHenkoTodokeHyogo
         If bEdit Then '編集中の場合メッセージを表示
             Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Msgbox = DialogResult.Yes Then '保存
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             Else
                 ' Answering No closes the form and discards the edits.
                 If Msgbox = DialogResult.Cancel Then e.Cancel = True 'キャンセル
