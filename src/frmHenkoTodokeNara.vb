@@ -162,6 +162,10 @@ Public Class frmHenkoTodokeNara
         Catch ex As Exception
             ' Any exception still ends loading mode, so later edits are tracked.
             m_bLoad = False
+            ' A partly loaded form is closed without saving, so its defaults never replace the stored record.
+            m_bEdit = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
         End Try
     End Sub
 
@@ -174,7 +178,9 @@ Public Class frmHenkoTodokeNara
         If m_bEdit Then
             r = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If r = Windows.Forms.DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf r = Windows.Forms.DialogResult.Cancel Then
                 ' Cancel keeps the form open with the unsaved edits. No closes it without saving.
                 e.Cancel = True
