@@ -125,6 +125,9 @@ Public Class frmHenkoTodokeOsaka
         Catch ex As Exception
             'フォーム変数の設定
             bLoad = False   '読込終了
+            MessageBox.Show("データを読み込めませんでした。" + "　" + ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
