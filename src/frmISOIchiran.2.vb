@@ -123,7 +123,7 @@ Partial Public Class frmISOIchiran
             ' cleared.
             With Me.txtPmtNo
                 If IsNumeric(.Text) = True Then
-                    If CInt(.Text) >= 0 And CInt(.Text) <= 999999 Then
+                    If Math.Round(CDbl(.Text)) >= 0 And Math.Round(CDbl(.Text)) <= 999999 Then
                         .Text = CInt(.Text).ToString("000000")
                     Else
                         .Text = ""
@@ -145,6 +145,7 @@ Partial Public Class frmISOIchiran
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region
@@ -158,7 +159,7 @@ Partial Public Class frmISOIchiran
             ' Yes saves and closes, No closes without saving, and Cancel keeps the form open.
             ans = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = System.Windows.Forms.DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ans = System.Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
