@@ -34,6 +34,7 @@ Partial Public Class frmISOIchiran
 		Dim ans As DialogResult
 		Dim rs As Recordset
 		Dim AllDeleteFlg As Boolean
+		Dim TransFlg As Boolean
 
         Try
 
@@ -90,6 +91,9 @@ Partial Public Class frmISOIchiran
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            TransFlg = True
+
             '一覧表DBのレコード全てを更新済みにする
             '(更新レコードが0件の場合は全て削除する）
             RecCnt = 0
@@ -103,8 +107,8 @@ Partial Public Class frmISOIchiran
 					RecCnt = RecCnt + 1
 
                     ' Update with a field and a value writes at once, so every record is disabled
-                    ' before any grid row is written. If the save stops partway, the records not
-                    ' yet rewritten stay disabled.
+                    ' before any grid row is written. If the save stops partway, the transaction
+                    ' is rolled back.
                     rs.Update("disabled", 1)
 
                     rs.MoveNext()
@@ -229,6 +233,9 @@ Partial Public Class frmISOIchiran
 
             rs.Close()
 
+            CNPrefCustom.CommitTrans()
+            TransFlg = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -237,8 +244,11 @@ Partial Public Class frmISOIchiran
 
         Catch ex As Exception
 
-            ' Changes already written stay in place; the connection is closed and the lock
+            ' Changes already written are rolled back; the connection is closed and the lock
             ' released.
+            If TransFlg Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
