@@ -11,6 +11,7 @@ Public Class frmInputDate
 	Private mbShow As Boolean
 	Private mnChangeType As Integer
 	Private mnIndex As Integer
+	Private mbInputError As Boolean
 	' コントロール配列代わり
 	Private btnUp(6) As Button
 	Private btnDown(6) As Button
@@ -109,7 +110,6 @@ Public Class frmInputDate
 			mnChangeType = -1
 			mnIndex = -1
 			mbEdit = False
-			mlngShowType = 0
 
 			With lstNengo.Items
 				.Clear()
@@ -206,6 +206,7 @@ Public Class frmInputDate
 		Try
 			Dim dte As Date
 			dte = GetInputDate()
+			If mbInputError = True Then Exit Sub
 
 			' 保存用
 			mDate = dte
@@ -764,6 +765,7 @@ Public Class frmInputDate
 		Dim strDate As Date
 		Dim nYear As Integer, nMonth As Integer, nDay As Integer
 		Dim info As Globalization.CultureInfo
+		mbInputError = False
 		Try
 			' 年号
 			strClnd = "令和"
@@ -810,10 +812,15 @@ Public Class frmInputDate
 			' ShowType 2 the era stays 令和 and mstrClnd is not updated.
 			strTemp = (strClnd & nYear.ToString & "年" & nMonth.ToString & "月" & nDay.ToString & "日")
 			strDate = CDate2(strTemp)
+			' The year-month form hides the day: one the month lacks gives the 1st.
+			If strDate = Date.MinValue And chkYearMonthStyle.Checked = True Then strDate = CDate2(strClnd & nYear.ToString & "年" & nMonth.ToString & "月1日")
+			' CDate2 gives no date (Date.MinValue) for a day the month lacks.
+			If strDate = Date.MinValue Then mbInputError = True
 
 			GetInputDate = strDate
 
 		Catch ex As Exception
+			mbInputError = True
 
 		End Try
 
