@@ -411,10 +411,12 @@ Partial Public Class frmInputShinseisha
                                 ' company record.
                                 Call ShowPrintShinseishaData()
                             Else
-                                ' Cancel re-checks the box, which runs this handler again with
-                                ' Checked True, so the current values are stored and the company
-                                ' record is reloaded before the panels below are disabled.
+                                ' Cancel re-checks the box with bLoad set, so the nested run of
+                                ' this handler only applies the enabled state and the stored
+                                ' applicant data is kept.
+                                bLoad = True
                                 oCheck.Checked = True
+                                bLoad = False
                             End If
                         End If
                     End If
@@ -447,9 +449,12 @@ Partial Public Class frmInputShinseisha
                             If oDialog = Windows.Forms.DialogResult.OK Then
                                 Call ShowPrintShinseishaDataCh()
                             Else
-                                ' Cancel re-checks the box, which runs this handler again, so the
-                                ' contact values are stored and the registry values are reloaded.
+                                ' Cancel re-checks the box with bLoad set, so the nested run of
+                                ' this handler only applies the enabled state and the stored
+                                ' contact data is kept.
+                                bLoad = True
                                 oCheck.Checked = True
+                                bLoad = False
                             End If
                         End If
                     End If
