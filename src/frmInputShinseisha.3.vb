@@ -183,11 +183,13 @@ Partial Public Class frmInputShinseisha
                 ShinseisyaRec.TAddress = LoadData(rs, tFld_TAddress)
                 ShinseisyaRec.City = LoadData(rs, tFld_City)
                 ' 1 sets Hojin and 2 sets Kojin; anything else sets both to 2. In the first two
-                ' cases only the matching member is assigned.
+                ' cases the other member is set to 2.
                 If LoadData(rs, tFld_HoKoType) = "1" Then
                     ShinseisyaRec.Hojin = 1
+                    ShinseisyaRec.Kojin = 2
                 ElseIf LoadData(rs, tFld_HoKoType) = "2" Then
                     ShinseisyaRec.Kojin = 1
+                    ShinseisyaRec.Hojin = 2
                 Else
                     ShinseisyaRec.Hojin = 2
                     ShinseisyaRec.Kojin = 2
