@@ -207,10 +207,9 @@ Partial Public Class frmInputShinseisha
             ' CDate2 of the box text. A MinValue date is left as it is.
             If IsDate2(txtPmtDate.Text) = True AndAlso CDate2(txtPmtDate.Text) <> Date.MinValue Then txtPmtDate.Text = GetWareki(CDate2(txtPmtDate.Text))
 
-            If Len(KihonWisRec2004.Ban(0)) > 0 Then
-                ' CInt throws on a non-numeric Ban(0), and the catch then skips every step below.
+            If Len(KihonWisRec2004.Ban(0)) > 0 AndAlso IsNumeric(KihonWisRec2004.Ban(0)) Then
                 ' A positive value selects index 2, and zero or negative selects index 1. An empty
-                ' value leaves the selection alone.
+                ' or non-numeric value leaves the selection alone.
                 If CInt(KihonWisRec2004.Ban(0)) > 0 Then
                     cboDaijinChiji.SelectedIndex = 2
                 Else
