@@ -124,7 +124,7 @@ Partial Public Class frmJitsumuMeibo
             Dim r As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Cancel keeps the form open; No closes it without saving.
             If r = DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf r = DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -589,8 +589,7 @@ Partial Public Class frmJitsumuMeibo
                         sCellData = s2(j).ToString
                         If sCellData.IndexOf(ControlChars.Lf) >= 0 Then
                             sCellData = Replace(sCellData, vbLf, vbCrLf)
-                            sCellData = Strings.Right(sCellData, Len(sCellData) - sCellData.IndexOf(vbCrLf) - 1)
-                            sCellData = Strings.Left(sCellData, sCellData.LastIndexOf(vbCrLf))
+                            If sCellData.Length >= 2 AndAlso sCellData.StartsWith("""") AndAlso sCellData.EndsWith("""") Then sCellData = sCellData.Substring(1, sCellData.Length - 2)
                             sCellData = Replace(sCellData, """" & """", """")
                         End If
 
@@ -601,10 +600,9 @@ Partial Public Class frmJitsumuMeibo
                                 sCellData = Replace(sCellData, vbCrLf, "")
                                 ' Keeps whole numbers 1 to 999 as Integer and blanks anything
                                 ' else. CInt rounds, so "12.6" becomes 13. A numeric text past
-                                ' Integer range makes CInt throw, and the catch at the end stops
-                                ' the whole paste, leaving the cells written so far in place.
+                                ' Integer range is blanked as well.
                                 If IsNumeric(sCellData) Then
-                                    If CInt(sCellData) > 0 And CInt(sCellData) < 1000 Then
+                                    If Math.Round(CDbl(sCellData)) > 0 And Math.Round(CDbl(sCellData)) < 1000 Then
                                         dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = CInt(sCellData)
                                     Else
                                         dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ""
