@@ -463,16 +463,21 @@ Partial Public Class frmJitsumuMeibo
             Dim br As New SolidBrush(e.CellStyle.BackColor)
 
             ' Row 0 must exist here, because these calls are outside the Try; the new-entry row is
-            ' enough. aj keeps its last value while column 6 is scrolled out of view.
+            ' enough. While column 6 is scrolled out of view, aj is worked back from the cell being painted.
             With Me.dgvJitsumuMeiboData.GetCellDisplayRectangle(6, 0, False)
                 If Me.dgvJitsumuMeiboData.Item(6, 0).Displayed Then
                     Me.aj = .Left
+                Else
+                    Me.aj = e.CellBounds.X
+                    For k As Integer = 6 To e.ColumnIndex - 1
+                        Me.aj -= Me.dgvJitsumuMeiboData.Columns(k).Width
+                    Next
                 End If
             End With
 
-            ' The band is a fixed 235 pixels from aj and is not derived from the three column
-            ' widths, so changing those widths or the DPI leaves it unchanged.
-            Dim aw As Integer = 235  'Width
+            ' The band starts at aj and spans the current widths of the three columns, so it
+            ' follows changes to those widths or the DPI.
+            Dim aw As Integer = Me.dgvJitsumuMeiboData.Columns(6).Width + Me.dgvJitsumuMeiboData.Columns(7).Width + Me.dgvJitsumuMeiboData.Columns(8).Width  'Width
 
             Try
                 ' Each of the three cells redraws the whole "在籍期間" band, so the band is complete
