@@ -182,13 +182,21 @@ Partial Public Class frmJitsumuMeibo
                                                 End If
 
                                                 dgvJitsumuMeiboData.Item(2, i).Value = WorkStr2
-                                                ' Here every SikakuCode entry is summed with no
-                                                ' check, so a total of 1 writes イ and 2 writes ロ.
+                                                ' Only positive SikakuCode entries are summed, and
+                                                ' the total is kept only when exactly one is set, so
+                                                ' a total of 1 writes イ and 2 writes ロ.
                                                 ' Any other total leaves column 3 as it was.
                                                 SikakuNum2 = 0
+                                                SikakuCnt2 = 0
                                                 For WorkInt9 = 0 To ReturnRec(ShokuinCnt).SikakuCode.Length - 1
-                                                    SikakuNum2 = SikakuNum2 + ReturnRec(ShokuinCnt).SikakuCode(WorkInt9)
+                                                    If ReturnRec(ShokuinCnt).SikakuCode(WorkInt9) > 0 Then
+                                                        SikakuNum2 = SikakuNum2 + ReturnRec(ShokuinCnt).SikakuCode(WorkInt9)
+                                                        SikakuCnt2 = ReturnRec(ShokuinCnt).SikakuCode(WorkInt9)
+                                                    End If
                                                 Next
+                                                If SikakuNum2 <> SikakuCnt2 Then
+                                                    SikakuNum2 = 0
+                                                End If
 
                                                 If SikakuNum2 = 1 Then
                                                     dgvJitsumuMeiboData.Item(3, i).Value = "イ"
@@ -334,12 +342,19 @@ Partial Public Class frmJitsumuMeibo
                                 dgvJitsumuMeiboData.Item(1, MatchRow).Value = ConvertToDateFromNumShort(ReturnRec(ShokuinCnt).dBirthday)
                             End If
 
-                            ' The sum here has no check either, so the class follows the raw total
-                            ' of all SikakuCode entries.
+                            ' The sum here uses the same check, so the class is set only when
+                            ' exactly one positive SikakuCode entry is set.
                             SikakuNum2 = 0
+                            SikakuCnt2 = 0
                             For WorkInt10 = 0 To ReturnRec(ShokuinCnt).SikakuCode.Length - 1
-                                SikakuNum2 = SikakuNum2 + ReturnRec(ShokuinCnt).SikakuCode(WorkInt10)
+                                If ReturnRec(ShokuinCnt).SikakuCode(WorkInt10) > 0 Then
+                                    SikakuNum2 = SikakuNum2 + ReturnRec(ShokuinCnt).SikakuCode(WorkInt10)
+                                    SikakuCnt2 = ReturnRec(ShokuinCnt).SikakuCode(WorkInt10)
+                                End If
                             Next
+                            If SikakuNum2 <> SikakuCnt2 Then
+                                SikakuNum2 = 0
+                            End If
 
                             If SikakuNum2 = 1 Then
                                 dgvJitsumuMeiboData.Item(3, MatchRow).Value = "イ"
@@ -353,9 +368,10 @@ Partial Public Class frmJitsumuMeibo
                 Next
             End If
         Catch ex As Exception
-            ' Any exception ends the whole batch with no message. Rows written before the failure
+            ' Any exception ends the whole batch and a message is shown. Rows written before the failure
             ' stay in the grid.
             Cursor.Current = Cursors.Default
+            MessageBox.Show("職員を取り込めませんでした。　", "職員追加", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
     End Sub
