@@ -294,7 +294,7 @@ Partial Public Class frmJitsumuMoshitate
         ElseIf TypeOf Me.ActiveControl Is ComboBox Then
             Dim currentText As ComboBox
             currentText = Me.ActiveControl
-            If currentText.Name = cboName.Name Then
+            If currentText.Name = cboName.Name AndAlso Len(currentText.SelectedText) > 0 Then
                 Clipboard.SetText(currentText.SelectedText)
             End If
         ElseIf TypeOf Me.ActiveControl Is DataGridView Then
@@ -450,10 +450,12 @@ Partial Public Class frmJitsumuMoshitate
                             '改行を入力し直す
                             sValue = Replace(sValue, vbLf, vbCrLf)
 
-                            '一番左のダブルコーテーションまで消す
-                            sValue = Strings.Right(sValue, Len(sValue) - sValue.IndexOf("") - 1)
-                            '一番右のダブルコーテーションまで消す
-                            sValue = Strings.Left(sValue, sValue.LastIndexOf(""))
+                            If sValue.StartsWith("""") AndAlso sValue.EndsWith("""") AndAlso Len(sValue) > 1 Then
+                                '一番左のダブルコーテーションまで消す
+                                sValue = Strings.Right(sValue, Len(sValue) - sValue.IndexOf("""") - 1)
+                                '一番右のダブルコーテーションまで消す
+                                sValue = Strings.Left(sValue, sValue.LastIndexOf(""""))
+                            End If
                             '２つのダブルコーテーションを一つにする
                             sValue = Replace(sValue, """""", """")
                         End If
