@@ -287,14 +287,14 @@ Partial Public Class frmJitsumuMoshitate
 
             End With
 
-            ' Codes are generated as "" and then "01" through "28"; ToString("00") turns 5 into
+            ' Codes are generated as "" and then "01" through "29"; ToString("00") turns 5 into
             ' "05". No trade names are included here, unlike the combos above.
             dt = New DataTable(tFld_GyoshuCode)
             With dt
                 .Columns.Add("Value", GetType(String))
 
                 .Rows.Add("")
-                For Clm = 1 To 28
+                For Clm = 1 To 29
                     .Rows.Add(Clm.ToString("00"))
                 Next
 
