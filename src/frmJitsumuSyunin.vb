@@ -148,7 +148,7 @@ Public Class frmJitsumuSyunin
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                         MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case System.Windows.Forms.DialogResult.Yes
-                    Call SaveData()
+                    If Not SaveData() Then e.Cancel = True
                 Case System.Windows.Forms.DialogResult.Cancel
                     e.Cancel = True                                                 'キャンセル
             End Select
@@ -389,6 +389,9 @@ Public Class frmJitsumuSyunin
                     Case cboPrtShinseiDate.Name     '印刷時の申請日行数
                         Call mdlPrtSubmitDate.SetInputSubmitExample(lblPrtShinseiDate, txtSubmitDate.Text, cboPrtShinseiDate.SelectedIndex)
                         Call mdlPrtSubmitDate.SavePrtSubmitDate(cboPrtShinseiDate)
+
+                    Case cboKubun.Name, cboShikakuCode.Name, cboGyosyuCode.Name
+                        If Not bLoad And Not bShow Then bEdit = True            '編集済
 
                     Case Else
                         ' bLoad and bShow block this while data is put on screen, so restoring a
