@@ -186,9 +186,11 @@ Partial Public Class frmKakuninSofu
             Me.splContBase.Panel2.AutoScrollPosition = New Point(0, 0)
 
         Catch ex As Exception
-            ' On any error the rest of initialization is skipped silently. bLoad is still cleared
-            ' so that resizing and edit tracking work.
+            ' On any error the rest of initialization is skipped and a message is shown. bLoad is
+            ' still cleared so that resizing and edit tracking work.
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                    "初期化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
         End Try
     End Sub
