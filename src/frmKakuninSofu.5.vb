@@ -370,12 +370,14 @@ Partial Public Class frmKakuninSofu
         Handles lstJuEigyosho.SelectedIndexChanged
         Try
             With lstJuEigyosho
-                ' A flag set by the Click handler makes this one call return at once and clears
-                ' the flag. That pass does no save, no redisplay and no button update.
-                If bSameIndex Then
+                ' A flag set by the Click handler makes a call for the entry already being edited
+                ' return at once, and every call clears the flag. That pass does no save, no
+                ' redisplay and no button update.
+                If bSameIndex AndAlso .SelectedIndex = iEditingIndex Then
                     bSameIndex = False
                     Exit Sub
                 End If
+                bSameIndex = False
                 ' Moving to a different entry first writes the controls back into the entry at
                 ' iEditingIndex. Inserting at i+1 and then removing i leaves the new entry at i,
                 ' with its Key taken from the possibly renamed office. For example, editing index
