@@ -339,9 +339,9 @@ Partial Public Class frmKakuninSofu
 
                     ' Accepts 0 to 99 and stores two digits, so "5" becomes "05"; anything else
                     ' becomes "". OrElse keeps CInt away from non-numeric text. CInt rounds to
-                    ' even, so "4.5" gives "04", and a value beyond Integer range throws, which
-                    ' makes the whole record fall back to DefaultNewRec.
-                    If Not IsNumeric(txtPmtYear.Text) OrElse CInt(txtPmtYear.Text) < 0 _
+                    ' even, so "4.5" gives "04", and a value far out of range also becomes "".
+                    If Not IsNumeric(txtPmtYear.Text) OrElse Math.Abs(CDbl(txtPmtYear.Text)) > 999999 _
+                    OrElse CInt(txtPmtYear.Text) < 0 _
                     OrElse CInt(txtPmtYear.Text) > 99 Then
                         .sPmtYear = ""
                     Else
@@ -349,7 +349,8 @@ Partial Public Class frmKakuninSofu
                     End If
 
                     ' Same rule with six digits: "1234" is stored as "001234".
-                    If Not IsNumeric(txtPmtNo.Text) OrElse CInt(txtPmtNo.Text) < 0 _
+                    If Not IsNumeric(txtPmtNo.Text) OrElse Math.Abs(CDbl(txtPmtNo.Text)) > 9999999 _
+                    OrElse CInt(txtPmtNo.Text) < 0 _
                     OrElse CInt(txtPmtNo.Text) > 999999 Then
                         .sPmtNo = ""
                     Else
