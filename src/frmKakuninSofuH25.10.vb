@@ -23,6 +23,7 @@ Partial Public Class frmKakuninSofuH25
         Dim strsql As String
 
         Dim iEmptyData As Boolean
+        Dim bInTrans As Boolean
 
         Dim ret As System.Windows.Forms.DialogResult
 
@@ -65,6 +66,8 @@ Partial Public Class frmKakuninSofuH25
             ' without writing.
             If UseID = 1 OrElse UseID = 2 Then
                 strsql = "SELECT * FROM tKAN_KAKUNINSOFU_MAIN" & MakeWHERESection(DataFileIDStr) & " ORDER BY page"
+                CNPrefCustom.BeginTrans()
+                bInTrans = True
                 rsAdo.Open(strsql, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             Else
                 CloseDBPrefCustom()
@@ -103,9 +106,8 @@ Partial Public Class frmKakuninSofuH25
                     If iEmptyData = True Then
                         rsAdo.AddNew()
                     End If
-                    ' Each Update call with a field and value writes that field at once. No
-                    ' transaction wraps these calls, so rows changed before an exception keep
-                    ' their changes.
+                    ' Each Update call with a field and value writes that field at once. A
+                    ' transaction wraps these calls, so an exception rolls back every change.
                     rsAdo.Update("disabled", 0)
 
                     rsAdo.Update("CustomerID", CustID)
@@ -118,6 +120,9 @@ Partial Public Class frmKakuninSofuH25
                         rsAdo.Update("DataFileID_KY", dMaxDataFileID)
                         rsAdo.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        rsAdo.Close()
+                        CNPrefCustom.RollbackTrans()
+                        bInTrans = False
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         'マウスカーソルをビジー状態から元へ復帰
@@ -198,6 +203,8 @@ Partial Public Class frmKakuninSofuH25
             End If
 
             rsAdo.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
 
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
@@ -208,6 +215,16 @@ Partial Public Class frmKakuninSofuH25
             SaveShuEigyoshoData = True
 
         Catch ex As Exception
+            If bInTrans Then
+                Try
+                    If rsAdo IsNot Nothing AndAlso rsAdo.State <> ObjectStateEnum.adStateClosed Then rsAdo.CancelUpdate()
+                Catch
+                End Try
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             'マウスカーソルをビジー状態から元へ復帰
