@@ -36,12 +36,14 @@ Partial Public Class frmKakuninSofuH25
     '****************************************
     Private Sub frmKakuninSofuH25_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        Dim fWait As frmWait = Nothing
+
         Try
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             'データ読込中メッセージフォーム表示
-            Dim fWait As New frmWait
+            fWait = New frmWait
 
             With fWait
                 .StartPosition = FormStartPosition.CenterScreen
@@ -191,6 +193,11 @@ Partial Public Class frmKakuninSofuH25
 
         Catch ex As Exception
             bLoad = False
+            If fWait IsNot Nothing Then
+                fWait.Close()
+                fWait.Dispose()
+            End If
+            MessageBox.Show("データの読み込み中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
