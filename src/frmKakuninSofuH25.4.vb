@@ -851,6 +851,9 @@ Partial Public Class frmKakuninSofuH25
                     TmpStr = .Items(iDstIndex)
                     .Items(iDstIndex) = .Items(iIndex)
                     .Items(iIndex) = TmpStr
+                    ' The sheet already belongs to the moved record, now at iDstIndex, so the
+                    ' selection change must not save it back into iIndex.
+                    iEditingIndex = iDstIndex
                     .SelectedIndex = iDstIndex
                 End If
             End With
