@@ -328,7 +328,7 @@ Partial Public Class frmKakuninSofuH25
             Dim Ans As DialogResult
             Ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
                                     "印刷前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ans = DialogResult.Yes Then
                 ' If the save fails, printing stops rather than printing data that was not saved.
                 If Me.SaveData() = False Then
@@ -427,7 +427,9 @@ Partial Public Class frmKakuninSofuH25
         ElseIf TypeOf splContBase.ActiveControl Is System.Windows.Forms.ComboBox Then
             Dim tmpCombo As System.Windows.Forms.ComboBox
             tmpCombo = DirectCast(splContBase.ActiveControl, System.Windows.Forms.ComboBox)
-            Call System.Windows.Forms.Clipboard.SetText(tmpCombo.SelectedText)
+            If Len(tmpCombo.SelectedText) > 0 Then
+                Call System.Windows.Forms.Clipboard.SetText(tmpCombo.SelectedText)
+            End If
         End If
     End Sub
 
