@@ -331,7 +331,7 @@ Partial Public Class frmKakuninSofuH26
                     dgvEigyousyoData(2, iSelTopRow).Value = "営業所"
                 Next
 
-                .CurrentCell = .Item(.CurrentCell.ColumnIndex, .CurrentCell.RowIndex - iSelRowNum)
+                .CurrentCell = .Item(.CurrentCell.ColumnIndex, Math.Max(0, .CurrentCell.RowIndex - iSelRowNum))
 
             End With
             bEdit = True
@@ -437,6 +437,7 @@ Partial Public Class frmKakuninSofuH26
                     Exit Try
                 Else
                     dgvEigyousyoData.Rows.RemoveAt(i)
+                    bEdit = True
                 End If
             Next
 
