@@ -187,6 +187,7 @@ Partial Public Class frmKanriJukoMeibo
         Dim dblDataFileID As Double
         Dim ret As DialogResult
         Dim rs As Recordset
+        Dim bTrans As Boolean = False
         Dim strSQL As String
 
         Try
@@ -223,6 +224,8 @@ Partial Public Class frmKanriJukoMeibo
                 Cursor.Current = Cursors.Default
                 Return False
             End If
+            CNPrefCustom.BeginTrans()
+            bTrans = True
             intCount = 0
             bNew = False
             If Not rs.BOF And Not rs.EOF Then
@@ -262,6 +265,7 @@ Partial Public Class frmKanriJukoMeibo
                             rs.Update("DataFileID_KY", dblDataFileID)
                             rs.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -371,11 +375,19 @@ Partial Public Class frmKanriJukoMeibo
                 End With
             End If
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
             Return True
         Catch ex As Exception
+            If bTrans Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
