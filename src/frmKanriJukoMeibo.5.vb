@@ -94,7 +94,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 0
                                                 '新規
                                                 If Not IsDBNull(rs.Fields(tFld_Print).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_Print).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_Print).Value) Then
                                                         If CInt(rs.Fields(tFld_Print).Value) = 1 Then
                                                             .Value = True
                                                         Else
@@ -113,7 +113,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 2
                                                 '新規・再
                                                 If Not IsDBNull(rs.Fields(tFld_ShinkiKeisai).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_ShinkiKeisai).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_ShinkiKeisai).Value) Then
                                                         If CInt(rs.Fields(tFld_ShinkiKeisai).Value) = 1 Then
                                                             .Value = True
                                                         Else
@@ -153,7 +153,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 8
                                                 '講習
                                                 If Not IsDBNull(rs.Fields(tFld_KoshuJuko0).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_KoshuJuko0).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_KoshuJuko0).Value) Then
                                                         ' Only course values 1 and 2 are shown. Any other
                                                         ' number leaves the cell blank so the row carries no
                                                         ' course entry.
@@ -181,7 +181,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 11
                                                 '講習
                                                 If Not IsDBNull(rs.Fields(tFld_KoshuJuko1).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_KoshuJuko1).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_KoshuJuko1).Value) Then
                                                         If (CInt(rs.Fields(tFld_KoshuJuko1).Value) > 0) AndAlso (CInt(rs.Fields(tFld_KoshuJuko1).Value) <= 2) Then
                                                             .Value = CStr(rs.Fields(tFld_KoshuJuko1).Value)
                                                         Else
@@ -348,6 +348,7 @@ Partial Public Class frmKanriJukoMeibo
                     End If
                 End With
             Next
+            CalcAllAge = True
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
