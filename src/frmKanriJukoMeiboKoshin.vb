@@ -1,7 +1,7 @@
 Public Class frmKanriJukoMeiboKoshin
 
     ' 処理結果
-    Private Result As Integer
+    Private Result As Integer = 2
 
     Public Sub New()
         Call InitializeComponent()
@@ -17,7 +17,7 @@ Public Class frmKanriJukoMeiboKoshin
     Public ReadOnly Property GetFormResult() As Integer
         Get
             ' 0 means replace, 1 means do not replace, 2 means check later. Closing from the title
-            ' bar leaves the default 0, the same value as replace.
+            ' bar leaves the default 2, the same value as check later.
             GetFormResult = Me.Result
         End Get
     End Property
