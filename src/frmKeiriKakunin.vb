@@ -115,12 +115,13 @@ Public Class frmKeiriKakunin
         If bEdit = True Then
             'データの保存確認
             vDlgReply = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            ' After Yes, a failed save only shows a message and the form still closes. No closes
+            ' After Yes, a failed save shows a message and the form stays open. No closes
             ' without saving.
             If vDlgReply = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
                 If SaveKeiriKakuninData() = False Then
                     MessageBox.Show("データを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    e.Cancel = True    'フォームのクローズを中止する
                 End If
             ElseIf vDlgReply = System.Windows.Forms.DialogResult.Cancel Then
                 'キャンセル
