@@ -2016,7 +2016,7 @@ Public Class frmKeishinChosho
                 If .CurrentCell Is Nothing Then
                 Else
                     For ir = .CurrentCell.RowIndex + iTan To 1 Step -1
-                        If dgv(.CurrentCell.ColumnIndex, ir - 1).Style.BackColor.Equals(System.Drawing.SystemColors.AppWorkspace) = False Then
+                        If IsHeaderRow(ir - 1) = False Then
                             .CurrentCell = dgv(sColCheckName, ir)
                             Exit For
                         End If
@@ -2044,7 +2044,7 @@ Public Class frmKeishinChosho
                 If .CurrentCell Is Nothing Then
                 Else
                     For ir = .CurrentCell.RowIndex + iTan To .Rows.Count - 2
-                        If dgv(.CurrentCell.ColumnIndex, ir + 1).Style.BackColor.Equals(System.Drawing.SystemColors.AppWorkspace) = False Then
+                        If IsHeaderRow(ir + 1) = False Then
                             .CurrentCell = dgv(sColCheckName, ir)
                             Exit For
                         End If
@@ -2056,6 +2056,10 @@ Public Class frmKeishinChosho
         End Try
 
     End Sub
+
+    Private Function IsHeaderRow(ByVal iRow As Integer) As Boolean
+        Return iRow = 0 OrElse iRow = 5 OrElse (ReCheck = True AndAlso iRow = rNum_SaiseiKigyo) OrElse (ReCheck = False AndAlso iRow = 32)
+    End Function
 
     Private Sub dgvDelete()
 
@@ -2074,6 +2078,7 @@ Public Class frmKeishinChosho
                     sColName = dgvKeishinChoshoData.Columns(dgvcell.ColumnIndex).Name
                     If sColName = sColCheck Then
                         dgvcell.Value = 0
+                        bEdit = True
                     End If
                 End If
             Next
