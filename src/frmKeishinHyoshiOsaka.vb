@@ -71,7 +71,7 @@ Public Class frmKeishinHyoshiOsaka
                                         MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
 
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
