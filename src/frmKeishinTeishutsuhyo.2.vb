@@ -322,14 +322,14 @@ Partial Public Class frmKeishinTeishutsuhyo
             With txt
                 If .Name = txtPmtYear.Name Then
                     '年度
-                    If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 99 Then
+                    If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 99 Then
                         .Text = ""
                     Else
                         .Text = CInt(.Text).ToString("00")
                     End If
                 ElseIf .Name = txtPmtNo.Name Then
                     '整理番号
-                    If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                    If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                         .Text = ""
                     Else
                         .Text = CInt(.Text).ToString("000000")
