@@ -432,7 +432,7 @@ Partial Public Class frmKeishinTeishutsuhyo
         '編集されていれば保存するか聞く
         If bEdit Then
             Dim ret As System.Windows.Forms.DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' If the save returns False, printing stops, so a failed save never leads to a
                 ' printout of unsaved values.
@@ -457,7 +457,7 @@ Partial Public Class frmKeishinTeishutsuhyo
         '編集されていれば保存するか聞く
         If bEdit Then
             Dim ret As System.Windows.Forms.DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then
