@@ -535,6 +535,7 @@ Partial Public Class frmKeishinTeishutsuhyo
             End If
 
         Catch ex As Exception
+        Finally
             'カーソルを元に戻す
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         End Try
