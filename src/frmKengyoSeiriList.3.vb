@@ -281,7 +281,7 @@ Partial Public Class frmKengyoSeiriList
                     clipRect2 = New Rectangle(e.CellBounds.X - e.CellBounds.Width, e.CellBounds.Y + 1, _
                                              e.CellBounds.Width * 2 - 1, CInt(e.CellBounds.Height / 2 - 2))
                     e.Graphics.FillRectangle(headBrush, clipRect2)
-                    g.DrawLine(Pens.Black, e.CellBounds.X - e.CellBounds.Width, CInt(e.CellBounds.Height / 2 - 2) + 1, e.CellBounds.X + e.CellBounds.Width * 2 - 1, CInt(e.CellBounds.Height / 2 - 2) + 1)
+                    g.DrawLine(Pens.Black, e.CellBounds.X - e.CellBounds.Width, CInt(e.CellBounds.Height / 2 - 2) + 1, e.CellBounds.X + e.CellBounds.Width - 1, CInt(e.CellBounds.Height / 2 - 2) + 1)
                     If Len(txt) > 0 Then
                         TextRenderer.DrawText(e.Graphics, _
                             txt, _
@@ -352,6 +352,7 @@ Partial Public Class frmKengyoSeiriList
                         txt = ""
                     End If
                     e.Graphics.FillRectangle(csBrush, clipRect)
+                    csBrush.Dispose()
                     If Len(txt) > 0 Then
                         TextRenderer.DrawText(e.Graphics, _
                             txt, _
