@@ -116,9 +116,10 @@ Partial Public Class frmKengyoSeiriList
             End With
             Cursor.Current = Cursors.Default
         Catch ex As Exception
-            ' Any failure, including a CLng overflow, only resets the cursor. Cells already
-            ' written stay and nothing is reported.
+            ' Any failure, including a CLng overflow, resets the cursor and is reported. Cells
+            ' already written stay.
             Cursor.Current = Cursors.Default
+            MessageBox.Show("貼付け処理中にエラーが発生しました。" & vbCrLf & ex.Message, "貼付け", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region
@@ -180,10 +181,10 @@ Partial Public Class frmKengyoSeiriList
 
             '*---費用区分の自動集計------------------------
             For Each cell As DataGridViewCell In dgv.SelectedCells
-                ' The column test reads CurrentCell, not the loop's cell, so one check decides for
-                ' every selected cell. The sums run once per selected cell, so a row with three
-                ' selected cells is summed three times.
-                If dgv.Name = dgvHiyoKubunData.Name And dgv.CurrentCell.ColumnIndex <> 0 Then
+                ' The Hiyo column test reads the loop's cell. The other tests read CurrentCell, so
+                ' one check decides for every selected cell. The sums run once per selected cell, so
+                ' a row with three selected cells is summed three times.
+                If dgv.Name = dgvHiyoKubunData.Name And cell.ColumnIndex <> 0 Then
                     AutoSum_Hiyo(cell.RowIndex)
                 End If
 
