@@ -433,7 +433,9 @@ Partial Class frmKengyoSeiriList
                                                     End If
                                                 Case CStr(2)
                                                     '関連工事科目を設定
-                                                    objdgvCell.Value = CStr(.Fields(tFld_KankoKamoku).Value)
+                                                    If Not IsDBNull(.Fields(tFld_KankoKamoku).Value) Then
+                                                        objdgvCell.Value = CStr(.Fields(tFld_KankoKamoku).Value)
+                                                    End If
                                                 Case CStr(3)
                                                     '関連工事費金額を設定
                                                     If Not IsDBNull(.Fields(tFld_KankoKingaku).Value) Then
@@ -499,7 +501,7 @@ Partial Class frmKengyoSeiriList
                 End If
             End If
             Cursor.Current = Cursors.Default
-            Return Result
+            Return Result AndAlso chkSts
 
         Catch ex As Exception
             '一覧表の初期設定
