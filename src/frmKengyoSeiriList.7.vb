@@ -20,6 +20,7 @@ Partial Public Class frmKengyoSeiriList
         Dim msgBtn As DialogResult
         Dim rs As ADODB.Recordset
         Dim sSqlcmd As String
+        Dim bTrans As Boolean = False
 
         Try
             bErr_Decmeber = False
@@ -66,6 +67,8 @@ Partial Public Class frmKengyoSeiriList
                 ' SQL文
                 sSqlcmd = "SELECT * FROM t19_KENGYOSEIRILIST_SUB_GENKA" & MakeWHERESection(DataFileIDStr) & " ORDER BY vno"
                 rs.Open(sSqlcmd, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+                CNPrefCustom.BeginTrans()
+                bTrans = True
             Else
                 Call CloseDBPrefCustom()
                 UnLockPrefCustomMDB()
@@ -215,6 +218,8 @@ Partial Public Class frmKengyoSeiriList
             End If
 
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
 
             Call CloseDBPrefCustom()
             UnLockPrefCustomMDB()
@@ -233,8 +238,14 @@ Partial Public Class frmKengyoSeiriList
             SaveKengyoSeiriListGenka = True
 
         Catch ex As Exception
-            ' Any exception closes the connection, releases the lock and returns False without
-            ' showing a message.
+            ' Any exception undoes the pending writes, closes the connection, releases the lock
+            ' and returns False. SaveData reports the failure.
+            If bTrans = True Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             Call CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
