@@ -80,9 +80,13 @@ Public Class frmKessanHenkoOsaka
             chkKessan.Select()
             bLoad = False
         Catch ex As Exception
-            ' Any exception during load is dropped silently. Clearing bLoad still lets later edits
-            ' be tracked.
+            ' Any exception during load shows the load message and closes the form without
+            ' saving, so its defaults never replace the stored record.
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", _
+                            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             bLoad = False
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
@@ -90,7 +94,7 @@ Public Class frmKessanHenkoOsaka
     '   フォームのクローズ時
     '----------------------------------------------------------------------
     Private Sub frmKessanHenkoOsaka_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' Yes saves and No closes without saving. Only Cancel keeps the form open.
+        ' Yes saves and No closes without saving. Only Cancel or a failed save keeps the form open.
         If bEdit = True Then
             'データ編集が行われていれば保存確認を行う
             Dim ret As DialogResult
@@ -98,7 +102,9 @@ Public Class frmKessanHenkoOsaka
                                     MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 'データ保存
-                SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf ret = Windows.Forms.DialogResult.Cancel Then
                 'キャンセル
                 e.Cancel = True
