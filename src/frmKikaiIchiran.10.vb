@@ -154,9 +154,10 @@ Partial Public Class frmKikaiIchiran
                     CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
 
                 Else
-                    ' Cleared so the dialog does not pick up a year-month style left by an earlier
-                    ' double-click. YearStyle is left as it is.
+                    ' Cleared so the dialog does not pick up a year-month or year style left by an
+                    ' earlier double-click.
                     YearMonthStyle = False
+                    YearStyle = False
                     ' For these customers, column 9 takes a period from SelectDatePeriod rather
                     ' than a single date.
                     If dgv.Columns(e.ColumnIndex).Name = "9" And (PrefCode = 40 Or _
@@ -726,6 +727,7 @@ Partial Public Class frmKikaiIchiran
                 ElseIf PrefCode = 9 Then
                     '購入先名を参照不可にする
                     dgv("18", RowIndex).Style.BackColor = System.Drawing.SystemColors.AppWorkspace
+                    dgv("18", RowIndex).Value = ""
                     '購入金額を参照不可にする
                     dgv("34", RowIndex).Style.BackColor = System.Drawing.SystemColors.AppWorkspace
                     dgv("34", RowIndex).Value = 0
