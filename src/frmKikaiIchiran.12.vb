@@ -357,7 +357,7 @@ Partial Public Class frmKikaiIchiran
                             dgv.Item("46", RowIndex).Style.BackColor = SystemColors.AppWorkspace
                             dgv.Item("47", RowIndex).Style.BackColor = SystemColors.AppWorkspace
                             dgv.Item("55", RowIndex).Style.BackColor = SystemColors.AppWorkspace
-                            dgv.Item("55", RowIndex).ReadOnly = False
+                            dgv.Item("55", RowIndex).ReadOnly = True
                         Case 33
                             dgv.Item("13", RowIndex).Style.BackColor = SystemColors.AppWorkspace
                             dgv.Item("12", RowIndex).Style.BackColor = SystemColors.AppWorkspace
