@@ -76,63 +76,63 @@ Partial Public Class frmKikaiIchiran
                     ' The flag is "1" for year-month style and "3" for year-only style, but only
                     ' when the cell has text. YearMonthStyle wins when both are set. An empty
                     ' cell, or neither style set, gives "2".
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("38", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("38", RowIndex).Value = "3"
                     Else
                         dgv.Item("38", RowIndex).Value = "2"
                     End If
 
                 Case "7"
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("39", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("39", RowIndex).Value = "3"
                     Else
                         dgv.Item("39", RowIndex).Value = "2"
                     End If
 
                 Case "8"
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("40", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("40", RowIndex).Value = "3"
                     Else
                         dgv.Item("40", RowIndex).Value = "2"
                     End If
 
                 Case "9"
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("41", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("41", RowIndex).Value = "3"
                     Else
                         dgv.Item("41", RowIndex).Value = "2"
                     End If
 
                 Case "14"
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("42", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("42", RowIndex).Value = "3"
                     Else
                         dgv.Item("42", RowIndex).Value = "2"
                     End If
 
                 Case "50"
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("52", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("52", RowIndex).Value = "3"
                     Else
                         dgv.Item("52", RowIndex).Value = "2"
                     End If
 
                 Case "51"
-                    If YearMonthStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    If YearMonthStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("53", RowIndex).Value = "1"
-                    ElseIf YearStyle AndAlso Len(CStr(CheckDate.Value)) > 0 Then
+                    ElseIf YearStyle AndAlso Len(Convert.ToString(CheckDate.Value)) > 0 Then
                         dgv.Item("53", RowIndex).Value = "3"
                     Else
                         dgv.Item("53", RowIndex).Value = "2"
