@@ -382,6 +382,7 @@ Partial Public Class frmKikaiIchiran
 			End If
 			bEdit = True
 		Catch ex As Exception
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 		End Try
 	End Sub
 
