@@ -711,7 +711,7 @@ Partial Public Class frmKikaiIchiran
                                         ' LF), whatever type the cell value has.
                                         If Not .Value Is Nothing Then
                                             If .Value.ToString.IndexOf(ControlChars.Lf) >= 0 Then
-                                                .Value = Replace(.Value.ToString, vbLf, vbNewLine)
+                                                .Value = Replace(Replace(.Value.ToString, vbCrLf, vbLf), vbLf, vbNewLine)
                                             End If
                                         End If
                                     End With
