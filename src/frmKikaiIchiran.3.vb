@@ -183,7 +183,7 @@ Partial Public Class frmKikaiIchiran
             nRetCode = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                        MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then e.Cancel = True
             ElseIf nRetCode = DialogResult.Cancel Then
                 ' Cancel keeps the form open with the edits intact.
                 e.Cancel = True
