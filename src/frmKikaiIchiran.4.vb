@@ -458,6 +458,7 @@ Partial Public Class frmKikaiIchiran
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return String.Empty
         End Try
 
