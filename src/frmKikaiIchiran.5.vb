@@ -107,9 +107,11 @@ Partial Public Class frmKikaiIchiran
                             ' Drops the opening quote and anything before it; the next step cuts
                             ' at the last quote. Example: a quoted cell holding A, LF, B becomes A
                             ' CRLF B.
-                            sCheck = Microsoft.VisualBasic.Right(sCheck, Len(sCheck) - sCheck.IndexOf(Chr(34)) - 1)
-                            sCheck = Microsoft.VisualBasic.Left(sCheck, sCheck.LastIndexOf(Chr(34)))
-                            sCheck = Replace(sCheck, Chr(34) & Chr(34), Chr(34)) 'セル中の`"`を解除
+                            If sCheck.IndexOf(Chr(34)) >= 0 AndAlso sCheck.LastIndexOf(Chr(34)) > sCheck.IndexOf(Chr(34)) Then
+                                sCheck = Microsoft.VisualBasic.Right(sCheck, Len(sCheck) - sCheck.IndexOf(Chr(34)) - 1)
+                                sCheck = Microsoft.VisualBasic.Left(sCheck, sCheck.LastIndexOf(Chr(34)))
+                                sCheck = Replace(sCheck, Chr(34) & Chr(34), Chr(34)) 'セル中の`"`を解除
+                            End If
                         End If
 
                         '複数行入力は1回分だけに制限する
@@ -539,9 +541,12 @@ Partial Public Class frmKikaiIchiran
             Cursor.Current = Cursors.Default
 
         Catch ex As Exception
-            ' Any failure ends the paste here. Cells already written stay, but the row re-check
-            ' and EndEdit are skipped and only the cursor is restored.
+            ' Any failure ends the paste here. Cells already written stay; the rows are re-checked,
+            ' the edit is ended and the error is shown.
             Cursor.Current = Cursors.Default
+            Call CheckRowStateAll()
+            Me.dgvKikaiIchiranData.EndEdit()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
