@@ -232,11 +232,7 @@ Partial Public Class frmKikaiIchiran
         ' Enter and Tab are excluded so leaving a cell does not count as typing into it. bKeyPress
         ' is only ever set here, never cleared.
         If e.KeyChar <> ControlChars.Cr And _
-        e.KeyChar <> ControlChars.Tab And _
-        e.KeyChar <> Chr(39) And _
-        e.KeyChar <> Chr(37) And _
-        e.KeyChar <> Chr(38) And _
-        e.KeyChar <> Chr(40) Then
+        e.KeyChar <> ControlChars.Tab Then
 
             '文字が入力された時にのみbKeyPressに記録する
             'KeyCode ではわからない半角全角があるので、ここで判定しないと最新の文字が取得されない
