@@ -126,11 +126,11 @@ Public Class frmKyokaHyoshiHyogo
 
 	Private Sub frmKyokaHyoshiHyogo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 		If bEdit Then
-			' Yes saves and then closes, No discards, and Cancel keeps the form open. The close
-			' goes ahead whatever SaveData returns.
+			' Yes saves and then closes, No discards, and Cancel keeps the form open. If the
+			' save fails, the form stays open.
 			Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 				Case DialogResult.Yes
-					Call SaveData()
+					If Not SaveData() Then e.Cancel = True
 				Case DialogResult.Cancel
 					e.Cancel = True
 				Case Else
