@@ -129,6 +129,8 @@ Partial Public Class frmKyokaHyoshiOsaka
             ' An exception anywhere above skips the remaining setup, such as the Tag assignment
             ' and focus. This line still turns edit tracking back on, and bEdit stays False.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
