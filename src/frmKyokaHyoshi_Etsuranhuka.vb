@@ -190,12 +190,12 @@ Public Class frmKyokaHyoshi_Etsuranhuka
         If bEdit = True Then
 
             Dim Ret As System.Windows.Forms.DialogResult
-            ' Yes saves and then closes, No closes and discards the edits, and only Cancel keeps
-            ' the form open.
+            ' Yes saves and then closes, No closes and discards the edits, and Cancel or a failed
+            ' save keeps the form open.
             Ret = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ret = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Ret = System.Windows.Forms.DialogResult.Cancel Then
                 ' Cancelling the close leaves bEdit True, so the next close asks again.
                 e.Cancel = True
