@@ -223,6 +223,8 @@ Partial Public Class frmKyokaKakuninShomei
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & vbCrLf & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
