@@ -134,6 +134,11 @@ Partial Public Class frmKyokaKakuninShomei
 
             NextPage = CurrentMaxPage
             nextflag = False
+
+            dgvKyokaGyoshuData.EndEdit()
+            '表示中のページのデータをレコードバッファに保存する
+            SaveCurrentPageData()
+
             With KyokaKakuninShomeiPageRec(CurrentPage - 1)
                 iCheck = .iKakuninShomei
                 iNum = .iNeedNum
@@ -141,10 +146,6 @@ Partial Public Class frmKyokaKakuninShomei
                 sApfName = .sKyokaApfName
                 sCompAdd = .sKyokaAddress
             End With
-
-            dgvKyokaGyoshuData.EndEdit()
-            '表示中のページのデータをレコードバッファに保存する
-            SaveCurrentPageData()
 
             Cursor.Current = Cursors.WaitCursor
             'ページ分割が発生するかどうか
