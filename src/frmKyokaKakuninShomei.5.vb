@@ -32,8 +32,8 @@ Partial Public Class frmKyokaKakuninShomei
             ' array must already hold at least CurrentPage entries.
             With KyokaKakuninShomeiPageRec(CurrentPage - 1)
                 ' Combo items must be DictionaryEntry values, and only their Value is stored. Any
-                ' exception here or below is caught at the end, and the fields not yet written
-                ' keep their previous values.
+                ' exception here or below resets the cursor and is passed on to the caller, and the
+                ' fields not yet written keep their previous values.
                 .iKakuninShomei = CType(cboKakuninShomei.SelectedItem, DictionaryEntry).Value
 
                 ' A blank or non-numeric entry becomes 1 copy. A decimal such as "2.5" is rounded
@@ -211,6 +211,7 @@ Partial Public Class frmKyokaKakuninShomei
 
         Catch ex As Exception
             Windows.Forms.Cursor.Current = Cursors.Default
+            Throw
 
         End Try
 

@@ -425,7 +425,12 @@ Partial Public Class frmKyokaKakuninShomei
         Dim blnResult As Boolean = True
 
         ' Copies the visible page's edits into the page records first, or they would not be saved.
-        SaveCurrentPageData()
+        Try
+            SaveCurrentPageData()
+        Catch ex As Exception
+            MessageBox.Show("データを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End Try
 
         '作成書類テーブルへ確定データを登録
         If Not SaveMakePaperData() Then
