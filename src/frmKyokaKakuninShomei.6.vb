@@ -101,18 +101,17 @@ Partial Public Class frmKyokaKakuninShomei
                                 Case CStr(colKyokaGyoshu.PmtType)
                                     '業種許可種類：一般、特定、一般特定
                                     sTmp = KyokaKakuninShomeiPageRec(CurrentPage - 1).KyokaGyoshuData(iRow).sPmtType
-                                    ' The tests run in order and the first match wins. Any text
+                                    ' The tests run in order and the first match wins. Text
+                                    ' containing both 般 and 特 becomes 般特; otherwise any text
                                     ' containing 一般 becomes 般, and any text containing 特定 becomes
-                                    ' 特. The 般特 branch is reached only by text that matches
-                                    ' neither, such as 般特 itself. Unrecognised or empty text gives
-                                    ' an empty cell.
+                                    ' 特. Unrecognised or empty text gives an empty cell.
                                     If Len(sTmp) > 0 Then
-                                        If sTmp = "般" OrElse sTmp.IndexOf("一般") >= 0 Then
+                                        If sTmp = "般特" OrElse sTmp.IndexOf("般") >= 0 And sTmp.IndexOf("特") >= 0 Then
+                                            .Value = "般特"
+                                        ElseIf sTmp = "般" OrElse sTmp.IndexOf("一般") >= 0 Then
                                             .Value = "般"
                                         ElseIf sTmp = "特" OrElse sTmp.IndexOf("特定") >= 0 Then
                                             .Value = "特"
-                                        ElseIf sTmp = "般特" OrElse sTmp.IndexOf("般") >= 0 And sTmp.IndexOf("特") >= 0 Then
-                                            .Value = "般特"
                                         Else
                                             .Value = ""
                                         End If
