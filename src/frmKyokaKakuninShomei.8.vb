@@ -145,7 +145,7 @@ TRYNEXT2:
                 End If
                 With KyokaKakuninShomeiPageRec(ii).KyokaGyoshuData(i)
                     If IsDBNull(oRs.Fields(tFld_MinCode).Value) = False Then
-                        If IsNumeric(IsDBNull(oRs.Fields(tFld_MinCode).Value)) = True Then
+                        If IsNumeric(oRs.Fields(tFld_MinCode).Value) = True Then
                             .iMinCode = oRs.Fields(tFld_MinCode).Value
                         End If
                     End If
