@@ -74,9 +74,12 @@ Partial Public Class frmKyokaShomeiHyogo
             bLoad = False
 
         Catch ex As Exception          'エラーの場合
-            ' Any exception during loading is swallowed. bLoad is still reset, so edits the user
-            ' makes afterwards mark the form as edited. bEdit stays False.
+            ' Any exception during loading is reported to the user and the form closes, so the
+            ' half-loaded data cannot be saved over the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　" & ControlChars.CrLf & ex.Message, _
+                            "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.Close()
         End Try
 
     End Sub
@@ -88,7 +91,9 @@ Partial Public Class frmKyokaShomeiHyogo
                                                          "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgrtn = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存処理
-                SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf dlgrtn = System.Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
