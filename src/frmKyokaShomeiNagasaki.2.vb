@@ -91,7 +91,7 @@ Partial Public Class frmKyokaShomeiNagasaki
 
 
     ''' <summary>
-    ''' If the answer is Yes, the form closes whatever SaveData returns. No closes without saving.
+    ''' If the answer is Yes and SaveData fails, the close is cancelled. No closes without saving.
     ''' </summary>
     Private Sub frmKyokaShomeiNagasaki_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Result As System.Windows.Forms.DialogResult
@@ -100,7 +100,7 @@ Partial Public Class frmKyokaShomeiNagasaki
             Result = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If Result = System.Windows.Forms.DialogResult.Yes Then  'データを保存する
-                Call SaveData()
+                If SaveData() = False Then eventArgs.Cancel = True
 
             ElseIf Result = System.Windows.Forms.DialogResult.Cancel Then  'フォームのクローズをキャンセル
                 eventArgs.Cancel = True
@@ -606,6 +606,7 @@ Partial Public Class frmKyokaShomeiNagasaki
     Private Sub LoadPermitDateRec()
         Dim I As Integer
         Dim MinDate As Date
+        Dim sPmtDate As String
 
         Try
 
@@ -641,6 +642,7 @@ Partial Public Class frmKyokaShomeiNagasaki
             txtSuido.Text = ""
             txtShobo.Text = ""
             txtSeiso.Text = ""
+            sPmtDate = txtPmtDate.Text
             txtPmtDate.Text = ""
 
             ' Date.MaxValue marks that no usable date has been seen yet. If it survives the loop,
@@ -795,11 +797,12 @@ Partial Public Class frmKyokaShomeiNagasaki
                     End If
                 End If
             Next I
-            ' During load, if history filled no trade, leave before txtPmtDate and bEdit are
+            ' During load, if history filled no trade, restore txtPmtDate and leave before bEdit is
             ' touched. Load can then fall back to LoadKyo_RecGyoshu without the form counting as
             ' edited.
             If bLoad = True Then
                 If CheckInputKyokaGyoshu() = False Then
+                    txtPmtDate.Text = sPmtDate
                     Exit Sub
                 End If
             End If

@@ -9,6 +9,8 @@ Partial Public Class frmKyokaShomeiNagasaki
     ''' 12. Only the values 1 and 2 are shown; any other value leaves the box blank.
     ''' </summary>
     Private Sub LoadKyo_RecGyoshu()
+        Dim sPmtDate As String
+
         Try
             Cursor.Current = Cursors.WaitCursor
 
@@ -42,6 +44,7 @@ Partial Public Class frmKyokaShomeiNagasaki
             Me.txtSeiso.Text = ""
 
             ' Only the payment date box is cleared here; txtSubmitDate keeps its text.
+            sPmtDate = Me.txtPmtDate.Text
             Me.txtPmtDate.Text = "" '20100910
             If Kyo_Rec.Kyo(1, 0) = 1 Then Me.txtDoboku.Text = "1"                       '01．土木工事業
             If Kyo_Rec.Kyo(1, 0) = 2 Then Me.txtDoboku.Text = "2"                       '01．土木工事業 特定
@@ -100,10 +103,11 @@ Partial Public Class frmKyokaShomeiNagasaki
             If Kyo_Rec.Kyo(1, 27) = 1 Then Me.txtSeiso.Text = "1"
             If Kyo_Rec.Kyo(1, 27) = 2 Then Me.txtSeiso.Text = "2"
 
-            ' When bLoad is True and CheckInputKyokaGyoshu returns False, the method leaves here
-            ' and bEdit keeps its previous value.
+            ' When bLoad is True and CheckInputKyokaGyoshu returns False, the method restores
+            ' txtPmtDate and leaves here, and bEdit keeps its previous value.
             If bLoad = True Then
                 If CheckInputKyokaGyoshu() = False Then
+                    Me.txtPmtDate.Text = sPmtDate
                     Exit Sub
                 End If
             End If
