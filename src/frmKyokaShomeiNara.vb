@@ -100,7 +100,7 @@ Public Class frmKyokaShomeiNara
             ' Yes saves before closing, and No closes without saving. Cancel, set just below,
             ' keeps the form open.
             If ret = DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ret = DialogResult.Cancel Then
                 e.Cancel = True
             End If
