@@ -95,7 +95,9 @@ Public Class frmKyokaShomeiTokyo
             Dim ret As DialogResult
             ret = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
