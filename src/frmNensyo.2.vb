@@ -56,7 +56,10 @@ Partial Public Class frmNensyo
             Ans = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' No closes without saving, and Cancel keeps the form open.
             If Ans = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
             ElseIf Ans = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
                 Exit Sub
