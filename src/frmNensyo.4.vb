@@ -175,9 +175,9 @@ Partial Public Class frmNensyo
                     strName = Trim$(strName)
 
                     For intRow = 0 To dgvNensyoData.RowCount - 1
-                        ' The trimmed register name is compared with the COL_NO cell of each
+                        ' The trimmed register name is compared with the COL_NAME cell of each
                         ' existing row. Only the first match is used.
-                        If strName = CStr(dgvNensyoData.Item(COL_NO, intRow).Value) Then
+                        If strName = CStr(dgvNensyoData.Item(COL_NAME, intRow).Value) Then
                             intmax = intRow
                             Exit For
                         End If
@@ -219,6 +219,7 @@ Partial Public Class frmNensyo
 
 
         Catch ex As Exception
+            MessageBox.Show("職員名簿の参照中にエラーが発生しました。　" & vbCrLf & ex.Message, "職員名簿参照", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -245,7 +246,7 @@ Partial Public Class frmNensyo
                         Case COL_ISSUE
                             ' 行がある? なし?
                             If Not dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value Is Nothing Then
-                                If CInt(dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value) = 1 Then
+                                If IsNumeric(dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value) AndAlso CInt(dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value) = 1 Then
                                     bInputData = True
                                     Exit For
                                 End If
