@@ -57,7 +57,7 @@ Public Class frmSelectShokuin
                 Next
             Else
                 For int1 = 0 To chkLstShokuin.Items.Count - 1
-                    If ShokuinDataRec(int1).bTarget Then
+                    If ShokuinDataRec(CInt(CType(chkLstShokuin.Items(int1), DictionaryEntry).Value)).bTarget Then
                         chkLstShokuin.SetItemChecked(int1, True)
                     End If
                 Next
