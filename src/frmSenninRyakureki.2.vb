@@ -112,6 +112,7 @@ Partial Public Class frmSenninRyakureki
             ' On any failure the flag is cleared anyway, so later edits and resizes are not
             ' blocked.
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
