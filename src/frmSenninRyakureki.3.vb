@@ -374,14 +374,16 @@ ErrorHandler:
           End If
           Node = Nodes(c).ToString
 
-          ' A field holding LF is taken as a quoted cell written by dgvGetClipboard. LF goes back
-          ' to CRLF, the text outside the outer quotes is dropped and doubled quotes are undone.
+          ' In a field holding LF, LF goes back to CRLF. When the field is quoted, as written by
+          ' dgvGetClipboard, the text outside the outer quotes is dropped and doubled quotes are undone.
           ' For example "B" LF "C" in quotes becomes B CRLF C.
           If Node.IndexOf(Chr(10)) >= 0 Then
             Node = Replace(Node, Chr(10), vbCrLf)
-            Node = VB.Right(Node, Len(Node) - Node.IndexOf(Chr(34)) - 1)
-            Node = VB.Left(Node, Node.LastIndexOf(Chr(34)))
-            Node = Replace(Node, Chr(34) & Chr(34), Chr(34))
+            If Node.IndexOf(Chr(34)) < Node.LastIndexOf(Chr(34)) Then
+              Node = VB.Right(Node, Len(Node) - Node.IndexOf(Chr(34)) - 1)
+              Node = VB.Left(Node, Node.LastIndexOf(Chr(34)))
+              Node = Replace(Node, Chr(34) & Chr(34), Chr(34))
+            End If
           End If
 
           '0.9.2.E
