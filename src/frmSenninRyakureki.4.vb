@@ -101,8 +101,8 @@ Partial Class frmSenninRyakureki
             If bCurPageLast = True Then
                 CurrentMaxPage = CurrentMaxPage + 1
                 ' With an upper bound of CurrentMaxPage the array holds CurrentMaxPage + 1 slots,
-                ' for example 6 pages in indices 0 to 6. The spare slot past the last page is what
-                ' DeleteRow reads at 350 when the person's last page is also the last page.
+                ' for example 6 pages in indices 0 to 6. The spare slot past the last page is not
+                ' read by DeleteRow.
                 ReDim Preserve SenninRyakurekiPageData(CurrentMaxPage)
                 ReDim SenninRyakurekiPageData(CurrentMaxPage - 1).ShokurekiData(ShokurekiPageRow)
                 ReDim SenninRyakurekiPageData(CurrentMaxPage - 1).ShobatsuData(ShobatsuPageRow)
@@ -327,10 +327,9 @@ Partial Class frmSenninRyakureki
                             For icol = 1 To ShokurekiPageRow - 1
                                 .ShokurekiData(icol - 1) = .ShokurekiData(icol)
                             Next icol
-                            If CurrentPage < ModActPage Then
-                                ' On the person's last page this reads the page after it, which is
-                                ' another person's page or the spare slot. The value is cleared
-                                ' again at 372.
+                            If irow < ModActPage - 1 Then
+                                ' On the person's last page nothing is read from the page after
+                                ' it. Its last row is cleared below.
                                 .ShokurekiData(ShokurekiPageRow - 1) = SenninRyakurekiPageData(irow + 1).ShokurekiData(0)
                             End If
                         End With
@@ -341,7 +340,7 @@ Partial Class frmSenninRyakureki
                             For icol = 1 To ShobatsuPageRow - 1
                                 .ShobatsuData(icol - 1) = .ShobatsuData(icol)
                             Next icol
-                            If CurrentPage < ModActPage Then
+                            If irow < ModActPage - 1 Then
                                 .ShobatsuData(ShobatsuPageRow - 1) = SenninRyakurekiPageData(irow + 1).ShobatsuData(0)
                             End If
                         End With
@@ -375,6 +374,7 @@ Partial Class frmSenninRyakureki
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            MessageBox.Show("行の削除中にエラーが発生しました。" & vbCrLf & ex.Message, "行の削除", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
