@@ -43,6 +43,8 @@ Partial Public Class frmSenninRyakureki
             ' Keep this before the decrement below, since the new upper bound is taken from the
             ' page count on entry.
             ReDim Preserve SenninRyakurekiPageData(CurrentMaxPage - 1)
+            ' The spare slot past the new last page still holds the old last page; it is emptied.
+            SenninRyakurekiPageData(CurrentMaxPage - 1) = New SenninRyakurekiPageDataRec
 
             CurrentMaxPage = CurrentMaxPage - 1
             ' Only deleting the last page moves the view; otherwise the same page number now shows
