@@ -196,6 +196,8 @@ Partial Public Class frmShinkoTekiyo
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                        "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
     End Sub
@@ -208,7 +210,7 @@ Partial Public Class frmShinkoTekiyo
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", _
                                         "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If Not SaveData() Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
 
@@ -435,7 +437,8 @@ ERR_cboInputMode_SelectedIndexChanged:
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("工事経歴書データを読み込めませんでした。　" & vbCrLf & ex.Message, _
+                        "工事経歴書データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
