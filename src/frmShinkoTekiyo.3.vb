@@ -86,12 +86,14 @@ Partial Public Class frmShinkoTekiyo
                                 ' split because its inner breaks are bare LF. For example, the
                                 ' text "a""b<LF>c" becomes a"b<CRLF>c.
                                 sCbValue = Replace(sCbValue, vbLf, vbCrLf)
-                                'クリップボードの値の先頭部分の「"」を取り除く
-                                sCbValue = Microsoft.VisualBasic.Right(sCbValue, Len(sCbValue) - sCbValue.IndexOf("""") - 1)
-                                'クリップボードの値の末尾部分の「"」を取り除く
-                                sCbValue = Microsoft.VisualBasic.Left(sCbValue, sCbValue.LastIndexOf(""""))
-                                'クリップボードの連続する「"」を「"」にする
-                                sCbValue = Replace(sCbValue, """""", """")
+                                If Len(sCbValue) >= 2 AndAlso sCbValue.StartsWith("""") AndAlso sCbValue.EndsWith("""") Then
+                                    'クリップボードの値の先頭部分の「"」を取り除く
+                                    sCbValue = Microsoft.VisualBasic.Right(sCbValue, Len(sCbValue) - sCbValue.IndexOf("""") - 1)
+                                    'クリップボードの値の末尾部分の「"」を取り除く
+                                    sCbValue = Microsoft.VisualBasic.Left(sCbValue, sCbValue.LastIndexOf(""""))
+                                    'クリップボードの連続する「"」を「"」にする
+                                    sCbValue = Replace(sCbValue, """""", """")
+                                End If
                             End If
 
                             Select Case .Columns(col + j).Name
@@ -158,6 +160,7 @@ Partial Public Class frmShinkoTekiyo
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            MessageBox.Show(ex.Message, "貼り付け", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
