@@ -122,12 +122,12 @@ Partial Public Class frmShinkoTekiyo
                                         Select Case .Columns(j).Name
                                             Case 0 '基準
                                                 If Not IsDBNull(RsHyoshiKojiTbl.Fields(tFld_Kijun).Value) AndAlso _
-                                                        IsNumeric(IsDBNull(RsHyoshiKojiTbl.Fields(tFld_Kijun).Value)) Then
+                                                        IsNumeric(RsHyoshiKojiTbl.Fields(tFld_Kijun).Value) Then
                                                     CType(.Rows(.Rows.Count - 2).Cells(j), System.Windows.Forms.DataGridViewCell).Value = CType(RsHyoshiKojiTbl.Fields(tFld_Kijun).Value, Integer)
                                                 End If
                                             Case 1 '種類
                                                 If Not IsDBNull(RsHyoshiKojiTbl.Fields(tFld_SyuruiNo).Value) AndAlso _
-                                                        IsNumeric(IsDBNull(RsHyoshiKojiTbl.Fields(tFld_SyuruiNo).Value)) Then
+                                                        IsNumeric(RsHyoshiKojiTbl.Fields(tFld_SyuruiNo).Value) Then
                                                     CType(.Rows(.Rows.Count - 2).Cells(j), System.Windows.Forms.DataGridViewCell).Value = GetGyoshuNameShort(CType(RsHyoshiKojiTbl.Fields(tFld_SyuruiNo).Value, Integer))
                                                 End If
                                             Case 2 '注文
