@@ -24,6 +24,8 @@ Partial Public Class frmShinkoTekiyo
 
         Dim k As Integer
         Dim iIndex As Integer
+        Dim KojiBackup(,) As Object = Nothing
+        Dim bRemoved As Boolean = False
 
 
         Try
@@ -131,6 +133,7 @@ Partial Public Class frmShinkoTekiyo
                 '2014.11.17
                 'データが入っているリストタイトル(2行)はスルー
                 ReDim KojiKeireiRec(.Rows.Count - 2)
+                ReDim KojiBackup(.Rows.Count - 2, .Columns.Count - 1)
 
                 '一覧表データを退避
                 For i = 0 To .Rows.Count - 2
@@ -138,10 +141,12 @@ Partial Public Class frmShinkoTekiyo
                     KojiKeireiRec(i) = CType(.Rows(i).Clone, DataGridViewRow)
                     For j = 0 To .Columns.Count - 1
                         KojiKeireiRec(i).Cells(j).Value = .Rows(i).Cells(j).Value
+                        KojiBackup(i, j) = .Rows(i).Cells(j).Value
                     Next
                 Next
 
                 '一覧表データを削除
+                bRemoved = True
                 For i = 0 To .Rows.Count - 2
                     ' The For bound is evaluated once, before the loop starts, so this removes
                     ' Rows.Count - 1 rows from the top and leaves only the last row.
@@ -371,8 +376,20 @@ Partial Public Class frmShinkoTekiyo
             End If
 
         Catch ex As Exception
-            ' The backup is not restored here, so the grid is left as it stood when the exception
-            ' was raised.
+            ' Once the rows have been removed, the grid is restored from the backup values here.
+            If bRemoved AndAlso KojiBackup IsNot Nothing Then
+                With dgvKojiIchiranData
+                    For i = 0 To .Rows.Count - 2
+                        .Rows.RemoveAt(0)
+                    Next
+                    For i = 0 To KojiBackup.GetLength(0) - 1
+                        .Rows.Add()
+                        For j = 0 To .Columns.Count - 1
+                            .Rows(i).Cells(j).Value = KojiBackup(i, j)
+                        Next
+                    Next
+                End With
+            End If
             MessageBox.Show("工事経歴書のデータの読み込みに失敗しました。" & vbCrLf & ex.Message, sDlgTitle, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
