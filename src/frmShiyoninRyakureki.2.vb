@@ -126,6 +126,7 @@ Partial Public Class frmShiyoninRyakureki
             ' Clearing bLoad on failure keeps Resize and the change handlers from staying
             ' suppressed.
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -141,8 +142,10 @@ Partial Public Class frmShiyoninRyakureki
         If bEdit Then
             MBResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If MBResult = Windows.Forms.DialogResult.Yes Then
-                ' SaveData's result is not checked here, so the form closes whatever it returns.
-                Call Me.SaveData()
+                ' A failed save keeps the form open so the edits are not lost.
+                If Not Me.SaveData() Then
+                    e.Cancel = True
+                End If
 
             ElseIf MBResult = Windows.Forms.DialogResult.Cancel Then
                 ' Cancel keeps the form open; No closes and drops the edits.
@@ -421,6 +424,7 @@ Partial Public Class frmShiyoninRyakureki
         Catch ex As System.Exception
             ' Restores the cursor if an exception is thrown after it was changed.
             Cursor.Current = Cursors.Default
+            MessageBox.Show(ex.Message, "使用人（技術職員）の選択", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 #End Region
