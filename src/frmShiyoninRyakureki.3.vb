@@ -140,7 +140,7 @@ Partial Public Class frmShiyoninRyakureki
             cbo = CType(Me.ActiveControl, ComboBox)
             ' Copy, paste, delete and select-all act on a combo box only when it is cboName. Cut
             ' applies to any combo box.
-            If cbo.Name = Me.cboName.Name Then
+            If cbo.Name = Me.cboName.Name AndAlso Len(cbo.SelectedText) > 0 Then
                 Clipboard.SetText(cbo.SelectedText)
             End If
         ElseIf TypeOf Me.ActiveControl Is DataGridView Then
@@ -359,7 +359,7 @@ continuefor:
                         If sTmp.IndexOf(ControlChars.Lf) >= 0 Then
                             sTmp = Replace(sTmp, vbLf, vbCrLf)
                             sTmp = Microsoft.VisualBasic.Right(sTmp, Len(sTmp) - sTmp.IndexOf(Chr(34)) - 1)
-                            sTmp = Microsoft.VisualBasic.Left(sTmp, sTmp.LastIndexOf(Chr(34)))
+                            If sTmp.LastIndexOf(Chr(34)) >= 0 Then sTmp = Microsoft.VisualBasic.Left(sTmp, sTmp.LastIndexOf(Chr(34)))
                             sTmp = Replace(sTmp, Chr(34) & Chr(34), Chr(34))
                         End If
                         ' Only a paste of exactly one field keeps the flag remembered from a
@@ -402,7 +402,7 @@ continuefor:
                                     ' Column 5 accepts only whole values from 1 to 9999 and column
                                     ' 6 only 0 to 12. Anything else, including non-numeric text,
                                     ' leaves the cell empty.
-                                    If CInt(sTmp) > 0 And CInt(sTmp) < 10000 Then
+                                    If CDbl(sTmp) = Int(CDbl(sTmp)) AndAlso CDbl(sTmp) > 0 AndAlso CDbl(sTmp) < 10000 Then
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = sTmp
                                     Else
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ""
@@ -414,7 +414,7 @@ continuefor:
                                 sTmp = Trim(sTmp)
                                 sTmp = Replace(sTmp, vbCrLf, "")
                                 If IsNumeric(sTmp) Then
-                                    If CInt(sTmp) >= 0 And CInt(sTmp) < 13 Then
+                                    If CDbl(sTmp) = Int(CDbl(sTmp)) AndAlso CDbl(sTmp) >= 0 AndAlso CDbl(sTmp) < 13 Then
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = sTmp
                                     Else
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ""
@@ -451,6 +451,7 @@ continuefor:
             System.Windows.Forms.Cursor.Current = Cursors.Default
         Catch ex As Exception
             System.Windows.Forms.Cursor.Current = Cursors.Default
+            MessageBox.Show("貼り付けを完了できませんでした。", "貼り付け", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
