@@ -339,6 +339,7 @@ Partial Public Class frmShiyoninRyakureki
         Catch ex As System.Exception
             '-----Set Cursor
             System.Windows.Forms.Cursor.Current = Cursors.Default
+            Throw
         End Try
     End Sub
 

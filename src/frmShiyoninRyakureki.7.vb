@@ -397,7 +397,12 @@ Partial Public Class frmShiyoninRyakureki
         SaveData = True
 
         '現在のページデータを保存
-        Call SaveCurrentPageData()
+        Try
+            Call SaveCurrentPageData()
+        Catch ex As Exception
+            MessageBox.Show("現在のページのデータを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End Try
 
         If SaveShiyoninData() = False Then
             MessageBox.Show("使用人（技術職員）のデータを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
