@@ -10,6 +10,10 @@ Public Class frmSimpleInput
         End Get
     End Property
 
+    Private Sub frmSimpleInput_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Me.btnOK.Enabled = Len(Me.txtInputText.Text) > 0
+    End Sub
+
     Private Sub txtInputText_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtInputText.TextChanged
         If Len(Me.txtInputText.Text) > 0 Then
             Me.btnOK.Enabled = True

@@ -70,7 +70,7 @@ Module mdlSimpleInput
 			
 			' Everything is set before ShowDialog, which blocks until the dialog closes. ImeMode
 			' only picks the IME's starting mode and does not reject other characters. OK starts
-			' disabled, unlike SimpleInput, so the dialog can be confirmed only once the form
+			' disabled, as in SimpleInput, so the dialog can be confirmed only once the form
 			' itself enables the button.
 			With frm
 				
