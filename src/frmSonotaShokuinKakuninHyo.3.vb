@@ -88,7 +88,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             ' the last one on, then doubled quotes collapse to one. Example: "a,
                             ' LF, b""c" becomes a, CRLF, b"c.
                             sTempValue = Microsoft.VisualBasic.Right(sTempValue, Len(sTempValue) - (sTempValue.IndexOf(Microsoft.VisualBasic.ChrW(34)) + 1))
-                            sTempValue = Microsoft.VisualBasic.Left(sTempValue, sTempValue.LastIndexOf(Microsoft.VisualBasic.ChrW(34)))
+                            If sTempValue.LastIndexOf(Microsoft.VisualBasic.ChrW(34)) >= 0 Then
+                                sTempValue = Microsoft.VisualBasic.Left(sTempValue, sTempValue.LastIndexOf(Microsoft.VisualBasic.ChrW(34)))
+                            End If
                             sTempValue = sTempValue.Replace(ChrW(34) & ChrW(34), ChrW(34))
                             sValue = sTempValue
                         End If
@@ -256,8 +258,8 @@ Partial Public Class frmSonotaShokuinKakuninHyo
 
         Try
             ' The grid is chosen by which one has a current cell, and dgvAccMeibo is checked
-            ' first. The focused control is not consulted here.
-            If dgvAccMeibo.CurrentCell IsNot Nothing Then
+            ' first unless dgvOthersMeibo holds the focus.
+            If dgvAccMeibo.CurrentCell IsNot Nothing AndAlso Not dgvOthersMeibo.ContainsFocus Then
                 selectingDataGridView = dgvAccMeibo
             ElseIf dgvOthersMeibo.CurrentCell IsNot Nothing Then
                 selectingDataGridView = dgvOthersMeibo
@@ -301,7 +303,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim selectingDataGridView As DataGridView
 
         Try
-            If dgvAccMeibo.CurrentCell IsNot Nothing Then
+            If dgvAccMeibo.CurrentCell IsNot Nothing AndAlso Not dgvOthersMeibo.ContainsFocus Then
                 selectingDataGridView = dgvAccMeibo
             ElseIf dgvOthersMeibo.CurrentCell IsNot Nothing Then
                 selectingDataGridView = dgvOthersMeibo
@@ -336,7 +338,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim selectingDataGridView As DataGridView
 
         Try
-            If dgvAccMeibo.CurrentCell IsNot Nothing Then
+            If dgvAccMeibo.CurrentCell IsNot Nothing AndAlso Not dgvOthersMeibo.ContainsFocus Then
                 selectingDataGridView = dgvAccMeibo
             ElseIf dgvOthersMeibo.CurrentCell IsNot Nothing Then
                 selectingDataGridView = dgvOthersMeibo
