@@ -185,7 +185,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
 
             ' The column indexes are looked up once before counting rather than on every row.
             ColNum = GetColNum(CStr(2), dgvAccMeibo)
-            ColNum2 = GetColNum(CStr(4), dgvAccMeibo)
+            ColNum2 = GetColNum(CStr(4), dgvOthersMeibo)
             ColNum3 = GetColNum(CStr(0), dgvAccMeibo)
             ColNum4 = GetColNum(CStr(3), dgvAccMeibo)
 
