@@ -181,12 +181,14 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                 mnuEditDelete.Enabled = True
                 tlbBtnDelete.Enabled = True
             Else
-                mnuPEditInsertPage.Enabled = False
-                tlbBtnInsertPage.Enabled = False
-                mnuPEditAddPage.Enabled = False
-                tlbBtnAddPage.Enabled = False
-                mnuPEditDeletePage.Enabled = False
-                tlbBtnDeletePage.Enabled = False
+                mnuEditCopy.Enabled = False
+                tlbBtnCopy.Enabled = False
+                mnuEditCut.Enabled = False
+                tlbBtnCut.Enabled = False
+                mnuEditPaste.Enabled = False
+                tlbBtnPaste.Enabled = False
+                mnuEditDelete.Enabled = False
+                tlbBtnDelete.Enabled = False
             End If
         Catch ex As Exception
 
