@@ -205,6 +205,7 @@ Partial Public Class frmYakuNameIchiran
             ' From here on, every user change marks the data as edited.
             bLoad = False
         Catch ex As Exception
+            bLoad = False
             'エラー処理はありません
         End Try
     End Sub
