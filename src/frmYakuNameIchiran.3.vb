@@ -179,7 +179,7 @@ Partial Public Class frmYakuNameIchiran
         dgvYakuNameIchiranData.EndEdit()
 
         If bEdit Then
-            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'はい
                 '-- データの保存
@@ -221,7 +221,7 @@ Partial Public Class frmYakuNameIchiran
 
         If bEdit Then
             ans = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存",
-            MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'はい
                 '-- データの保存
@@ -349,7 +349,7 @@ Partial Public Class frmYakuNameIchiran
                             ' codes 1 and 2 become 男 and 女, while anything else is left blank.
                             Select Case .Columns(j).Name                                        '列の名前で判定
                                 Case CStr(0)                                                    '削除
-                                    If CBool(sCellValue) Then
+                                    If sCellValue <> "" AndAlso CBool(sCellValue) Then
                                         sRet = sRet & "○" & vbTab
                                     Else
                                         sRet = sRet & vbTab
