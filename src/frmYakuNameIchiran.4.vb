@@ -807,6 +807,8 @@ Partial Public Class frmYakuNameIchiran
 
             Next i
 
+            ShowYakuNameIchiranData = True
+
         Catch ex As Exception
 
         End Try
