@@ -432,7 +432,10 @@ Partial Public Class frmYakuNameIchiran
 
             Next
 
+            Return True
+
         Catch ex As Exception
+            Return False
 
         End Try
 
@@ -443,7 +446,10 @@ Partial Public Class frmYakuNameIchiran
         SaveData = True
 
         '間借りバージョン サブルーチン作成用
-        Call SaveYakuNameIchiranData()
+        If SaveYakuNameIchiranData() = False Then
+            MessageBox.Show("役員情報を保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
 
         ' Both tables are attempted even if the master save fails. bEdit is cleared and
         ' SaveRegFlag runs only when both succeed.
