@@ -14,8 +14,8 @@ Partial Public Class frmYakuNameIchiran
     End Structure
     ''' <summary>
     ''' Returns the index of the last grid row in which any shown column holds a value, or -1 when
-    ''' none does. Rows are checked down to index 1 only, so row 0 never counts. If a cell
-    ''' conversion throws, the error is swallowed and 0 is returned, not -1.
+    ''' none does. Rows are checked down to index 0. If a cell conversion throws, the error is
+    ''' passed on to the caller.
     ''' </summary>
     Private Function GetLastInputRow() As Integer
         Dim RowValidFlag As Boolean
@@ -25,7 +25,7 @@ Partial Public Class frmYakuNameIchiran
             LastRowNum = -1
             ' Scanning from the bottom makes the first filled row the answer. RowValidFlag needs
             ' no reset because it is set only right before both loops exit.
-            For i = Me.dgvYakuNameIchiranData.Rows.Count - 1 To 1 Step -1
+            For i = Me.dgvYakuNameIchiranData.Rows.Count - 1 To 0 Step -1
                 For j = 0 To Me.dgvYakuNameIchiranData.Columns.Count - 1
                     ' Columns are matched by name, so each grid column must be named with its
                     ' YakuNameIchiranColCode number as a string, "0" for colPrint up to "8" for
@@ -60,7 +60,7 @@ Partial Public Class frmYakuNameIchiran
                             If Me.dgvYakuNameIchiranData.Item(GetColNum(CStr(YakuNameIchiranColCode.colGender), Me.dgvYakuNameIchiranData), i).Value Is Nothing = False Then
                                 ' Gender counts only as 1 or 2, so a default 0 does not mark the
                                 ' row as filled. A non-numeric value makes CInt throw, and the
-                                ' function then returns 0.
+                                ' error is passed on to the caller.
                                 If CInt(Me.dgvYakuNameIchiranData.Item(GetColNum(CStr(YakuNameIchiranColCode.colGender), Me.dgvYakuNameIchiranData), i).Value) = 1 Or _
                                 CInt(Me.dgvYakuNameIchiranData.Item(GetColNum(CStr(YakuNameIchiranColCode.colGender), Me.dgvYakuNameIchiranData), i).Value) = 2 Then
                                     RowValidFlag = True
@@ -112,6 +112,7 @@ Partial Public Class frmYakuNameIchiran
             '值が入っていた最終行番号をかえす
             GetLastInputRow = LastRowNum
         Catch ex As Exception
+            Throw
         End Try
     End Function
     ''' <summary>
