@@ -22,8 +22,8 @@ Module mdlBuppinGyomuKeireki
         Dim ItemCount As Integer
         Dim frmLog As frmBuppinGyomuKeireki
 
-        ' Any exception is swallowed here, so a failure to build or show the window returns to the
-        ' caller with no error.
+        ' Any exception is shown in a message box and the form is disposed; the caller still gets
+        ' no error.
         Try
             frmLog = New frmBuppinGyomuKeireki()
 
@@ -99,6 +99,11 @@ Module mdlBuppinGyomuKeireki
             End With
 
         Catch ex As Exception
+
+            If Not frmLog Is Nothing Then
+                frmLog.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
