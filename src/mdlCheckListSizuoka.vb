@@ -72,6 +72,7 @@ Module mdlCheckListSizuoka
 					End With
 			End Select
 		Catch ex As System.Exception
+			MsgBox(ex.Message, MsgBoxStyle.Critical)
 		End Try
 	End Sub
 	
