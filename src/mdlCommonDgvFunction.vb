@@ -12,9 +12,8 @@ Module mdlCommonDgvFunction
                                       ByRef StartRow As Integer, _
                                       ByRef EndRow As Integer) As Integer
         Try
-            ' The sentinels give 0 when nothing is selected. StartRow is right only while some
-            ' selected row index is below 9999.
-            StartRow = 9999
+            ' The sentinels give 0 when nothing is selected. StartRow starts above any row index.
+            StartRow = Integer.MaxValue
             EndRow = -1
 
             For Each oRow As DataGridViewCell In dgv.SelectedCells
@@ -26,7 +25,7 @@ Module mdlCommonDgvFunction
                 End If
             Next
 
-            If EndRow - StartRow < 0 Then
+            If EndRow < StartRow Then
                 Return 0
             Else
 
@@ -81,8 +80,7 @@ Module mdlCommonDgvFunction
     ''' <returns>カラム数</returns>
     ''' <remarks></remarks>
     Public Function GetColNum(ByVal ColumnsName As String, ByVal dgv As DataGridView) As Integer
-        ' Returns 0 when no column matches or on error, which looks the same as a match on the
-        ' first column.
+        ' Returns -1 when no column matches or on error.
         Try
             With dgv
                 Dim index As Integer
@@ -96,6 +94,7 @@ Module mdlCommonDgvFunction
             ' Resets the cursor in case the caller set a wait cursor.
             Windows.Forms.Cursor.Current = Cursors.Default
         End Try
+        Return -1
     End Function
 
 #End Region
