@@ -82,7 +82,7 @@ Module mdlDBMain
             mcnCustomer = New ADODB.Connection
             mcnCustomer.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnCustomer.Open()
-            OpenDBCustomer = True
+            OpenDBCustomer = (mcnCustomer.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -332,13 +332,14 @@ Module mdlDBMain
             Dim sSQL As String
             ' sTblName is placed into the SQL text as is.
             sSQL = "SELECT TOP 1 ID FROM " & sTblName & " ORDER BY ID DESC"
-            rs.Open(sSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
+            rs.Open(sSQL, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
             If rs.BOF = False And rs.EOF = False Then
                 If IsDBNull(rs.Fields("ID").Value) = False AndAlso IsNumeric(rs.Fields("ID").Value) AndAlso CDec(rs.Fields("ID").Value) > 0 Then
                     GetNewID = CLng(rs.Fields("ID").Value) + 1
                 Else
                     GetNewID = -1
                 End If
+                rs.Close()
                 Exit Function
             End If
             GetNewID = 1
@@ -346,6 +347,7 @@ Module mdlDBMain
         Catch ex As Exception
             Error_Trap()
             GetNewID = -1
+            If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
     End Function
 
