@@ -27,7 +27,7 @@ Module mdlGmeiboKakunin
 
     ''' <summary>
     ''' Shows the confirmation roster modally for one customer with PaperName as its title. Any
-    ''' exception is swallowed, so callers get no signal of failure.
+    ''' exception is shown to the user and not rethrown, so callers get no signal of failure.
     ''' </summary>
     Public Sub MakeGmeiboKakunin(ByVal CustID As Long, ByVal PaperName As String)
 
@@ -62,7 +62,7 @@ Module mdlGmeiboKakunin
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
