@@ -105,7 +105,7 @@ Module mdlISOIchiran
                 Case 21      '岐阜
 
                     '一覧表のカラムコードを求める
-                    colCount = 8
+                    colCount = 7
                     ReDim colCode(colCount)
                     colCode(0) = ISOIchiranColCode.ColNo
                     colCode(1) = ISOIchiranColCode.ColConstOffice
@@ -133,6 +133,7 @@ Module mdlISOIchiran
 
                 Case Else
 
+                    frmISOIchiran.Dispose()
                     Exit Sub
 
             End Select
