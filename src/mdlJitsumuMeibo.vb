@@ -34,7 +34,7 @@ Module mdlJitsumuMeibo
     End Enum
 
     ''' <summary>
-    ''' Opens the roster form modally for one customer. Exceptions are swallowed here too.
+    ''' Opens the roster form modally for one customer. Exceptions are shown to the user in a message box.
     ''' </summary>
     Public Sub MakeJitumuMeibo(ByVal CustID As Long, ByVal PaperName As String)
 
@@ -73,7 +73,7 @@ Module mdlJitsumuMeibo
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
