@@ -42,8 +42,8 @@ Module mdlJitsumuMoshitate
 
     ''' <summary>
     ''' Opens the detail-sheet dialog modally for one customer, titled with PaperName, and returns
-    ''' once it closes. Any exception from building or showing it is swallowed, so the caller gets
-    ''' no failure signal.
+    ''' once it closes. Any exception from building or showing it is shown to the user in a message
+    ''' box and is not passed on to the caller.
     ''' </summary>
     Public Sub MakeJitsumuMoshitate(ByVal CustID As Long, ByVal PaperName As String)
 
@@ -87,7 +87,7 @@ Module mdlJitsumuMoshitate
 
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
