@@ -148,7 +148,7 @@ Module mdlPrefFunction
             End If
 
         Catch ex As Exception
-            rs.Close()
+            If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
             Exit Sub
         End Try
 
@@ -177,7 +177,10 @@ Module mdlPrefFunction
         LockMasterMDB()
 
         '郵便番号変換依頼検索
-        If Not OpenDBZipCode() Then Exit Function
+        If Not OpenDBZipCode() Then
+            UnLockMasterMDB()
+            Exit Function
+        End If
 
         ' sZip holds only ASCII digits from StrConvZipCode, so it is embedded without quote
         ' doubling.
