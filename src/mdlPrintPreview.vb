@@ -43,6 +43,7 @@ Module mdlPrintPreview
         Dim sAppPath As String
         Dim Print As String
         Dim Minister As String
+        Dim bDisabled As Boolean = False
 
         Try
             sAppPath = AppPath & "\WsDesignDummyWisky.exe"
@@ -57,6 +58,7 @@ Module mdlPrintPreview
 
             PrintRootForm.Enabled = False
             mPrevWindowState = PrintRootForm.WindowState
+            bDisabled = True
             PrintRootForm.WindowState = FormWindowState.Minimized
 
             ' The previous process object is detached before it is replaced. Turning its events
@@ -98,6 +100,10 @@ Module mdlPrintPreview
             mDesignEdit.Start()
 
         Catch ex As Exception
+            If bDisabled Then
+                PrintRootForm.Enabled = True
+                PrintRootForm.WindowState = mPrevWindowState
+            End If
             MsgBox("デザインDLLの呼び出し失敗", vbExclamation + vbOKCancel, "例外が発生しました")
         End Try
 
