@@ -96,6 +96,9 @@ Module mdlSelectShokuin
                                 End With
                                 .btnOK.Text = "作成(&M)"
                             End With
+                        Case Else
+                            SelectShokuin = System.Windows.Forms.DialogResult.Cancel
+                            Exit Function
                     End Select
                 Case 12 '広島県
                     Select Case PaperNum
