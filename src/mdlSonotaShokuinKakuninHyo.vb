@@ -74,8 +74,8 @@ Module mdlSonotaShokuinKakuninHyo
     '------------------------------------------------------------------------------------------
     Public Sub MakeSonotaShokuinHyo(ByVal CustID As Long, ByVal PaperName As String)
 
-        ' Any exception while building or showing the dialog is caught and discarded, so the
-        ' caller cannot tell whether the dialog opened.
+        ' Any exception while building or showing the dialog is caught and shown to the user
+        ' in a message box.
         Try
 
             Dim f As New frmSonotaShokuinKakuninHyo()
@@ -125,7 +125,7 @@ Module mdlSonotaShokuinKakuninHyo
             End With
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
