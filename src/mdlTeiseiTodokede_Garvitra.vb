@@ -60,7 +60,7 @@ Module mdlTeiseiTodokede_Garvitra
 				.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 				
 				' Modal, so the form is disposed only after close. Exceptions anywhere are
-				' swallowed, so a failure shows nothing.
+				' reported to the user in a message box.
 				.ShowDialog()
 				
 				If Not frmTeiseiTodokede Is Nothing Then
@@ -70,6 +70,7 @@ Module mdlTeiseiTodokede_Garvitra
 			End With
 			
 		Catch excep As Exception
+			System.Windows.Forms.MessageBox.Show(excep.Message, PaperName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 		End Try
 	End Sub
 	
