@@ -310,7 +310,7 @@ Module mdlVB6DtType
             ReDim SitaKin(5)
             ReDim SitaKinK(5)
             ReDim SitaNaiyo(5)
-            ReDim Col(9)
+            ReDim Col(19)
             ReDim nReserved(7)
             ReDim sReserved(7)
         End Sub
