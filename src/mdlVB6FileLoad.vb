@@ -104,7 +104,7 @@ Module mdlVB6FileLoad
 
             'FirstDataからコピー
             TmpDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-            TmpDir = AddPathBackslash(TmpDir) & IO.Path.GetFileName(F_Name)
+            TmpDir = AddPathBackslash(TmpDir) & IO.Path.GetRandomFileName()
             If IO.File.Exists(TmpDir) = True Then
                 Kill(TmpDir)
             End If
@@ -215,7 +215,7 @@ Module mdlVB6FileLoad
             End If
             'FirstDataからコピー
             TmpDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-            TmpDir = AddPathBackslash(TmpDir) & IO.Path.GetFileName(F_Name)
+            TmpDir = AddPathBackslash(TmpDir) & IO.Path.GetRandomFileName()
             If IO.File.Exists(TmpDir) = True Then
                 Kill(TmpDir)
             End If
