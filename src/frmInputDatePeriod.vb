@@ -65,6 +65,7 @@ Public Class frmInputDatePeriod
     ' 備考：
     '-------------------------------------------------------------------------------
     Private mbEdit As Boolean
+    Private mbInputError As Boolean
 
     '-------------------------------------------------------------------------------
     ' 機能：表示中フラグ
@@ -336,7 +337,6 @@ Public Class frmInputDatePeriod
             mnChangeType = -1
             mnIndex = -1
             mbEdit = False
-            mlngShowType = 0
 
 
             With lstNengo1.Items
@@ -489,8 +489,10 @@ Public Class frmInputDatePeriod
             Dim d2 As Date
 
             ' Both dates are read from the boxes; an empty date comes back as Nothing.
+            mbInputError = False
             d1 = GetInputDate(0)
             d2 = GetInputDate(1)
+            If mbInputError = True Then Exit Sub
 
             mDate1 = d1
             mDate2 = d2
@@ -1504,6 +1506,8 @@ Public Class frmInputDatePeriod
             Dim datePeriod As Date
 
             datePeriod = CDate2(strDate)
+            ' CDate2 gives no date (Date.MinValue) for a day the month lacks.
+            If datePeriod = Date.MinValue Then mbInputError = True
 
             GetInputDate = datePeriod
 
