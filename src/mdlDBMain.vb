@@ -99,7 +99,7 @@ Module mdlDBMain
             mcnPrefCustom = New ADODB.Connection
             mcnPrefCustom.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnPrefCustom.Open()
-            OpenDBPrefCustom = True
+            OpenDBPrefCustom = (mcnPrefCustom.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -116,7 +116,7 @@ Module mdlDBMain
             mcnMaster = New ADODB.Connection
             mcnMaster.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnMaster.Open()
-            OpenDBMaster = True
+            OpenDBMaster = (mcnMaster.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -134,7 +134,7 @@ Module mdlDBMain
             mcnZipcode = New ADODB.Connection
             mcnZipcode.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnZipcode.Open()
-            OpenDBZipCode = True
+            OpenDBZipCode = (mcnZipcode.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
