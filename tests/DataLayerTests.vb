@@ -132,4 +132,13 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' A prefcustom.dat that is no database (damaged) does not open: OpenDBPrefCustom says so.
+    <Fact>
+    Public Sub DamagedPrefCustomDoesNotOpen()
+        Using env As New TestEnv()
+            File.WriteAllBytes(Path.Combine(env.DataFolder, conDBPrefCustom), Enumerable.Repeat(CByte(&H5A), 4096).ToArray())
+            Assert.False(OpenDBPrefCustom())
+        End Using
+    End Sub
+
 End Class

@@ -31,4 +31,22 @@ Public Class FormTests
         Assert.Equal(2, mdlSelectMode.SelectMode(12, 1206))
         Assert.Equal(0, mdlSelectMode.SelectMode(13, 1206))
     End Sub
+
+    ' The date dialog: OK on a day the month lacks (R05/04/31) keeps the dialog open; it does not
+    ' return an empty date as if the date had been deleted.
+    <Fact>
+    Public Sub InputDateRefusesADayTheMonthLacks()
+        Dim bOpen As Boolean
+        Dim sDate As String = Nothing
+        Call New PaperDriver().On(Of frmInputDate)(
+            Sub(d)
+                d.txtDate5.Text = "3"
+                d.txtDate6.Text = "1"
+                d.btnOK.PerformClick()
+                bOpen = d.Visible
+                d.btnCancel.PerformClick()
+            End Sub).Run(Sub() sDate = mdlInputDate.SelectDate("R05/04/01"))
+        Assert.True(bOpen)
+        Assert.Equal("R05/04/01", ChangeJpDateShort(sDate))
+    End Sub
 End Class
