@@ -49,4 +49,19 @@ Public Class FormTests
         Assert.True(bOpen)
         Assert.Equal("R05/04/01", ChangeJpDateShort(sDate))
     End Sub
+
+    ' The staff pick that opens unticked (青森, 2001) ticks the flagged records, also when a record
+    ' with no name comes first and is left out of the list.
+    <Fact>
+    Public Sub SelectShokuinTicksTheFlaggedRecordAfterABlankOne()
+        Dim recs(3) As ShokuinDataRec
+        recs(0).sName = ""
+        recs(1).sName = "青森一郎"
+        recs(2).sName = "青森二郎"
+        recs(2).bTarget = True
+        Dim got() As ShokuinDataRec = Nothing
+        Call New PaperDriver().On(Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()).Run(
+            Sub() Assert.Equal(DialogResult.OK, SelectShokuin(recs, got, 2, 2001, False)))
+        Assert.Equal("青森二郎", got(0).sName)
+    End Sub
 End Class
