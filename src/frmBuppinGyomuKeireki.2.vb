@@ -140,7 +140,7 @@ Partial Public Class frmBuppinGyomuKeireki
         If bEdit = True Then
             dlgRet = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgRet = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then e.Cancel = True
             ElseIf dlgRet = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
