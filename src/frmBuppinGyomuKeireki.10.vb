@@ -97,6 +97,17 @@ Partial Public Class frmBuppinGyomuKeireki
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            MessageBox.Show("Excel出力中にエラーが発生しました。　" & ex.Message, _
+                            "Excel出力", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            If ExcObj IsNot Nothing Then
+                Try
+                    If ExcObj.Visible = False Then
+                        ExcObj.DisplayAlerts = False
+                        ExcObj.Quit()
+                    End If
+                Catch
+                End Try
+            End If
         Finally
             If ExcSheet IsNot Nothing AndAlso Runtime.InteropServices.Marshal.IsComObject(ExcSheet) Then Runtime.InteropServices.Marshal.ReleaseComObject(ExcSheet)
             If ExcObj IsNot Nothing AndAlso Runtime.InteropServices.Marshal.IsComObject(ExcObj) Then Runtime.InteropServices.Marshal.ReleaseComObject(ExcObj)
