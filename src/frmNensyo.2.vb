@@ -507,7 +507,7 @@ Partial Public Class frmNensyo
         '編集していたら保存
         If bEdit = True Then
             Ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                  MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ans = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops printing. Answering No prints without saving.
                 If Not SaveData() Then
@@ -547,7 +547,7 @@ Partial Public Class frmNensyo
         '編集していたら保存
         If bEdit = True Then
             Ans = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                  MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ans = Windows.Forms.DialogResult.Yes Then
                 If Not SaveData() Then
                     Exit Sub
