@@ -462,7 +462,7 @@ ERR_cboInputMode_SelectedIndexChanged:
 
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                        "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                        "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
                     ' A failed save stops the print, so unsaved edits are never printed.
                     If Not SaveData() Then Exit Sub
@@ -485,7 +485,7 @@ ERR_cboInputMode_SelectedIndexChanged:
 
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                        "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                        "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
                     If Not SaveData() Then Exit Sub
                 Case Windows.Forms.DialogResult.Cancel
