@@ -668,6 +668,7 @@ Partial Public Class frmNensyo
                                     ' stays in one cell.
                                     If val.IndexOf(vbCrLf) >= 0 Then
                                         val = Replace(val, vbCrLf, vbLf)
+                                        val = Replace(val, """", """""")
                                         strBuf = strBuf & """" & val & """" & vbTab
                                     Else
                                         strBuf = strBuf & val & vbTab
