@@ -600,6 +600,7 @@ ERR_cboInputMode_SelectedIndexChanged:
                                     '改行が入っている場合
                                     If sTmpData.IndexOf(vbCrLf) >= 0 Then
                                         sTmpData = Replace(sTmpData, vbCrLf, vbLf)
+                                        sTmpData = Replace(sTmpData, Chr(34), Chr(34) & Chr(34))
                                         nRet &= (Chr(34) & sTmpData & Chr(34)) & vbTab
 
                                     Else
