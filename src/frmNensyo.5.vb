@@ -289,9 +289,11 @@ Partial Public Class frmNensyo
                             'セル中で改行されている値は「"」で囲まれている
                             If sValue.IndexOf(ControlChars.Lf) >= 0 Then
                                 sValue = Replace(sValue, vbLf, vbCrLf)
-                                sValue = Microsoft.VisualBasic.Right(sValue, Len(sValue) - sValue.IndexOf("""") - 1)
-                                sValue = Microsoft.VisualBasic.Left(sValue, sValue.LastIndexOf(""""))
-                                sValue = Replace(sValue, """""", """")
+                                If Len(sValue) >= 2 AndAlso sValue.StartsWith("""") AndAlso sValue.EndsWith("""") Then
+                                    sValue = Microsoft.VisualBasic.Right(sValue, Len(sValue) - sValue.IndexOf("""") - 1)
+                                    sValue = Microsoft.VisualBasic.Left(sValue, sValue.LastIndexOf(""""))
+                                    sValue = Replace(sValue, """""", """")
+                                End If
                             End If
                             Select Case .Columns(col + j).Name
                                 Case COL_ISSUE
@@ -320,6 +322,7 @@ Partial Public Class frmNensyo
             Cursor.Current = Cursors.Default
         Catch ex As Exception
             Cursor.Current = Cursors.Default
+            MessageBox.Show(ex.Message, "貼り付け", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
