@@ -229,6 +229,7 @@ Partial Public Class frmShinkoTekiyo
         Dim bAddNew As Boolean
         Dim s As String
         Dim sField As String
+        Dim bTrans As Boolean = False
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -261,6 +262,8 @@ Partial Public Class frmShinkoTekiyo
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
             PrevCount = 0
             If Not rs.BOF And Not rs.EOF Then
                 rs.MoveFirst()
@@ -316,12 +319,17 @@ Partial Public Class frmShinkoTekiyo
             End With
 
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
