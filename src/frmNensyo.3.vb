@@ -456,6 +456,7 @@ Partial Public Class frmNensyo
         Dim lastIndex As Integer
         Dim lastUpdate As Boolean
         Dim j As Integer
+        Dim bTrans As Boolean = False
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -513,6 +514,8 @@ Partial Public Class frmNensyo
             End If
 
             'データがあるかの確認
+            CNPrefCustom.BeginTrans()
+            bTrans = True
             lastIndex = 0
             lastUpdate = False
             If Not ds.BOF And Not ds.EOF Then
@@ -565,6 +568,7 @@ Partial Public Class frmNensyo
                             ds.Update("DataFileIDStr_KY", DataFileIDStr)
 
                         Else
+                            CNPrefCustom.RollbackTrans()
                             Call CloseDBPrefCustom()
                             Call UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -678,6 +682,8 @@ Partial Public Class frmNensyo
                 End With
             End If
             ds.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
 
             Call CloseDBPrefCustom()
 
@@ -690,6 +696,9 @@ Partial Public Class frmNensyo
 
         Catch ex As Exception
 
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             Call CloseDBPrefCustom()
 
             Call UnLockPrefCustomMDB()
