@@ -13,7 +13,8 @@ Friend Module mdlNensyo
         Dim ItemCount As Integer
         Dim frmLog As frmNensyo
 
-        ' Any exception is swallowed, so a failure returns to the caller with no error.
+        ' Any exception is shown in a message box and the form is disposed; the caller still gets
+        ' no error.
         Try
             frmLog = New frmNensyo()
 
@@ -99,6 +100,11 @@ Friend Module mdlNensyo
             End With
 
         Catch ex As Exception
+
+            If Not frmLog Is Nothing Then
+                frmLog.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
