@@ -31,6 +31,11 @@ Module mdlShinkoTekiyo
 
         Catch ex As Exception
 
+            If Not frmLog Is Nothing Then
+                frmLog.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
+
         End Try
 
     End Sub
