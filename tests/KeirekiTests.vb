@@ -154,6 +154,50 @@ Public Class KeirekiTests
         End Using
     End Sub
 
+    ' A save that fails partway (an amount too large to store) keeps the rows saved before it.
+    <Fact>
+    Public Sub FailedSaveKeepsTheStoredRows()
+        Using env As New TestEnv()
+            Dim got() As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 0, "0", "千葉市")
+                    FillRow(f.dgvBuppinGyomuKeirekiData, 1, "0", "市川市")
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1206, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    PaperDriver.TypeInto(f.dgvBuppinGyomuKeirekiData, "3", 0, New String("9"c, 30))
+                    f.mnuFileSave.PerformClick()
+                    f.Close()
+                End Sub).Answer(DialogResult.OK).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    got = Enumerable.Range(0, 2).Select(Function(r) CStr(f.dgvBuppinGyomuKeirekiData("0", r).Value)).ToArray()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal({"千葉市", "市川市"}, got)
+        End Using
+    End Sub
+
+    ' A pasted value with a line break but no quotes around it keeps all its text.
+    <Fact>
+    Public Sub PastedLineBreakValueKeepsItsText()
+        Using env As New TestEnv()
+            Dim sGot As String = Nothing
+            Call New PaperDriver().On(Of frmBuppinGyomuKeireki)(
+                Sub(f)
+                    Clipboard.SetText("ab" & vbLf & "cd")
+                    f.dgvBuppinGyomuKeirekiData.CurrentCell = f.dgvBuppinGyomuKeirekiData("1", 0)
+                    PaperDriver.CallPrivate(f, "dgvPaste")
+                    sGot = CStr(f.dgvBuppinGyomuKeirekiData("1", 0).Value)
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(1206, 12, 1))
+            Assert.Equal("ab" & vbCrLf & "cd", sGot)
+        End Using
+    End Sub
+
     ' The first edit of a prefecture cell stays in its cell (Mono rebound the grid when the form's
     ' binding context was first made and moved the current cell to the top left, so what was typed next
     ' overwrote the first row's first cells).
