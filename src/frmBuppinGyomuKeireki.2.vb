@@ -126,6 +126,8 @@ Partial Public Class frmBuppinGyomuKeireki
             ' bLoad is cleared even on failure so later edits are still tracked for the close
             ' prompt.
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & exp.Message, _
+                        "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
