@@ -189,6 +189,8 @@ Partial Public Class frmNensyo
             bLoad = False
         Catch ex As Exception
             'Err申請書マスタロード失敗
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                        "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
