@@ -252,11 +252,10 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 inStr = Trim(inStr)
                                 inStr = Replace(inStr, vbCrLf, "")
                                 ' Values from 1 to 99 are stored as Integer. Anything else,
-                                ' including 0 and text, leaves the cell blank. A number too large
-                                ' for Integer throws, and the Catch ends the paste with the cells
-                                ' already written left in place.
+                                ' including 0, text and numbers too large for Integer, leaves the
+                                ' cell blank.
                                 If IsNumeric(inStr) Then
-                                    If CType(inStr, Integer) > 0 And CType(inStr, Integer) < 100 Then
+                                    If Math.Round(CDbl(inStr)) > 0 And Math.Round(CDbl(inStr)) < 100 Then
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = CType(inStr, Integer)
                                     Else
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""
@@ -290,7 +289,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 If IsNumeric(inStr) Then
                                     ' Codes 1 to 29 and 99 are kept and padded to two digits, so 7
                                     ' becomes "07". Any other value blanks the cell.
-                                    If CType(inStr, Integer) > 0 And (CType(inStr, Integer) <= 29 Or CType(inStr, Integer) = 99) Then
+                                    If Math.Round(CDbl(inStr)) > 0 And (Math.Round(CDbl(inStr)) <= 29 Or Math.Round(CDbl(inStr)) = 99) Then
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = CType(inStr, Integer).ToString("00")
                                     Else
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""
@@ -319,7 +318,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 If IsNumeric(inStr) Then
                                     ' Only 1, 2 and 99 are kept, padded to three digits, so 2
                                     ' becomes "002". Any other value blanks the cell.
-                                    If CType(inStr, Integer) = 1 OrElse CType(inStr, Integer) = 2 OrElse CType(inStr, Integer) = 99 Then
+                                    If Math.Round(CDbl(inStr)) = 1 OrElse Math.Round(CDbl(inStr)) = 2 OrElse Math.Round(CDbl(inStr)) = 99 Then
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = CType(inStr, Integer).ToString("000")
                                     Else
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""

@@ -467,13 +467,12 @@ Partial Public Class frmJitsumuMoshitate
                             Case CStr(0)
                                 sValue = Trim(sValue)
                                 sValue = Replace(sValue, vbCrLf, "")
-                                ' IsNumeric accepts text such as "1e10", and CInt of that
-                                ' overflows. The exception falls to the outer Catch, which stops
-                                ' the paste with earlier cells already written. CInt also rounds
-                                ' half to even, so "2.5" gives 2 and "3.5" gives 4.
+                                ' IsNumeric accepts text such as "1e10", which is past every
+                                ' range below and blanks the cell. Math.Round rounds half to
+                                ' even, so "2.5" gives 2 and "3.5" gives 4.
                                 If IsNumeric(sValue) Then
                                     'データがある行かチェック
-                                    Select Case CInt(sValue)
+                                    Select Case Math.Round(CDbl(sValue))
                                         Case -1, 0
                                             dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
                                         Case cboGyoshuCode0.SelectedIndex, cboGyoshuCode1.SelectedIndex
@@ -520,7 +519,7 @@ Partial Public Class frmJitsumuMoshitate
                                 If IsNumeric(sValue) Then
                                     ' Years 1 to 9999 are stored as typed after trimming, not
                                     ' reformatted, so "05" stays "05".
-                                    If CInt(sValue) > 0 And CInt(sValue) < 10000 Then
+                                    If Math.Round(CDbl(sValue)) > 0 And Math.Round(CDbl(sValue)) < 10000 Then
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = sValue
                                     Else
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
@@ -534,7 +533,7 @@ Partial Public Class frmJitsumuMoshitate
                                 sValue = Replace(sValue, vbCrLf, "")
                                 If IsNumeric(sValue) Then
                                     ' Months must be 1 to 12.
-                                    If CInt(sValue) > 0 And CInt(sValue) < 13 Then
+                                    If Math.Round(CDbl(sValue)) > 0 And Math.Round(CDbl(sValue)) < 13 Then
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = sValue
                                     Else
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
@@ -549,7 +548,7 @@ Partial Public Class frmJitsumuMoshitate
                                 If IsNumeric(sValue) Then
                                     ' Unlike the month columns, this column also accepts 0, so the
                                     ' range is 0 to 12.
-                                    If CInt(sValue) >= 0 And CInt(sValue) < 13 Then
+                                    If Math.Round(CDbl(sValue)) >= 0 And Math.Round(CDbl(sValue)) < 13 Then
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = sValue
                                     Else
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
