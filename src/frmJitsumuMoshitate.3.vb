@@ -477,7 +477,7 @@ Partial Public Class frmJitsumuMoshitate
                                             dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
                                         Case cboGyoshuCode0.SelectedIndex, cboGyoshuCode1.SelectedIndex
                                             dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = CInt(sValue).ToString("00")
-                                        Case 1 To 28
+                                        Case 1 To 29
                                             If cboGyoshuCode0.SelectedIndex <= 0 AndAlso cboGyoshuCode1.SelectedIndex <= 0 Then
                                                 dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = CInt(sValue).ToString("00")
                                             Else
