@@ -46,7 +46,7 @@ Module mdlGijutsuShokuinIchiran
 	End Enum
 
 	''' <summary>
-	''' 一覧表の画面をモーダルで開く。例外は握りつぶし、画面は開かない。
+	''' 一覧表の画面をモーダルで開く。例外はメッセージで知らせる。
 	''' </summary>
 	Public Sub MakeGijutsuShokuinIchiran(ByVal CustID As Long, ByVal PrefCode As Long, ByVal PaperName As String)
 		Dim ColCode() As Integer
@@ -74,6 +74,7 @@ Module mdlGijutsuShokuinIchiran
 			End With
 
 		Catch excep As Exception
+			System.Windows.Forms.MessageBox.Show(excep.Message, PaperName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 		End Try
 	End Sub
 

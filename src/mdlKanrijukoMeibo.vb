@@ -88,7 +88,7 @@ Module mdlKanrijukoMeibo
 
 	''' <summary>
 	''' Opens the roster form for CustID. When the roster has data and the update is pending, the
-	''' update dialog runs first. Any exception is swallowed and the form is not shown.
+	''' update dialog runs first. Any exception is shown to the user in a message box.
 	''' </summary>
 	Public Sub MakeKanriJukoMeibo(ByVal CustID As Long, ByVal PaperName As String)
 		Dim ColCode() As Integer
@@ -166,6 +166,7 @@ Module mdlKanrijukoMeibo
 			End With
 			
 		Catch excep As Exception
+			System.Windows.Forms.MessageBox.Show(excep.Message, PaperName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
 		End Try
 	End Sub
 	
