@@ -481,6 +481,40 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' １級監理受講者名簿: the update dialog closed from its title bar decides nothing: the list is not replaced and
+    ' the update stays pending. A save that fails on a row (an age past Integer) leaves the stored rows as they were.
+    <Fact>
+    Public Sub KanriJukoMeiboDismissedUpdateAndFailedSaveKeepTheStoredList()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(6, 0, Sub(f)
+                                    Dim frm = CType(f, frmKanriJukoMeibo)
+                                    frm.dgvKanriJukoData("3", 1).Value = "佐藤　一郎"
+                                    frm.dgvKanriJukoData("3", 2).Value = "鈴木　二郎"
+                                    frm.tlbBtnSave.PerformClick()
+                                    frm.dgvKanriJukoData("5", 1).Value = "99999999999"
+                                    frm.tlbBtnSave.PerformClick()
+                                    f.Close()
+                                End Sub)
+            SetRosterPerson(5, "伊藤", "五郎", "イトウ ゴロウ", "1960/10/10", {"002"}, {"9"}, {"1"})
+            OpenDBPrefCustom()
+            CNPrefCustom.Execute("UPDATE t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN SET KoshinFlag = 1")
+            CloseDBPrefCustom()
+            OpenPaperWith(6, 0, Sub(f)
+                                    If TypeOf f Is frmKanriJukoMeiboKoshin Then f.Close() : Exit Sub
+                                    Dim dgv = CType(f, frmKanriJukoMeibo).dgvKanriJukoData
+                                    Assert.Equal({"山田　太郎", "佐藤　一郎", "鈴木　二郎", ""}, {GridText(dgv, 0, 3), GridText(dgv, 1, 3), GridText(dgv, 2, 3), GridText(dgv, 3, 3)})
+                                    f.Close()
+                                End Sub)
+            OpenDBPrefCustom()
+            Dim rs As New ADODB.Recordset
+            rs.Open("SELECT KoshinFlag FROM t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN", CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+            Assert.Equal(1, CInt(rs.Fields("KoshinFlag").Value))
+            rs.Close()
+            CloseDBPrefCustom()
+        End Using
+    End Sub
+
     ' １級監理受講者名簿: a filled 業種コード cell begun and left without a pick keeps its code (Mono made the form's
     ' BindingContext on the first read of a combo cell's list and ended that edit empty); a picked code is saved and
     ' shown on reopening.
