@@ -258,6 +258,27 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 実務経験者名簿: a pasted multi-line cell keeps all its lines without the quotes, and a number past Integer in a
+    ' months column blanks that cell while the rest of the row is still pasted.
+    <Theory>
+    <InlineData("""A校" & vbLf & "土木科""", "4", 4, "A校" & vbCrLf & "土木科")>
+    <InlineData("99999999999" & vbTab & "12", "8", 9, "12")>
+    Public Sub JitsumuMeiboPasteTakesMultiLineCellsAndLargeNumbers(ByVal text As String, ByVal col As String, ByVal checkCol As Integer, ByVal expected As String)
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMeibo)
+                                        Dim dgv = frm.dgvJitsumuMeiboData
+                                        Clipboard.SetText(text)
+                                        dgv.Focus()
+                                        dgv.CurrentCell = dgv(col, 3)
+                                        frm.mnuEditPaste.PerformClick()
+                                        Assert.Equal(expected, GridText(dgv, 3, checkCol))
+                                        frm.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
     ' ▲ moves a row with its months in office: the dated row goes down with its 12 months, the undated one
     ' comes up with none, on screen and after reopening.
     <Fact>
