@@ -395,7 +395,7 @@ Partial Public Class frmJitsumuMeibo
         dgvJitsumuMeiboData.EndEdit()
         If bEdit = True Then
             Dim Result As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                     "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                     "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' On No, printing goes ahead without saving the edits.
             If Result = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub                     ' 保存中にエラーが発生した時は印刷終了
@@ -417,7 +417,7 @@ Partial Public Class frmJitsumuMeibo
         dgvJitsumuMeiboData.EndEdit()
         If bEdit = True Then
             Dim Result As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                    "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                    "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub                     ' 保存中にエラーが発生した時は印刷終了
             ElseIf Result = Windows.Forms.DialogResult.Cancel Then

@@ -214,7 +214,7 @@ Partial Public Class frmJitsumuMoshitate
         If bEdit Then
             Dim result As DialogResult
             result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             ' Yes saves first and stops without printing if the save fails. No prints without
             ' saving.
             If result = DialogResult.Yes Then
@@ -237,7 +237,7 @@ Partial Public Class frmJitsumuMoshitate
         If bEdit Then
             Dim result As DialogResult
             result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             ' Same rule as printing: a failed save stops the preview.
             If result = DialogResult.Yes Then
                 If SaveData() = False Then

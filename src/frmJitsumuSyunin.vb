@@ -462,7 +462,7 @@ Public Class frmJitsumuSyunin
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         If bEdit Then                                                           '編集済の場合
             Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                         MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                         MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes                             'はい
                     If Not SaveData() Then Exit Sub                             '保存処理
                 Case System.Windows.Forms.DialogResult.Cancel                   'キャンセル
@@ -483,7 +483,7 @@ Public Class frmJitsumuSyunin
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         If bEdit Then                                                           '編集済の場合
             Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                         MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                         MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes                             'はい
                     If Not SaveData() Then Exit Sub                             '保存処理
                 Case System.Windows.Forms.DialogResult.Cancel                   'キャンセル
