@@ -135,7 +135,7 @@ Partial Public Class frmJitsumuMoshitate
             Ret = MessageBox.Show("編集されたデータを保存しますか？　", _
                 "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If Ret = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Ret = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

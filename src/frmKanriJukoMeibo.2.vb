@@ -163,7 +163,7 @@ Partial Public Class frmKanriJukoMeibo
                                      MessageBoxButtons.YesNoCancel, _
                                      MessageBoxIcon.Exclamation)
             If result = DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf result = DialogResult.Cancel Then
                 ' Cancel keeps the form open. No closes without saving.
                 e.Cancel = True
