@@ -104,11 +104,12 @@ Partial Public Class frmJitsumuMeibo
                 If bRes = True Then Call AddShokuin()
             End If
 
-            ' With no rows this throws; the catch only clears bLoad and shows no message.
+            ' With no rows this throws; the catch clears bLoad and shows the error.
             dgvJitsumuMeiboData.CurrentCell = dgvJitsumuMeiboData(0, 0)
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region

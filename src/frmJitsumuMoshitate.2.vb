@@ -119,6 +119,7 @@ Partial Public Class frmJitsumuMoshitate
             ' Cleared on failure too, otherwise Resize and edit tracking would stay off for the
             ' life of the form.
             bLoad = False   '失敗
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 

@@ -138,6 +138,7 @@ Partial Public Class frmKanriJukoMeibo
             ' Clears the load flag on failure as well, because Resize does nothing while bLoad
             ' stays True.
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
