@@ -139,14 +139,14 @@ Partial Public Class frmKyokaHyoshiOsaka
 
 #Region " フォームクロージング時 "
     ''' <summary>
-    ''' Yes saves and then lets the form close, No closes without saving, and Cancel keeps the form
-    ''' open. The dialog appears only when bEdit is True.
+    ''' Yes saves and then lets the form close, No closes without saving, and Cancel or a failed
+    ''' save keeps the form open. The dialog appears only when bEdit is True.
     ''' </summary>
     Private Sub frmKyokaHyoshiOsaka_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.bEdit = True Then
             Dim dsBtn As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dsBtn = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf dsBtn = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

@@ -236,11 +236,12 @@ Partial Public Class frmKyokaKakuninShomei
         dgvKyokaGyoshuData.EndEdit()    '編集状態解除
 
         If bEdit Then
-            ' Yes saves and closes, No closes without saving, Cancel keeps the form open.
+            ' Yes saves and closes, No closes without saving, Cancel or a failed save keeps the
+            ' form open.
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
                     'データ保存処理
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.No
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True

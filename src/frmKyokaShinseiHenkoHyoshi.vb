@@ -181,13 +181,12 @@ Public Class frmKyokaShinseiHenkoHyoshi
     Private Sub frmKyokaShinseiHenkoHyoshi_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim msg As String
 
-        ' Yes saves, No closes without saving, and Cancel keeps the form open. The SaveData result
-        ' is not checked here.
+        ' Yes saves, No closes without saving, and Cancel or a failed save keeps the form open.
         If bEdit = True Then
             msg = "編集されたデータを保存しますか？" & ChrW(12288)
             Select Case MessageBox.Show(msg, "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select

@@ -88,7 +88,7 @@ Public Class frmShomeiNegaiHyogo
         If Me.bEdit = True Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
-                    Me.SaveData()
+                    If Me.SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
