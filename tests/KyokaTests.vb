@@ -212,4 +212,19 @@ Public Class KyokaTests
             Assert.StartsWith("0#" & sPattern & "#", PrintLog(env))
         End Using
     End Sub
+    '許可証明書交付願（長崎）：業種を入れずに許可日だけを保存すると、会社情報にも業種がなければ開き直しても許可日は残る
+    <Fact>
+    Public Sub KyokaShomeiNagasakiKeepsAPermitDateSavedWithoutTrades()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        SetPermitDates()
+        Kyo_Rec.Initialize()
+        Using env As New TestEnv
+            OpenAndDo(Of frmKyokaShomeiNagasaki)(4202, 42,
+                Sub(f)
+                    f.txtPmtDate.Text = "令和03年06月15日"
+                    f.tlbBtnSave.PerformClick()
+                End Sub, Nothing)
+            OpenAndDo(Of frmKyokaShomeiNagasaki)(4202, 42, Sub(f) Assert.Equal("令和03年06月15日", f.txtPmtDate.Text), Nothing)
+        End Using
+    End Sub
 End Class
