@@ -227,4 +227,28 @@ Public Class KyokaTests
             OpenAndDo(Of frmKyokaShomeiNagasaki)(4202, 42, Sub(f) Assert.Equal("令和03年06月15日", f.txtPmtDate.Text), Nothing)
         End Using
     End Sub
+
+    '申請者情報入力：連動して解除の確認でキャンセルしても、連動前に入れた申請者の値は残り、解除すると出る
+    <Fact>
+    Public Sub ApplicantLinkCancelKeepsTheEnteredApplicant()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sShown As String = Nothing
+            Dim drv As New PaperDriver
+            '会社情報を参照しますか → キャンセル
+            drv.Answer(DialogResult.Cancel) _
+               .On(Of frmInputShinseisha)(Sub(f)
+                                              f.txtCorpName.Text = "株式会社例示工務店"
+                                              f.chkKihonRendo.Checked = True
+                                              f.chkKihonRendo.Checked = False
+                                          End Sub).Answer(DialogResult.Cancel) _
+               .On(Of frmInputShinseisha)(Sub(f) f.chkKihonRendo.Checked = False).Answer(DialogResult.OK) _
+               .On(Of frmInputShinseisha)(Sub(f)
+                                              sShown = f.txtCorpName.Text
+                                              f.btnCancel.PerformClick()
+                                          End Sub)
+            drv.Run(Sub() InputShinseishaData(0, "frmKyokaShomeiNagasaki", 42))
+            Assert.Equal("株式会社例示工務店", sShown)
+        End Using
+    End Sub
 End Class
