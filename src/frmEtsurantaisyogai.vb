@@ -100,6 +100,8 @@ Public Class frmEtsurantaisyogai
             ' bLoad is cleared on the error path too, otherwise edits and resizing would stay
             ' switched off.
             bLoad = False  'フォーム操作が可能になった
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
     End Sub
     '___________________________________________________________________________________

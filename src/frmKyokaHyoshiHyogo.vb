@@ -120,6 +120,8 @@ Public Class frmKyokaHyoshiHyogo
 			' bLoad is reset on failure as well, or later typing would never mark the form as
 			' edited.
 			bLoad = False
+			MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			Me.Close()
 		End Try
 
 	End Sub

@@ -116,9 +116,11 @@ Public Class frmKyokaHyoshi_Etsuranhuka
             bLoad = False
 
         Catch ex As Exception
-            ' Any exception ends loading without a message. Clearing bLoad here keeps later clicks
-            ' counting as edits and lets Resize center the sheet.
+            ' Any exception ends loading with a message and closes the form. Clearing bLoad here
+            ' keeps later clicks counting as edits and lets Resize center the sheet.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
             Exit Sub
         End Try
 

@@ -175,6 +175,8 @@ Public Class frmKyokaShinseiHenkoHyoshi
             ' bLoad is also reset on failure; otherwise no edit would ever be flagged and Resize
             ' would never run.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
     End Sub
 

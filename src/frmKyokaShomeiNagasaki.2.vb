@@ -82,9 +82,11 @@ Partial Public Class frmKyokaShomeiNagasaki
             bLoad = False
 
         Catch ex As Exception
-            ' Any exception during setup is swallowed. bLoad is reset so later edits are tracked,
-            ' but the remaining steps are skipped.
+            ' Any exception during setup is reported and the form closes, so the remaining steps
+            ' are skipped but nothing half-loaded can be saved. bLoad is reset as well.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub

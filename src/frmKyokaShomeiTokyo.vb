@@ -86,6 +86,8 @@ Public Class frmKyokaShomeiTokyo
             End If
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
     End Sub
 
