@@ -754,12 +754,12 @@ Partial Public Class frmKyokaKakuninShomei
 
                             Case "2"
                                 '般・特の区分
-                                If bufStr = "般" OrElse bufStr.IndexOf("一般") >= 0 Then
+                                If bufStr = "般特" OrElse (bufStr.IndexOf("般") >= 0 And bufStr.IndexOf("特") >= 0) Then
+                                    Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般特"
+                                ElseIf bufStr = "般" OrElse bufStr.IndexOf("一般") >= 0 Then
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般"
                                 ElseIf bufStr = "特" OrElse bufStr.IndexOf("特定") >= 0 Then
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "特"
-                                ElseIf bufStr = "般特" OrElse (bufStr.IndexOf("般") >= 0 And bufStr.IndexOf("特") >= 0) Then
-                                    Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般特"
                                 Else
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ""    '値を空にする．
                                 End If
