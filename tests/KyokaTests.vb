@@ -147,6 +147,24 @@ Public Class KyokaTests
         End Using
     End Sub
 
+    '見出し（必要枚数）を直してすぐ行を挿入すると、はみ出す行は直した見出しの新しいページへ移る（見出しの違う次のページへは入らない）
+    <Fact>
+    Public Sub InsertedRowAfterAHeaderEditMovesToAPageWithThatHeader()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        SetPermitDates("2001/04/01", "2005/04/01", "2010/04/01", "2015/04/01", "2020/04/01")
+        Using env As New TestEnv
+            OpenAndDo(Of frmKyokaKakuninShomei)(1201, 12,
+                Sub(f)
+                    f.txtNeedNum.Text = "3"
+                    f.dgvKyokaGyoshuData.CurrentCell = f.dgvKyokaGyoshuData("4", 1)
+                    f.tlbBtnInsertRow.PerformClick()
+                    Assert.EndsWith("（1ページ/3ページ）", f.lblTitle.Text)
+                    f.tlbBtnViewNextPage.PerformClick()
+                    Assert.Equal({"H27/04/01", "3"}, {CStr(f.dgvKyokaGyoshuData("1", 0).Value), f.txtNeedNum.Text})
+                End Sub, Nothing, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.No)
+        End Using
+    End Sub
+
     '許可証明願（兵庫）：許可業種は会社情報から、保存した使用目的・申請日は「証明願を作成する」で証明願へ渡り、
     '証明願で直して保存すると開き直しても同じ。どちらも印刷は書式印刷へ
     <Fact>
