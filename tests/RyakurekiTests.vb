@@ -526,4 +526,36 @@ Public Class RyakurekiTests
         Assert.Equal({"二頁目"}, Column("SELECT WorkDetail FROM t12_SENNINRYAKUREKI_SHOKUREKI WHERE disabled = 0 AND vno = 1"))
     End Sub
 
+    ' A page added after a page was deleted is blank (not the deleted page's person), and the
+    ' page left after deleting keeps its rows when a 専任技術者 is added.
+    <Fact>
+    Public Sub SenninPageDeletedLeavesNothingBehind()
+        Dim seen As New List(Of String)
+        Open(1205, 12,
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmSenninRyakureki)(Sub(f)
+                                             TypeInto(f.dgvShokurekiData, "2", 0, "r0")
+                                             f.tlbBtnInsertPage.PerformClick()
+                                             f.tlbBtnViewTopPage.PerformClick()
+                                             f.tlbBtnDeletePage.PerformClick()
+                                         End Sub),
+             Reply("ページ削除", "OK"),
+             [On](Of frmSenninRyakureki)(Sub(f)
+                                             f.tlbBtnAddPage.PerformClick()
+                                             f.tlbBtnViewNextPage.PerformClick()
+                                             seen.Add(f.cboName.Text)
+                                             f.tlbBtnDeletePage.PerformClick()
+                                         End Sub),
+             Reply("ページ削除", "OK"),
+             [On](Of frmSenninRyakureki)(Sub(f) f.btnAddSennin.PerformClick()),
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmSenninRyakureki)(Sub(f)
+                                             seen.Add(f.cboName.Text & "|" & Cell(f.dgvShokurekiData, "2", 0))
+                                             f.Close()
+                                         End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal({"", "山田　太郎|r0"}, seen)
+    End Sub
+
 End Class
