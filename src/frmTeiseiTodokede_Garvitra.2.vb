@@ -543,7 +543,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                         If sTemp.IndexOf(ControlChars.Lf) >= 0 Then
                             sTemp = Replace(sTemp, ControlChars.Lf, vbCrLf)
                             sTemp = Microsoft.VisualBasic.Right(sTemp, Len(sTemp) - sTemp.IndexOf(ControlChars.Quote) - 1)
-                            sTemp = Strings.Left(sTemp, sTemp.LastIndexOf(ControlChars.Quote))
+                            If sTemp.LastIndexOf(ControlChars.Quote) >= 0 Then sTemp = Strings.Left(sTemp, sTemp.LastIndexOf(ControlChars.Quote))
                             sTemp = Replace(sTemp, ControlChars.Quote & ControlChars.Quote, ControlChars.Quote)
                         End If
 

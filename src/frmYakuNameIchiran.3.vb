@@ -486,7 +486,7 @@ Partial Public Class frmYakuNameIchiran
                             ' line break is not read as the end of a row.
                             sCellValue = Replace(sCellValue, vbLf, vbCrLf)
                             sCellValue = Strings.Right(sCellValue, Len(sCellValue) - sCellValue.IndexOf(Chr(34)) - 1)
-                            sCellValue = Strings.Left(sCellValue, sCellValue.LastIndexOf(Chr(34)))
+                            If sCellValue.LastIndexOf(Chr(34)) >= 0 Then sCellValue = Strings.Left(sCellValue, sCellValue.LastIndexOf(Chr(34)))
                             sCellValue = Replace(sCellValue, """""", """")
                         End If
                         Select Case .Columns(FirstColNum + j).Name '貼付処理を行っている列名で判定
