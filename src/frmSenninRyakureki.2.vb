@@ -125,7 +125,10 @@ Partial Public Class frmSenninRyakureki
         If bEdit Then
             rtn = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If rtn = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                ' A failed save keeps the form open so the edits are not lost.
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf rtn = Windows.Forms.DialogResult.Cancel Then
                 ' Cancel keeps the form open, and No closes it without saving.
                 e.Cancel = True

@@ -152,11 +152,14 @@ Partial Public Class frmSonotaShokuinKakuninHyo
 
         If bEdit Then
 
-            ' Yes saves and closes, No closes without saving, and Cancel keeps the form open.
+            ' Yes saves and closes, No closes without saving, and Cancel or a failed save keeps the
+            ' form open.
             Dim result As System.Windows.Forms.DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If result = Windows.Forms.DialogResult.Yes Then
 
-                SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf result = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

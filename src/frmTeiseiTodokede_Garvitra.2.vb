@@ -73,7 +73,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case System.Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case System.Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select

@@ -49,11 +49,12 @@ Partial Public Class frmYakuNameIchiran
         dgvYakuNameIchiranData.EndEdit()
 
         If bEdit Then
-            ' Yes saves and then closes, No closes without saving, and Cancel keeps the form open.
+            ' Yes saves and then closes, No closes without saving, and Cancel or a failed save keeps
+            ' the form open.
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                 MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case System.Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case System.Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
