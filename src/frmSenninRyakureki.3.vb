@@ -133,7 +133,7 @@ ErrorHandler:
 
     If bEdit = True Then
       Dim Msg As String = "編集されたデータを保存してから印刷を行いますか？"
-      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
       ' Yes saves first and stops if saving fails. No prints what was last saved, with the edits
       ' on screen left unsaved.
       If reply = System.Windows.Forms.DialogResult.Yes Then
@@ -157,7 +157,7 @@ ErrorHandler:
 
     If bEdit = True Then
       Dim Msg As String = "編集されたデータを保存してから印刷プレビューを表示しますか？"
-      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
       If reply = System.Windows.Forms.DialogResult.Yes Then
         If SaveData() = False Then
           Exit Sub

@@ -452,7 +452,7 @@ Partial Public Class frmShiyoninRyakureki
         Call Me.dgvShokurekiData.EndEdit()
 
         If bEdit Then
-            MBResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            MBResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If MBResult = Windows.Forms.DialogResult.Yes Then
                 ' Printing stops when the save fails, so nothing unsaved is printed after a Yes.
                 If Not Me.SaveData() Then
@@ -482,7 +482,7 @@ Partial Public Class frmShiyoninRyakureki
         Call Me.dgvShokurekiData.EndEdit()
 
         If bEdit Then
-            MBResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            MBResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If MBResult = Windows.Forms.DialogResult.Yes Then
                 If Not Me.SaveData() Then
                     Exit Sub

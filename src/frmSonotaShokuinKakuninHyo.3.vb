@@ -500,7 +500,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         End If
         If bEdit = True Then
             ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                  "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Yes saves first and stops if the save fails. No goes on without saving.
             If ret = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then
@@ -531,7 +531,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         End If
         If bEdit = True Then
             ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub

@@ -634,7 +634,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         ' No goes on to print without saving. Yes stops here if the save fails.
         If bEdit = True Then
-            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgRes = DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub
@@ -652,7 +652,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         ' No shows the preview without saving. Yes stops here if the save fails.
         If bEdit = True Then
-            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgRes = DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub
