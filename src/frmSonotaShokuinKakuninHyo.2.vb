@@ -140,6 +140,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Catch ex As Exception
             ' Reset the flag on failure too; otherwise Resize would never reposition the sheet.
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End Try
 

@@ -65,6 +65,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
             bLoad = False   '読込終了
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 

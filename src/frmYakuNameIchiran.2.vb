@@ -207,7 +207,7 @@ Partial Public Class frmYakuNameIchiran
             bLoad = False
         Catch ex As Exception
             bLoad = False
-            'エラー処理はありません
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
