@@ -15,7 +15,7 @@ Module mdlSenninRyakureki
         Dim ItemCount(2) As Integer
         Dim frmLog As frmSenninRyakureki
 
-        ' Any exception is swallowed, so a failure returns to the caller with no error.
+        ' Any exception is shown to the user in a message box.
         Try
 
             frmLog = New frmSenninRyakureki()
@@ -46,7 +46,7 @@ Module mdlSenninRyakureki
             End With
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

@@ -48,8 +48,7 @@ Module mdlShiyoninRyakureki
         Dim ColCount As Integer
         Dim frm As frmShiyoninRyakureki
 
-        ' Any failure while building or showing the form is swallowed, and the caller gets no
-        ' signal.
+        ' Any failure while building or showing the form is shown to the user in a message box.
         Try
             frm = New frmShiyoninRyakureki
             ' ReDim takes an upper bound, so ColCode gets 10 entries. Only 0 to 8 are filled, and
@@ -79,6 +78,7 @@ Module mdlShiyoninRyakureki
                 If Not frm Is Nothing Then .Dispose()
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

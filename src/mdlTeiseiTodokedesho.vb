@@ -21,7 +21,8 @@ Module mdlTeiseiTodokedesho
     End Enum
 
     ''' <summary>
-    ''' Opens the correction-notice dialog modally for one customer. Exceptions are swallowed.
+    ''' Opens the correction-notice dialog modally for one customer. Exceptions are shown to the
+    ''' user in a message box.
     ''' </summary>
     Public Sub MakeTeiseiTodokedesho(ByVal CustID As Long, ByVal PaperName As String)
 
@@ -55,7 +56,7 @@ Module mdlTeiseiTodokedesho
 
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

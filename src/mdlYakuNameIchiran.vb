@@ -33,7 +33,7 @@ Module mdlYakuNameIchiran
     ''' <summary>
     ''' Opens the officer list dialog titled PaperName, with the columns chosen by PrefCode, and
     ''' disposes it after it closes. Codes without a column layout return without showing the
-    ''' dialog. Any exception is swallowed, so the dialog simply does not appear.
+    ''' dialog. Any exception is shown to the user in a message box.
     ''' </summary>
     Public Sub MakeYakuNameIchiran(ByVal CustID As Long, ByVal PrefCode As Long, ByVal PaperName As String)
         Dim ColCode() As Integer
@@ -151,6 +151,7 @@ Module mdlYakuNameIchiran
                 End If
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
     ''' <summary>
