@@ -449,6 +449,25 @@ Public Class RyakurekiTests
         Assert.Equal({"1", "2"}, Column("SELECT Seibetu FROM tKYOKA_YAKUINNAME_ITIRAN_SUB WHERE disabled = 0 AND vno <= 2 ORDER BY vno"))
     End Sub
 
+    ' 役員参照 adds the staff list's officers after the rows typed, also when only the first row holds one.
+    <Fact>
+    Public Sub YakuinSansyoKeepsTheFirstRow()
+        Dim seen As String = ""
+        Open(1101, 11,
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             TypeInto(f.dgvYakuNameIchiranData, "1", 0, "Tanaka")
+                                             f.btnYakuinSansyo.PerformClick()
+                                         End Sub),
+             Reply("役員参照", "OK"),
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             seen = Cell(f.dgvYakuNameIchiranData, "1", 0) & "|" & Cell(f.dgvYakuNameIchiranData, "1", 1)
+                                             f.Close()
+                                         End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal("Tanaka|鈴木　花子", seen)
+    End Sub
+
     ' 訂正等の届出書 from both starters (大阪 106 and 27): the checked panel opens for input, the
     ' 様式番号 takes the 第○号 form, a second page is added, both pages are saved and read back, and
     ' the preview passes the minister flag for 106 only.
