@@ -600,7 +600,10 @@ Partial Public Class frmYakuNameIchiran
             newData = Nothing
 
             '保存
-            Call SaveYakuNameIchiranData()
+            If SaveYakuNameIchiranData() = False Then
+                MessageBox.Show("役員の参照を行えませんでした。　", "役員参照", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
 
             Call LoadShokuinRecData()
 
