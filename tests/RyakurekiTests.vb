@@ -468,6 +468,28 @@ Public Class RyakurekiTests
         Assert.Equal("Tanaka|鈴木　花子", seen)
     End Sub
 
+    ' Cutting a row whose 削除 box was never set puts the row on the clipboard, so pasting brings it back.
+    <Fact>
+    Public Sub YakuNameCutOfAnUnsetBoxKeepsTheRow()
+        Dim seen As String = ""
+        Open(1101, 11,
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             Dim dgv As DataGridView = f.dgvYakuNameIchiranData
+                                             TypeInto(dgv, "1", 1, "Tanaka")
+                                             f.ActiveControl = dgv
+                                             dgv.CurrentCell = dgv("0", 1)
+                                             dgv("1", 1).Selected = True
+                                             f.tlbBtnCut.PerformClick()
+                                             seen = Cell(dgv, "1", 1)
+                                             f.tlbBtnPaste.PerformClick()
+                                             seen &= "|" & Cell(dgv, "1", 1)
+                                             f.Close()
+                                         End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal("|Tanaka", seen)
+    End Sub
+
     ' 訂正等の届出書 from both starters (大阪 106 and 27): the checked panel opens for input, the
     ' 様式番号 takes the 第○号 form, a second page is added, both pages are saved and read back, and
     ' the preview passes the minister flag for 106 only.
