@@ -218,10 +218,11 @@ Partial Public Class frmCheckListSizuoka
             ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If bEdit = True Then
-            ' Yes saves then closes, No closes without saving, and Cancel keeps the form open.
+            ' Yes saves then closes (a failed save keeps the form open), No closes without saving,
+            ' and Cancel keeps the form open.
             Dim r As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If r = Windows.Forms.DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf r = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
