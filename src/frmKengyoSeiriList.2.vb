@@ -161,7 +161,7 @@ Partial Public Class frmKengyoSeiriList
             Res = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                     MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Res = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Res = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
