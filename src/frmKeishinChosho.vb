@@ -244,8 +244,8 @@ Public Class frmKeishinChosho
 
             If result = Windows.Forms.DialogResult.Yes Then
 
-                ' If the save fails, SaveData shows the error and the form still closes.
-                SaveData()
+                ' If the save fails, SaveData shows the error and the form stays open.
+                If SaveData() = False Then e.Cancel = True
 
             ElseIf result = Windows.Forms.DialogResult.Cancel Then
 
