@@ -171,12 +171,12 @@ Partial Public Class frmKeishinTeishutsuhyo
 
         'データを変更している場合、保存しますか？
         If bEdit Then
-            ' Yes saves and then closes, No closes without saving, and Cancel keeps the form open.
-            ' No prompt appears while bEdit is False.
+            ' Yes saves and then closes (a failed save keeps the form open), No closes without
+            ' saving, and Cancel keeps the form open. No prompt appears while bEdit is False.
             Res = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                     MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Res = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Res = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
