@@ -135,13 +135,13 @@ Public Class frmHenkoTodokeOsaka
     ' フォームを閉じようとした場合（セーブを実行）
     '
     Private Sub frmHenkoTodokeOsaka_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' After Yes, a failed save has already shown its own message, and the form still closes.
-        ' Only Cancel keeps it open.
+        ' After Yes, a failed save has already shown its own message, and the form stays open.
+        ' Cancel keeps it open too.
         If bEdit = True Then
             Dim ret As DialogResult
             ret = MessageBox.Show("編集されたデータを保存しますか？" + "　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ret = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
