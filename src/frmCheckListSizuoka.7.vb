@@ -650,7 +650,7 @@ Partial Public Class frmCheckListSizuoka
 
             Dim ret As DialogResult
 
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If ret = Windows.Forms.DialogResult.Yes Then
 
@@ -692,7 +692,7 @@ Partial Public Class frmCheckListSizuoka
 
             Dim ret As DialogResult
 
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If ret = Windows.Forms.DialogResult.Yes Then
 
