@@ -316,7 +316,7 @@ Partial Public Class frmKengyoSeiriList
         ' bEdit only decides whether to ask. Yes saves first and a failed save stops printing. No
         ' prints without saving.
         If bEdit = True Then
-            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If intDialogRes = DialogResult.Yes Then
                 '編集データの保存
                 '保存に失敗した場合は処理中断
@@ -358,7 +358,7 @@ Partial Public Class frmKengyoSeiriList
         dgvKankoGenkaData.EndEdit()
 
         If bEdit = True Then
-            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If intDialogRes = DialogResult.Yes Then
                 '編集データの保存
                 '保存に失敗した場合は処理中断
