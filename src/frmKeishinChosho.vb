@@ -407,7 +407,7 @@ Public Class frmKeishinChosho
         If bEdit = True Then
 
             Dim result As DialogResult
-            result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Exclamation)
+            result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", Windows.Forms.MessageBoxButtons.YesNoCancel, Windows.Forms.MessageBoxIcon.Exclamation)
 
             If result = Windows.Forms.DialogResult.Yes Then
 
@@ -444,7 +444,7 @@ Public Class frmKeishinChosho
         If bEdit = True Then
 
             Dim result As DialogResult
-            result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Exclamation)
+            result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", Windows.Forms.MessageBoxButtons.YesNoCancel, Windows.Forms.MessageBoxIcon.Exclamation)
 
             If result = Windows.Forms.DialogResult.Yes Then
 
