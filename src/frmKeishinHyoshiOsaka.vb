@@ -169,7 +169,7 @@ Public Class frmKeishinHyoshiOsaka
             ' No prints without saving and leaves bEdit set.
             Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
                                         "印刷前データ保存", _
-                                        MessageBoxButtons.YesNo, _
+                                        MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
                     If SaveData() = False Then Return
@@ -190,7 +190,7 @@ Public Class frmKeishinHyoshiOsaka
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
                                         "印刷プレビュー前データ保存", _
-                                        MessageBoxButtons.YesNo, _
+                                        MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
                     If SaveData() = False Then Return
