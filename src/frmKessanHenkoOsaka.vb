@@ -218,7 +218,7 @@ Public Class frmKessanHenkoOsaka
         If bEdit = True Then
             Dim ret As DialogResult
             ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub
@@ -242,7 +242,7 @@ Public Class frmKessanHenkoOsaka
         If bEdit = True Then
             Dim ret As DialogResult
             ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub
