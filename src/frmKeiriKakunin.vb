@@ -387,7 +387,7 @@ Public Class frmKeiriKakunin
 
         If bEdit = True Then
             'データの保存確認
-            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' No goes on to print without writing the edits.
             If vDlgReply = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
@@ -417,7 +417,7 @@ Public Class frmKeiriKakunin
 
         If bEdit = True Then
             'データの保存確認
-            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If vDlgReply = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
                 If SaveKeiriKakuninData() = False Then
