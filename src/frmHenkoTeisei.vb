@@ -550,7 +550,7 @@ Public Class frmHenkoTeisei
         '編集している場合は保存するか問い合わせます
         If Me.bEdit = True Then
             ' Choosing Yes saves first, and a failed save abandons printing.
-            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             Select Case myDialogReturn
                 Case Windows.Forms.DialogResult.Yes
                     '保存を選択　保存できなかった時点で中断
@@ -575,7 +575,7 @@ Public Class frmHenkoTeisei
 
         '編集している場合は保存するか問い合わせます
         If Me.bEdit = True Then
-            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             Select Case myDialogReturn
                 Case Windows.Forms.DialogResult.Yes
                     '保存を選択　保存できなかった時点で中断
