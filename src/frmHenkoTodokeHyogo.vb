@@ -344,7 +344,7 @@ Public Class frmHenkoTodokeHyogo
 
         If bEdit Then
             ' If the user answers Yes and the save fails, nothing is printed.
-            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Msgbox = DialogResult.Yes Then 'データを保存してから印刷処理を行う
                 If SaveData() = False Then Exit Sub
             ElseIf Msgbox = DialogResult.Cancel Then
@@ -365,7 +365,7 @@ Public Class frmHenkoTodokeHyogo
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
 
         If bEdit Then
-            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Msgbox = DialogResult.Yes Then 'データを保存してから次のオブジェクトへ
                 If SaveData() = False Then Exit Sub
             ElseIf Msgbox = DialogResult.Cancel Then
