@@ -341,7 +341,7 @@ Public Class frmHenkoTodokeNara
         If m_bEdit = True Then
             Dim r As DialogResult
             r = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If r = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops the print. Answering No prints without saving.
                 If SaveData() = False Then
@@ -364,7 +364,7 @@ Public Class frmHenkoTodokeNara
         If m_bEdit = True Then
             Dim r As DialogResult
             r = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If r = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops the preview. Answering No previews without saving.
                 If SaveData() = False Then
