@@ -282,7 +282,7 @@ Public Class frmHenkoTodokeOsaka
         '変更データの保存
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops the print. Answering No prints without saving, and the
                 ' pending edits stay flagged.
@@ -305,7 +305,7 @@ Public Class frmHenkoTodokeOsaka
         '変更データの保存
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops the preview. Answering No previews without saving.
                 If SaveData() = False Then Exit Sub
