@@ -319,7 +319,7 @@ Partial Public Class frmBetsutojiHyoshi
         ' If the save fails, printing stops. Answering No prints without saving, and bEdit stays
         ' True.
         If bEdit = True Then
-            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'データ上書き保存
                 If SaveData() = False Then Exit Sub
@@ -340,7 +340,7 @@ Partial Public Class frmBetsutojiHyoshi
             Handles mnuFilePreview.Click, tlbBtnPreview.Click
 
         If bEdit = True Then
-            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'データ上書き保存
                 If SaveData() = False Then Exit Sub
