@@ -181,20 +181,19 @@ Partial Public Class frmKengyoSeiriList
 
             '*---費用区分の自動集計------------------------
             For Each cell As DataGridViewCell In dgv.SelectedCells
-                ' The Hiyo column test reads the loop's cell. The other tests read CurrentCell, so
-                ' one check decides for every selected cell. The sums run once per selected cell, so
-                ' a row with three selected cells is summed three times.
+                ' The column and row tests read the loop's cell. The sums run once per selected cell,
+                ' so a row with three selected cells is summed three times.
                 If dgv.Name = dgvHiyoKubunData.Name And cell.ColumnIndex <> 0 Then
                     AutoSum_Hiyo(cell.RowIndex)
                 End If
 
                 '*---管理会計区分の自動集計--------------------
-                If dgv.Name = dgvKankoGenkaData.Name And dgv.CurrentCell.ColumnIndex <> dgvKankoGenkaData.Columns.Count - 1 Then
+                If dgv.Name = dgvKankoGenkaData.Name And cell.ColumnIndex <> dgvKankoGenkaData.Columns.Count - 1 Then
                     AutoSum_Kanko(cell.RowIndex)
                 End If
 
                 '自動集計処理
-                If chkAutoSum.Checked = True And dgv.CurrentCell.RowIndex <> dgv.Rows.Count - 1 Then
+                If chkAutoSum.Checked = True And cell.RowIndex <> dgv.Rows.Count - 1 Then
                     '合計行は以降に何行目の集計（←現在データ行の前に入力があった場合などのための処理）
                     AutoSum(dgv, False, cell.ColumnIndex)
                 End If
