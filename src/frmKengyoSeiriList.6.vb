@@ -153,9 +153,10 @@ Partial Public Class frmKengyoSeiriList
                     End If
                 End If
             End If
-            ' Restores the cursor on every path that does not throw.
+            ' Restores the cursor on every path that does not throw. A cancelled or failed read
+            ' returns False.
             Cursor.Current = Cursors.Default
-            LoadKengyoSeiriListGenka = bRc
+            LoadKengyoSeiriListGenka = bRc AndAlso bRead
 
         Catch ex As Exception
             ' Releases the connection and the lock on any failure, so a later call can lock again.
