@@ -364,6 +364,7 @@ Partial Public Class frmKengyoSeiriList
     ''' adding new ones.
     ''' </summary>
     Private Function SaveKengyoSeiriListHiyo() As Boolean
+        Dim bTrans As Boolean = False
         Try
             Dim rno As Integer
             Dim RowCnt As Integer
@@ -409,6 +410,8 @@ Partial Public Class frmKengyoSeiriList
                 ' an earlier save are reused in vno order before any new record is added.
                 strSQL = "SELECT * FROM t19_KENGYOSEIRILIST_SUB_HIYO" & MakeWHERESection(DataFileIDStr) & " ORDER BY vno"
                 rs.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+                CNPrefCustom.BeginTrans()
+                bTrans = True
             Else            '会社切替が正しくできなかった時
                 CloseDBPrefCustom()
                 UnLockPrefCustomMDB()
@@ -550,6 +553,8 @@ Partial Public Class frmKengyoSeiriList
                 End With
             End If
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
@@ -560,6 +565,12 @@ Partial Public Class frmKengyoSeiriList
             Return True
 
         Catch ex As Exception
+            If bTrans = True Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
