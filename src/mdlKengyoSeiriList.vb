@@ -7,7 +7,8 @@ Module mdlKengyoSeiriList
     ''' </summary>
     Sub MakeKengyoSeiriList(ByVal CustID As Long, ByVal PaperName As String)
         Dim frm As New frmKengyoSeiriList
-        ' Exceptions raised while configuring or showing the dialog do not reach the caller.
+        ' Exceptions raised while configuring or showing the dialog are shown in a message box
+        ' and do not reach the caller.
         Try
             With frm
                 ' Each code array is passed with its element count (2, 6, 5, 3, 27 and 6 across
@@ -54,6 +55,7 @@ Module mdlKengyoSeiriList
                 End If
             End With
         Catch ex As Exception
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
