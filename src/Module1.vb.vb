@@ -5,7 +5,7 @@ Module mdlKeishinTeishutsuhyo
 
 	''' <summary>
 	''' Only PrefCode 12 and 23 open the form. Any other code returns without showing it, and
-	''' exceptions are swallowed.
+	''' exceptions are shown in a message box.
 	''' </summary>
 	Public Sub MakeKeishinTeishutsuhyo(ByVal CustID As Long, ByVal PrefCode As Long, ByVal PaperName As String)
         Try
@@ -71,7 +71,7 @@ Module mdlKeishinTeishutsuhyo
             End With
 
         Catch ex As Exception
-            '処理なし
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
