@@ -568,6 +568,7 @@ Partial Public Class frmKengyoSeiriList
                             ' rows.
                             If cellstr.IndexOf(vbCrLf) >= 0 Then
                                 cellstr = Replace(cellstr, vbCrLf, vbLf)
+                                cellstr = Replace(cellstr, """", """""")
                                 str = str & """" & cellstr & """" & vbTab
                             Else
                                 '文字列追加
