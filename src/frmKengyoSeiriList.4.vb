@@ -57,9 +57,11 @@ Partial Public Class frmKengyoSeiriList
                         ' collapse to one.
                         If s.IndexOf(ControlChars.Lf) >= 0 Then
                             s = Replace(s, vbLf, vbCrLf)
-                            s = Strings.Right(s, Len(s) - s.IndexOf("") - 1)
-                            s = Strings.Left(s, s.LastIndexOf(""))
-                            s = Replace(s, """""", """")
+                            If s.IndexOf("""") < s.LastIndexOf("""") Then
+                                s = Strings.Right(s, Len(s) - s.IndexOf("""") - 1)
+                                s = Strings.Left(s, s.LastIndexOf(""""))
+                                s = Replace(s, """""", """")
+                            End If
                         End If
                         If dgv.Name = dgvHiyoKubunData.Name Then
                             Select Case .Columns(CntCol + j).Name
