@@ -171,6 +171,74 @@ Public Class MiscPaperTests
         End Using
     End Sub
 
+    ' 兼業の削除：左端の合計欄にいても、消した各欄の行の合計は計算し直す
+    <Fact>
+    Public Sub KengyoSeiriListDeleteResumsTheRow()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sGot As String = ""
+            Call New PaperDriver().On(Of frmKengyoSeiriList)(
+                Sub(f)
+                    Dim dgv As DataGridView = f.dgvHiyoKubunData
+                    TypeCell(dgv, 2, 0, "100") : TypeCell(dgv, 3, 0, "200") : TypeCell(dgv, 4, 0, "300")
+                    dgv.CurrentCell = dgv(0, 0)
+                    dgv(2, 0).Selected = True : dgv(3, 0).Selected = True
+                    PaperDriver.CallPrivate(f, "dgvDelete", dgv)
+                    sGot = CStr(dgv(0, 0).Value)
+                    f.tlbBtnSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1901, 19, 0))
+            Assert.Equal("300", sGot)
+        End Using
+    End Sub
+
+    ' 兼業の費用区分：関連工事科目が空（NULL）の行があっても、表は全部読み込む
+    <Fact>
+    Public Sub KengyoSeiriListLoadsRowsWithoutSubject()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Call New PaperDriver().On(Of frmKengyoSeiriList)(
+                Sub(f)
+                    TypeCell(f.dgvHiyoKubunData, 2, 3, "250")
+                    f.tlbBtnSave.PerformClick()
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1901, 19, 0))
+            Assert.True(OpenDBPrefCustom())
+            CNPrefCustom.Execute("UPDATE t19_KENGYOSEIRILIST_SUB_HIYO SET KankoKamoku = NULL")
+            CloseDBPrefCustom()
+            Dim sGot As String = ""
+            Call New PaperDriver().On(Of frmKengyoSeiriList)(
+                Sub(f)
+                    sGot = CStr(f.dgvHiyoKubunData(2, 3).Value)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(1901, 19, 0))
+            Assert.Equal("250", sGot)
+        End Using
+    End Sub
+
+    ' 審査調書：確認欄を Delete で消すと編集中になり、閉じるときの「はい」で保存される
+    <Fact>
+    Public Sub KeishinChoshoDeleteIsSavedOnClose()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sGot As String = ""
+            Call New PaperDriver().On(Of frmKeishinChosho)(
+                Sub(f)
+                    f.dgvKeishinChoshoData("ColCheck", 1).Value = 1
+                    ClickTool(f, "tlbBtnSave")
+                    f.dgvKeishinChoshoData.CurrentCell = f.dgvKeishinChoshoData("ColCheck", 1)
+                    PaperDriver.CallPrivate(f, "dgvDelete")
+                    f.Close()
+                End Sub).Answer(DialogResult.Yes).Run(Sub() OpenPaper(2902, 29, 0))
+            Call New PaperDriver().On(Of frmKeishinChosho)(
+                Sub(f)
+                    sGot = CStr(f.dgvKeishinChoshoData("ColCheck", 1).Value)
+                    f.Close()
+                End Sub).Run(Sub() OpenPaper(2902, 29, 0))
+            Assert.Equal("0", sGot)
+        End Using
+    End Sub
+
     ' 経営規模等評価申請等提出票（千葉・愛知）：会社と許可番号は作業ファイルから、千葉は代表者欄なし。審査基準日・
     ' 申請の種類・対象業種・工事積上を保存し、開き直すと同じ。印刷へ
     <Theory>
