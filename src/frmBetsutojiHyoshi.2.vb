@@ -113,6 +113,11 @@ Partial Public Class frmBetsutojiHyoshi
 
         Catch ex As Exception
             bLoad = False
+            ' A partly loaded form is closed without saving, so its defaults never replace the
+            ' stored record.
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
 
