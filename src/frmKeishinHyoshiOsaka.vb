@@ -56,9 +56,12 @@ Public Class frmKeishinHyoshiOsaka
             pnlSheet.Select()
             bLoad = False
         Catch ex As Exception
-            ' Clear the flag on failure too, or later edits would never set bEdit and Resize would
-            ' stay disabled.
+            ' Clear the flag on failure too. The partly loaded form is then closed without saving,
+            ' so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
