@@ -102,8 +102,12 @@ Public Class frmKeiriKakunin
             bLoad = False
 
         Catch ex As Exception
-            ' Any exception in Load only clears bLoad, and no message is shown.
+            ' Any exception in Load clears bLoad, shows the load message and closes the form
+            ' without saving, so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
     End Sub
