@@ -136,8 +136,12 @@ Public Class frmHenkoTeisei
             bLoad = False
 
         Catch ex As Exception
-            ' Exceptions during start-up are swallowed so the form still opens.
+            ' An exception during start-up shows the load message and closes the form without
+            ' saving, so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.bEdit = False
+            Me.Close()
         End Try
 
     End Sub
