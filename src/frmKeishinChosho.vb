@@ -225,8 +225,12 @@ Public Class frmKeishinChosho
 
         Catch ex As Exception
 
-            ' A failure still clears bLoad, so later edits are tracked.
+            ' A failure still clears bLoad. The partly loaded form is closed without saving, so
+            ' its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
 
