@@ -151,6 +151,11 @@ Partial Public Class frmKeishinTeishutsuhyo
         Catch ex As Exception
             'フォームロード完了
             bLoad = False
+            ' A partly loaded form is closed without saving, so its defaults never replace the
+            ' stored record.
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
     End Sub
