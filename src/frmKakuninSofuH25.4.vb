@@ -626,12 +626,13 @@ Partial Public Class frmKakuninSofuH25
             obj = lstJuEigyosho
 
             ' The Click handler sets bSameIndex when the clicked row is already the one being
-            ' edited. The flag skips exactly one call here and is cleared, so the sheet is neither
-            ' saved nor reloaded for that click.
-            If bSameIndex = True Then
+            ' edited. The flag skips a call for that row and is cleared by every call, so the
+            ' sheet is neither saved nor reloaded for that click.
+            If bSameIndex = True AndAlso obj.SelectedIndex = iEditingIndex Then
                 bSameIndex = False
                 Exit Sub
             End If
+            bSameIndex = False
 
             If obj.SelectedIndex >= 0 Then
                 If iEditingIndex >= 0 Then
