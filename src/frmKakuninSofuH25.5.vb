@@ -63,6 +63,9 @@ Partial Public Class frmKakuninSofuH25
                     .Items(SelectedIndex + 1) = .Items(SelectedIndex)
                     .Items(SelectedIndex) = tmpText
 
+                    ' The sheet already belongs to the moved record, now one row down, so the
+                    ' selection change must not save it back into SelectedIndex.
+                    iEditingIndex = SelectedIndex + 1
                     .SelectedIndex = SelectedIndex + 1
 
                 End If
