@@ -189,11 +189,10 @@ Partial Public Class frmKakuninSofu
     End Sub
 
     Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
-        ' A failed save stops printing, and No prints without saving. This dialog offers only Yes
-        ' and No.
+        ' A failed save stops printing, No prints without saving, and Cancel stops.
         If bEdit Then
             Dim ans As DialogResult
-            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If ans = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub

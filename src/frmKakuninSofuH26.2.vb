@@ -124,6 +124,8 @@ Partial Public Class frmKakuninSofuH26
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                    "初期化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
@@ -241,10 +243,9 @@ Partial Public Class frmKakuninSofuH26
 
         '編集済の場合、印刷の前に保存確認
         If bEdit Then
-            ' This prompt offers only Yes and No. No goes on to print without saving, and a failed
-            ' save stops printing.
+            ' No goes on to print without saving, and Cancel or a failed save stops printing.
             Dim rslt As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If rslt = DialogResult.Yes Then
                 If Not SaveData() Then
                     '保存失敗→印刷中止
@@ -271,7 +272,7 @@ Partial Public Class frmKakuninSofuH26
 
         '編集済の場合、プレビューの前に保存確認
         If bEdit Then
-            ' Unlike the print prompt, this one offers Cancel, which stops the preview.
+            ' Cancel stops the preview.
             Dim rslt As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
                     MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If rslt = DialogResult.Yes Then
