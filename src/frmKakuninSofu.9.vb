@@ -589,6 +589,7 @@ Partial Public Class frmKakuninSofu
         Dim iEigCount As Integer
         Dim i As Integer
         Dim NewRecord As Boolean
+        Dim bInTrans As Boolean
 
         ' エラー処理開始
         Try
@@ -658,6 +659,8 @@ Partial Public Class frmKakuninSofu
             End If
 
             ' 従たる営業所用データ 検索実行
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             rsSubmit.Open(statement, CNPrefCustom, adOpenDynamic, adLockOptimistic)
             ' 既存レコード数の初期化
             iEigCount = 0
@@ -778,6 +781,8 @@ Partial Public Class frmKakuninSofu
 
             End If
             rsSubmit.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             ' itemfileオブジェクトの格納を解除する       
             CloseDBPrefCustom()
 
@@ -789,6 +794,12 @@ Partial Public Class frmKakuninSofu
 
         Catch ex As Exception
             ' エラー処理 out
+            If bInTrans Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default

@@ -53,6 +53,7 @@ Partial Public Class frmKakuninSofuH25
 		Dim strSQL As String
 		Dim noUpdateStatus As Boolean
 		Dim DataFileID As Double
+		Dim bInTrans As Boolean
 		Try
 			
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -89,6 +90,8 @@ Partial Public Class frmKakuninSofuH25
 			If UseID = CShort(1) Or UseID = CShort(2) Then
 				' The page, vno order fixes which existing row each record overwrites.
 				strSQL = "SELECT * FROM tKAN_KAKUNINSOFU_SUB" & MakeWHERESection(DataFileIDStr) & " ORDER BY page, vno"
+				CNPrefCustom.BeginTrans()
+				bInTrans = True
 				Rec.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
 			Else
 				Call CloseDBPrefCustom()
@@ -230,6 +233,8 @@ Partial Public Class frmKakuninSofuH25
 			End If
 			
 			Rec.Close()
+			CNPrefCustom.CommitTrans()
+			bInTrans = False
 			Call CloseDBPrefCustom()
 			UnLockPrefCustomMDB()
 			
@@ -238,6 +243,12 @@ Partial Public Class frmKakuninSofuH25
 			SaveJuEigyoshoData = True
 			
 		Catch e As Exception
+			If bInTrans Then
+				Try
+					CNPrefCustom.RollbackTrans()
+				Catch
+				End Try
+			End If
 			Call CloseDBPrefCustom()
 			UnLockPrefCustomMDB()
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

@@ -292,6 +292,7 @@ Partial Public Class frmKakuninSofuH26
         Dim tmpcount As Integer
         Dim readCount As Integer
         Dim resLockPrefCustom As Long
+        Dim bInTrans As Boolean
         'メインレコード(データファイルID)で検索して、存在する場合は上書き、無い場合は新規追加
 
         Try
@@ -339,6 +340,8 @@ Partial Public Class frmKakuninSofuH26
                 cmdTmp = "SELECT * FROM tKAN_KAKUNINSOFULIGHT_MAIN" & MakeWHERESection(DataFileIDStr)
                 ' Optimistic locking is needed here because rs.Update writes field values into the
                 ' open rows.
+                CNPrefCustom.BeginTrans()
+                bInTrans = True
                 rs.Open(cmdTmp, CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
             Else
                 '名称未設定の場合
@@ -475,6 +478,8 @@ Partial Public Class frmKakuninSofuH26
 
             'レコードを閉じる
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             'DBを閉じる
             CloseDBPrefCustom()
             '排他を解除して閉じる
@@ -484,6 +489,12 @@ Partial Public Class frmKakuninSofuH26
 
             SaveMainEigyoshoData = True
         Catch ex As Exception
+            If bInTrans Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             'DBを閉じる
             CloseDBPrefCustom()
             '排他を解除して閉じる

@@ -22,6 +22,7 @@ Partial Public Class frmKakuninSofuH26
         Dim lngRow As Long
         Dim dbl As Double
         Dim Buf As DialogResult
+        Dim bInTrans As Boolean
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -59,6 +60,8 @@ Partial Public Class frmKakuninSofuH26
                 slQuery = "SELECT * FROM tKAN_KAKUNINSOFULIGHT_SUB"
                 slQuery = slQuery & MakeWHERESection(DataFileIDStr)
                 slQuery = slQuery & " ORDER BY vno"
+                CNPrefCustom.BeginTrans()
+                bInTrans = True
                 rsTBL.Open(slQuery, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             Else
                 CloseDBPrefCustom()
@@ -191,6 +194,8 @@ Partial Public Class frmKakuninSofuH26
                 End With
             End If
             rsTBL.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             ' Each exit path, including the Catch, closes the connection before releasing the
             ' lock.
             CloseDBPrefCustom()
@@ -198,6 +203,12 @@ Partial Public Class frmKakuninSofuH26
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Return True
         Catch ex As Exception
+            If bInTrans Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
