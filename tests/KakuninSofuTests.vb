@@ -200,4 +200,57 @@ Public Class KakuninSofuTests
         End Using
     End Sub
 
+    '旧様式：従たる営業所をクリックで選んだ後に別の営業所を選ぶと、その営業所が出る
+    <Fact>
+    Public Sub OldFormShowsTheBranchSelectedAfterAClick()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim shown As New List(Of String)
+            OpenAndDo(Of frmKakuninSofu)(5, 27, Sub(f)
+                                                    f.rdoEditJuEigyosho.Checked = True
+                                                    f.lstJuEigyosho.SelectedIndex = 1
+                                                    PaperDriver.CallPrivate(f.lstJuEigyosho, "OnClick", EventArgs.Empty)
+                                                    shown.Add(f.txtOfficeName.Text)
+                                                    f.lstJuEigyosho.SelectedIndex = 0
+                                                    shown.Add(f.txtOfficeName.Text)
+                                                End Sub, DialogResult.No)
+            Assert.Equal({"神戸営業所", "東京営業所"}, shown)
+        End Using
+    End Sub
+
+    'ページ形式：従たる営業所を上へ、下へ動かしても、入れ替わった隣の営業所は消えない
+    <Fact>
+    Public Sub PagedFormMovesABranchUpAndDownKeepingItsNeighbour()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim shown As New List(Of String)
+            OpenAndDo(Of frmKakuninSofuH25)(3, 109, Sub(f)
+                                                        f.rdoEditJuEigyosho.Checked = True
+                                                        f.lstJuEigyosho.SelectedIndex = 1
+                                                        f.btnUp.PerformClick()
+                                                        shown.Add(String.Join(",", f.lstJuEigyosho.Items.Cast(Of Object)()))
+                                                        f.btnDown.PerformClick()
+                                                        shown.Add(String.Join(",", f.lstJuEigyosho.Items.Cast(Of Object)()))
+                                                    End Sub, DialogResult.No)
+            Assert.Equal({"神戸営業所,東京営業所", "東京営業所,神戸営業所"}, shown)
+        End Using
+    End Sub
+
+    '一覧形式：主たる営業所の行から選んで削除すると、従たる営業所の行は消え、閉じるときに保存を確かめる
+    <Fact>
+    Public Sub ListFormAsksToSaveAfterDeletingFromTheMainRowDown()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim rows As Integer = 0
+            OpenAndDo(Of frmKakuninSofuH26)(4, 27, Sub(f)
+                                                       f.dgvEigyousyoData.CurrentCell = f.dgvEigyousyoData(1, 1)
+                                                       f.dgvEigyousyoData(1, 0).Selected = True
+                                                       f.mnuFileSave.PerformClick()
+                                                       f.mnuEditDeleteRow.PerformClick()
+                                                       rows = f.dgvEigyousyoData.Rows.Count
+                                                   End Sub, DialogResult.OK, DialogResult.OK, DialogResult.No)
+            Assert.Equal(2, rows)
+        End Using
+    End Sub
+
 End Class
