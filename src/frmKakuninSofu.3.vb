@@ -197,15 +197,15 @@ Partial Public Class frmKakuninSofu
 
     '終了処理（共通）
     Private Sub frmKakuninSofu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The prompt appears only after a user edit. Yes saves and then closes, No closes without
-        ' saving, and Cancel keeps the form open.
+        ' The prompt appears only after a user edit. Yes saves and then closes (a failed save keeps
+        ' the form open), No closes without saving, and Cancel keeps the form open.
         If bEdit Then
             Dim res As DialogResult
             '【メッセージ 16】
             res = MessageBox.Show("編集されたデータを保存しますか？　", _
                     "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If res = DialogResult.Yes Then
-                Me.SaveData()
+                If Me.SaveData() = False Then e.Cancel = True
             ElseIf res = DialogResult.Cancel Then
                 e.Cancel = True
             End If

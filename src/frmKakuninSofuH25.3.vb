@@ -210,10 +210,11 @@ Partial Public Class frmKakuninSofuH25
 
         'データが編集されている場合は保存するか確認する
         If bEdit Then
-            ' Yes saves and then closes. No closes without saving. Cancel keeps the form open.
+            ' Yes saves and then closes (a failed save keeps the form open). No closes without
+            ' saving. Cancel keeps the form open.
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes 'データを保存する
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel 'フォームを閉じる処理をキャンセル
                     e.Cancel = True
             End Select

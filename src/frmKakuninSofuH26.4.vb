@@ -729,7 +729,7 @@ Partial Public Class frmKakuninSofuH26
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes 'データを保存する
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel 'フォームを閉じる処理をキャンセル
                     e.Cancel = True
             End Select
