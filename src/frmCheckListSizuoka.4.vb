@@ -10,8 +10,8 @@ Partial Public Class frmCheckListSizuoka
     Private Sub frmCheckListSizuoka_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
-        ' Any exception skips the remaining setup. The catch only clears bLoad, so Resize is not
-        ' left disabled.
+        ' Any exception skips the remaining setup. The catch clears bLoad, shows the load message
+        ' and closes the form without saving, so its defaults never replace the stored record.
         Try
             'フォームロード中にフラグを立てる
             bLoad = True
@@ -210,6 +210,9 @@ Partial Public Class frmCheckListSizuoka
             bLoad = False
         Catch exp As Exception
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
 
     End Sub

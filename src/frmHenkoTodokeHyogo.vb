@@ -83,9 +83,12 @@ Public Class frmHenkoTodokeHyogo
             bLoad = False
 
         Catch exp As Exception
-            ' bLoad is cleared here too. If it stayed True after an exception, later edits would
-            ' never set bEdit and closing would not offer to save.
+            ' bLoad is cleared here too. The load message is shown and the form closes without
+            ' saving, so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
 
     End Sub
