@@ -10,10 +10,11 @@ Module mdlKakuninSofuH25
     Public Sub MakeKakuninSofuH25(ByVal CustID As Long, ByVal PrefCode As Long, ByVal PaperName As String)
 
         ' Only prefecture codes 103 and 109 get a form; any other code returns before a form is
-        ' shown. Any exception is caught and the sub ends without showing the form or reporting to
-        ' the caller.
+        ' shown. Any exception is shown in a message box and the form is disposed; the caller still
+        ' gets no error.
+        Dim cls As frmKakuninSofuH25 = Nothing
         Try
-            Dim cls As New frmKakuninSofuH25
+            cls = New frmKakuninSofuH25
             ' Both cases only relabel, move or hide controls on the new form, so every change
             ' lands before ShowDialog below.
             Select Case PrefCode
@@ -131,6 +132,10 @@ Module mdlKakuninSofuH25
 
             ufrm = Nothing
         Catch ex As Exception
+            If cls IsNot Nothing Then
+                cls.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 

@@ -44,7 +44,7 @@ Module mdlKakuninSofuH26
         Dim col() As Integer
         ' COLMAX is the column count, 8, and is passed on with the array.
         Dim COLMAX As Integer = 8
-        Dim cls As frmKakuninSofuH26
+        Dim cls As frmKakuninSofuH26 = Nothing
         Try
             cls = New frmKakuninSofuH26
             COLMAX = 8
@@ -74,6 +74,10 @@ Module mdlKakuninSofuH26
             End If
             ufrm = Nothing
         Catch ex As Exception
+            If cls IsNot Nothing Then
+                cls.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 
