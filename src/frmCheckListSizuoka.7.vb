@@ -356,7 +356,7 @@ Partial Public Class frmCheckListSizuoka
                         For lCol = lLeftCol To lRightCol
 
                             If .Rows(lRow).Cells(lCol).Value IsNot Nothing Then
-                                sValue = CStr(.Rows(lRow).Cells(lCol).Value)
+                                sValue = Convert.ToString(.Rows(lRow).Cells(lCol).Value)
                             Else
                                 sValue = ""
                             End If
@@ -1095,7 +1095,7 @@ Partial Public Class frmCheckListSizuoka
     '日付の列は編集前の値を取っておく
     Private Sub dgvKikanKeisan_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvKikanKeisan.CellBeginEdit
         If dgvKikanKeisan.Columns(e.ColumnIndex).Name = CStr(KikanKeisanColCode.colDate) Then
-            sOldDate = CStr(dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value)
+            sOldDate = Convert.ToString(dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value)
         End If
     End Sub
 
@@ -1105,7 +1105,7 @@ Partial Public Class frmCheckListSizuoka
             If e.RowIndex < 0 OrElse dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colDate) Then Exit Sub
             dgvKikanKeisan.EndEdit()
             With dgvKikanKeisan(e.ColumnIndex, e.RowIndex)
-                .Value = mdlInputDate.SelectDate(CStr(.Value), 0, 0, 0, False)
+                .Value = mdlInputDate.SelectDate(Convert.ToString(.Value), 0, 0, 0, False)
             End With
         Catch ex As Exception
         End Try
@@ -1116,7 +1116,7 @@ Partial Public Class frmCheckListSizuoka
         Try
             If dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colDate) Then Exit Sub
             With dgvKikanKeisan(e.ColumnIndex, e.RowIndex)
-                If Len(CStr(.Value)) > 0 Then
+                If Len(Convert.ToString(.Value)) > 0 Then
                     .Value = ChangeJpDate(CStr(.Value))
                     If Len(CStr(.Value)) = 0 Then .Value = sOldDate
                 End If

@@ -119,7 +119,7 @@ Partial Public Class frmKakuninSofuH26
                         For k = 0 To .Columns.Count - 1
 
                             If .Rows(j).Cells(k).Value IsNot Nothing Then
-                                Val1 = Trim(.Rows(j).Cells(k).Value)
+                                Val1 = Trim(Convert.ToString(.Rows(j).Cells(k).Value))
                                 ' Line breaks are stored as a bare Lf.
                                 If Val1.IndexOf(ControlChars.CrLf) >= 0 Then Val1 = Replace(Val1, ControlChars.CrLf, ControlChars.Lf)
                             Else
@@ -415,7 +415,7 @@ Partial Public Class frmKakuninSofuH26
                     End If
                     ' Row 0's name cell holds the fixed main-office label, so that text goes into
                     ' the buffer for it.
-                    .sOfficeName = CStr(dgvEigyousyoData(1, i).Value)
+                    .sOfficeName = Convert.ToString(dgvEigyousyoData(1, i).Value)
                     If CBool(dgvEigyousyoData(3, i).Value) Then
                         .Kanrisekininsya = 1
                     Else
@@ -539,7 +539,7 @@ Partial Public Class frmKakuninSofuH26
                     sName = Replace(Replace(MstEigyoRec(iCnt).Name, "　", " "), " ", "")
                     isEigyoExist = False
                     For iRow = 1 To dgvEigyousyoData.Rows.Count - 1
-                        If Replace(Replace(CStr(dgvEigyousyoData(1, iRow).Value), "　", " "), " ", "") = sName Then
+                        If Replace(Replace(Convert.ToString(dgvEigyousyoData(1, iRow).Value), "　", " "), " ", "") = sName Then
                             isEigyoExist = True
                             Exit For
                         End If

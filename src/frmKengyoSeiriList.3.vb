@@ -557,7 +557,7 @@ Partial Public Class frmKengyoSeiriList
                         For iRyo = iBgnCol To iEndCol
                             '値の取得
                             If .Rows(iGyo).Cells(iRyo).Value IsNot Nothing Then
-                                cellstr = CStr(.Rows(iGyo).Cells(iRyo).Value)
+                                cellstr = Convert.ToString(.Rows(iGyo).Cells(iRyo).Value)
                             Else
                                 cellstr = ""
                             End If

@@ -475,7 +475,7 @@ Partial Public Class frmKengyoSeiriList
                         For cno = 0 To .Columns.Count - 1
 
                             If .Rows(rno).Cells(cno).Value Is Nothing = False Then
-                                str = Trim(.Rows(rno).Cells(cno).Value)
+                                str = Trim(Convert.ToString(.Rows(rno).Cells(cno).Value))
                                 If str.IndexOf(vbCrLf) >= 0 Then
                                     str = Replace(str, vbCrLf, vbLf)
                                 End If
