@@ -12,7 +12,7 @@ Partial Public Class frmGijutsuShokuinIchiran
         If bEdit = True Then
             'ユーザーによるデータ編集入力が行われている場合
             iRet = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If iRet = DialogResult.Yes Then
                 'データ保存の結果、失敗した場合にはファイルの印刷を中止
                 If SaveData() = False Then Exit Sub

@@ -613,7 +613,7 @@ Partial Public Class frmKanriJukoMeibo
         If bEdit = True Then
             ' No prints the data as last saved. Yes stops printing when SaveData returns False.
             result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                MessageBoxButtons.YesNo, _
+                MessageBoxButtons.YesNoCancel, _
                 MessageBoxIcon.Exclamation)
 
             If result = DialogResult.Yes Then
@@ -656,7 +656,7 @@ Partial Public Class frmKanriJukoMeibo
         If bEdit = True Then
             result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
                 "印刷プレビュー前データ保存", _
-                MessageBoxButtons.YesNo, _
+                MessageBoxButtons.YesNoCancel, _
                 MessageBoxIcon.Exclamation)
 
             If result = DialogResult.Yes Then
