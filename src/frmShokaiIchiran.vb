@@ -112,7 +112,7 @@ Partial Public Class frmShokaiIchiran
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case DialogResult.Cancel
                     e.Cancel = True
             End Select
