@@ -99,6 +99,7 @@ Partial Public Class frmShokaiIchiran
             dgvShokaiIchiranData.CurrentCell = Nothing
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
