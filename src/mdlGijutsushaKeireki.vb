@@ -13,7 +13,7 @@ Module mdlGijutsushaKeireki
         Dim ItemCount As Integer
         Dim frmLog As frmGijutsushaKeireki
 
-        ' Any exception is swallowed, so a failure returns to the caller with no error.
+        ' Any exception is shown in a message box.
         Try
 
             frmLog = New frmGijutsushaKeireki()
@@ -53,7 +53,7 @@ Module mdlGijutsushaKeireki
             End With
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub

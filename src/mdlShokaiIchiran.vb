@@ -18,8 +18,8 @@ Module mdlShokaiIchiran
         ColSeibetu = 3          '性別
     End Enum
     ''' <summary>
-    ''' Shows the officer list as a modal dialog and returns when it closes; errors end the call
-    ''' without reaching the caller.
+    ''' Shows the officer list as a modal dialog and returns when it closes; errors are shown in a
+    ''' message box.
     ''' </summary>
     Public Sub MakeShokaiIchiran(ByVal CustID As Long, ByVal PaperName As String)
 
@@ -62,8 +62,7 @@ Module mdlShokaiIchiran
             End With
 
         Catch ex As Exception
-
-
+            MessageBox.Show(ex.Message, PaperName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
