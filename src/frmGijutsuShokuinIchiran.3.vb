@@ -240,9 +240,11 @@ Partial Public Class frmGijutsuShokuinIchiran
                         'テキストに改行コードが入っている場合は\nを改行コードに戻して貼り付け
                         If inStr.IndexOf(vbLf) >= 0 Then
                             inStr = Replace(inStr, vbLf, vbCrLf)
-                            inStr = Microsoft.VisualBasic.Right(inStr, Len(inStr) - inStr.IndexOf("""") - 1)
-                            inStr = Microsoft.VisualBasic.Left(inStr, inStr.LastIndexOf(""""))
-                            inStr = Replace(inStr, """""", """")
+                            If Len(inStr) >= 2 AndAlso inStr.StartsWith("""") AndAlso inStr.EndsWith("""") Then
+                                inStr = Microsoft.VisualBasic.Right(inStr, Len(inStr) - inStr.IndexOf("""") - 1)
+                                inStr = Microsoft.VisualBasic.Left(inStr, inStr.LastIndexOf(""""))
+                                inStr = Replace(inStr, """""", """")
+                            End If
                         End If
 
                         Select Case .Columns(selCol1 + pasteColCnt).Name

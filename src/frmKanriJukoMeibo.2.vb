@@ -979,10 +979,13 @@ Partial Public Class frmKanriJukoMeibo
                             CopyData = Replace(CopyData, vbLf, vbCrLf)
                             ' Undoes the quoting done on copy: LF becomes CRLF, the outer quotes
                             ' are stripped and doubled quotes collapse, so "a<LF>b" pastes as a,
-                            ' CRLF, b. Only values containing a line feed get this treatment.
-                            CopyData = Strings.Right(CopyData, Len(CopyData) - CopyData.IndexOf("""") - 1)
-                            CopyData = Strings.Left(CopyData, CopyData.LastIndexOf(""""))
-                            CopyData = Replace(CopyData, """""", """")
+                            ' CRLF, b. Only values containing a line feed and quoted at both ends
+                            ' get this treatment.
+                            If Len(CopyData) >= 2 AndAlso CopyData.StartsWith("""") AndAlso CopyData.EndsWith("""") Then
+                                CopyData = Strings.Right(CopyData, Len(CopyData) - CopyData.IndexOf("""") - 1)
+                                CopyData = Strings.Left(CopyData, CopyData.LastIndexOf(""""))
+                                CopyData = Replace(CopyData, """""", """")
+                            End If
                         End If
 
                         'データグリッドへの貼付
