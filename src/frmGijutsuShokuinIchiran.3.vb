@@ -135,6 +135,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                     '次回貼り付けの時に\nをもとに戻して貼り付け
                                     If tmpstr.IndexOf(vbCrLf) >= 0 Then
                                         tmpstr = Replace(tmpstr, vbCrLf, vbLf)
+                                        tmpstr = Replace(tmpstr, """", """""")
                                         rtnstr &= """" & tmpstr & """" & vbTab
                                     Else
                                         rtnstr &= tmpstr & vbTab

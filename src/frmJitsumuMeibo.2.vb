@@ -507,6 +507,7 @@ Partial Public Class frmJitsumuMeibo
                             ' wrapped in double quotes, so the row separator stays the only CRLF.
                             If sCellData.IndexOf(vbCrLf) >= 0 Then
                                 sCellData = Replace(sCellData, vbCrLf, vbLf)
+                                sCellData = Replace(sCellData, """", """""")
                                 CopyWork = CopyWork & """" & sCellData & """" & vbTab
                             Else
                                 CopyWork = CopyWork & sCellData & vbTab

@@ -352,6 +352,7 @@ Partial Public Class frmJitsumuMoshitate
                             If sValue.IndexOf(vbCrLf) >= 0 Then
                                 '改行をLFで入力し直す
                                 sValue = Replace(sValue, vbCrLf, vbLf)
+                                sValue = Replace(sValue, """", """""")
                                 ' A CRLF inside a cell would split the row when pasted, so it
                                 ' becomes LF and the value is wrapped in quotes. Example: "a\r\nb"
                                 ' gives "\"a\nb\"".

@@ -835,6 +835,7 @@ Partial Public Class frmKanriJukoMeibo
                                 Case Else
                                     If CellValue.IndexOf(vbCrLf) >= 0 Then
                                         CellValue = Replace(CellValue, vbCrLf, vbLf)
+                                        CellValue = Replace(CellValue, """", """""")
                                         ' Multi-line text is turned into LF-only and wrapped in
                                         ' quotes, so CRLF appears only between rows and dgvPaste
                                         ' can split rows on CRLF without breaking a cell apart.
