@@ -320,7 +320,7 @@ Partial Public Class frmJitsumuMeibo
                                             End If
                                         Case JitumuMeiboColCode.ColGyoshu
                                             If IsDBNull(rs.Fields(tFld_GyoshuCode).Value) = False Then
-                                                If IsNumeric(IsDBNull(rs.Fields(tFld_GyoshuCode).Value)) = True Then
+                                                If IsNumeric(rs.Fields(tFld_GyoshuCode).Value) = True Then
                                                     C.Value = GetGyoshuNameShort(CInt(rs.Fields(tFld_GyoshuCode).Value))
                                                 End If
                                             End If
@@ -353,7 +353,7 @@ Partial Public Class frmJitsumuMeibo
                                                 C.Value = CStr(rs.Fields(tFld_Zaiseki_End).Value)
                                             End If
                                         Case JitumuMeiboColCode.ColZaiseki_Month
-                                            If IsDBNull(rs.Fields(tFld_Zaiseki_Month).Value) = False AndAlso IsNumeric(IsDBNull(rs.Fields(tFld_Zaiseki_Month).Value)) = True Then
+                                            If IsDBNull(rs.Fields(tFld_Zaiseki_Month).Value) = False AndAlso IsNumeric(rs.Fields(tFld_Zaiseki_Month).Value) = True Then
                                                 C.Value = CInt(rs.Fields(tFld_Zaiseki_Month).Value)
                                             Else
                                                 ' With no stored month value, CalcZaisekiMonth is
@@ -362,7 +362,7 @@ Partial Public Class frmJitsumuMeibo
                                             End If
                                         Case JitumuMeiboColCode.ColJitsumu_Month
                                             If IsDBNull(rs.Fields(tFld_Jitsumu_Month).Value) = False Then
-                                                If IsNumeric(IsDBNull(rs.Fields(tFld_Jitsumu_Month).Value)) = True Then
+                                                If IsNumeric(rs.Fields(tFld_Jitsumu_Month).Value) = True Then
                                                     C.Value = CInt(rs.Fields(tFld_Jitsumu_Month).Value)
                                                 End If
                                             End If

@@ -136,7 +136,7 @@ Partial Public Class frmKanriJukoMeibo
                                                 End If
                                             Case 5
                                                 If Not IsDBNull(rs.Fields(tFld_Age).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_Age).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_Age).Value) Then
                                                         .Value = CStr(rs.Fields(tFld_Age).Value)
                                                     End If
                                                 End If

@@ -255,7 +255,7 @@ Module mdlKanrijukoMeibo
 				rcdTrnzakai.MoveFirst()
 
 				If Not IsDBNull(rcdTrnzakai.Fields(tFld_KoshinFlag).Value) Then
-					If IsNumeric(IsDBNull(rcdTrnzakai.Fields(tFld_KoshinFlag).Value)) Then
+					If IsNumeric(rcdTrnzakai.Fields(tFld_KoshinFlag).Value) Then
 						If CInt(rcdTrnzakai.Fields(tFld_KoshinFlag).Value) = 1 Then
 							ret = True
 						End If
@@ -603,7 +603,7 @@ Module mdlKanrijukoMeibo
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_Age).Value) Then
-									If IsNumeric(IsDBNull(rcdTrnzakai.Fields(tFld_Age).Value)) Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_Age).Value) Then
 										If Len(rcdTrnzakai.Fields(tFld_Age).Value) > 0 Then
 											ExistFlg = True
 											Exit Do
@@ -629,7 +629,7 @@ Module mdlKanrijukoMeibo
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) Then
-									If IsNumeric(IsDBNull(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value)) Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) Then
 										' Only 1 and 2 count as recorded training; 0 and values
 										' above 2 are treated as empty.
 										If CInt(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) > 0 AndAlso CInt(rcdTrnzakai.Fields(tFld_KoshuJuko0).Value) <= 2 Then
@@ -657,7 +657,7 @@ Module mdlKanrijukoMeibo
 									End If
 								End If
 								If Not IsDBNull(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) Then
-									If IsNumeric(IsDBNull(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value)) Then
+									If IsNumeric(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) Then
 										If CInt(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) > 0 AndAlso CInt(rcdTrnzakai.Fields(tFld_KoshuJuko1).Value) <= 2 Then
 											'エラー
 
