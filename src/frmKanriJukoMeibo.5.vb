@@ -358,8 +358,7 @@ Partial Public Class frmKanriJukoMeibo
 #End Region
 #Region "列番号を取得"
     ''' <summary>
-    ''' Returns the index of the first column with the given name. When no column matches, it
-    ''' returns 0, the index of the first column.
+    ''' Returns the index of the first column with the given name, or -1 when no column matches.
     ''' </summary>
     Private Function GetColNum(ByVal ColumnsName As String) As Integer
         Dim i As Integer
@@ -375,6 +374,7 @@ Partial Public Class frmKanriJukoMeibo
         Catch ex As Exception
             Cursor.Current = Cursors.Default
         End Try
+        Return -1
     End Function
 #End Region
 #Region "最後に画面入力されている行を取得"
