@@ -659,6 +659,7 @@ Partial Public Class frmGijutsuShokuinIchiran
         Dim dblDataFileID As Double
         Dim rs As Recordset
         Dim strSQL As String
+        Dim bInTrans As Boolean
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -697,6 +698,8 @@ Partial Public Class frmGijutsuShokuinIchiran
             End If
 
             '既存の行はすべて無効にしてから上書きする
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             intCount = 0
             If Not rs.BOF And Not rs.EOF Then
                 rs.MoveFirst()
@@ -784,11 +787,14 @@ Partial Public Class frmGijutsuShokuinIchiran
             End With
 
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
             Return True
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default

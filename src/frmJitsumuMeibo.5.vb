@@ -7,6 +7,7 @@ Partial Public Class frmJitsumuMeibo
     ''' lock before returning False, and the catch block does the same.
     ''' </summary>
     Private Function SaveJitsumuMeiboSubData() As Boolean
+        Dim bInTrans As Boolean
         Try
 
             Cursor.Current = Cursors.WaitCursor
@@ -54,6 +55,8 @@ Partial Public Class frmJitsumuMeibo
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             '既存データの件数
             Dim intRecCount As Integer = 0
             Dim blnAddNew As Boolean = False
@@ -107,6 +110,7 @@ Partial Public Class frmJitsumuMeibo
                             rs.Update("DataFileID_KY", dblDataFileID)
                             rs.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -190,6 +194,8 @@ Partial Public Class frmJitsumuMeibo
 
             ' The recordset is closed before the connection, and the lock is released last.
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
 
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
@@ -199,6 +205,7 @@ Partial Public Class frmJitsumuMeibo
             Return True
 
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default

@@ -947,6 +947,7 @@ Partial Public Class frmJitsumuMoshitate
         Dim recCount As Integer
         Dim makeNewData As Boolean
         Dim objRS As Recordset = Nothing
+        Dim bInTrans As Boolean
 
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -956,6 +957,8 @@ Partial Public Class frmJitsumuMoshitate
                 Return False
             End If
 
+            Call CNPrefCustom.BeginTrans()
+            bInTrans = True
             recCount = DisableAllRows(objRS)
             makeNewData = (recCount = 0)
 
@@ -988,12 +991,15 @@ Partial Public Class frmJitsumuMoshitate
             Next
 
             Call objRS.Close()
+            Call CNPrefCustom.CommitTrans()
+            bInTrans = False
             Call CloseDBPrefCustom()
             Call UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Return True
 
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             Call CloseDBPrefCustom()
             Call UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -1011,6 +1017,7 @@ Partial Public Class frmJitsumuMoshitate
         Dim written As Integer
         Dim makeNewData As Boolean
         Dim objRS As Recordset = Nothing
+        Dim bInTrans As Boolean
 
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1020,6 +1027,8 @@ Partial Public Class frmJitsumuMoshitate
                 Return False
             End If
 
+            Call CNPrefCustom.BeginTrans()
+            bInTrans = True
             recCount = DisableAllRows(objRS)
             makeNewData = (recCount = 0)
             written = 0
@@ -1052,12 +1061,15 @@ Partial Public Class frmJitsumuMoshitate
             Next
 
             Call objRS.Close()
+            Call CNPrefCustom.CommitTrans()
+            bInTrans = False
             Call CloseDBPrefCustom()
             Call UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Return True
 
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             Call CloseDBPrefCustom()
             Call UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default

@@ -1064,6 +1064,7 @@ Public Class frmJitsumuSyunin
         Dim DataFileID As Double           '固有のデータファイルID
         Dim lngLastLockedID As Long
         Dim strSQL As String
+        Dim bInTrans As Boolean
 
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1110,6 +1111,8 @@ Public Class frmJitsumuSyunin
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             RecCount = 0
             DefRecFlag = False                  '既存のデータがあった場合の処理
 
@@ -1156,6 +1159,7 @@ Public Class frmJitsumuSyunin
                         myRs.Update("DataFileID_KY", DataFileID)
                         myRs.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -1225,11 +1229,14 @@ Public Class frmJitsumuSyunin
             End If
 
             myRs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             CloseDBPrefCustom()         'データベースを閉じる
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Return True
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             CloseDBPrefCustom()         'データベースを閉じる
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default

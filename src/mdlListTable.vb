@@ -103,6 +103,7 @@ Module mdlListTable
         Dim dblDataFileID As Double
         Dim sFld As String
         Dim strValue As String
+        Dim bInTrans As Boolean
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -112,6 +113,8 @@ Module mdlListTable
             End If
             dblDataFileID = GetDataFileID()
 
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             intCount = 0
             If Not rs.BOF And Not rs.EOF Then
                 rs.MoveFirst()
@@ -170,11 +173,14 @@ Module mdlListTable
             Next
 
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
             Return True
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
