@@ -625,8 +625,8 @@ Partial Public Class frmJitsumuMeibo
 
                                 ' Numeric text goes through GetGyoshuNameShort and other text
                                 ' through ConvertGyoshuNameShort. A result of "他" is not stored;
-                                ' the cell is cleared instead.
-                                If IsNumeric(sCellData) Then
+                                ' the cell is cleared instead, as for a number past Integer.
+                                If IsNumeric(sCellData) AndAlso Math.Abs(CDbl(sCellData)) <= Integer.MaxValue Then
                                     dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = GetGyoshuNameShort(CInt(sCellData))
                                 ElseIf ConvertGyoshuNameShort(sCellData) <> "他" Then
                                     dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ConvertGyoshuNameShort(sCellData)

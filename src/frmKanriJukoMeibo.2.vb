@@ -1007,7 +1007,7 @@ Partial Public Class frmKanriJukoMeibo
                                 If IsNumeric(CopyData) Then
                                     ' Only whole values 1 to 99 are kept. CInt rounds, so "1.5" is
                                     ' stored as 2.
-                                    If CInt(CopyData) > 0 And CInt(CopyData) < 100 Then
+                                    If Math.Round(CDbl(CopyData)) > 0 And Math.Round(CDbl(CopyData)) < 100 Then
                                         .Item(ColSt + k, RowSt + j).Value = CInt(CopyData)
                                     Else
                                         .Item(ColSt + k, RowSt + j).Value = ""
@@ -1025,7 +1025,7 @@ Partial Public Class frmKanriJukoMeibo
                                 CopyData = Trim(CopyData)
                                 CopyData = Replace(CopyData, vbCrLf, "")
                                 If IsNumeric(CopyData) Then
-                                    If CInt(CopyData) > 0 And CInt(CopyData) <= 99 Then
+                                    If Math.Round(CDbl(CopyData)) > 0 And Math.Round(CDbl(CopyData)) <= 99 Then
                                         ' Only 1 to 99 is kept, padded to two digits: 5 becomes
                                         ' "05" and 0 or 100 leaves the cell blank.
                                         .Item(ColSt + k, RowSt + j).Value = CInt(CopyData).ToString("00")
@@ -1057,7 +1057,7 @@ Partial Public Class frmKanriJukoMeibo
                                 CopyData = Replace(CopyData, vbCrLf, "")
                                 If IsNumeric(CopyData) Then
                                     ' No range check here: 7 becomes "007" and 1234 stays "1234".
-                                    .Item(ColSt + k, RowSt + j).Value = CInt(CopyData).ToString("000")
+                                    .Item(ColSt + k, RowSt + j).Value = Math.Round(CDbl(CopyData)).ToString("000")
                                 Else
                                     .Item(ColSt + k, RowSt + j).Value = ""
                                 End If
@@ -1069,7 +1069,7 @@ Partial Public Class frmKanriJukoMeibo
                                 If IsNumeric(CopyData) Then
                                     ' Only 1 or 2 is kept, stored as the trimmed text that was
                                     ' pasted.
-                                    If CInt(CopyData) = 1 OrElse CInt(CopyData) = 2 Then
+                                    If Math.Round(CDbl(CopyData)) = 1 OrElse Math.Round(CDbl(CopyData)) = 2 Then
                                         .Item(ColSt + k, RowSt + j).Value = CopyData
                                     Else
                                         .Item(ColSt + k, RowSt + j).Value = ""
