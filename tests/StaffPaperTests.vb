@@ -605,6 +605,26 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 技術者経歴書: a save that fails on a row (an age past Integer) leaves the stored rows as they were.
+    <Fact>
+    Public Sub GijutsushaKeirekiFailedSaveKeepsTheStoredRows()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(1, 0, Sub(f)
+                                    Dim frm = CType(f, frmGijutsushaKeireki)
+                                    frm.tlbBtnSave.PerformClick()
+                                    frm.dgvGijutsushaKeirekiData("1", 1).Value = "99999999999"
+                                    frm.tlbBtnSave.PerformClick()
+                                    f.Close()
+                                End Sub)
+            OpenPaperWith(1, 0, Sub(f)
+                                    Dim dgv = CType(f, frmGijutsushaKeireki).dgvGijutsushaKeirekiData
+                                    Assert.Equal({"山田　太郎", "鈴木　花子", "田中　三郎"}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 0)))
+                                    f.Close()
+                                End Sub)
+        End Using
+    End Sub
+
     ' 技術職員名簿確認: the first opening lists the roster's engineers with the hire date of their staff
     ' record; the typed validity periods are saved and come back.
     <Fact>
