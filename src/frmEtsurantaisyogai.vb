@@ -271,7 +271,7 @@ Public Class frmEtsurantaisyogai
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         Dim ret As DialogResult
         If bEdit = True Then
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' Printing stops if the save fails; answering No prints without saving the edits.
                 If SaveData() = False Then Exit Sub
@@ -295,7 +295,7 @@ Public Class frmEtsurantaisyogai
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         Dim ret As DialogResult
         If bEdit = True Then
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then

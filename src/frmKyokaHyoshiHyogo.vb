@@ -376,7 +376,7 @@ Public Class frmKyokaHyoshiHyogo
 	Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 			Handles mnuFilePrint.Click, tlbBtnPrint.Click
 		If bEdit Then
-			Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+			Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 				Case DialogResult.Yes
 					' If the save fails, nothing is printed. Answering No prints without saving.
 					If Not SaveData() Then Exit Sub
@@ -393,7 +393,7 @@ Public Class frmKyokaHyoshiHyogo
 	Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 			Handles mnuFilePreview.Click, tlbBtnPreview.Click
 		If bEdit Then
-			Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+			Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 				Case DialogResult.Yes
 					If Not SaveData() Then Exit Sub
 				Case DialogResult.Cancel

@@ -283,7 +283,7 @@ Partial Public Class frmKyokaHyoshiOsaka
         ' Answering No prints without saving. If the save fails, nothing is printed.
         If bEdit = True Then
             Dim _result As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                                          MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                                          MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If _result = DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub
@@ -304,7 +304,7 @@ Partial Public Class frmKyokaHyoshiOsaka
         ' Answering No shows the preview without saving. If the save fails, no preview is shown.
         If bEdit = True Then
             Dim _result As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                                          MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                                          MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If _result = DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub

@@ -534,7 +534,7 @@ Public Class frmKyokaHyoshi_Etsuranhuka
         If bEdit = True Then
 
             Dim Ret As DialogResult
-            Ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' No prints without saving and leaves bEdit True. Only a failed save stops the print.
             If Ret = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存 
@@ -562,7 +562,7 @@ Public Class frmKyokaHyoshi_Etsuranhuka
         If bEdit = True Then
 
             Dim Ret As System.Windows.Forms.DialogResult
-            Ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Same rule as for printing: No continues to the preview with bEdit still True.
             If Ret = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存

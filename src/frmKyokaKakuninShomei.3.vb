@@ -447,7 +447,7 @@ Partial Public Class frmKyokaKakuninShomei
         dgvKyokaGyoshuData.EndEdit()
 
         If bEdit Then
-            answer = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            answer = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Choosing No prints without saving; a failed save stops printing.
             If answer = vbYes Then
                 'データー保存
@@ -474,7 +474,7 @@ Partial Public Class frmKyokaKakuninShomei
         dgvKyokaGyoshuData.EndEdit()
 
         If bEdit Then
-            answer = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            answer = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If answer = vbYes Then
                 'データー保存
                 If SaveData() = False Then

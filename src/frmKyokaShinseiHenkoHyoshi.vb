@@ -245,11 +245,10 @@ Public Class frmKyokaShinseiHenkoHyoshi
 
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbBtnPrint.Click, mnuFilePrint.Click
         Dim msg As String
-        ' Yes saves first and stops if the save fails. No prints without saving. The dialog has no
-        ' Cancel button.
+        ' Yes saves first and stops if the save fails. No prints without saving. Cancel stops.
         If bEdit = True Then
             msg = "編集されたデータを保存してから印刷を行いますか？"
-            Select Case MessageBox.Show(msg, "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            Select Case MessageBox.Show(msg, "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes
                     If SaveData() = False Then Exit Sub
                 Case Windows.Forms.DialogResult.Cancel
@@ -270,7 +269,7 @@ Public Class frmKyokaShinseiHenkoHyoshi
         ' without saving.
         If bEdit = True Then
             msg = "編集されたデータを保存してから印刷プレビューを表示しますか？"
-            Select Case MessageBox.Show(msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            Select Case MessageBox.Show(msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes
                     If SaveData() = False Then Exit Sub
                 Case Windows.Forms.DialogResult.Cancel

@@ -417,7 +417,7 @@ Partial Public Class frmKyokaShomeiNagasaki
 
         ' If Yes is chosen and saving fails, nothing is printed. No prints without saving.
         If bEdit = True Then
-            Result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = System.Windows.Forms.DialogResult.Yes Then  'データを保存する
                 If SaveData() = False Then Exit Sub
             ElseIf Result = System.Windows.Forms.DialogResult.Cancel Then
@@ -438,7 +438,7 @@ Partial Public Class frmKyokaShomeiNagasaki
         ' If Yes is chosen and saving fails, no preview is shown. No shows the preview without
         ' saving.
         If bEdit = True Then
-            Result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = System.Windows.Forms.DialogResult.Yes Then  'データを保存する
                 If SaveData() = False Then Exit Sub
             ElseIf Result = System.Windows.Forms.DialogResult.Cancel Then

@@ -353,7 +353,7 @@ Public Class frmKyokaShomeiNara
             Dim ret As DialogResult
 
             ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                  "印刷前データ保存", MessageBoxButtons.YesNo, _
+                                  "印刷前データ保存", MessageBoxButtons.YesNoCancel, _
                                   MessageBoxIcon.Exclamation)
 
             ' No continues without saving, and bEdit stays set. A failed save stops printing.
@@ -381,7 +381,7 @@ Public Class frmKyokaShomeiNara
             Dim ret As DialogResult
 
             ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, _
+                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, _
                                   MessageBoxIcon.Exclamation)
 
             ' No continues to the preview without saving. A failed save stops the preview.

@@ -367,7 +367,7 @@ Public Class frmKyokaShomeiTokyo
     Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops printing. Answering No prints without saving.
                 If SaveData() = False Then
@@ -388,7 +388,7 @@ Public Class frmKyokaShomeiTokyo
     Private Sub mnuFilePreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' Same save-before-preview rule as for printing.
                 If SaveData() = False Then
