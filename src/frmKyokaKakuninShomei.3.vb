@@ -717,9 +717,11 @@ Partial Public Class frmKyokaKakuninShomei
                         If bufStr.IndexOf(Chr(10)) >= 0 Then
                             '改行を置き換え
                             bufStr = Replace(bufStr, Chr(10), vbCrLf, , , CompareMethod.Binary)
-                            bufStr = Microsoft.VisualBasic.Right(bufStr, Len(bufStr) - bufStr.IndexOf(Chr(34)) - 1)
-                            bufStr = Microsoft.VisualBasic.Left(bufStr, bufStr.LastIndexOf(Chr(34)))
-                            bufStr = Replace(bufStr, """""", """", , , CompareMethod.Binary)
+                            If Len(bufStr) >= 2 AndAlso bufStr.StartsWith(Chr(34)) AndAlso bufStr.EndsWith(Chr(34)) Then
+                                bufStr = Microsoft.VisualBasic.Right(bufStr, Len(bufStr) - bufStr.IndexOf(Chr(34)) - 1)
+                                bufStr = Microsoft.VisualBasic.Left(bufStr, bufStr.LastIndexOf(Chr(34)))
+                                bufStr = Replace(bufStr, """""", """", , , CompareMethod.Binary)
+                            End If
                         End If
 
                         '貼付文字列の型チェック
