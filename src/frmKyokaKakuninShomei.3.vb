@@ -586,6 +586,7 @@ Partial Public Class frmKyokaKakuninShomei
                                     '改行を含む分はダブルコーテーションで挟む
                                     If str1.IndexOf(vbCrLf) >= 0 Then
                                         str1 = Replace(str1, vbCrLf, vbLf, , , CompareMethod.Binary)
+                                        str1 = Replace(str1, """", """""", , , CompareMethod.Binary)
                                         str = str & """" & str1 & """" & vbTab
                                     Else
                                         str = str & str1 & vbTab
