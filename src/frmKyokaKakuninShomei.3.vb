@@ -775,7 +775,7 @@ Partial Public Class frmKyokaKakuninShomei
                                     ' Accepts 0 to 99 and stores two digits: "7" becomes "07";
                                     ' 100, negatives and non-numbers leave the cell empty. CInt
                                     ' rounds first, so "7.6" is stored as "08".
-                                    If CInt(bufStr) >= 0 And CInt(bufStr) < 100 Then
+                                    If Math.Round(CDbl(bufStr)) >= 0 And Math.Round(CDbl(bufStr)) < 100 Then
                                         Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = (CInt(bufStr)).ToString("00")
                                     Else
                                         Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ""
@@ -789,7 +789,7 @@ Partial Public Class frmKyokaKakuninShomei
                                 bufStr = Replace(bufStr, vbCrLf, "", , , CompareMethod.Binary)
                                 '0～999999の数値を設定可
                                 If IsNumeric(bufStr) Then
-                                    If CInt(bufStr) >= 0 And CInt(bufStr) < 1000000 Then
+                                    If Math.Round(CDbl(bufStr)) >= 0 And Math.Round(CDbl(bufStr)) < 1000000 Then
                                         ' Six-digit zero padding: "1234" is stored as "001234";
                                         ' 1000000 or more leaves the cell empty.
                                         Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = (CInt(bufStr)).ToString("000000")
