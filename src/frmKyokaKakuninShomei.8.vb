@@ -323,6 +323,7 @@ LoadMakePaperData_Error:
         Dim oRs As ADODB.Recordset
         Dim wstrSQL As String
         Dim wBool As Boolean
+        Dim bInTrans As Boolean
 
         On Error GoTo SaveMakePaperData_Error
 
@@ -354,6 +355,8 @@ SaveTRYNEXT1:
 
         If UseID = 1 OrElse UseID = 2 Then
             wstrSQL = "SELECT * FROM " & tblName_KYOKA_KAKUNINSHOMEI_MAIN & MakeWHERESection(DataFileIDStr) & " ORDER BY page"
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             oRs.Open(wstrSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         Else
             CloseDBPrefCustom()
@@ -412,6 +415,8 @@ SaveTRYNEXT1:
             End If
         Next ii
         oRs.Close()
+        CNPrefCustom.CommitTrans()
+        bInTrans = False
         CloseDBPrefCustom()
         UnLockPrefCustomMDB()
         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -419,6 +424,7 @@ SaveTRYNEXT1:
         Exit Function
 
 SaveMakePaperData_Error:
+        If bInTrans Then CNPrefCustom.RollbackTrans()
         CloseDBPrefCustom()
         UnLockPrefCustomMDB()
         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -453,6 +459,7 @@ LoadCheckStateKyoka_Error:
         Dim oRs As ADODB.Recordset
         Dim wstrSQL As String
         Dim wBool As Boolean
+        Dim bInTrans As Boolean
 
         On Error GoTo SaveKyokaGyoshuData_Error
 
@@ -485,6 +492,8 @@ SaveTRYNEXT2:
 
         If UseID = 1 OrElse UseID = 2 Then
             wstrSQL = "SELECT * FROM t99_KYOKA_KAKUNINSHOMEI_SUB" & MakeWHERESection(DataFileIDStr) & " ORDER BY page, vno"
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             oRs.Open(wstrSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
         Else
             CloseDBPrefCustom()
@@ -531,6 +540,7 @@ SaveTRYNEXT2:
                         oRs.Update("DataFileID_KY", BaseID)
                         oRs.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -588,6 +598,8 @@ SaveTRYNEXT2:
             Next ii
         End If
         oRs.Close()
+        CNPrefCustom.CommitTrans()
+        bInTrans = False
         CloseDBPrefCustom()
         UnLockPrefCustomMDB()
         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -595,6 +607,7 @@ SaveTRYNEXT2:
         Exit Function
 
 SaveKyokaGyoshuData_Error:
+        If bInTrans Then CNPrefCustom.RollbackTrans()
         CloseDBPrefCustom()
         UnLockPrefCustomMDB()
         Cursor.Current = System.Windows.Forms.Cursors.Default
