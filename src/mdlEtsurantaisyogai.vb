@@ -18,13 +18,17 @@ Module mdlEtsurantaisyogai
 
                 'フォーム起動
                 .StartPosition = FormStartPosition.CenterScreen
-                ' Blocks until the dialog closes; exceptions are swallowed below.
+                ' Blocks until the dialog closes; an exception is shown below.
                 .ShowDialog()
                 If Not frm Is Nothing Then
                     .Dispose()
                 End If
             End With
         Catch ex As Exception
+            If Not frm Is Nothing Then
+                frm.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 

@@ -21,8 +21,8 @@ Module mdlInputShinseisha
 		Dim frm As frmInputShinseisha
 		Dim lMode As Long
 		
-		' Any exception here, including one from GetViewMode or the form, is swallowed with no
-		' message.
+		' Any exception here, including one from GetViewMode or the form, is shown in a message
+		' box and the form is disposed.
 		Try
 			'入力画面を起動
 			lMode = GetViewMode(FormName, PrefCode)
@@ -52,6 +52,11 @@ Module mdlInputShinseisha
 			End With
 			
 		Catch exp As Exception
+			
+			If Not frm Is Nothing Then
+				frm.Dispose()
+			End If
+			MsgBox(exp.Message, MsgBoxStyle.Critical)
 			
 		End Try
 	End Sub

@@ -92,12 +92,13 @@ Module mdlKyokaKakuninShomei
     '   戻り値  なし
     '-----------------------------------------------------------------------
     Public Sub MakeKyokaKakuninShomei(ByVal CustID As Long, ByVal PrefCode As Long, ByVal PaperName As String)
-        ' Any exception, from the layout or from the dialog itself, is caught and dropped without
-        ' a message, so a failure simply returns to the caller.
+        ' Any exception, from the layout or from the dialog itself, is shown in a message box and
+        ' the form is disposed, so a failure returns to the caller.
+        Dim frm As frmKyokaKakuninShomei = Nothing
         Try
 
 
-            Dim frm As New frmKyokaKakuninShomei
+            frm = New frmKyokaKakuninShomei
             Dim UBoundKyokaGyoshuCol As Integer
 
             ' The enum has 34 members (0 to 33). VB array bounds are inclusive, so the array gets
@@ -237,6 +238,11 @@ Module mdlKyokaKakuninShomei
             End With
 
         Catch ex As Exception
+
+            If Not frm Is Nothing Then
+                frm.Dispose()
+            End If
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
 
         End Try
 
