@@ -165,6 +165,21 @@ Public Class KyokaTests
         End Using
     End Sub
 
+    '貼り付け：Integer を超える数の欄は空になって次の欄へ進み、引用符で囲まれていない改行入りの値も貼れる
+    <Fact>
+    Public Sub PasteBlanksAHugeNumberAndTakesALineBreakWithoutQuotes()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            OpenAndDo(Of frmKyokaKakuninShomei)(1201, 12,
+                Sub(f)
+                    Clipboard.SetText("123456789012" & vbTab & "12" & vbLf & "34")
+                    f.dgvKyokaGyoshuData.CurrentCell = f.dgvKyokaGyoshuData("3", 0)
+                    PaperDriver.CallPrivate(f, "dgvPaste")
+                    Assert.Equal({"", "001234"}, {"3", "4"}.Select(Function(c) CStr(f.dgvKyokaGyoshuData(c, 0).Value)))
+                End Sub, Nothing, DialogResult.OK, DialogResult.OK, DialogResult.No)
+        End Using
+    End Sub
+
     '許可証明願（兵庫）：許可業種は会社情報から、保存した使用目的・申請日は「証明願を作成する」で証明願へ渡り、
     '証明願で直して保存すると開き直しても同じ。どちらも印刷は書式印刷へ
     <Fact>
