@@ -126,7 +126,7 @@ Partial Public Class frmKikaiIchiran
             With txtPmtNo
                 ' Keeps the permit number as six digits from 0 to 999999, for example "42" becomes
                 ' "000042".
-                If Not IsNumeric(.Text) OrElse (CInt(.Text) < 0 OrElse 999999 < CInt(.Text)) Then
+                If Not IsNumeric(.Text) OrElse (Math.Round(CDbl(.Text)) < 0 OrElse 999999 < Math.Round(CDbl(.Text))) Then
                     .Text = ""
                 Else
                     .Text = CInt(.Text).ToString("000000")
