@@ -26,6 +26,7 @@ Partial Public Class frmKikaiIchiran
         Dim grid As System.Windows.Forms.DataGridView
 
         Dim rowcount As Integer
+        Dim TransFlg As Boolean
 
         ' Replaces the saved machinery list for the current data file with the grid rows. Returns
         ' True on success. Returns False when the user cancels the lock retry, the database cannot
@@ -81,6 +82,9 @@ Partial Public Class frmKikaiIchiran
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            TransFlg = True
+
             '現在のテーブル内レコード数を調べる
             cnt = 0
             reTryflag = False
@@ -92,8 +96,7 @@ Partial Public Class frmKikaiIchiran
                 Do Until Rs.EOF = True
                     cnt = cnt + 1
                     ' In optimistic mode each Rs.Update saves the current record at once. If an
-                    ' exception occurs later, the disabled marks and any rows already written stay
-                    ' in the database.
+                    ' exception occurs later, the transaction is rolled back.
                     Rs.Update("disabled", 1) 'disabledを1にする
                     Rs.MoveNext()
 
@@ -573,6 +576,8 @@ Partial Public Class frmKikaiIchiran
 
             ' The recordset and connection are closed before the lock is released.
             Rs.Close()
+            CNPrefCustom.CommitTrans()
+            TransFlg = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
@@ -581,6 +586,9 @@ Partial Public Class frmKikaiIchiran
             Return True
 
         Catch ex As Exception
+            If TransFlg Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = Cursors.Default
