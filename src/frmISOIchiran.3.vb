@@ -189,11 +189,13 @@ Partial Public Class frmISOIchiran
                             cbUniformData = Replace(cbUniformData, LF, vbCrLf, 1, , vbBinaryCompare)
                             ' These two lines remove the surrounding double quotes: everything up
                             ' to the first one and from the last one on.
-                            cbUniformData = Strings.Right(cbUniformData, Len(cbUniformData) - cbUniformData.IndexOf(DQ) - 1)
-                            cbUniformData = Strings.Left(cbUniformData, cbUniformData.LastIndexOf(DQ))
-                            ' A doubled double quote inside a quoted cell stands for one double
-                            ' quote.
-                            cbUniformData = Replace(cbUniformData, DQ & DQ, DQ, 1, , vbBinaryCompare)
+                            If cbUniformData.IndexOf(DQ) >= 0 AndAlso cbUniformData.LastIndexOf(DQ) > cbUniformData.IndexOf(DQ) Then
+                                cbUniformData = Strings.Right(cbUniformData, Len(cbUniformData) - cbUniformData.IndexOf(DQ) - 1)
+                                cbUniformData = Strings.Left(cbUniformData, cbUniformData.LastIndexOf(DQ))
+                                ' A doubled double quote inside a quoted cell stands for one double
+                                ' quote.
+                                cbUniformData = Replace(cbUniformData, DQ & DQ, DQ, 1, , vbBinaryCompare)
+                            End If
                         End If
 
                         Select Case .Columns(clmToInv + clmNo).Name
