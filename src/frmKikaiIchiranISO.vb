@@ -421,9 +421,11 @@ Public Class frmKikaiIchiranISO
                         'セル内改行が存在する場合
                         If sValue.IndexOf(Chr(10)) >= 0 Then
                             sValue = Replace(sValue, Chr(10), vbCrLf)
-                            sValue = Microsoft.VisualBasic.Right(sValue, Len(sValue) - sValue.IndexOf(Chr(34)) - 1)
-                            sValue = Microsoft.VisualBasic.Left(sValue, sValue.LastIndexOf(Chr(34)))
-                            sValue = Replace(sValue, Chr(34) & Chr(34), Chr(34))
+                            If sValue.IndexOf(Chr(34)) >= 0 AndAlso sValue.LastIndexOf(Chr(34)) > sValue.IndexOf(Chr(34)) Then
+                                sValue = Microsoft.VisualBasic.Right(sValue, Len(sValue) - sValue.IndexOf(Chr(34)) - 1)
+                                sValue = Microsoft.VisualBasic.Left(sValue, sValue.LastIndexOf(Chr(34)))
+                                sValue = Replace(sValue, Chr(34) & Chr(34), Chr(34))
+                            End If
                         End If
 
                         Select Case iSelLastCIdx + colIndex
