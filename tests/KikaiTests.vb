@@ -355,6 +355,20 @@ Public Class KikaiTests
         End Using
     End Sub
 
+    ' The ISO list for 21 shows each of its seven columns once.
+    <Fact>
+    Public Sub IsoListFor21ShowsItsSevenColumns()
+        Using env As New TestEnv()
+            Dim names As String() = Nothing
+            Call New PaperDriver().On(Of frmISOIchiran)(
+                Sub(f)
+                    names = f.dgvISOIchiranData.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name).ToArray()
+                    f.Close()
+                End Sub).Answer(DialogResult.No).Run(Sub() OpenPaper(10501, 21, 1))
+            Assert.Equal({"0", "1", "2", "3", "4", "7", "8"}, names)
+        End Using
+    End Sub
+
     ' A validity start typed into the ISO list fills the end three years on less a day, an end fills
     ' the start; a filled other end is kept.
     <Theory>
@@ -385,6 +399,7 @@ Public Class KikaiTests
     <InlineData("自社所有", "5", "1")>
     <InlineData("2023/4/1", "9", "R05/04/01")>
     <InlineData("""本社" & vbLf & "倉庫""", "16", "本社" & vbCrLf & "倉庫")>
+    <InlineData("本社" & vbLf & "倉庫", "16", "本社" & vbCrLf & "倉庫")>
     Public Sub PasteConvertsToTheListsValues(ByVal text As String, ByVal col As String, ByVal expected As String)
         Using env As New TestEnv()
             Dim sValue As String = ""
