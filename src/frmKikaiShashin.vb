@@ -112,7 +112,7 @@ Public Class frmKikaiShashin
             nRetCode = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                        MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then e.Cancel = True
             ElseIf nRetCode = DialogResult.Cancel Then
                 e.Cancel = True
             End If
