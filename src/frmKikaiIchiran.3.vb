@@ -169,9 +169,10 @@ Partial Public Class frmKikaiIchiran
             End If
             bLoad = False
         Catch ex As Exception
-            ' Any load error is swallowed. Resetting bLoad here keeps edit tracking and resizing
+            ' Any load error is shown. Resetting bLoad here keeps edit tracking and resizing
             ' working afterwards.
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
