@@ -102,6 +102,7 @@ Public Class frmKikaiShashin
             bLoad = False
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
