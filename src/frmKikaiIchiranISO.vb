@@ -92,6 +92,7 @@ Public Class frmKikaiIchiranISO
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
