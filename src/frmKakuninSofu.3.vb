@@ -327,7 +327,7 @@ Partial Public Class frmKakuninSofu
                         End If
                     Case Me.txtPmtNo.Name
                         '許可番号
-                        If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                        If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                             .Text = ""
                         Else
                             ' The permit number is padded to six digits, so "42" becomes "000042".

@@ -348,7 +348,7 @@ Partial Public Class frmKakuninSofuH25
 
                     Case txtPmtNo.Name '支給番号：６桁ゼロ詰め
                         ' Example: "42" becomes "000042". Anything outside 0 to 999999 is cleared.
-                        If IsNumeric(.Text) = False OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                        If IsNumeric(.Text) = False OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                             .Text = ""
                         Else
                             .Text = CInt(.Text).ToString("000000")

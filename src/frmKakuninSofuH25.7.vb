@@ -69,10 +69,9 @@ Partial Public Class frmKakuninSofuH25
                 End If
 
                 ' Only 0 to 999999 is shown, padded to six digits. "42" shows "000042", and
-                ' "1000000" shows blank. A numeric string beyond Integer range passes IsNumeric
-                ' but makes CInt throw, which ends the whole fill through the Catch.
+                ' "1000000" or more shows blank.
                 If (IsNumeric(EigyoshoRec.sPmtNo)) Then
-                    If (CInt(EigyoshoRec.sPmtNo) < 0 OrElse CInt(EigyoshoRec.sPmtNo) > 999999) Then
+                    If (Math.Round(CDbl(EigyoshoRec.sPmtNo)) < 0 OrElse Math.Round(CDbl(EigyoshoRec.sPmtNo)) > 999999) Then
                         txtPmtNo.Text = ""
                     Else
                         txtPmtNo.Text = CInt(EigyoshoRec.sPmtNo).ToString("000000")

@@ -70,7 +70,7 @@ Partial Public Class frmKakuninSofuH26
             End With
             With txtPmtNo
                 ' Same rule with six digits from 0 to 999999: "42" becomes "000042".
-                If (Not IsNumeric(.Text)) OrElse (CInt(.Text) < 0) OrElse (CInt(.Text) > 999999) Then
+                If (Not IsNumeric(.Text)) OrElse (Math.Round(CDbl(.Text)) < 0) OrElse (Math.Round(CDbl(.Text)) > 999999) Then
                     .Text = ""
                 Else
                     .Text = CInt(.Text).ToString("000000")

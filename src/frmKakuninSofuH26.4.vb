@@ -270,7 +270,7 @@ Partial Public Class frmKakuninSofuH26
             If Not IsDBNull(MainEigyoshoRec.sPmtNo) Then
                 ' The permit number follows the same rule with six digits, e.g. 123 becomes
                 ' "000123".
-                If IsNumeric(MainEigyoshoRec.sPmtNo) = False OrElse CInt(MainEigyoshoRec.sPmtNo) < 0 OrElse CInt(MainEigyoshoRec.sPmtNo) > 999999 Then
+                If IsNumeric(MainEigyoshoRec.sPmtNo) = False OrElse Math.Round(CDbl(MainEigyoshoRec.sPmtNo)) < 0 OrElse Math.Round(CDbl(MainEigyoshoRec.sPmtNo)) > 999999 Then
                     txtPmtNo.Text = ""
                 Else
                     txtPmtNo.Text = CInt(MainEigyoshoRec.sPmtNo).ToString("000000")

@@ -134,7 +134,7 @@ Partial Public Class frmKeishinTeishutsuhyo
 
             '整理番号
             With txtPmtNo
-                If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                     .Text = ""
                 Else
                     ' For example, "42" becomes "000042". Anything outside 0 to 999999 is cleared.
