@@ -473,7 +473,7 @@ Partial Public Class frmISOIchiran
         ' Yes saves first and stops if the save fails. No prints the unsaved state as it stands.
         If bEdit = True Then
             Dim ans As DialogResult
-            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = System.Windows.Forms.DialogResult.Yes Then '保存する
 
                 If SaveData() = False Then
@@ -498,7 +498,7 @@ Partial Public Class frmISOIchiran
 
         If bEdit = True Then
             Dim ans As DialogResult
-            ans = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ans = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = System.Windows.Forms.DialogResult.Yes Then '保存する
 
                 If SaveData() = False Then

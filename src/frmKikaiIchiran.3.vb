@@ -568,7 +568,7 @@ Partial Public Class frmKikaiIchiran
         dgvKikaiIchiranData.EndEdit()
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから建設機械のリース契約に関する申出書の印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 ' If the save fails, the preview is not shown.
                 If Not SaveData() Then Exit Sub
@@ -589,7 +589,7 @@ Partial Public Class frmKikaiIchiran
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから建設機械のリース契約に関する誓約書の　" & vbCrLf & _
                                        "印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf nRetCode = DialogResult.Cancel Then
@@ -655,7 +655,7 @@ Partial Public Class frmKikaiIchiran
         dgvKikaiIchiranData.EndEdit()
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf nRetCode = DialogResult.Cancel Then
@@ -674,7 +674,7 @@ Partial Public Class frmKikaiIchiran
         dgvKikaiIchiranData.EndEdit()
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf nRetCode = DialogResult.Cancel Then
