@@ -156,7 +156,7 @@ Partial Public Class frmNensyo
                                                     End If
                                                 Case "6"
                                                     If Not IsDBNull(ds.Fields(tFld_PaperType).Value) Then
-                                                        If IsNumeric(IsDBNull(ds.Fields(tFld_PaperType).Value)) Then
+                                                        If IsNumeric(ds.Fields(tFld_PaperType).Value) Then
 
 
                                                             .Value = CType(ds.Fields(tFld_PaperType).Value, Integer)

@@ -124,7 +124,7 @@ Partial Public Class frmShiyoninRyakureki
                 ShokurekiRS.MoveFirst()
                 i = 0
                 j = 0
-                If IsDBNull(ShokurekiRS.Fields("page").Value) = False AndAlso IsNumeric(IsDBNull(ShokurekiRS.Fields("page").Value)) = True Then
+                If IsDBNull(ShokurekiRS.Fields("page").Value) = False AndAlso IsNumeric(ShokurekiRS.Fields("page").Value) = True Then
                     page = ShokurekiRS.Fields("page").Value
                 Else
                     ' If the first row has no page value, it is taken as page 1.
@@ -164,7 +164,7 @@ Partial Public Class frmShiyoninRyakureki
 
                             ' A NULL leaves the value at its default of 0.
                             If IsDBNull(ShokurekiRS.Fields(tFld_SyuruiNo).Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields(tFld_SyuruiNo).Value)) Then
+                                If IsNumeric(ShokurekiRS.Fields(tFld_SyuruiNo).Value) Then
                                     .iSyuruiNo = ShokurekiRS.Fields(tFld_SyuruiNo).Value
                                 End If
                             End If
@@ -173,13 +173,13 @@ Partial Public Class frmShiyoninRyakureki
                             .sTotalMonth = LoadData(ShokurekiRS, tFld_TotalMonth)
 
                             If IsDBNull(ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value)) = True Then
+                                If IsNumeric(ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value) = True Then
                                     .iFromDateNoDayFlag = ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value
                                 End If
                             End If
 
                             If IsDBNull(ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value)) Then
+                                If IsNumeric(ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value) Then
                                     .iToDateNoDayFlag = ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value
                                 End If
                             End If
@@ -193,7 +193,7 @@ Partial Public Class frmShiyoninRyakureki
                         ReDim Preserve ShiyoninRyakurekiPageRec(i).ShokurekiData(j)
                         If ShokurekiRS.EOF = False Then
                             If IsDBNull(ShokurekiRS.Fields("page").Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields("page").Value)) = True Then
+                                If IsNumeric(ShokurekiRS.Fields("page").Value) = True Then
                                     ' A change in the page value moves to the next slot, so stored
                                     ' page numbers with gaps still fill consecutive slots.
                                     If page <> CInt(ShokurekiRS.Fields("page").Value) Then

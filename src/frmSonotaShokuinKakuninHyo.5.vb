@@ -399,7 +399,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                                     .Value = ConvertToDateFromNumShort(CStr(rs(tFld_AccBirthday).Value))
                                                 End If
                                             Case 2
-                                                If IsDBNull(rs(tFld_AccCPACheck).Value) = False AndAlso IsNumeric(IsDBNull(rs(tFld_AccCPACheck).Value)) = True Then
+                                                If IsDBNull(rs(tFld_AccCPACheck).Value) = False AndAlso IsNumeric(rs(tFld_AccCPACheck).Value) = True Then
                                                     ' A CPA flag of 1 takes precedence over the
                                                     ' second-level accounting flag. If neither flag is
                                                     ' 1, the cell is empty.
@@ -414,7 +414,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                                     .Value = ""
                                                 End If
                                             Case 3
-                                                If IsDBNull(rs(tFld_IsGijyutsusya).Value) = False AndAlso IsNumeric(IsDBNull(rs(tFld_IsGijyutsusya).Value)) = True Then
+                                                If IsDBNull(rs(tFld_IsGijyutsusya).Value) = False AndAlso IsNumeric(rs(tFld_IsGijyutsusya).Value) = True Then
                                                     ' Only 1 shows as checked. Any other value, or a
                                                     ' null, shows as unchecked.
                                                     If CInt(rs(tFld_IsGijyutsusya).Value) = 1 Then

@@ -105,7 +105,7 @@ ReConnectionDB:
                                             End If
                                         Case CStr(6)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_YakuinCheck).Value) Then
-                                                If IsNumeric(IsDBNull(rsShokuin.Fields(tFld_YakuinCheck).Value)) Then
+                                                If IsNumeric(rsShokuin.Fields(tFld_YakuinCheck).Value) Then
                                                     ' A flag is shown as checked only when the field
                                                     ' converts to 1; any other value leaves it
                                                     ' unchecked.
@@ -122,7 +122,7 @@ ReConnectionDB:
                                             End If
                                         Case CStr(7)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_SyomuCheck).Value) Then
-                                                If IsNumeric(IsDBNull(rsShokuin.Fields(tFld_SyomuCheck).Value)) Then
+                                                If IsNumeric(rsShokuin.Fields(tFld_SyomuCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_SyomuCheck).Value) = 1 Then
                                                         .Value = True
                                                     Else
@@ -136,7 +136,7 @@ ReConnectionDB:
                                             End If
                                         Case CStr(8)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_KeiriCheck).Value) Then
-                                                If IsNumeric(IsDBNull(rsShokuin.Fields(tFld_KeiriCheck).Value)) Then
+                                                If IsNumeric(rsShokuin.Fields(tFld_KeiriCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_KeiriCheck).Value) = 1 Then
                                                         .Value = True
                                                     Else
@@ -150,7 +150,7 @@ ReConnectionDB:
                                             End If
                                         Case CStr(9)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_EigyoCheck).Value) Then
-                                                If IsNumeric(IsDBNull(rsShokuin.Fields(tFld_EigyoCheck).Value)) Then
+                                                If IsNumeric(rsShokuin.Fields(tFld_EigyoCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_EigyoCheck).Value) = 1 Then
                                                         .Value = True
                                                     Else
@@ -164,7 +164,7 @@ ReConnectionDB:
                                             End If
                                         Case CStr(10)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_OthersCheck).Value) Then
-                                                If IsNumeric(IsDBNull(rsShokuin.Fields(tFld_OthersCheck).Value)) Then
+                                                If IsNumeric(rsShokuin.Fields(tFld_OthersCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_OthersCheck).Value) = 1 Then
                                                         .Value = True
                                                     Else
