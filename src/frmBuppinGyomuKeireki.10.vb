@@ -17,7 +17,7 @@ Partial Public Class frmBuppinGyomuKeireki
                 '入力のある行か（Excel出力(入力画面の形式)と同じ見方）
                 bData = False
                 For c As Integer = 0 To .Columns.Count - 1
-                    If .Columns(c).Visible AndAlso Not TypeOf .Columns(c) Is DataGridViewCheckBoxColumn AndAlso Len(CStr(.Item(c, i).Value)) > 0 Then bData = True
+                    If .Columns(c).Visible AndAlso Not TypeOf .Columns(c) Is DataGridViewCheckBoxColumn AndAlso Len(Convert.ToString(.Item(c, i).Value)) > 0 Then bData = True
                 Next
                 If .Rows(i).Visible AndAlso (bData OrElse sFlag = "2") Then .Item(sCol, i).Value = sFlag
             Next
@@ -73,7 +73,7 @@ Partial Public Class frmBuppinGyomuKeireki
                 For r As Integer = 0 To .Rows.Count - 2
                     bData = False
                     For c As Integer = 0 To .Columns.Count - 1
-                        If .Columns(c).Visible AndAlso Not TypeOf .Columns(c) Is DataGridViewCheckBoxColumn AndAlso Len(CStr(.Item(c, r).Value)) > 0 Then bData = True
+                        If .Columns(c).Visible AndAlso Not TypeOf .Columns(c) Is DataGridViewCheckBoxColumn AndAlso Len(Convert.ToString(.Item(c, r).Value)) > 0 Then bData = True
                     Next
                     If .Rows(r).Visible AndAlso bData Then
                         ExcRow += 1
@@ -167,8 +167,8 @@ Partial Public Class frmBuppinGyomuKeireki
                         End If
                     End If
                 ElseIf IsDateCol(.OwningColumn.Name) AndAlso Not bDoubleClick Then
-                    If CStr(.Value) <> sOldDate Then
-                        If Len(CStr(.Value)) > 0 Then
+                    If Convert.ToString(.Value) <> sOldDate Then
+                        If Len(Convert.ToString(.Value)) > 0 Then
                             .Value = ChangeJpDateShort(CStr(.Value))
                             If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
                         End If

@@ -538,7 +538,7 @@ Partial Public Class frmShiyoninRyakureki
     Private Sub dgvShokurekiData_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvShokurekiData.CellEndEdit
         Try
             Dim dgv As DataGridView = dgvShokurekiData
-            Dim sWork As String = Trim(CStr(dgv(e.ColumnIndex, e.RowIndex).Value))
+            Dim sWork As String = Trim(Convert.ToString(dgv(e.ColumnIndex, e.RowIndex).Value))
             Select Case dgv.Columns(e.ColumnIndex).Name
                 Case CType(0, String), CType(1, String)
                     If Len(sWork) > 0 Then

@@ -640,7 +640,7 @@ Partial Public Class frmShiyoninRyakureki
                     Exit Sub
             End Select
 
-            If YearMonthStyle = True AndAlso Len(CStr(udtCell.Value)) > 0 Then
+            If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
                 dgv.Item(strFlagCol, RowIndex).Value = "1"
             Else
                 dgv.Item(strFlagCol, RowIndex).Value = "2"
