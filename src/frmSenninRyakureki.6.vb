@@ -779,6 +779,7 @@ Partial Public Class frmSenninRyakureki
         Dim sSQL As String
         Dim MinPage As Integer
         Dim DataFileID As Double
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -827,6 +828,9 @@ Partial Public Class frmSenninRyakureki
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             MinPage = 0
             bAdd = False
             If tkRec.BOF = False And tkRec.EOF = False Then
@@ -873,6 +877,7 @@ Partial Public Class frmSenninRyakureki
                         tkRec.Update("DataFileID_KY", DataFileID)
                         tkRec.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()     'Ret = LockPrefCustomMDBなので別の言い方ならRet = -1でもOK
                         Cursor.Current = Cursors.Default
@@ -928,6 +933,9 @@ Partial Public Class frmSenninRyakureki
 
             tkRec.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
 
             UnLockPrefCustomMDB()     'Ret = LockPrefCustomMDBなので別の言い方ならRet = -1でもOK
@@ -938,6 +946,9 @@ Partial Public Class frmSenninRyakureki
 
         Catch ex As Exception
 
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 

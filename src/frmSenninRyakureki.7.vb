@@ -279,6 +279,7 @@ Partial Public Class frmSenninRyakureki
         Dim i, j As Integer
 
         Dim NewFlag As Boolean
+        Dim bTrans As Boolean = False
 
         Try
             '   マウスカーソル＝砂時計
@@ -348,6 +349,9 @@ Partial Public Class frmSenninRyakureki
                     Return False
             End Select
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             '   現在のページ内容をテーブルに書き込む
             RecCnt = 0
             ' NewFlag decides whether each slot updates the row under the cursor or appends a new
@@ -412,6 +416,7 @@ Partial Public Class frmSenninRyakureki
                                 '   文字列化したID番号
                                 rs.Update("DataFileIDStr_KY", DataFileIDStr)
                             Case Else
+                                CNPrefCustom.RollbackTrans()
                                 CloseDBPrefCustom()
                                 UnLockPrefCustomMDB()
 
@@ -472,6 +477,9 @@ Partial Public Class frmSenninRyakureki
             '   Recordsetを閉じる
             rs.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
@@ -480,6 +488,9 @@ Partial Public Class frmSenninRyakureki
 
             Return True
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
@@ -676,6 +687,7 @@ Partial Public Class frmSenninRyakureki
         Dim i, j As Integer
 
         Dim NewFlag As Boolean
+        Dim bTrans As Boolean = False
 
         Try
             '   マウスカーソル＝砂時計
@@ -746,6 +758,9 @@ Partial Public Class frmSenninRyakureki
                     Return False
             End Select
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             '   現在のページ内容をテーブルに書き込む
             RecCnt = 0
             NewFlag = False
@@ -802,6 +817,7 @@ Partial Public Class frmSenninRyakureki
                                 '   文字列化したID番号
                                 rs.Update("DataFileIDStr_KY", DataFileIDStr)
                             Case Else
+                                CNPrefCustom.RollbackTrans()
                                 CloseDBPrefCustom()
                                 UnLockPrefCustomMDB()
 
@@ -846,6 +862,9 @@ Partial Public Class frmSenninRyakureki
             '   Recordsetを閉じる
             rs.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
@@ -854,6 +873,9 @@ Partial Public Class frmSenninRyakureki
 
             Return True
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 

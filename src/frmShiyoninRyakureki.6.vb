@@ -431,6 +431,7 @@ Partial Public Class frmShiyoninRyakureki
         Dim objRS As Recordset
         Dim makeNewData As Boolean
         Dim strSQL As String
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -479,6 +480,9 @@ Partial Public Class frmShiyoninRyakureki
                 Exit Function
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             recIndex = 0
             makeNewData = False
             If objRS.BOF = False And objRS.EOF = False Then
@@ -522,6 +526,7 @@ Partial Public Class frmShiyoninRyakureki
                         Call objRS.Update("DataFileID_KY", dataFileID)
                         Call objRS.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         Call CloseDBPrefCustom()
                         Call UnLockPrefCustomMDB()
                         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -572,6 +577,9 @@ Partial Public Class frmShiyoninRyakureki
 
             Call objRS.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             Call CloseDBPrefCustom()
             Call UnLockPrefCustomMDB()
 
@@ -580,6 +588,9 @@ Partial Public Class frmShiyoninRyakureki
 
         Catch ex As Exception
 
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             Call CloseDBPrefCustom()
             Call UnLockPrefCustomMDB()
 

@@ -232,6 +232,8 @@ Partial Public Class frmShiyoninRyakureki
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function SaveShokurekiData() As Boolean
+        Dim bTrans As Boolean = False
+
         Try
 
             Dim VNo As Integer
@@ -288,6 +290,9 @@ Partial Public Class frmShiyoninRyakureki
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             Count = 0
             AddFlag = False
             If ShokurekiRS.BOF = False And ShokurekiRS.EOF = False Then
@@ -324,6 +329,7 @@ Partial Public Class frmShiyoninRyakureki
                             ShokurekiRS.Update("DataFileID_KY", dID)
                             ShokurekiRS.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -372,6 +378,9 @@ Partial Public Class frmShiyoninRyakureki
                 Next i
             End If
             ShokurekiRS.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -380,6 +389,9 @@ Partial Public Class frmShiyoninRyakureki
 
         Catch ex As Exception
             ' Any failure releases the connection and the lock before returning False.
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = Cursors.Default

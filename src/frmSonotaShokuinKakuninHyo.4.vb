@@ -392,6 +392,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim DataFileID As Double
         Dim myRes As DialogResult
         Dim strSQL As String
+        Dim bTrans As Boolean = False
 
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -433,6 +434,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                 Cursor.Current = System.Windows.Forms.Cursors.Default
                 Return False
             End If
+
+            CNPrefCustom.BeginTrans()
+            bTrans = True
 
             'テーブルのレコードをカーソルを回して、レコードがあったら削除する
             DelRows = 0
@@ -478,6 +482,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             rs1.Update("DataFileID_KY", DataFileID)
                             rs1.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -565,6 +570,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             'データベースに保存する
             rs1.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
@@ -573,6 +581,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default

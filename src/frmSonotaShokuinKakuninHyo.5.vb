@@ -21,6 +21,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim moveCnt As Integer
         Dim bNoData As Boolean
         Dim dataFileID As Double
+        Dim bTrans As Boolean = False
 
         Try
             Cursor.Current = Cursors.WaitCursor
@@ -62,6 +63,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             ' First pass: every stored row for this data file is marked disabled and counted. Each
             ' row the grid still holds is re-enabled in the second pass.
             moveCnt = 0
@@ -102,6 +106,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             rs.Update("DataFileID_KY", dataFileID)
                             rs.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -192,9 +197,12 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                 End With
 
             End If
-            ' Each field Update writes to the current record at once. A failure part-way through
-            ' leaves the rows already written in place.
+            ' Each field Update writes to the current record at once. The transaction is committed
+            ' after the last row, so a failure part-way through leaves the stored rows unchanged.
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
@@ -202,6 +210,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default

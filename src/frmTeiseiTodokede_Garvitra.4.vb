@@ -11,6 +11,8 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     ''' opening, and closed and unlocked on every exit.
     ''' </summary>
     Private Function SaveTeiseiTodokedeDataSub() As Boolean
+        Dim bTrans As Boolean = False
+
         Try
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -54,6 +56,9 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             Dim i As Integer
             Dim j As Integer
             Dim lRecordCount As Integer = 0
@@ -96,6 +101,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                         rs.Update("DataFileID_KY", id2)
                         rs.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -180,6 +186,9 @@ Partial Public Class frmTeiseiTodokede_Garvitra
             End If
 
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
 
@@ -188,6 +197,9 @@ Partial Public Class frmTeiseiTodokede_Garvitra
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default

@@ -33,6 +33,7 @@ Partial Public Class frmYakuNameIchiran
 
         Dim SQL As String
         Dim RS As ADODB.Recordset
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -83,6 +84,9 @@ Partial Public Class frmYakuNameIchiran
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             'データが既にある場合には一旦全部無効にする
             lngRecCnt2 = 0
             NewData = False
@@ -128,6 +132,7 @@ Partial Public Class frmYakuNameIchiran
                     RS.Update("DataFileIDStr_KY", DataFileIDStr)
                 Else
                     'エラー
+                    CNPrefCustom.RollbackTrans()
                     CloseDBPrefCustom()
                     UnLockPrefCustomMDB()
                     Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -168,6 +173,9 @@ Partial Public Class frmYakuNameIchiran
 
             RS.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -175,6 +183,9 @@ Partial Public Class frmYakuNameIchiran
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -200,6 +211,7 @@ Partial Public Class frmYakuNameIchiran
 
         Dim SQL As String
         Dim RS As ADODB.Recordset
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -247,6 +259,9 @@ Partial Public Class frmYakuNameIchiran
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             'データが既にある場合には一旦全部無効にする
             lngRecCnt2 = 0
             NewData = False
@@ -292,6 +307,7 @@ Partial Public Class frmYakuNameIchiran
                             RS.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
                             'エラー
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -337,6 +353,9 @@ Partial Public Class frmYakuNameIchiran
 
             RS.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -344,6 +363,9 @@ Partial Public Class frmYakuNameIchiran
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
