@@ -70,6 +70,10 @@ Module mdlSelectMode
             SelectMode = wrkMode
 
 		Catch exp As Exception
+            If Not frm Is Nothing Then
+                frm.Dispose()
+            End If
+            MsgBox(exp.Message, MsgBoxStyle.Critical)
             SelectMode = 0
 
         End Try
