@@ -277,6 +277,7 @@ ErrorHandler:
             ' quotes, then CRLF.
             If CellStr.IndexOf(Chr(13) & Chr(10)) >= 0 Then
               CellStr = Replace(CellStr, Chr(13) & Chr(10), Chr(10))
+              CellStr = Replace(CellStr, Chr(34), Chr(34) & Chr(34))
               STR = STR & """" & CellStr & """" & vbTab
             Else
               STR = STR & CellStr & vbTab

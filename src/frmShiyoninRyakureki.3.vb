@@ -234,6 +234,7 @@ continuefor:
                             Case Else
                                 If sTmp.IndexOf(vbCrLf) >= 0 Then
                                     sTmp = Replace(sTmp, vbCrLf, vbLf)
+                                    sTmp = Replace(sTmp, Chr(34), Chr(34) & Chr(34))
                                     str = str & """" & sTmp & """" & vbTab
                                 Else
                                     str = str & sTmp & vbTab

@@ -192,7 +192,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                     End Select
                     ' A cell holding CRLF is quoted with its CRLFs turned into LF.
                     If sCell.IndexOf(vbCrLf) >= 0 Then
-                        sCell = """" & Replace(sCell, vbCrLf, vbLf) & """"
+                        sCell = """" & Replace(Replace(sCell, """", """"""), vbCrLf, vbLf) & """"
                     End If
                     sRet = sRet & sCell & vbTab
                 Next

@@ -449,6 +449,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                             ' cells "a" and "b<CRLF>c" give a<TAB>"b<LF>c"<CRLF>.
                             If temp.IndexOf(vbCrLf) >= 0 Then
                                 temp = Replace(temp, vbCrLf, vbLf)
+                                temp = Replace(temp, ControlChars.Quote, ControlChars.Quote & ControlChars.Quote)
                                 sTemp &= ControlChars.Quote & temp & ControlChars.Quote & ControlChars.Tab
                             Else
                                 sTemp &= temp & ControlChars.Tab

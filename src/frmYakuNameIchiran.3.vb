@@ -370,6 +370,7 @@ Partial Public Class frmYakuNameIchiran
                                     '選択されたセルに改行が含まれていれば、ダブルクォーテーションで囲う「"」
                                     If sCellValue.IndexOf(vbCrLf) >= 0 Then
                                         sCellValue = Replace(sCellValue, vbCrLf, vbLf)
+                                        sCellValue = Replace(sCellValue, """", """""")
                                         sRet = sRet & """" & sCellValue & """" & vbTab
                                     Else
                                         sRet = sRet & sCellValue & vbTab
