@@ -111,7 +111,7 @@ Partial Public Class frmShinkoTekiyo
                                     ' The paste accepts either a numeric trade code or a trade
                                     ' name.
                                     If IsNumeric(sCbValue) Then
-                                        dgvKojiIchiranData(col + j, row + i).Value = GetGyoshuNameShort(CInt(sCbValue))
+                                        dgvKojiIchiranData(col + j, row + i).Value = If(Math.Abs(Math.Round(CDbl(sCbValue))) <= Integer.MaxValue, GetGyoshuNameShort(CInt(sCbValue)), "")
                                     Else
                                         dgvKojiIchiranData(col + j, row + i).Value = ConvertGyoshuNameShort(sCbValue)
                                     End If

@@ -392,7 +392,7 @@ continuefor:
                             ' other text goes through ConvertGyoshuName.
                             Case CInt(4).ToString
                                 If IsNumeric(sTmp) Then
-                                    dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = GetGyoshuName(CInt(sTmp))
+                                    dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = If(Math.Abs(Math.Round(CDbl(sTmp))) <= Integer.MaxValue, GetGyoshuName(CInt(sTmp)), "")
                                 Else
                                     dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ConvertGyoshuName(sTmp)
                                 End If
