@@ -113,6 +113,11 @@ Partial Public Class frmBetsutojiHyoshi
 
         Catch ex As Exception
             bLoad = False
+            ' A partly loaded form is closed without saving, so its defaults never replace the
+            ' stored record.
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
 
@@ -125,7 +130,10 @@ Partial Public Class frmBetsutojiHyoshi
             Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'データ上書き保存
-                SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
             ElseIf ans = Windows.Forms.DialogResult.Cancel Then
                 'フォームを閉じない
                 e.Cancel = True
@@ -316,7 +324,7 @@ Partial Public Class frmBetsutojiHyoshi
         ' If the save fails, printing stops. Answering No prints without saving, and bEdit stays
         ' True.
         If bEdit = True Then
-            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'データ上書き保存
                 If SaveData() = False Then Exit Sub
@@ -337,7 +345,7 @@ Partial Public Class frmBetsutojiHyoshi
             Handles mnuFilePreview.Click, tlbBtnPreview.Click
 
         If bEdit = True Then
-            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim ans As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'データ上書き保存
                 If SaveData() = False Then Exit Sub

@@ -126,6 +126,8 @@ Partial Public Class frmBuppinGyomuKeireki
             ' bLoad is cleared even on failure so later edits are still tracked for the close
             ' prompt.
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & exp.Message, _
+                        "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
 
     End Sub
@@ -140,7 +142,7 @@ Partial Public Class frmBuppinGyomuKeireki
         If bEdit = True Then
             dlgRet = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgRet = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then e.Cancel = True
             ElseIf dlgRet = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

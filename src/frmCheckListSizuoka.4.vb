@@ -10,8 +10,8 @@ Partial Public Class frmCheckListSizuoka
     Private Sub frmCheckListSizuoka_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
-        ' Any exception skips the remaining setup. The catch only clears bLoad, so Resize is not
-        ' left disabled.
+        ' Any exception skips the remaining setup. The catch clears bLoad, shows the load message
+        ' and closes the form without saving, so its defaults never replace the stored record.
         Try
             'フォームロード中にフラグを立てる
             bLoad = True
@@ -210,6 +210,9 @@ Partial Public Class frmCheckListSizuoka
             bLoad = False
         Catch exp As Exception
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
 
     End Sub
@@ -218,10 +221,11 @@ Partial Public Class frmCheckListSizuoka
             ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         If bEdit = True Then
-            ' Yes saves then closes, No closes without saving, and Cancel keeps the form open.
+            ' Yes saves then closes (a failed save keeps the form open), No closes without saving,
+            ' and Cancel keeps the form open.
             Dim r As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If r = Windows.Forms.DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf r = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

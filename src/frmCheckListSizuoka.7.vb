@@ -356,7 +356,7 @@ Partial Public Class frmCheckListSizuoka
                         For lCol = lLeftCol To lRightCol
 
                             If .Rows(lRow).Cells(lCol).Value IsNot Nothing Then
-                                sValue = CStr(.Rows(lRow).Cells(lCol).Value)
+                                sValue = Convert.ToString(.Rows(lRow).Cells(lCol).Value)
                             Else
                                 sValue = ""
                             End If
@@ -383,6 +383,7 @@ Partial Public Class frmCheckListSizuoka
                                     ' The paste path relies on this shape.
                                     If sValue.IndexOf(vbCrLf) >= 0 Then
                                         sValue = Replace(sValue, vbCrLf, vbLf)
+                                        sValue = Replace(sValue, """", """""")
                                         sData &= """" & sValue & """" & vbTab
                                     Else
                                         sData &= sValue & vbTab
@@ -505,9 +506,11 @@ Partial Public Class frmCheckListSizuoka
                                 '改行コードをvbCrLfに置き換えてから貼り付ける
                                 sData = Replace(sData, vbLf, vbCrLf)
 
-                                sData = VB.Right(sData, Len(sData) - sData.IndexOf("""") - 1)
-                                sData = VB.Left(sData, sData.LastIndexOf(""""))
-                                sData = Replace(sData, """""", """")
+                                If sData.IndexOf("""") < sData.LastIndexOf("""") Then
+                                    sData = VB.Right(sData, Len(sData) - sData.IndexOf("""") - 1)
+                                    sData = VB.Left(sData, sData.LastIndexOf(""""))
+                                    sData = Replace(sData, """""", """")
+                                End If
                             End If
                             ' The column named "0" holds a trade code, so the pasted short trade
                             ' name is turned back into a code. This mirrors the name written on
@@ -647,7 +650,7 @@ Partial Public Class frmCheckListSizuoka
 
             Dim ret As DialogResult
 
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If ret = Windows.Forms.DialogResult.Yes Then
 
@@ -689,7 +692,7 @@ Partial Public Class frmCheckListSizuoka
 
             Dim ret As DialogResult
 
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If ret = Windows.Forms.DialogResult.Yes Then
 
@@ -1092,7 +1095,7 @@ Partial Public Class frmCheckListSizuoka
     '日付の列は編集前の値を取っておく
     Private Sub dgvKikanKeisan_CellBeginEdit(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs) Handles dgvKikanKeisan.CellBeginEdit
         If dgvKikanKeisan.Columns(e.ColumnIndex).Name = CStr(KikanKeisanColCode.colDate) Then
-            sOldDate = CStr(dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value)
+            sOldDate = Convert.ToString(dgvKikanKeisan(e.ColumnIndex, e.RowIndex).Value)
         End If
     End Sub
 
@@ -1102,7 +1105,7 @@ Partial Public Class frmCheckListSizuoka
             If e.RowIndex < 0 OrElse dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colDate) Then Exit Sub
             dgvKikanKeisan.EndEdit()
             With dgvKikanKeisan(e.ColumnIndex, e.RowIndex)
-                .Value = mdlInputDate.SelectDate(CStr(.Value), 0, 0, 0, False)
+                .Value = mdlInputDate.SelectDate(Convert.ToString(.Value), 0, 0, 0, False)
             End With
         Catch ex As Exception
         End Try
@@ -1113,7 +1116,7 @@ Partial Public Class frmCheckListSizuoka
         Try
             If dgvKikanKeisan.Columns(e.ColumnIndex).Name <> CStr(KikanKeisanColCode.colDate) Then Exit Sub
             With dgvKikanKeisan(e.ColumnIndex, e.RowIndex)
-                If Len(CStr(.Value)) > 0 Then
+                If Len(Convert.ToString(.Value)) > 0 Then
                     .Value = ChangeJpDate(CStr(.Value))
                     If Len(CStr(.Value)) = 0 Then .Value = sOldDate
                 End If

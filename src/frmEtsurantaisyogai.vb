@@ -100,6 +100,8 @@ Public Class frmEtsurantaisyogai
             ' bLoad is cleared on the error path too, otherwise edits and resizing would stay
             ' switched off.
             bLoad = False  'フォーム操作が可能になった
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
     End Sub
     '___________________________________________________________________________________
@@ -111,9 +113,9 @@ Public Class frmEtsurantaisyogai
         If bEdit = True Then
             ret = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
-                ' SaveData reports its own failure, and the close still goes ahead after a failed
+                ' SaveData reports its own failure, and the form stays open after a failed
                 ' save.
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then
                 ' Cancel keeps the form open with bEdit still True.
                 e.Cancel = True
@@ -269,7 +271,7 @@ Public Class frmEtsurantaisyogai
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         Dim ret As DialogResult
         If bEdit = True Then
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' Printing stops if the save fails; answering No prints without saving the edits.
                 If SaveData() = False Then Exit Sub
@@ -293,7 +295,7 @@ Public Class frmEtsurantaisyogai
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         Dim ret As DialogResult
         If bEdit = True Then
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then

@@ -12,7 +12,7 @@ Partial Public Class frmGijutsuShokuinIchiran
         If bEdit = True Then
             'ユーザーによるデータ編集入力が行われている場合
             iRet = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If iRet = DialogResult.Yes Then
                 'データ保存の結果、失敗した場合にはファイルの印刷を中止
                 If SaveData() = False Then Exit Sub
@@ -135,6 +135,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                     '次回貼り付けの時に\nをもとに戻して貼り付け
                                     If tmpstr.IndexOf(vbCrLf) >= 0 Then
                                         tmpstr = Replace(tmpstr, vbCrLf, vbLf)
+                                        tmpstr = Replace(tmpstr, """", """""")
                                         rtnstr &= """" & tmpstr & """" & vbTab
                                     Else
                                         rtnstr &= tmpstr & vbTab
@@ -240,9 +241,11 @@ Partial Public Class frmGijutsuShokuinIchiran
                         'テキストに改行コードが入っている場合は\nを改行コードに戻して貼り付け
                         If inStr.IndexOf(vbLf) >= 0 Then
                             inStr = Replace(inStr, vbLf, vbCrLf)
-                            inStr = Microsoft.VisualBasic.Right(inStr, Len(inStr) - inStr.IndexOf("""""""""""""""""""""""""""""""""") - 1)
-                            inStr = Microsoft.VisualBasic.Left(inStr, inStr.LastIndexOf(""""""""""""""""""""""""""""""""""))
-                            inStr = Replace(inStr, """""", """")
+                            If Len(inStr) >= 2 AndAlso inStr.StartsWith("""") AndAlso inStr.EndsWith("""") Then
+                                inStr = Microsoft.VisualBasic.Right(inStr, Len(inStr) - inStr.IndexOf("""") - 1)
+                                inStr = Microsoft.VisualBasic.Left(inStr, inStr.LastIndexOf(""""))
+                                inStr = Replace(inStr, """""", """")
+                            End If
                         End If
 
                         Select Case .Columns(selCol1 + pasteColCnt).Name
@@ -252,11 +255,10 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 inStr = Trim(inStr)
                                 inStr = Replace(inStr, vbCrLf, "")
                                 ' Values from 1 to 99 are stored as Integer. Anything else,
-                                ' including 0 and text, leaves the cell blank. A number too large
-                                ' for Integer throws, and the Catch ends the paste with the cells
-                                ' already written left in place.
+                                ' including 0, text and numbers too large for Integer, leaves the
+                                ' cell blank.
                                 If IsNumeric(inStr) Then
-                                    If CType(inStr, Integer) > 0 And CType(inStr, Integer) < 100 Then
+                                    If Math.Round(CDbl(inStr)) > 0 And Math.Round(CDbl(inStr)) < 100 Then
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = CType(inStr, Integer)
                                     Else
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""
@@ -290,7 +292,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 If IsNumeric(inStr) Then
                                     ' Codes 1 to 29 and 99 are kept and padded to two digits, so 7
                                     ' becomes "07". Any other value blanks the cell.
-                                    If CType(inStr, Integer) > 0 And (CType(inStr, Integer) <= 29 Or CType(inStr, Integer) = 99) Then
+                                    If Math.Round(CDbl(inStr)) > 0 And (Math.Round(CDbl(inStr)) <= 29 Or Math.Round(CDbl(inStr)) = 99) Then
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = CType(inStr, Integer).ToString("00")
                                     Else
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""
@@ -319,7 +321,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 If IsNumeric(inStr) Then
                                     ' Only 1, 2 and 99 are kept, padded to three digits, so 2
                                     ' becomes "002". Any other value blanks the cell.
-                                    If CType(inStr, Integer) = 1 OrElse CType(inStr, Integer) = 2 OrElse CType(inStr, Integer) = 99 Then
+                                    If Math.Round(CDbl(inStr)) = 1 OrElse Math.Round(CDbl(inStr)) = 2 OrElse Math.Round(CDbl(inStr)) = 99 Then
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = CType(inStr, Integer).ToString("000")
                                     Else
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""

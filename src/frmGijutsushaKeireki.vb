@@ -88,6 +88,7 @@ Partial Public Class frmGijutsushaKeireki
             dgvGijutsushaKeirekiData.CurrentCell = Nothing
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -101,7 +102,7 @@ Partial Public Class frmGijutsushaKeireki
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case DialogResult.Cancel
                     e.Cancel = True
             End Select

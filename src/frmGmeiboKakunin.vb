@@ -89,6 +89,7 @@ Partial Public Class frmGmeiboKakunin
             dgvGmeiboKakuninData.CurrentCell = Nothing
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -102,7 +103,7 @@ Partial Public Class frmGmeiboKakunin
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case DialogResult.Cancel
                     e.Cancel = True
             End Select

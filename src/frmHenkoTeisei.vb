@@ -136,8 +136,12 @@ Public Class frmHenkoTeisei
             bLoad = False
 
         Catch ex As Exception
-            ' Exceptions during start-up are swallowed so the form still opens.
+            ' An exception during start-up shows the load message and closes the form without
+            ' saving, so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.bEdit = False
+            Me.Close()
         End Try
 
     End Sub
@@ -159,13 +163,13 @@ Public Class frmHenkoTeisei
 
         Dim myDialogReturn As DialogResult
 
-        ' Yes saves and then lets the form close, No closes without saving, and Cancel keeps the
-        ' form open.
+        ' Yes saves and then lets the form close (a failed save keeps it open), No closes without
+        ' saving, and Cancel keeps the form open.
         If Me.bEdit = True Then
             myDialogReturn = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             Select Case myDialogReturn
                 Case Windows.Forms.DialogResult.Yes
-                    Me.SaveData()
+                    If Not Me.SaveData() Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
@@ -550,7 +554,7 @@ Public Class frmHenkoTeisei
         '編集している場合は保存するか問い合わせます
         If Me.bEdit = True Then
             ' Choosing Yes saves first, and a failed save abandons printing.
-            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             Select Case myDialogReturn
                 Case Windows.Forms.DialogResult.Yes
                     '保存を選択　保存できなかった時点で中断
@@ -575,7 +579,7 @@ Public Class frmHenkoTeisei
 
         '編集している場合は保存するか問い合わせます
         If Me.bEdit = True Then
-            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            myDialogReturn = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             Select Case myDialogReturn
                 Case Windows.Forms.DialogResult.Yes
                     '保存を選択　保存できなかった時点で中断
@@ -877,6 +881,7 @@ Public Class frmHenkoTeisei
         Dim msgResult As DialogResult
         Dim sSql As String = ""
         Dim bRet As Boolean = True
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -920,6 +925,7 @@ Public Class frmHenkoTeisei
 
             'トランザクション開始
             CNPrefCustom.BeginTrans()
+            bTrans = True
 
             '既存のデータを削除する
             sSql = "DELETE FROM " & tblName_HENKOTODOKE_TEISEI & MakeWHERESection(DataFileIDStr)
@@ -1067,6 +1073,12 @@ SAVE_END:
 
             'エラー処理
             Call Error_Trap()
+            If bTrans Then
+                Try
+                    Call CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             'データベースを閉じる
             Call CloseDBPrefCustom()
             'データベースのアンロック

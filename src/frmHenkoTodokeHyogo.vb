@@ -83,9 +83,12 @@ Public Class frmHenkoTodokeHyogo
             bLoad = False
 
         Catch exp As Exception
-            ' bLoad is cleared here too. If it stayed True after an exception, later edits would
-            ' never set bEdit and closing would not offer to save.
+            ' bLoad is cleared here too. The load message is shown and the form closes without
+            ' saving, so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
 
     End Sub
@@ -96,7 +99,7 @@ Public Class frmHenkoTodokeHyogo
         If bEdit Then '編集中の場合メッセージを表示
             Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Msgbox = DialogResult.Yes Then '保存
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             Else
                 ' Answering No closes the form and discards the edits.
                 If Msgbox = DialogResult.Cancel Then e.Cancel = True 'キャンセル
@@ -344,7 +347,7 @@ Public Class frmHenkoTodokeHyogo
 
         If bEdit Then
             ' If the user answers Yes and the save fails, nothing is printed.
-            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Msgbox = DialogResult.Yes Then 'データを保存してから印刷処理を行う
                 If SaveData() = False Then Exit Sub
             ElseIf Msgbox = DialogResult.Cancel Then
@@ -365,7 +368,7 @@ Public Class frmHenkoTodokeHyogo
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
 
         If bEdit Then
-            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim Msgbox As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Msgbox = DialogResult.Yes Then 'データを保存してから次のオブジェクトへ
                 If SaveData() = False Then Exit Sub
             ElseIf Msgbox = DialogResult.Cancel Then

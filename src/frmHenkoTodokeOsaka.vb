@@ -125,6 +125,9 @@ Public Class frmHenkoTodokeOsaka
         Catch ex As Exception
             'フォーム変数の設定
             bLoad = False   '読込終了
+            MessageBox.Show("データを読み込めませんでした。" + "　" + ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
@@ -132,13 +135,13 @@ Public Class frmHenkoTodokeOsaka
     ' フォームを閉じようとした場合（セーブを実行）
     '
     Private Sub frmHenkoTodokeOsaka_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
-        ' After Yes, a failed save has already shown its own message, and the form still closes.
-        ' Only Cancel keeps it open.
+        ' After Yes, a failed save has already shown its own message, and the form stays open.
+        ' Cancel keeps it open too.
         If bEdit = True Then
             Dim ret As DialogResult
             ret = MessageBox.Show("編集されたデータを保存しますか？" + "　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ret = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -279,7 +282,7 @@ Public Class frmHenkoTodokeOsaka
         '変更データの保存
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops the print. Answering No prints without saving, and the
                 ' pending edits stay flagged.
@@ -302,7 +305,7 @@ Public Class frmHenkoTodokeOsaka
         '変更データの保存
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops the preview. Answering No previews without saving.
                 If SaveData() = False Then Exit Sub

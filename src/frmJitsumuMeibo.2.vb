@@ -104,11 +104,12 @@ Partial Public Class frmJitsumuMeibo
                 If bRes = True Then Call AddShokuin()
             End If
 
-            ' With no rows this throws; the catch only clears bLoad and shows no message.
+            ' With no rows this throws; the catch clears bLoad and shows the error.
             dgvJitsumuMeiboData.CurrentCell = dgvJitsumuMeiboData(0, 0)
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region
@@ -124,7 +125,7 @@ Partial Public Class frmJitsumuMeibo
             Dim r As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Cancel keeps the form open; No closes it without saving.
             If r = DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf r = DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -395,7 +396,7 @@ Partial Public Class frmJitsumuMeibo
         dgvJitsumuMeiboData.EndEdit()
         If bEdit = True Then
             Dim Result As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                     "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                     "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' On No, printing goes ahead without saving the edits.
             If Result = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub                     ' 保存中にエラーが発生した時は印刷終了
@@ -417,7 +418,7 @@ Partial Public Class frmJitsumuMeibo
         dgvJitsumuMeiboData.EndEdit()
         If bEdit = True Then
             Dim Result As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                    "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                    "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then Exit Sub                     ' 保存中にエラーが発生した時は印刷終了
             ElseIf Result = Windows.Forms.DialogResult.Cancel Then
@@ -506,6 +507,7 @@ Partial Public Class frmJitsumuMeibo
                             ' wrapped in double quotes, so the row separator stays the only CRLF.
                             If sCellData.IndexOf(vbCrLf) >= 0 Then
                                 sCellData = Replace(sCellData, vbCrLf, vbLf)
+                                sCellData = Replace(sCellData, """", """""")
                                 CopyWork = CopyWork & """" & sCellData & """" & vbTab
                             Else
                                 CopyWork = CopyWork & sCellData & vbTab
@@ -589,8 +591,7 @@ Partial Public Class frmJitsumuMeibo
                         sCellData = s2(j).ToString
                         If sCellData.IndexOf(ControlChars.Lf) >= 0 Then
                             sCellData = Replace(sCellData, vbLf, vbCrLf)
-                            sCellData = Strings.Right(sCellData, Len(sCellData) - sCellData.IndexOf(vbCrLf) - 1)
-                            sCellData = Strings.Left(sCellData, sCellData.LastIndexOf(vbCrLf))
+                            If sCellData.Length >= 2 AndAlso sCellData.StartsWith("""") AndAlso sCellData.EndsWith("""") Then sCellData = sCellData.Substring(1, sCellData.Length - 2)
                             sCellData = Replace(sCellData, """" & """", """")
                         End If
 
@@ -601,10 +602,9 @@ Partial Public Class frmJitsumuMeibo
                                 sCellData = Replace(sCellData, vbCrLf, "")
                                 ' Keeps whole numbers 1 to 999 as Integer and blanks anything
                                 ' else. CInt rounds, so "12.6" becomes 13. A numeric text past
-                                ' Integer range makes CInt throw, and the catch at the end stops
-                                ' the whole paste, leaving the cells written so far in place.
+                                ' Integer range is blanked as well.
                                 If IsNumeric(sCellData) Then
-                                    If CInt(sCellData) > 0 And CInt(sCellData) < 1000 Then
+                                    If Math.Round(CDbl(sCellData)) > 0 And Math.Round(CDbl(sCellData)) < 1000 Then
                                         dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = CInt(sCellData)
                                     Else
                                         dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ""
@@ -625,8 +625,8 @@ Partial Public Class frmJitsumuMeibo
 
                                 ' Numeric text goes through GetGyoshuNameShort and other text
                                 ' through ConvertGyoshuNameShort. A result of "他" is not stored;
-                                ' the cell is cleared instead.
-                                If IsNumeric(sCellData) Then
+                                ' the cell is cleared instead, as for a number past Integer.
+                                If IsNumeric(sCellData) AndAlso Math.Abs(CDbl(sCellData)) <= Integer.MaxValue Then
                                     dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = GetGyoshuNameShort(CInt(sCellData))
                                 ElseIf ConvertGyoshuNameShort(sCellData) <> "他" Then
                                     dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ConvertGyoshuNameShort(sCellData)

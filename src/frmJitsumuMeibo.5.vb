@@ -7,6 +7,7 @@ Partial Public Class frmJitsumuMeibo
     ''' lock before returning False, and the catch block does the same.
     ''' </summary>
     Private Function SaveJitsumuMeiboSubData() As Boolean
+        Dim bInTrans As Boolean
         Try
 
             Cursor.Current = Cursors.WaitCursor
@@ -54,6 +55,8 @@ Partial Public Class frmJitsumuMeibo
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             '既存データの件数
             Dim intRecCount As Integer = 0
             Dim blnAddNew As Boolean = False
@@ -107,6 +110,7 @@ Partial Public Class frmJitsumuMeibo
                             rs.Update("DataFileID_KY", dblDataFileID)
                             rs.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -190,6 +194,8 @@ Partial Public Class frmJitsumuMeibo
 
             ' The recordset is closed before the connection, and the lock is released last.
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
 
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
@@ -199,6 +205,7 @@ Partial Public Class frmJitsumuMeibo
             Return True
 
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
@@ -320,7 +327,7 @@ Partial Public Class frmJitsumuMeibo
                                             End If
                                         Case JitumuMeiboColCode.ColGyoshu
                                             If IsDBNull(rs.Fields(tFld_GyoshuCode).Value) = False Then
-                                                If IsNumeric(IsDBNull(rs.Fields(tFld_GyoshuCode).Value)) = True Then
+                                                If IsNumeric(rs.Fields(tFld_GyoshuCode).Value) = True Then
                                                     C.Value = GetGyoshuNameShort(CInt(rs.Fields(tFld_GyoshuCode).Value))
                                                 End If
                                             End If
@@ -353,7 +360,7 @@ Partial Public Class frmJitsumuMeibo
                                                 C.Value = CStr(rs.Fields(tFld_Zaiseki_End).Value)
                                             End If
                                         Case JitumuMeiboColCode.ColZaiseki_Month
-                                            If IsDBNull(rs.Fields(tFld_Zaiseki_Month).Value) = False AndAlso IsNumeric(IsDBNull(rs.Fields(tFld_Zaiseki_Month).Value)) = True Then
+                                            If IsDBNull(rs.Fields(tFld_Zaiseki_Month).Value) = False AndAlso IsNumeric(rs.Fields(tFld_Zaiseki_Month).Value) = True Then
                                                 C.Value = CInt(rs.Fields(tFld_Zaiseki_Month).Value)
                                             Else
                                                 ' With no stored month value, CalcZaisekiMonth is
@@ -362,7 +369,7 @@ Partial Public Class frmJitsumuMeibo
                                             End If
                                         Case JitumuMeiboColCode.ColJitsumu_Month
                                             If IsDBNull(rs.Fields(tFld_Jitsumu_Month).Value) = False Then
-                                                If IsNumeric(IsDBNull(rs.Fields(tFld_Jitsumu_Month).Value)) = True Then
+                                                If IsNumeric(rs.Fields(tFld_Jitsumu_Month).Value) = True Then
                                                     C.Value = CInt(rs.Fields(tFld_Jitsumu_Month).Value)
                                                 End If
                                             End If

@@ -119,6 +119,7 @@ Partial Public Class frmJitsumuMoshitate
             ' Cleared on failure too, otherwise Resize and edit tracking would stay off for the
             ' life of the form.
             bLoad = False   '失敗
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -135,7 +136,7 @@ Partial Public Class frmJitsumuMoshitate
             Ret = MessageBox.Show("編集されたデータを保存しますか？　", _
                 "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If Ret = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Ret = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

@@ -214,7 +214,7 @@ Partial Public Class frmJitsumuMoshitate
         If bEdit Then
             Dim result As DialogResult
             result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             ' Yes saves first and stops without printing if the save fails. No prints without
             ' saving.
             If result = DialogResult.Yes Then
@@ -237,7 +237,7 @@ Partial Public Class frmJitsumuMoshitate
         If bEdit Then
             Dim result As DialogResult
             result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             ' Same rule as printing: a failed save stops the preview.
             If result = DialogResult.Yes Then
                 If SaveData() = False Then
@@ -294,7 +294,7 @@ Partial Public Class frmJitsumuMoshitate
         ElseIf TypeOf Me.ActiveControl Is ComboBox Then
             Dim currentText As ComboBox
             currentText = Me.ActiveControl
-            If currentText.Name = cboName.Name Then
+            If currentText.Name = cboName.Name AndAlso Len(currentText.SelectedText) > 0 Then
                 Clipboard.SetText(currentText.SelectedText)
             End If
         ElseIf TypeOf Me.ActiveControl Is DataGridView Then
@@ -352,6 +352,7 @@ Partial Public Class frmJitsumuMoshitate
                             If sValue.IndexOf(vbCrLf) >= 0 Then
                                 '改行をLFで入力し直す
                                 sValue = Replace(sValue, vbCrLf, vbLf)
+                                sValue = Replace(sValue, """", """""")
                                 ' A CRLF inside a cell would split the row when pasted, so it
                                 ' becomes LF and the value is wrapped in quotes. Example: "a\r\nb"
                                 ' gives "\"a\nb\"".
@@ -450,10 +451,12 @@ Partial Public Class frmJitsumuMoshitate
                             '改行を入力し直す
                             sValue = Replace(sValue, vbLf, vbCrLf)
 
-                            '一番左のダブルコーテーションまで消す
-                            sValue = Strings.Right(sValue, Len(sValue) - sValue.IndexOf("") - 1)
-                            '一番右のダブルコーテーションまで消す
-                            sValue = Strings.Left(sValue, sValue.LastIndexOf(""))
+                            If sValue.StartsWith("""") AndAlso sValue.EndsWith("""") AndAlso Len(sValue) > 1 Then
+                                '一番左のダブルコーテーションまで消す
+                                sValue = Strings.Right(sValue, Len(sValue) - sValue.IndexOf("""") - 1)
+                                '一番右のダブルコーテーションまで消す
+                                sValue = Strings.Left(sValue, sValue.LastIndexOf(""""))
+                            End If
                             '２つのダブルコーテーションを一つにする
                             sValue = Replace(sValue, """""", """")
                         End If
@@ -465,18 +468,17 @@ Partial Public Class frmJitsumuMoshitate
                             Case CStr(0)
                                 sValue = Trim(sValue)
                                 sValue = Replace(sValue, vbCrLf, "")
-                                ' IsNumeric accepts text such as "1e10", and CInt of that
-                                ' overflows. The exception falls to the outer Catch, which stops
-                                ' the paste with earlier cells already written. CInt also rounds
-                                ' half to even, so "2.5" gives 2 and "3.5" gives 4.
+                                ' IsNumeric accepts text such as "1e10", which is past every
+                                ' range below and blanks the cell. Math.Round rounds half to
+                                ' even, so "2.5" gives 2 and "3.5" gives 4.
                                 If IsNumeric(sValue) Then
                                     'データがある行かチェック
-                                    Select Case CInt(sValue)
+                                    Select Case Math.Round(CDbl(sValue))
                                         Case -1, 0
                                             dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
                                         Case cboGyoshuCode0.SelectedIndex, cboGyoshuCode1.SelectedIndex
                                             dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = CInt(sValue).ToString("00")
-                                        Case 1 To 28
+                                        Case 1 To 29
                                             If cboGyoshuCode0.SelectedIndex <= 0 AndAlso cboGyoshuCode1.SelectedIndex <= 0 Then
                                                 dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = CInt(sValue).ToString("00")
                                             Else
@@ -518,7 +520,7 @@ Partial Public Class frmJitsumuMoshitate
                                 If IsNumeric(sValue) Then
                                     ' Years 1 to 9999 are stored as typed after trimming, not
                                     ' reformatted, so "05" stays "05".
-                                    If CInt(sValue) > 0 And CInt(sValue) < 10000 Then
+                                    If Math.Round(CDbl(sValue)) > 0 And Math.Round(CDbl(sValue)) < 10000 Then
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = sValue
                                     Else
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
@@ -532,7 +534,7 @@ Partial Public Class frmJitsumuMoshitate
                                 sValue = Replace(sValue, vbCrLf, "")
                                 If IsNumeric(sValue) Then
                                     ' Months must be 1 to 12.
-                                    If CInt(sValue) > 0 And CInt(sValue) < 13 Then
+                                    If Math.Round(CDbl(sValue)) > 0 And Math.Round(CDbl(sValue)) < 13 Then
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = sValue
                                     Else
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""
@@ -547,7 +549,7 @@ Partial Public Class frmJitsumuMoshitate
                                 If IsNumeric(sValue) Then
                                     ' Unlike the month columns, this column also accepts 0, so the
                                     ' range is 0 to 12.
-                                    If CInt(sValue) >= 0 And CInt(sValue) < 13 Then
+                                    If Math.Round(CDbl(sValue)) >= 0 And Math.Round(CDbl(sValue)) < 13 Then
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = sValue
                                     Else
                                         dgvJitsumuKeikenData.Item(iColStart + j, iRowStart + i).Value = ""

@@ -138,6 +138,7 @@ Public Class frmJitsumuSyunin
             bLoad = False
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -148,7 +149,7 @@ Public Class frmJitsumuSyunin
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                         MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case System.Windows.Forms.DialogResult.Yes
-                    Call SaveData()
+                    If Not SaveData() Then e.Cancel = True
                 Case System.Windows.Forms.DialogResult.Cancel
                     e.Cancel = True                                                 'キャンセル
             End Select
@@ -390,6 +391,9 @@ Public Class frmJitsumuSyunin
                         Call mdlPrtSubmitDate.SetInputSubmitExample(lblPrtShinseiDate, txtSubmitDate.Text, cboPrtShinseiDate.SelectedIndex)
                         Call mdlPrtSubmitDate.SavePrtSubmitDate(cboPrtShinseiDate)
 
+                    Case cboKubun.Name, cboShikakuCode.Name, cboGyosyuCode.Name
+                        If Not bLoad And Not bShow Then bEdit = True            '編集済
+
                     Case Else
                         ' bLoad and bShow block this while data is put on screen, so restoring a
                         ' page does not overwrite its birthdays or set bEdit.
@@ -459,7 +463,7 @@ Public Class frmJitsumuSyunin
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         If bEdit Then                                                           '編集済の場合
             Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                         MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                         MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes                             'はい
                     If Not SaveData() Then Exit Sub                             '保存処理
                 Case System.Windows.Forms.DialogResult.Cancel                   'キャンセル
@@ -480,7 +484,7 @@ Public Class frmJitsumuSyunin
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         If bEdit Then                                                           '編集済の場合
             Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                         MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                         MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes                             'はい
                     If Not SaveData() Then Exit Sub                             '保存処理
                 Case System.Windows.Forms.DialogResult.Cancel                   'キャンセル
@@ -1060,6 +1064,7 @@ Public Class frmJitsumuSyunin
         Dim DataFileID As Double           '固有のデータファイルID
         Dim lngLastLockedID As Long
         Dim strSQL As String
+        Dim bInTrans As Boolean
 
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
@@ -1106,6 +1111,8 @@ Public Class frmJitsumuSyunin
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bInTrans = True
             RecCount = 0
             DefRecFlag = False                  '既存のデータがあった場合の処理
 
@@ -1152,6 +1159,7 @@ Public Class frmJitsumuSyunin
                         myRs.Update("DataFileID_KY", DataFileID)
                         myRs.Update("DataFileIDStr_KY", DataFileIDStr)
                     Else
+                        CNPrefCustom.RollbackTrans()
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
                         Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -1221,11 +1229,14 @@ Public Class frmJitsumuSyunin
             End If
 
             myRs.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             CloseDBPrefCustom()         'データベースを閉じる
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Return True
         Catch ex As Exception
+            If bInTrans Then CNPrefCustom.RollbackTrans()
             CloseDBPrefCustom()         'データベースを閉じる
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default

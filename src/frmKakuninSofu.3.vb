@@ -186,24 +186,26 @@ Partial Public Class frmKakuninSofu
             Me.splContBase.Panel2.AutoScrollPosition = New Point(0, 0)
 
         Catch ex As Exception
-            ' On any error the rest of initialization is skipped silently. bLoad is still cleared
-            ' so that resizing and edit tracking work.
+            ' On any error the rest of initialization is skipped and a message is shown. bLoad is
+            ' still cleared so that resizing and edit tracking work.
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                    "初期化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
         End Try
     End Sub
 
     '終了処理（共通）
     Private Sub frmKakuninSofu_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' The prompt appears only after a user edit. Yes saves and then closes, No closes without
-        ' saving, and Cancel keeps the form open.
+        ' The prompt appears only after a user edit. Yes saves and then closes (a failed save keeps
+        ' the form open), No closes without saving, and Cancel keeps the form open.
         If bEdit Then
             Dim res As DialogResult
             '【メッセージ 16】
             res = MessageBox.Show("編集されたデータを保存しますか？　", _
                     "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If res = DialogResult.Yes Then
-                Me.SaveData()
+                If Me.SaveData() = False Then e.Cancel = True
             ElseIf res = DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -325,7 +327,7 @@ Partial Public Class frmKakuninSofu
                         End If
                     Case Me.txtPmtNo.Name
                         '許可番号
-                        If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                        If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                             .Text = ""
                         Else
                             ' The permit number is padded to six digits, so "42" becomes "000042".

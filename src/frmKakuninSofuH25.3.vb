@@ -36,12 +36,14 @@ Partial Public Class frmKakuninSofuH25
     '****************************************
     Private Sub frmKakuninSofuH25_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
+        Dim fWait As frmWait = Nothing
+
         Try
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
             'データ読込中メッセージフォーム表示
-            Dim fWait As New frmWait
+            fWait = New frmWait
 
             With fWait
                 .StartPosition = FormStartPosition.CenterScreen
@@ -191,6 +193,11 @@ Partial Public Class frmKakuninSofuH25
 
         Catch ex As Exception
             bLoad = False
+            If fWait IsNot Nothing Then
+                fWait.Close()
+                fWait.Dispose()
+            End If
+            MessageBox.Show("データの読み込み中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
@@ -203,10 +210,11 @@ Partial Public Class frmKakuninSofuH25
 
         'データが編集されている場合は保存するか確認する
         If bEdit Then
-            ' Yes saves and then closes. No closes without saving. Cancel keeps the form open.
+            ' Yes saves and then closes (a failed save keeps the form open). No closes without
+            ' saving. Cancel keeps the form open.
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes 'データを保存する
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel 'フォームを閉じる処理をキャンセル
                     e.Cancel = True
             End Select
@@ -340,7 +348,7 @@ Partial Public Class frmKakuninSofuH25
 
                     Case txtPmtNo.Name '支給番号：６桁ゼロ詰め
                         ' Example: "42" becomes "000042". Anything outside 0 to 999999 is cleared.
-                        If IsNumeric(.Text) = False OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                        If IsNumeric(.Text) = False OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                             .Text = ""
                         Else
                             .Text = CInt(.Text).ToString("000000")

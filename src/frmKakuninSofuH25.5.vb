@@ -63,6 +63,9 @@ Partial Public Class frmKakuninSofuH25
                     .Items(SelectedIndex + 1) = .Items(SelectedIndex)
                     .Items(SelectedIndex) = tmpText
 
+                    ' The sheet already belongs to the moved record, now one row down, so the
+                    ' selection change must not save it back into SelectedIndex.
+                    iEditingIndex = SelectedIndex + 1
                     .SelectedIndex = SelectedIndex + 1
 
                 End If
@@ -328,7 +331,7 @@ Partial Public Class frmKakuninSofuH25
             Dim Ans As DialogResult
             Ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
                                     "印刷前データ保存", _
-                                    MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                    MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ans = DialogResult.Yes Then
                 ' If the save fails, printing stops rather than printing data that was not saved.
                 If Me.SaveData() = False Then
@@ -427,7 +430,9 @@ Partial Public Class frmKakuninSofuH25
         ElseIf TypeOf splContBase.ActiveControl Is System.Windows.Forms.ComboBox Then
             Dim tmpCombo As System.Windows.Forms.ComboBox
             tmpCombo = DirectCast(splContBase.ActiveControl, System.Windows.Forms.ComboBox)
-            Call System.Windows.Forms.Clipboard.SetText(tmpCombo.SelectedText)
+            If Len(tmpCombo.SelectedText) > 0 Then
+                Call System.Windows.Forms.Clipboard.SetText(tmpCombo.SelectedText)
+            End If
         End If
     End Sub
 

@@ -22,6 +22,7 @@ Partial Public Class frmKakuninSofuH26
         Dim lngRow As Long
         Dim dbl As Double
         Dim Buf As DialogResult
+        Dim bInTrans As Boolean
         Try
             Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
@@ -59,6 +60,8 @@ Partial Public Class frmKakuninSofuH26
                 slQuery = "SELECT * FROM tKAN_KAKUNINSOFULIGHT_SUB"
                 slQuery = slQuery & MakeWHERESection(DataFileIDStr)
                 slQuery = slQuery & " ORDER BY vno"
+                CNPrefCustom.BeginTrans()
+                bInTrans = True
                 rsTBL.Open(slQuery, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
             Else
                 CloseDBPrefCustom()
@@ -116,7 +119,7 @@ Partial Public Class frmKakuninSofuH26
                         For k = 0 To .Columns.Count - 1
 
                             If .Rows(j).Cells(k).Value IsNot Nothing Then
-                                Val1 = Trim(.Rows(j).Cells(k).Value)
+                                Val1 = Trim(Convert.ToString(.Rows(j).Cells(k).Value))
                                 ' Line breaks are stored as a bare Lf.
                                 If Val1.IndexOf(ControlChars.CrLf) >= 0 Then Val1 = Replace(Val1, ControlChars.CrLf, ControlChars.Lf)
                             Else
@@ -191,6 +194,8 @@ Partial Public Class frmKakuninSofuH26
                 End With
             End If
             rsTBL.Close()
+            CNPrefCustom.CommitTrans()
+            bInTrans = False
             ' Each exit path, including the Catch, closes the connection before releasing the
             ' lock.
             CloseDBPrefCustom()
@@ -198,6 +203,12 @@ Partial Public Class frmKakuninSofuH26
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Return True
         Catch ex As Exception
+            If bInTrans Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -259,7 +270,7 @@ Partial Public Class frmKakuninSofuH26
             If Not IsDBNull(MainEigyoshoRec.sPmtNo) Then
                 ' The permit number follows the same rule with six digits, e.g. 123 becomes
                 ' "000123".
-                If IsNumeric(MainEigyoshoRec.sPmtNo) = False OrElse CInt(MainEigyoshoRec.sPmtNo) < 0 OrElse CInt(MainEigyoshoRec.sPmtNo) > 999999 Then
+                If IsNumeric(MainEigyoshoRec.sPmtNo) = False OrElse Math.Round(CDbl(MainEigyoshoRec.sPmtNo)) < 0 OrElse Math.Round(CDbl(MainEigyoshoRec.sPmtNo)) > 999999 Then
                     txtPmtNo.Text = ""
                 Else
                     txtPmtNo.Text = CInt(MainEigyoshoRec.sPmtNo).ToString("000000")
@@ -404,7 +415,7 @@ Partial Public Class frmKakuninSofuH26
                     End If
                     ' Row 0's name cell holds the fixed main-office label, so that text goes into
                     ' the buffer for it.
-                    .sOfficeName = CStr(dgvEigyousyoData(1, i).Value)
+                    .sOfficeName = Convert.ToString(dgvEigyousyoData(1, i).Value)
                     If CBool(dgvEigyousyoData(3, i).Value) Then
                         .Kanrisekininsya = 1
                     Else
@@ -528,7 +539,7 @@ Partial Public Class frmKakuninSofuH26
                     sName = Replace(Replace(MstEigyoRec(iCnt).Name, "　", " "), " ", "")
                     isEigyoExist = False
                     For iRow = 1 To dgvEigyousyoData.Rows.Count - 1
-                        If Replace(Replace(CStr(dgvEigyousyoData(1, iRow).Value), "　", " "), " ", "") = sName Then
+                        If Replace(Replace(Convert.ToString(dgvEigyousyoData(1, iRow).Value), "　", " "), " ", "") = sName Then
                             isEigyoExist = True
                             Exit For
                         End If
@@ -718,7 +729,7 @@ Partial Public Class frmKakuninSofuH26
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes 'データを保存する
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel 'フォームを閉じる処理をキャンセル
                     e.Cancel = True
             End Select

@@ -138,6 +138,7 @@ Partial Public Class frmKanriJukoMeibo
             ' Clears the load flag on failure as well, because Resize does nothing while bLoad
             ' stays True.
             bLoad = False
+            MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -163,7 +164,7 @@ Partial Public Class frmKanriJukoMeibo
                                      MessageBoxButtons.YesNoCancel, _
                                      MessageBoxIcon.Exclamation)
             If result = DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf result = DialogResult.Cancel Then
                 ' Cancel keeps the form open. No closes without saving.
                 e.Cancel = True
@@ -612,7 +613,7 @@ Partial Public Class frmKanriJukoMeibo
         If bEdit = True Then
             ' No prints the data as last saved. Yes stops printing when SaveData returns False.
             result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                MessageBoxButtons.YesNo, _
+                MessageBoxButtons.YesNoCancel, _
                 MessageBoxIcon.Exclamation)
 
             If result = DialogResult.Yes Then
@@ -655,7 +656,7 @@ Partial Public Class frmKanriJukoMeibo
         If bEdit = True Then
             result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
                 "印刷プレビュー前データ保存", _
-                MessageBoxButtons.YesNo, _
+                MessageBoxButtons.YesNoCancel, _
                 MessageBoxIcon.Exclamation)
 
             If result = DialogResult.Yes Then
@@ -834,6 +835,7 @@ Partial Public Class frmKanriJukoMeibo
                                 Case Else
                                     If CellValue.IndexOf(vbCrLf) >= 0 Then
                                         CellValue = Replace(CellValue, vbCrLf, vbLf)
+                                        CellValue = Replace(CellValue, """", """""")
                                         ' Multi-line text is turned into LF-only and wrapped in
                                         ' quotes, so CRLF appears only between rows and dgvPaste
                                         ' can split rows on CRLF without breaking a cell apart.
@@ -978,10 +980,13 @@ Partial Public Class frmKanriJukoMeibo
                             CopyData = Replace(CopyData, vbLf, vbCrLf)
                             ' Undoes the quoting done on copy: LF becomes CRLF, the outer quotes
                             ' are stripped and doubled quotes collapse, so "a<LF>b" pastes as a,
-                            ' CRLF, b. Only values containing a line feed get this treatment.
-                            CopyData = Strings.Right(CopyData, Len(CopyData) - CopyData.IndexOf("""") - 1)
-                            CopyData = Strings.Left(CopyData, CopyData.LastIndexOf(""""))
-                            CopyData = Replace(CopyData, """""", """")
+                            ' CRLF, b. Only values containing a line feed and quoted at both ends
+                            ' get this treatment.
+                            If Len(CopyData) >= 2 AndAlso CopyData.StartsWith("""") AndAlso CopyData.EndsWith("""") Then
+                                CopyData = Strings.Right(CopyData, Len(CopyData) - CopyData.IndexOf("""") - 1)
+                                CopyData = Strings.Left(CopyData, CopyData.LastIndexOf(""""))
+                                CopyData = Replace(CopyData, """""", """")
+                            End If
                         End If
 
                         'データグリッドへの貼付
@@ -1002,7 +1007,7 @@ Partial Public Class frmKanriJukoMeibo
                                 If IsNumeric(CopyData) Then
                                     ' Only whole values 1 to 99 are kept. CInt rounds, so "1.5" is
                                     ' stored as 2.
-                                    If CInt(CopyData) > 0 And CInt(CopyData) < 100 Then
+                                    If Math.Round(CDbl(CopyData)) > 0 And Math.Round(CDbl(CopyData)) < 100 Then
                                         .Item(ColSt + k, RowSt + j).Value = CInt(CopyData)
                                     Else
                                         .Item(ColSt + k, RowSt + j).Value = ""
@@ -1020,7 +1025,7 @@ Partial Public Class frmKanriJukoMeibo
                                 CopyData = Trim(CopyData)
                                 CopyData = Replace(CopyData, vbCrLf, "")
                                 If IsNumeric(CopyData) Then
-                                    If CInt(CopyData) > 0 And CInt(CopyData) <= 99 Then
+                                    If Math.Round(CDbl(CopyData)) > 0 And Math.Round(CDbl(CopyData)) <= 99 Then
                                         ' Only 1 to 99 is kept, padded to two digits: 5 becomes
                                         ' "05" and 0 or 100 leaves the cell blank.
                                         .Item(ColSt + k, RowSt + j).Value = CInt(CopyData).ToString("00")
@@ -1052,7 +1057,7 @@ Partial Public Class frmKanriJukoMeibo
                                 CopyData = Replace(CopyData, vbCrLf, "")
                                 If IsNumeric(CopyData) Then
                                     ' No range check here: 7 becomes "007" and 1234 stays "1234".
-                                    .Item(ColSt + k, RowSt + j).Value = CInt(CopyData).ToString("000")
+                                    .Item(ColSt + k, RowSt + j).Value = Math.Round(CDbl(CopyData)).ToString("000")
                                 Else
                                     .Item(ColSt + k, RowSt + j).Value = ""
                                 End If
@@ -1064,7 +1069,7 @@ Partial Public Class frmKanriJukoMeibo
                                 If IsNumeric(CopyData) Then
                                     ' Only 1 or 2 is kept, stored as the trimmed text that was
                                     ' pasted.
-                                    If CInt(CopyData) = 1 OrElse CInt(CopyData) = 2 Then
+                                    If Math.Round(CDbl(CopyData)) = 1 OrElse Math.Round(CDbl(CopyData)) = 2 Then
                                         .Item(ColSt + k, RowSt + j).Value = CopyData
                                     Else
                                         .Item(ColSt + k, RowSt + j).Value = ""

@@ -94,7 +94,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 0
                                                 '新規
                                                 If Not IsDBNull(rs.Fields(tFld_Print).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_Print).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_Print).Value) Then
                                                         If CInt(rs.Fields(tFld_Print).Value) = 1 Then
                                                             .Value = True
                                                         Else
@@ -113,7 +113,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 2
                                                 '新規・再
                                                 If Not IsDBNull(rs.Fields(tFld_ShinkiKeisai).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_ShinkiKeisai).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_ShinkiKeisai).Value) Then
                                                         If CInt(rs.Fields(tFld_ShinkiKeisai).Value) = 1 Then
                                                             .Value = True
                                                         Else
@@ -136,7 +136,7 @@ Partial Public Class frmKanriJukoMeibo
                                                 End If
                                             Case 5
                                                 If Not IsDBNull(rs.Fields(tFld_Age).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_Age).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_Age).Value) Then
                                                         .Value = CStr(rs.Fields(tFld_Age).Value)
                                                     End If
                                                 End If
@@ -153,7 +153,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 8
                                                 '講習
                                                 If Not IsDBNull(rs.Fields(tFld_KoshuJuko0).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_KoshuJuko0).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_KoshuJuko0).Value) Then
                                                         ' Only course values 1 and 2 are shown. Any other
                                                         ' number leaves the cell blank so the row carries no
                                                         ' course entry.
@@ -181,7 +181,7 @@ Partial Public Class frmKanriJukoMeibo
                                             Case 11
                                                 '講習
                                                 If Not IsDBNull(rs.Fields(tFld_KoshuJuko1).Value) Then
-                                                    If IsNumeric(IsDBNull(rs.Fields(tFld_KoshuJuko1).Value)) Then
+                                                    If IsNumeric(rs.Fields(tFld_KoshuJuko1).Value) Then
                                                         If (CInt(rs.Fields(tFld_KoshuJuko1).Value) > 0) AndAlso (CInt(rs.Fields(tFld_KoshuJuko1).Value) <= 2) Then
                                                             .Value = CStr(rs.Fields(tFld_KoshuJuko1).Value)
                                                         Else
@@ -348,6 +348,7 @@ Partial Public Class frmKanriJukoMeibo
                     End If
                 End With
             Next
+            CalcAllAge = True
 
         Catch ex As Exception
             Cursor.Current = Cursors.Default
@@ -357,8 +358,7 @@ Partial Public Class frmKanriJukoMeibo
 #End Region
 #Region "列番号を取得"
     ''' <summary>
-    ''' Returns the index of the first column with the given name. When no column matches, it
-    ''' returns 0, the index of the first column.
+    ''' Returns the index of the first column with the given name, or -1 when no column matches.
     ''' </summary>
     Private Function GetColNum(ByVal ColumnsName As String) As Integer
         Dim i As Integer
@@ -374,6 +374,7 @@ Partial Public Class frmKanriJukoMeibo
         Catch ex As Exception
             Cursor.Current = Cursors.Default
         End Try
+        Return -1
     End Function
 #End Region
 #Region "最後に画面入力されている行を取得"

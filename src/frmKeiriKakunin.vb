@@ -102,8 +102,12 @@ Public Class frmKeiriKakunin
             bLoad = False
 
         Catch ex As Exception
-            ' Any exception in Load only clears bLoad, and no message is shown.
+            ' Any exception in Load clears bLoad, shows the load message and closes the form
+            ' without saving, so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
     End Sub
@@ -115,12 +119,13 @@ Public Class frmKeiriKakunin
         If bEdit = True Then
             'データの保存確認
             vDlgReply = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
-            ' After Yes, a failed save only shows a message and the form still closes. No closes
+            ' After Yes, a failed save shows a message and the form stays open. No closes
             ' without saving.
             If vDlgReply = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
                 If SaveKeiriKakuninData() = False Then
                     MessageBox.Show("データを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    e.Cancel = True    'フォームのクローズを中止する
                 End If
             ElseIf vDlgReply = System.Windows.Forms.DialogResult.Cancel Then
                 'キャンセル
@@ -386,7 +391,7 @@ Public Class frmKeiriKakunin
 
         If bEdit = True Then
             'データの保存確認
-            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' No goes on to print without writing the edits.
             If vDlgReply = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
@@ -416,7 +421,7 @@ Public Class frmKeiriKakunin
 
         If bEdit = True Then
             'データの保存確認
-            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            vDlgReply = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If vDlgReply = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
                 If SaveKeiriKakuninData() = False Then

@@ -225,8 +225,12 @@ Public Class frmKeishinChosho
 
         Catch ex As Exception
 
-            ' A failure still clears bLoad, so later edits are tracked.
+            ' A failure still clears bLoad. The partly loaded form is closed without saving, so
+            ' its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
 
@@ -244,8 +248,8 @@ Public Class frmKeishinChosho
 
             If result = Windows.Forms.DialogResult.Yes Then
 
-                ' If the save fails, SaveData shows the error and the form still closes.
-                SaveData()
+                ' If the save fails, SaveData shows the error and the form stays open.
+                If SaveData() = False Then e.Cancel = True
 
             ElseIf result = Windows.Forms.DialogResult.Cancel Then
 
@@ -407,7 +411,7 @@ Public Class frmKeishinChosho
         If bEdit = True Then
 
             Dim result As DialogResult
-            result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Exclamation)
+            result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", Windows.Forms.MessageBoxButtons.YesNoCancel, Windows.Forms.MessageBoxIcon.Exclamation)
 
             If result = Windows.Forms.DialogResult.Yes Then
 
@@ -444,7 +448,7 @@ Public Class frmKeishinChosho
         If bEdit = True Then
 
             Dim result As DialogResult
-            result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Exclamation)
+            result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", Windows.Forms.MessageBoxButtons.YesNoCancel, Windows.Forms.MessageBoxIcon.Exclamation)
 
             If result = Windows.Forms.DialogResult.Yes Then
 
@@ -2016,7 +2020,7 @@ Public Class frmKeishinChosho
                 If .CurrentCell Is Nothing Then
                 Else
                     For ir = .CurrentCell.RowIndex + iTan To 1 Step -1
-                        If dgv(.CurrentCell.ColumnIndex, ir - 1).Style.BackColor.Equals(System.Drawing.SystemColors.AppWorkspace) = False Then
+                        If IsHeaderRow(ir - 1) = False Then
                             .CurrentCell = dgv(sColCheckName, ir)
                             Exit For
                         End If
@@ -2044,7 +2048,7 @@ Public Class frmKeishinChosho
                 If .CurrentCell Is Nothing Then
                 Else
                     For ir = .CurrentCell.RowIndex + iTan To .Rows.Count - 2
-                        If dgv(.CurrentCell.ColumnIndex, ir + 1).Style.BackColor.Equals(System.Drawing.SystemColors.AppWorkspace) = False Then
+                        If IsHeaderRow(ir + 1) = False Then
                             .CurrentCell = dgv(sColCheckName, ir)
                             Exit For
                         End If
@@ -2056,6 +2060,10 @@ Public Class frmKeishinChosho
         End Try
 
     End Sub
+
+    Private Function IsHeaderRow(ByVal iRow As Integer) As Boolean
+        Return iRow = 0 OrElse iRow = 5 OrElse (ReCheck = True AndAlso iRow = rNum_SaiseiKigyo) OrElse (ReCheck = False AndAlso iRow = 32)
+    End Function
 
     Private Sub dgvDelete()
 
@@ -2074,6 +2082,7 @@ Public Class frmKeishinChosho
                     sColName = dgvKeishinChoshoData.Columns(dgvcell.ColumnIndex).Name
                     If sColName = sColCheck Then
                         dgvcell.Value = 0
+                        bEdit = True
                     End If
                 End If
             Next

@@ -56,9 +56,12 @@ Public Class frmKeishinHyoshiOsaka
             pnlSheet.Select()
             bLoad = False
         Catch ex As Exception
-            ' Clear the flag on failure too, or later edits would never set bEdit and Resize would
-            ' stay disabled.
+            ' Clear the flag on failure too. The partly loaded form is then closed without saving,
+            ' so its defaults never replace the stored record.
             bLoad = False
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
@@ -71,7 +74,7 @@ Public Class frmKeishinHyoshiOsaka
                                         MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
 
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
@@ -169,7 +172,7 @@ Public Class frmKeishinHyoshiOsaka
             ' No prints without saving and leaves bEdit set.
             Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
                                         "印刷前データ保存", _
-                                        MessageBoxButtons.YesNo, _
+                                        MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
                     If SaveData() = False Then Return
@@ -190,7 +193,7 @@ Public Class frmKeishinHyoshiOsaka
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
                                         "印刷プレビュー前データ保存", _
-                                        MessageBoxButtons.YesNo, _
+                                        MessageBoxButtons.YesNoCancel, _
                                         MessageBoxIcon.Exclamation)
                 Case DialogResult.Yes
                     If SaveData() = False Then Return

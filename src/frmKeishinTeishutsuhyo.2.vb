@@ -134,7 +134,7 @@ Partial Public Class frmKeishinTeishutsuhyo
 
             '整理番号
             With txtPmtNo
-                If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                     .Text = ""
                 Else
                     ' For example, "42" becomes "000042". Anything outside 0 to 999999 is cleared.
@@ -151,6 +151,11 @@ Partial Public Class frmKeishinTeishutsuhyo
         Catch ex As Exception
             'フォームロード完了
             bLoad = False
+            ' A partly loaded form is closed without saving, so its defaults never replace the
+            ' stored record.
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
     End Sub
@@ -171,12 +176,12 @@ Partial Public Class frmKeishinTeishutsuhyo
 
         'データを変更している場合、保存しますか？
         If bEdit Then
-            ' Yes saves and then closes, No closes without saving, and Cancel keeps the form open.
-            ' No prompt appears while bEdit is False.
+            ' Yes saves and then closes (a failed save keeps the form open), No closes without
+            ' saving, and Cancel keeps the form open. No prompt appears while bEdit is False.
             Res = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                     MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Res = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Res = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -322,14 +327,14 @@ Partial Public Class frmKeishinTeishutsuhyo
             With txt
                 If .Name = txtPmtYear.Name Then
                     '年度
-                    If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 99 Then
+                    If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 99 Then
                         .Text = ""
                     Else
                         .Text = CInt(.Text).ToString("00")
                     End If
                 ElseIf .Name = txtPmtNo.Name Then
                     '整理番号
-                    If Not IsNumeric(.Text) OrElse CInt(.Text) < 0 OrElse CInt(.Text) > 999999 Then
+                    If Not IsNumeric(.Text) OrElse Math.Round(CDbl(.Text)) < 0 OrElse Math.Round(CDbl(.Text)) > 999999 Then
                         .Text = ""
                     Else
                         .Text = CInt(.Text).ToString("000000")

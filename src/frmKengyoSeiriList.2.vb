@@ -116,6 +116,11 @@ Partial Public Class frmKengyoSeiriList
             bLoad = False
         Catch ex As Exception
             bLoad = False
+            ' A partly loaded form is closed without saving, so its defaults never replace the
+            ' stored record.
+            MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
@@ -161,7 +166,7 @@ Partial Public Class frmKengyoSeiriList
             Res = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                     MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Res = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Res = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

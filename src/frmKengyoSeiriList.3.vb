@@ -281,7 +281,7 @@ Partial Public Class frmKengyoSeiriList
                     clipRect2 = New Rectangle(e.CellBounds.X - e.CellBounds.Width, e.CellBounds.Y + 1, _
                                              e.CellBounds.Width * 2 - 1, CInt(e.CellBounds.Height / 2 - 2))
                     e.Graphics.FillRectangle(headBrush, clipRect2)
-                    g.DrawLine(Pens.Black, e.CellBounds.X - e.CellBounds.Width, CInt(e.CellBounds.Height / 2 - 2) + 1, e.CellBounds.X + e.CellBounds.Width * 2 - 1, CInt(e.CellBounds.Height / 2 - 2) + 1)
+                    g.DrawLine(Pens.Black, e.CellBounds.X - e.CellBounds.Width, CInt(e.CellBounds.Height / 2 - 2) + 1, e.CellBounds.X + e.CellBounds.Width - 1, CInt(e.CellBounds.Height / 2 - 2) + 1)
                     If Len(txt) > 0 Then
                         TextRenderer.DrawText(e.Graphics, _
                             txt, _
@@ -352,6 +352,7 @@ Partial Public Class frmKengyoSeiriList
                         txt = ""
                     End If
                     e.Graphics.FillRectangle(csBrush, clipRect)
+                    csBrush.Dispose()
                     If Len(txt) > 0 Then
                         TextRenderer.DrawText(e.Graphics, _
                             txt, _
@@ -556,7 +557,7 @@ Partial Public Class frmKengyoSeiriList
                         For iRyo = iBgnCol To iEndCol
                             '値の取得
                             If .Rows(iGyo).Cells(iRyo).Value IsNot Nothing Then
-                                cellstr = CStr(.Rows(iGyo).Cells(iRyo).Value)
+                                cellstr = Convert.ToString(.Rows(iGyo).Cells(iRyo).Value)
                             Else
                                 cellstr = ""
                             End If
@@ -567,6 +568,7 @@ Partial Public Class frmKengyoSeiriList
                             ' rows.
                             If cellstr.IndexOf(vbCrLf) >= 0 Then
                                 cellstr = Replace(cellstr, vbCrLf, vbLf)
+                                cellstr = Replace(cellstr, """", """""")
                                 str = str & """" & cellstr & """" & vbTab
                             Else
                                 '文字列追加

@@ -57,9 +57,11 @@ Partial Public Class frmKengyoSeiriList
                         ' collapse to one.
                         If s.IndexOf(ControlChars.Lf) >= 0 Then
                             s = Replace(s, vbLf, vbCrLf)
-                            s = Strings.Right(s, Len(s) - s.IndexOf("") - 1)
-                            s = Strings.Left(s, s.LastIndexOf(""))
-                            s = Replace(s, """""", """")
+                            If s.IndexOf("""") < s.LastIndexOf("""") Then
+                                s = Strings.Right(s, Len(s) - s.IndexOf("""") - 1)
+                                s = Strings.Left(s, s.LastIndexOf(""""))
+                                s = Replace(s, """""", """")
+                            End If
                         End If
                         If dgv.Name = dgvHiyoKubunData.Name Then
                             Select Case .Columns(CntCol + j).Name
@@ -116,9 +118,10 @@ Partial Public Class frmKengyoSeiriList
             End With
             Cursor.Current = Cursors.Default
         Catch ex As Exception
-            ' Any failure, including a CLng overflow, only resets the cursor. Cells already
-            ' written stay and nothing is reported.
+            ' Any failure, including a CLng overflow, resets the cursor and is reported. Cells
+            ' already written stay.
             Cursor.Current = Cursors.Default
+            MessageBox.Show("貼付け処理中にエラーが発生しました。" & vbCrLf & ex.Message, "貼付け", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 #End Region
@@ -180,20 +183,19 @@ Partial Public Class frmKengyoSeiriList
 
             '*---費用区分の自動集計------------------------
             For Each cell As DataGridViewCell In dgv.SelectedCells
-                ' The column test reads CurrentCell, not the loop's cell, so one check decides for
-                ' every selected cell. The sums run once per selected cell, so a row with three
-                ' selected cells is summed three times.
-                If dgv.Name = dgvHiyoKubunData.Name And dgv.CurrentCell.ColumnIndex <> 0 Then
+                ' The column and row tests read the loop's cell. The sums run once per selected cell,
+                ' so a row with three selected cells is summed three times.
+                If dgv.Name = dgvHiyoKubunData.Name And cell.ColumnIndex <> 0 Then
                     AutoSum_Hiyo(cell.RowIndex)
                 End If
 
                 '*---管理会計区分の自動集計--------------------
-                If dgv.Name = dgvKankoGenkaData.Name And dgv.CurrentCell.ColumnIndex <> dgvKankoGenkaData.Columns.Count - 1 Then
+                If dgv.Name = dgvKankoGenkaData.Name And cell.ColumnIndex <> dgvKankoGenkaData.Columns.Count - 1 Then
                     AutoSum_Kanko(cell.RowIndex)
                 End If
 
                 '自動集計処理
-                If chkAutoSum.Checked = True And dgv.CurrentCell.RowIndex <> dgv.Rows.Count - 1 Then
+                If chkAutoSum.Checked = True And cell.RowIndex <> dgv.Rows.Count - 1 Then
                     '合計行は以降に何行目の集計（←現在データ行の前に入力があった場合などのための処理）
                     AutoSum(dgv, False, cell.ColumnIndex)
                 End If
@@ -315,7 +317,7 @@ Partial Public Class frmKengyoSeiriList
         ' bEdit only decides whether to ask. Yes saves first and a failed save stops printing. No
         ' prints without saving.
         If bEdit = True Then
-            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If intDialogRes = DialogResult.Yes Then
                 '編集データの保存
                 '保存に失敗した場合は処理中断
@@ -357,7 +359,7 @@ Partial Public Class frmKengyoSeiriList
         dgvKankoGenkaData.EndEdit()
 
         If bEdit = True Then
-            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            intDialogRes = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If intDialogRes = DialogResult.Yes Then
                 '編集データの保存
                 '保存に失敗した場合は処理中断

@@ -153,9 +153,10 @@ Partial Public Class frmKengyoSeiriList
                     End If
                 End If
             End If
-            ' Restores the cursor on every path that does not throw.
+            ' Restores the cursor on every path that does not throw. A cancelled or failed read
+            ' returns False.
             Cursor.Current = Cursors.Default
-            LoadKengyoSeiriListGenka = bRc
+            LoadKengyoSeiriListGenka = bRc AndAlso bRead
 
         Catch ex As Exception
             ' Releases the connection and the lock on any failure, so a later call can lock again.
@@ -363,6 +364,7 @@ Partial Public Class frmKengyoSeiriList
     ''' adding new ones.
     ''' </summary>
     Private Function SaveKengyoSeiriListHiyo() As Boolean
+        Dim bTrans As Boolean = False
         Try
             Dim rno As Integer
             Dim RowCnt As Integer
@@ -408,6 +410,8 @@ Partial Public Class frmKengyoSeiriList
                 ' an earlier save are reused in vno order before any new record is added.
                 strSQL = "SELECT * FROM t19_KENGYOSEIRILIST_SUB_HIYO" & MakeWHERESection(DataFileIDStr) & " ORDER BY vno"
                 rs.Open(strSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+                CNPrefCustom.BeginTrans()
+                bTrans = True
             Else            '会社切替が正しくできなかった時
                 CloseDBPrefCustom()
                 UnLockPrefCustomMDB()
@@ -471,7 +475,7 @@ Partial Public Class frmKengyoSeiriList
                         For cno = 0 To .Columns.Count - 1
 
                             If .Rows(rno).Cells(cno).Value Is Nothing = False Then
-                                str = Trim(.Rows(rno).Cells(cno).Value)
+                                str = Trim(Convert.ToString(.Rows(rno).Cells(cno).Value))
                                 If str.IndexOf(vbCrLf) >= 0 Then
                                     str = Replace(str, vbCrLf, vbLf)
                                 End If
@@ -549,6 +553,8 @@ Partial Public Class frmKengyoSeiriList
                 End With
             End If
             rs.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default
@@ -559,6 +565,12 @@ Partial Public Class frmKengyoSeiriList
             Return True
 
         Catch ex As Exception
+            If bTrans = True Then
+                Try
+                    CNPrefCustom.RollbackTrans()
+                Catch
+                End Try
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             Cursor.Current = Cursors.Default

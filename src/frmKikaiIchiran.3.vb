@@ -126,7 +126,7 @@ Partial Public Class frmKikaiIchiran
             With txtPmtNo
                 ' Keeps the permit number as six digits from 0 to 999999, for example "42" becomes
                 ' "000042".
-                If Not IsNumeric(.Text) OrElse (CInt(.Text) < 0 OrElse 999999 < CInt(.Text)) Then
+                If Not IsNumeric(.Text) OrElse (Math.Round(CDbl(.Text)) < 0 OrElse 999999 < Math.Round(CDbl(.Text))) Then
                     .Text = ""
                 Else
                     .Text = CInt(.Text).ToString("000000")
@@ -169,9 +169,10 @@ Partial Public Class frmKikaiIchiran
             End If
             bLoad = False
         Catch ex As Exception
-            ' Any load error is swallowed. Resetting bLoad here keeps edit tracking and resizing
+            ' Any load error is shown. Resetting bLoad here keeps edit tracking and resizing
             ' working afterwards.
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -183,7 +184,7 @@ Partial Public Class frmKikaiIchiran
             nRetCode = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                        MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then e.Cancel = True
             ElseIf nRetCode = DialogResult.Cancel Then
                 ' Cancel keeps the form open with the edits intact.
                 e.Cancel = True
@@ -567,7 +568,7 @@ Partial Public Class frmKikaiIchiran
         dgvKikaiIchiranData.EndEdit()
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから建設機械のリース契約に関する申出書の印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 ' If the save fails, the preview is not shown.
                 If Not SaveData() Then Exit Sub
@@ -588,7 +589,7 @@ Partial Public Class frmKikaiIchiran
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから建設機械のリース契約に関する誓約書の　" & vbCrLf & _
                                        "印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf nRetCode = DialogResult.Cancel Then
@@ -654,7 +655,7 @@ Partial Public Class frmKikaiIchiran
         dgvKikaiIchiranData.EndEdit()
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf nRetCode = DialogResult.Cancel Then
@@ -673,7 +674,7 @@ Partial Public Class frmKikaiIchiran
         dgvKikaiIchiranData.EndEdit()
         If bEdit Then
             nRetCode = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                       MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+                                       MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
                 If Not SaveData() Then Exit Sub
             ElseIf nRetCode = DialogResult.Cancel Then

@@ -102,6 +102,7 @@ Public Class frmKikaiShashin
             bLoad = False
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
@@ -112,7 +113,7 @@ Public Class frmKikaiShashin
             nRetCode = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", _
                                        MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
             If nRetCode = DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then e.Cancel = True
             ElseIf nRetCode = DialogResult.Cancel Then
                 e.Cancel = True
             End If

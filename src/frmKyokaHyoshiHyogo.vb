@@ -120,17 +120,19 @@ Public Class frmKyokaHyoshiHyogo
 			' bLoad is reset on failure as well, or later typing would never mark the form as
 			' edited.
 			bLoad = False
+			MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+			Me.Close()
 		End Try
 
 	End Sub
 
 	Private Sub frmKyokaHyoshiHyogo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 		If bEdit Then
-			' Yes saves and then closes, No discards, and Cancel keeps the form open. The close
-			' goes ahead whatever SaveData returns.
+			' Yes saves and then closes, No discards, and Cancel keeps the form open. If the
+			' save fails, the form stays open.
 			Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 				Case DialogResult.Yes
-					Call SaveData()
+					If Not SaveData() Then e.Cancel = True
 				Case DialogResult.Cancel
 					e.Cancel = True
 				Case Else
@@ -374,7 +376,7 @@ Public Class frmKyokaHyoshiHyogo
 	Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 			Handles mnuFilePrint.Click, tlbBtnPrint.Click
 		If bEdit Then
-			Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+			Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 				Case DialogResult.Yes
 					' If the save fails, nothing is printed. Answering No prints without saving.
 					If Not SaveData() Then Exit Sub
@@ -391,7 +393,7 @@ Public Class frmKyokaHyoshiHyogo
 	Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
 			Handles mnuFilePreview.Click, tlbBtnPreview.Click
 		If bEdit Then
-			Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+			Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 				Case DialogResult.Yes
 					If Not SaveData() Then Exit Sub
 				Case DialogResult.Cancel

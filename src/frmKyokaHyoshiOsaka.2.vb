@@ -129,6 +129,8 @@ Partial Public Class frmKyokaHyoshiOsaka
             ' An exception anywhere above skips the remaining setup, such as the Tag assignment
             ' and focus. This line still turns edit tracking back on, and bEdit stays False.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
@@ -137,14 +139,14 @@ Partial Public Class frmKyokaHyoshiOsaka
 
 #Region " フォームクロージング時 "
     ''' <summary>
-    ''' Yes saves and then lets the form close, No closes without saving, and Cancel keeps the form
-    ''' open. The dialog appears only when bEdit is True.
+    ''' Yes saves and then lets the form close, No closes without saving, and Cancel or a failed
+    ''' save keeps the form open. The dialog appears only when bEdit is True.
     ''' </summary>
     Private Sub frmKyokaHyoshiOsaka_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.bEdit = True Then
             Dim dsBtn As DialogResult = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dsBtn = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf dsBtn = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If

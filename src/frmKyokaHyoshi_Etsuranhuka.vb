@@ -116,9 +116,11 @@ Public Class frmKyokaHyoshi_Etsuranhuka
             bLoad = False
 
         Catch ex As Exception
-            ' Any exception ends loading without a message. Clearing bLoad here keeps later clicks
-            ' counting as edits and lets Resize center the sheet.
+            ' Any exception ends loading with a message and closes the form. Clearing bLoad here
+            ' keeps later clicks counting as edits and lets Resize center the sheet.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
             Exit Sub
         End Try
 
@@ -190,12 +192,12 @@ Public Class frmKyokaHyoshi_Etsuranhuka
         If bEdit = True Then
 
             Dim Ret As System.Windows.Forms.DialogResult
-            ' Yes saves and then closes, No closes and discards the edits, and only Cancel keeps
-            ' the form open.
+            ' Yes saves and then closes, No closes and discards the edits, and Cancel or a failed
+            ' save keeps the form open.
             Ret = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ret = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf Ret = System.Windows.Forms.DialogResult.Cancel Then
                 ' Cancelling the close leaves bEdit True, so the next close asks again.
                 e.Cancel = True
@@ -532,7 +534,7 @@ Public Class frmKyokaHyoshi_Etsuranhuka
         If bEdit = True Then
 
             Dim Ret As DialogResult
-            Ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' No prints without saving and leaves bEdit True. Only a failed save stops the print.
             If Ret = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存 
@@ -560,7 +562,7 @@ Public Class frmKyokaHyoshi_Etsuranhuka
         If bEdit = True Then
 
             Dim Ret As System.Windows.Forms.DialogResult
-            Ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Same rule as for printing: No continues to the preview with bEdit still True.
             If Ret = System.Windows.Forms.DialogResult.Yes Then
                 'データ保存

@@ -447,7 +447,7 @@ Partial Public Class frmKyokaKakuninShomei
         dgvKyokaGyoshuData.EndEdit()
 
         If bEdit Then
-            answer = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            answer = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Choosing No prints without saving; a failed save stops printing.
             If answer = vbYes Then
                 'データー保存
@@ -474,7 +474,7 @@ Partial Public Class frmKyokaKakuninShomei
         dgvKyokaGyoshuData.EndEdit()
 
         If bEdit Then
-            answer = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            answer = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If answer = vbYes Then
                 'データー保存
                 If SaveData() = False Then
@@ -586,6 +586,7 @@ Partial Public Class frmKyokaKakuninShomei
                                     '改行を含む分はダブルコーテーションで挟む
                                     If str1.IndexOf(vbCrLf) >= 0 Then
                                         str1 = Replace(str1, vbCrLf, vbLf, , , CompareMethod.Binary)
+                                        str1 = Replace(str1, """", """""", , , CompareMethod.Binary)
                                         str = str & """" & str1 & """" & vbTab
                                     Else
                                         str = str & str1 & vbTab
@@ -717,9 +718,11 @@ Partial Public Class frmKyokaKakuninShomei
                         If bufStr.IndexOf(Chr(10)) >= 0 Then
                             '改行を置き換え
                             bufStr = Replace(bufStr, Chr(10), vbCrLf, , , CompareMethod.Binary)
-                            bufStr = Microsoft.VisualBasic.Right(bufStr, Len(bufStr) - bufStr.IndexOf(Chr(34)) - 1)
-                            bufStr = Microsoft.VisualBasic.Left(bufStr, bufStr.LastIndexOf(Chr(34)))
-                            bufStr = Replace(bufStr, """""", """", , , CompareMethod.Binary)
+                            If Len(bufStr) >= 2 AndAlso bufStr.StartsWith(Chr(34)) AndAlso bufStr.EndsWith(Chr(34)) Then
+                                bufStr = Microsoft.VisualBasic.Right(bufStr, Len(bufStr) - bufStr.IndexOf(Chr(34)) - 1)
+                                bufStr = Microsoft.VisualBasic.Left(bufStr, bufStr.LastIndexOf(Chr(34)))
+                                bufStr = Replace(bufStr, """""", """", , , CompareMethod.Binary)
+                            End If
                         End If
 
                         '貼付文字列の型チェック
@@ -754,12 +757,12 @@ Partial Public Class frmKyokaKakuninShomei
 
                             Case "2"
                                 '般・特の区分
-                                If bufStr = "般" OrElse bufStr.IndexOf("一般") >= 0 Then
+                                If bufStr = "般特" OrElse (bufStr.IndexOf("般") >= 0 And bufStr.IndexOf("特") >= 0) Then
+                                    Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般特"
+                                ElseIf bufStr = "般" OrElse bufStr.IndexOf("一般") >= 0 Then
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般"
                                 ElseIf bufStr = "特" OrElse bufStr.IndexOf("特定") >= 0 Then
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "特"
-                                ElseIf bufStr = "般特" OrElse (bufStr.IndexOf("般") >= 0 And bufStr.IndexOf("特") >= 0) Then
-                                    Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般特"
                                 Else
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ""    '値を空にする．
                                 End If
@@ -772,7 +775,7 @@ Partial Public Class frmKyokaKakuninShomei
                                     ' Accepts 0 to 99 and stores two digits: "7" becomes "07";
                                     ' 100, negatives and non-numbers leave the cell empty. CInt
                                     ' rounds first, so "7.6" is stored as "08".
-                                    If CInt(bufStr) >= 0 And CInt(bufStr) < 100 Then
+                                    If Math.Round(CDbl(bufStr)) >= 0 And Math.Round(CDbl(bufStr)) < 100 Then
                                         Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = (CInt(bufStr)).ToString("00")
                                     Else
                                         Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ""
@@ -786,7 +789,7 @@ Partial Public Class frmKyokaKakuninShomei
                                 bufStr = Replace(bufStr, vbCrLf, "", , , CompareMethod.Binary)
                                 '0～999999の数値を設定可
                                 If IsNumeric(bufStr) Then
-                                    If CInt(bufStr) >= 0 And CInt(bufStr) < 1000000 Then
+                                    If Math.Round(CDbl(bufStr)) >= 0 And Math.Round(CDbl(bufStr)) < 1000000 Then
                                         ' Six-digit zero padding: "1234" is stored as "001234";
                                         ' 1000000 or more leaves the cell empty.
                                         Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = (CInt(bufStr)).ToString("000000")

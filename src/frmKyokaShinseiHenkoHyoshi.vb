@@ -175,19 +175,20 @@ Public Class frmKyokaShinseiHenkoHyoshi
             ' bLoad is also reset on failure; otherwise no edit would ever be flagged and Resize
             ' would never run.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
     End Sub
 
     Private Sub frmKyokaShinseiHenkoHyoshi_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim msg As String
 
-        ' Yes saves, No closes without saving, and Cancel keeps the form open. The SaveData result
-        ' is not checked here.
+        ' Yes saves, No closes without saving, and Cancel or a failed save keeps the form open.
         If bEdit = True Then
             msg = "編集されたデータを保存しますか？" & ChrW(12288)
             Select Case MessageBox.Show(msg, "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes
-                    Call SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
@@ -244,11 +245,10 @@ Public Class frmKyokaShinseiHenkoHyoshi
 
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlbBtnPrint.Click, mnuFilePrint.Click
         Dim msg As String
-        ' Yes saves first and stops if the save fails. No prints without saving. The dialog has no
-        ' Cancel button.
+        ' Yes saves first and stops if the save fails. No prints without saving. Cancel stops.
         If bEdit = True Then
             msg = "編集されたデータを保存してから印刷を行いますか？"
-            Select Case MessageBox.Show(msg, "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            Select Case MessageBox.Show(msg, "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes
                     If SaveData() = False Then Exit Sub
                 Case Windows.Forms.DialogResult.Cancel
@@ -269,7 +269,7 @@ Public Class frmKyokaShinseiHenkoHyoshi
         ' without saving.
         If bEdit = True Then
             msg = "編集されたデータを保存してから印刷プレビューを表示しますか？"
-            Select Case MessageBox.Show(msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Warning)
+            Select Case MessageBox.Show(msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
                 Case Windows.Forms.DialogResult.Yes
                     If SaveData() = False Then Exit Sub
                 Case Windows.Forms.DialogResult.Cancel

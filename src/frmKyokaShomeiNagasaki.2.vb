@@ -82,16 +82,18 @@ Partial Public Class frmKyokaShomeiNagasaki
             bLoad = False
 
         Catch ex As Exception
-            ' Any exception during setup is swallowed. bLoad is reset so later edits are tracked,
-            ' but the remaining steps are skipped.
+            ' Any exception during setup is reported and the form closes, so the remaining steps
+            ' are skipped but nothing half-loaded can be saved. bLoad is reset as well.
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
 
 
     ''' <summary>
-    ''' If the answer is Yes, the form closes whatever SaveData returns. No closes without saving.
+    ''' If the answer is Yes and SaveData fails, the close is cancelled. No closes without saving.
     ''' </summary>
     Private Sub frmKyokaShomeiNagasaki_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Result As System.Windows.Forms.DialogResult
@@ -100,7 +102,7 @@ Partial Public Class frmKyokaShomeiNagasaki
             Result = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
 
             If Result = System.Windows.Forms.DialogResult.Yes Then  'データを保存する
-                Call SaveData()
+                If SaveData() = False Then eventArgs.Cancel = True
 
             ElseIf Result = System.Windows.Forms.DialogResult.Cancel Then  'フォームのクローズをキャンセル
                 eventArgs.Cancel = True
@@ -415,7 +417,7 @@ Partial Public Class frmKyokaShomeiNagasaki
 
         ' If Yes is chosen and saving fails, nothing is printed. No prints without saving.
         If bEdit = True Then
-            Result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Result = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = System.Windows.Forms.DialogResult.Yes Then  'データを保存する
                 If SaveData() = False Then Exit Sub
             ElseIf Result = System.Windows.Forms.DialogResult.Cancel Then
@@ -436,7 +438,7 @@ Partial Public Class frmKyokaShomeiNagasaki
         ' If Yes is chosen and saving fails, no preview is shown. No shows the preview without
         ' saving.
         If bEdit = True Then
-            Result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Result = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Result = System.Windows.Forms.DialogResult.Yes Then  'データを保存する
                 If SaveData() = False Then Exit Sub
             ElseIf Result = System.Windows.Forms.DialogResult.Cancel Then
@@ -606,6 +608,7 @@ Partial Public Class frmKyokaShomeiNagasaki
     Private Sub LoadPermitDateRec()
         Dim I As Integer
         Dim MinDate As Date
+        Dim sPmtDate As String
 
         Try
 
@@ -641,6 +644,7 @@ Partial Public Class frmKyokaShomeiNagasaki
             txtSuido.Text = ""
             txtShobo.Text = ""
             txtSeiso.Text = ""
+            sPmtDate = txtPmtDate.Text
             txtPmtDate.Text = ""
 
             ' Date.MaxValue marks that no usable date has been seen yet. If it survives the loop,
@@ -795,11 +799,12 @@ Partial Public Class frmKyokaShomeiNagasaki
                     End If
                 End If
             Next I
-            ' During load, if history filled no trade, leave before txtPmtDate and bEdit are
+            ' During load, if history filled no trade, restore txtPmtDate and leave before bEdit is
             ' touched. Load can then fall back to LoadKyo_RecGyoshu without the form counting as
             ' edited.
             If bLoad = True Then
                 If CheckInputKyokaGyoshu() = False Then
+                    txtPmtDate.Text = sPmtDate
                     Exit Sub
                 End If
             End If

@@ -86,6 +86,8 @@ Public Class frmKyokaShomeiNara
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
@@ -100,7 +102,7 @@ Public Class frmKyokaShomeiNara
             ' Yes saves before closing, and No closes without saving. Cancel, set just below,
             ' keeps the form open.
             If ret = DialogResult.Yes Then
-                SaveData()
+                If SaveData() = False Then e.Cancel = True
             ElseIf ret = DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -351,7 +353,7 @@ Public Class frmKyokaShomeiNara
             Dim ret As DialogResult
 
             ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                  "印刷前データ保存", MessageBoxButtons.YesNo, _
+                                  "印刷前データ保存", MessageBoxButtons.YesNoCancel, _
                                   MessageBoxIcon.Exclamation)
 
             ' No continues without saving, and bEdit stays set. A failed save stops printing.
@@ -379,7 +381,7 @@ Public Class frmKyokaShomeiNara
             Dim ret As DialogResult
 
             ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, _
+                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, _
                                   MessageBoxIcon.Exclamation)
 
             ' No continues to the preview without saving. A failed save stops the preview.

@@ -86,6 +86,8 @@ Public Class frmKyokaShomeiTokyo
             End If
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
     End Sub
 
@@ -95,7 +97,9 @@ Public Class frmKyokaShomeiTokyo
             Dim ret As DialogResult
             ret = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
-                Call SaveData()
+                If SaveData() = False Then
+                    e.Cancel = True
+                End If
             ElseIf ret = System.Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
             End If
@@ -363,7 +367,7 @@ Public Class frmKyokaShomeiTokyo
     Private Sub mnuFilePrint_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops printing. Answering No prints without saving.
                 If SaveData() = False Then
@@ -384,7 +388,7 @@ Public Class frmKyokaShomeiTokyo
     Private Sub mnuFilePreview_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         If bEdit = True Then
             Dim ret As DialogResult
-            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = System.Windows.Forms.DialogResult.Yes Then
                 ' Same save-before-preview rule as for printing.
                 If SaveData() = False Then

@@ -56,7 +56,10 @@ Partial Public Class frmNensyo
             Ans = MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' No closes without saving, and Cancel keeps the form open.
             If Ans = Windows.Forms.DialogResult.Yes Then
-                SaveData()
+                If Not SaveData() Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
             ElseIf Ans = Windows.Forms.DialogResult.Cancel Then
                 e.Cancel = True
                 Exit Sub
@@ -186,6 +189,8 @@ Partial Public Class frmNensyo
             bLoad = False
         Catch ex As Exception
             'Err申請書マスタロード失敗
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                        "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -504,7 +509,7 @@ Partial Public Class frmNensyo
         '編集していたら保存
         If bEdit = True Then
             Ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", _
-                                  MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ans = Windows.Forms.DialogResult.Yes Then
                 ' A failed save stops printing. Answering No prints without saving.
                 If Not SaveData() Then
@@ -544,7 +549,7 @@ Partial Public Class frmNensyo
         '編集していたら保存
         If bEdit = True Then
             Ans = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", _
-                                  MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If Ans = Windows.Forms.DialogResult.Yes Then
                 If Not SaveData() Then
                     Exit Sub
@@ -665,6 +670,7 @@ Partial Public Class frmNensyo
                                     ' stays in one cell.
                                     If val.IndexOf(vbCrLf) >= 0 Then
                                         val = Replace(val, vbCrLf, vbLf)
+                                        val = Replace(val, """", """""")
                                         strBuf = strBuf & """" & val & """" & vbTab
                                     Else
                                         strBuf = strBuf & val & vbTab

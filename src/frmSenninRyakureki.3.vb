@@ -133,7 +133,7 @@ ErrorHandler:
 
     If bEdit = True Then
       Dim Msg As String = "編集されたデータを保存してから印刷を行いますか？"
-      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
       ' Yes saves first and stops if saving fails. No prints what was last saved, with the edits
       ' on screen left unsaved.
       If reply = System.Windows.Forms.DialogResult.Yes Then
@@ -157,7 +157,7 @@ ErrorHandler:
 
     If bEdit = True Then
       Dim Msg As String = "編集されたデータを保存してから印刷プレビューを表示しますか？"
-      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+      Dim reply As System.Windows.Forms.DialogResult = MessageBox.Show(Msg, "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
       If reply = System.Windows.Forms.DialogResult.Yes Then
         If SaveData() = False Then
           Exit Sub
@@ -277,6 +277,7 @@ ErrorHandler:
             ' quotes, then CRLF.
             If CellStr.IndexOf(Chr(13) & Chr(10)) >= 0 Then
               CellStr = Replace(CellStr, Chr(13) & Chr(10), Chr(10))
+              CellStr = Replace(CellStr, Chr(34), Chr(34) & Chr(34))
               STR = STR & """" & CellStr & """" & vbTab
             Else
               STR = STR & CellStr & vbTab
@@ -374,14 +375,16 @@ ErrorHandler:
           End If
           Node = Nodes(c).ToString
 
-          ' A field holding LF is taken as a quoted cell written by dgvGetClipboard. LF goes back
-          ' to CRLF, the text outside the outer quotes is dropped and doubled quotes are undone.
+          ' In a field holding LF, LF goes back to CRLF. When the field is quoted, as written by
+          ' dgvGetClipboard, the text outside the outer quotes is dropped and doubled quotes are undone.
           ' For example "B" LF "C" in quotes becomes B CRLF C.
           If Node.IndexOf(Chr(10)) >= 0 Then
             Node = Replace(Node, Chr(10), vbCrLf)
-            Node = VB.Right(Node, Len(Node) - Node.IndexOf(Chr(34)) - 1)
-            Node = VB.Left(Node, Node.LastIndexOf(Chr(34)))
-            Node = Replace(Node, Chr(34) & Chr(34), Chr(34))
+            If Node.IndexOf(Chr(34)) < Node.LastIndexOf(Chr(34)) Then
+              Node = VB.Right(Node, Len(Node) - Node.IndexOf(Chr(34)) - 1)
+              Node = VB.Left(Node, Node.LastIndexOf(Chr(34)))
+              Node = Replace(Node, Chr(34) & Chr(34), Chr(34))
+            End If
           End If
 
           '0.9.2.E

@@ -196,6 +196,8 @@ Partial Public Class frmShinkoTekiyo
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
+                        "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
         End Try
     End Sub
@@ -208,7 +210,7 @@ Partial Public Class frmShinkoTekiyo
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", _
                                         "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If Not SaveData() Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
 
@@ -435,7 +437,8 @@ ERR_cboInputMode_SelectedIndexChanged:
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("工事経歴書データを読み込めませんでした。　" & vbCrLf & ex.Message, _
+                        "工事経歴書データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -459,7 +462,7 @@ ERR_cboInputMode_SelectedIndexChanged:
 
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                        "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                        "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
                     ' A failed save stops the print, so unsaved edits are never printed.
                     If Not SaveData() Then Exit Sub
@@ -482,7 +485,7 @@ ERR_cboInputMode_SelectedIndexChanged:
 
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                        "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                        "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
                     If Not SaveData() Then Exit Sub
                 Case Windows.Forms.DialogResult.Cancel
@@ -597,6 +600,7 @@ ERR_cboInputMode_SelectedIndexChanged:
                                     '改行が入っている場合
                                     If sTmpData.IndexOf(vbCrLf) >= 0 Then
                                         sTmpData = Replace(sTmpData, vbCrLf, vbLf)
+                                        sTmpData = Replace(sTmpData, Chr(34), Chr(34) & Chr(34))
                                         nRet &= (Chr(34) & sTmpData & Chr(34)) & vbTab
 
                                     Else

@@ -124,7 +124,7 @@ Partial Public Class frmShiyoninRyakureki
                 ShokurekiRS.MoveFirst()
                 i = 0
                 j = 0
-                If IsDBNull(ShokurekiRS.Fields("page").Value) = False AndAlso IsNumeric(IsDBNull(ShokurekiRS.Fields("page").Value)) = True Then
+                If IsDBNull(ShokurekiRS.Fields("page").Value) = False AndAlso IsNumeric(ShokurekiRS.Fields("page").Value) = True Then
                     page = ShokurekiRS.Fields("page").Value
                 Else
                     ' If the first row has no page value, it is taken as page 1.
@@ -164,7 +164,7 @@ Partial Public Class frmShiyoninRyakureki
 
                             ' A NULL leaves the value at its default of 0.
                             If IsDBNull(ShokurekiRS.Fields(tFld_SyuruiNo).Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields(tFld_SyuruiNo).Value)) Then
+                                If IsNumeric(ShokurekiRS.Fields(tFld_SyuruiNo).Value) Then
                                     .iSyuruiNo = ShokurekiRS.Fields(tFld_SyuruiNo).Value
                                 End If
                             End If
@@ -173,13 +173,13 @@ Partial Public Class frmShiyoninRyakureki
                             .sTotalMonth = LoadData(ShokurekiRS, tFld_TotalMonth)
 
                             If IsDBNull(ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value)) = True Then
+                                If IsNumeric(ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value) = True Then
                                     .iFromDateNoDayFlag = ShokurekiRS.Fields(tFld_FromDateNoDayFlag).Value
                                 End If
                             End If
 
                             If IsDBNull(ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value)) Then
+                                If IsNumeric(ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value) Then
                                     .iToDateNoDayFlag = ShokurekiRS.Fields(tFld_ToDateNoDayFlag).Value
                                 End If
                             End If
@@ -193,7 +193,7 @@ Partial Public Class frmShiyoninRyakureki
                         ReDim Preserve ShiyoninRyakurekiPageRec(i).ShokurekiData(j)
                         If ShokurekiRS.EOF = False Then
                             If IsDBNull(ShokurekiRS.Fields("page").Value) = False Then
-                                If IsNumeric(IsDBNull(ShokurekiRS.Fields("page").Value)) = True Then
+                                If IsNumeric(ShokurekiRS.Fields("page").Value) = True Then
                                     ' A change in the page value moves to the next slot, so stored
                                     ' page numbers with gaps still fill consecutive slots.
                                     If page <> CInt(ShokurekiRS.Fields("page").Value) Then
@@ -232,6 +232,8 @@ Partial Public Class frmShiyoninRyakureki
     ''' <returns></returns>
     ''' <remarks></remarks>
     Private Function SaveShokurekiData() As Boolean
+        Dim bTrans As Boolean = False
+
         Try
 
             Dim VNo As Integer
@@ -288,6 +290,9 @@ Partial Public Class frmShiyoninRyakureki
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             Count = 0
             AddFlag = False
             If ShokurekiRS.BOF = False And ShokurekiRS.EOF = False Then
@@ -324,6 +329,7 @@ Partial Public Class frmShiyoninRyakureki
                             ShokurekiRS.Update("DataFileID_KY", dID)
                             ShokurekiRS.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = Cursors.Default
@@ -372,6 +378,9 @@ Partial Public Class frmShiyoninRyakureki
                 Next i
             End If
             ShokurekiRS.Close()
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -380,6 +389,9 @@ Partial Public Class frmShiyoninRyakureki
 
         Catch ex As Exception
             ' Any failure releases the connection and the lock before returning False.
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = Cursors.Default
@@ -397,7 +409,12 @@ Partial Public Class frmShiyoninRyakureki
         SaveData = True
 
         '現在のページデータを保存
-        Call SaveCurrentPageData()
+        Try
+            Call SaveCurrentPageData()
+        Catch ex As Exception
+            MessageBox.Show("現在のページのデータを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End Try
 
         If SaveShiyoninData() = False Then
             MessageBox.Show("使用人（技術職員）のデータを保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

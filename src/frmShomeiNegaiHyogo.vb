@@ -79,6 +79,8 @@ Public Class frmShomeiNegaiHyogo
 
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show("画面の初期化に失敗しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
     End Sub
@@ -88,7 +90,7 @@ Public Class frmShomeiNegaiHyogo
         If Me.bEdit = True Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case Windows.Forms.DialogResult.Yes
-                    Me.SaveData()
+                    If Me.SaveData() = False Then e.Cancel = True
                 Case Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select

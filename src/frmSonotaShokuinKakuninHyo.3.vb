@@ -88,7 +88,9 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             ' the last one on, then doubled quotes collapse to one. Example: "a,
                             ' LF, b""c" becomes a, CRLF, b"c.
                             sTempValue = Microsoft.VisualBasic.Right(sTempValue, Len(sTempValue) - (sTempValue.IndexOf(Microsoft.VisualBasic.ChrW(34)) + 1))
-                            sTempValue = Microsoft.VisualBasic.Left(sTempValue, sTempValue.LastIndexOf(Microsoft.VisualBasic.ChrW(34)))
+                            If sTempValue.LastIndexOf(Microsoft.VisualBasic.ChrW(34)) >= 0 Then
+                                sTempValue = Microsoft.VisualBasic.Left(sTempValue, sTempValue.LastIndexOf(Microsoft.VisualBasic.ChrW(34)))
+                            End If
                             sTempValue = sTempValue.Replace(ChrW(34) & ChrW(34), ChrW(34))
                             sValue = sTempValue
                         End If
@@ -190,7 +192,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                     End Select
                     ' A cell holding CRLF is quoted with its CRLFs turned into LF.
                     If sCell.IndexOf(vbCrLf) >= 0 Then
-                        sCell = """" & Replace(sCell, vbCrLf, vbLf) & """"
+                        sCell = """" & Replace(Replace(sCell, """", """"""), vbCrLf, vbLf) & """"
                     End If
                     sRet = sRet & sCell & vbTab
                 Next
@@ -256,8 +258,8 @@ Partial Public Class frmSonotaShokuinKakuninHyo
 
         Try
             ' The grid is chosen by which one has a current cell, and dgvAccMeibo is checked
-            ' first. The focused control is not consulted here.
-            If dgvAccMeibo.CurrentCell IsNot Nothing Then
+            ' first unless dgvOthersMeibo holds the focus.
+            If dgvAccMeibo.CurrentCell IsNot Nothing AndAlso Not dgvOthersMeibo.ContainsFocus Then
                 selectingDataGridView = dgvAccMeibo
             ElseIf dgvOthersMeibo.CurrentCell IsNot Nothing Then
                 selectingDataGridView = dgvOthersMeibo
@@ -301,7 +303,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim selectingDataGridView As DataGridView
 
         Try
-            If dgvAccMeibo.CurrentCell IsNot Nothing Then
+            If dgvAccMeibo.CurrentCell IsNot Nothing AndAlso Not dgvOthersMeibo.ContainsFocus Then
                 selectingDataGridView = dgvAccMeibo
             ElseIf dgvOthersMeibo.CurrentCell IsNot Nothing Then
                 selectingDataGridView = dgvOthersMeibo
@@ -336,7 +338,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim selectingDataGridView As DataGridView
 
         Try
-            If dgvAccMeibo.CurrentCell IsNot Nothing Then
+            If dgvAccMeibo.CurrentCell IsNot Nothing AndAlso Not dgvOthersMeibo.ContainsFocus Then
                 selectingDataGridView = dgvAccMeibo
             ElseIf dgvOthersMeibo.CurrentCell IsNot Nothing Then
                 selectingDataGridView = dgvOthersMeibo
@@ -498,7 +500,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         End If
         If bEdit = True Then
             ret = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", _
-                                  "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             ' Yes saves first and stops if the save fails. No goes on without saving.
             If ret = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then
@@ -529,7 +531,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         End If
         If bEdit = True Then
             ret = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", _
-                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+                                  "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ret = Windows.Forms.DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub

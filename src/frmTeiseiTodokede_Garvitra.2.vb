@@ -65,6 +65,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
             bLoad = False   '読込終了
         Catch ex As Exception
             bLoad = False
+            MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -73,7 +74,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         If bEdit Then
             Select Case MessageBox.Show("編集されたデータを保存しますか？　", "データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
                 Case System.Windows.Forms.DialogResult.Yes
-                    SaveData()
+                    If SaveData() = False Then e.Cancel = True
                 Case System.Windows.Forms.DialogResult.Cancel
                     e.Cancel = True
             End Select
@@ -448,6 +449,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                             ' cells "a" and "b<CRLF>c" give a<TAB>"b<LF>c"<CRLF>.
                             If temp.IndexOf(vbCrLf) >= 0 Then
                                 temp = Replace(temp, vbCrLf, vbLf)
+                                temp = Replace(temp, ControlChars.Quote, ControlChars.Quote & ControlChars.Quote)
                                 sTemp &= ControlChars.Quote & temp & ControlChars.Quote & ControlChars.Tab
                             Else
                                 sTemp &= temp & ControlChars.Tab
@@ -543,7 +545,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
                         If sTemp.IndexOf(ControlChars.Lf) >= 0 Then
                             sTemp = Replace(sTemp, ControlChars.Lf, vbCrLf)
                             sTemp = Microsoft.VisualBasic.Right(sTemp, Len(sTemp) - sTemp.IndexOf(ControlChars.Quote) - 1)
-                            sTemp = Strings.Left(sTemp, sTemp.LastIndexOf(ControlChars.Quote))
+                            If sTemp.LastIndexOf(ControlChars.Quote) >= 0 Then sTemp = Strings.Left(sTemp, sTemp.LastIndexOf(ControlChars.Quote))
                             sTemp = Replace(sTemp, ControlChars.Quote & ControlChars.Quote, ControlChars.Quote)
                         End If
 
@@ -634,7 +636,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     Private Sub mnuFilePrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePrint.Click, tlbBtnPrint.Click
         ' No goes on to print without saving. Yes stops here if the save fails.
         If bEdit = True Then
-            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgRes = DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub
@@ -652,7 +654,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     Private Sub mnuFilePreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFilePreview.Click, tlbBtnPreview.Click
         ' No shows the preview without saving. Yes stops here if the save fails.
         If bEdit = True Then
-            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            Dim dlgRes As DialogResult = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If dlgRes = DialogResult.Yes Then
                 If SaveData() = False Then
                     Exit Sub

@@ -179,7 +179,7 @@ Partial Public Class frmYakuNameIchiran
         dgvYakuNameIchiranData.EndEdit()
 
         If bEdit Then
-            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            ans = MessageBox.Show("編集されたデータを保存してから印刷を行いますか？", "印刷前データ保存", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'はい
                 '-- データの保存
@@ -221,7 +221,7 @@ Partial Public Class frmYakuNameIchiran
 
         If bEdit Then
             ans = MessageBox.Show("編集されたデータを保存してから印刷プレビューを表示しますか？", "印刷プレビュー前データ保存",
-            MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
+            MessageBoxButtons.YesNoCancel, MessageBoxIcon.Exclamation)
             If ans = Windows.Forms.DialogResult.Yes Then
                 'はい
                 '-- データの保存
@@ -349,7 +349,7 @@ Partial Public Class frmYakuNameIchiran
                             ' codes 1 and 2 become 男 and 女, while anything else is left blank.
                             Select Case .Columns(j).Name                                        '列の名前で判定
                                 Case CStr(0)                                                    '削除
-                                    If CBool(sCellValue) Then
+                                    If sCellValue <> "" AndAlso CBool(sCellValue) Then
                                         sRet = sRet & "○" & vbTab
                                     Else
                                         sRet = sRet & vbTab
@@ -370,6 +370,7 @@ Partial Public Class frmYakuNameIchiran
                                     '選択されたセルに改行が含まれていれば、ダブルクォーテーションで囲う「"」
                                     If sCellValue.IndexOf(vbCrLf) >= 0 Then
                                         sCellValue = Replace(sCellValue, vbCrLf, vbLf)
+                                        sCellValue = Replace(sCellValue, """", """""")
                                         sRet = sRet & """" & sCellValue & """" & vbTab
                                     Else
                                         sRet = sRet & sCellValue & vbTab
@@ -486,7 +487,7 @@ Partial Public Class frmYakuNameIchiran
                             ' line break is not read as the end of a row.
                             sCellValue = Replace(sCellValue, vbLf, vbCrLf)
                             sCellValue = Strings.Right(sCellValue, Len(sCellValue) - sCellValue.IndexOf(Chr(34)) - 1)
-                            sCellValue = Strings.Left(sCellValue, sCellValue.LastIndexOf(Chr(34)))
+                            If sCellValue.LastIndexOf(Chr(34)) >= 0 Then sCellValue = Strings.Left(sCellValue, sCellValue.LastIndexOf(Chr(34)))
                             sCellValue = Replace(sCellValue, """""", """")
                         End If
                         Select Case .Columns(FirstColNum + j).Name '貼付処理を行っている列名で判定

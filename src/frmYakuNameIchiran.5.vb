@@ -33,6 +33,7 @@ Partial Public Class frmYakuNameIchiran
 
         Dim SQL As String
         Dim RS As ADODB.Recordset
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -83,6 +84,9 @@ Partial Public Class frmYakuNameIchiran
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             'データが既にある場合には一旦全部無効にする
             lngRecCnt2 = 0
             NewData = False
@@ -128,6 +132,7 @@ Partial Public Class frmYakuNameIchiran
                     RS.Update("DataFileIDStr_KY", DataFileIDStr)
                 Else
                     'エラー
+                    CNPrefCustom.RollbackTrans()
                     CloseDBPrefCustom()
                     UnLockPrefCustomMDB()
                     Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -168,6 +173,9 @@ Partial Public Class frmYakuNameIchiran
 
             RS.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -175,6 +183,9 @@ Partial Public Class frmYakuNameIchiran
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -200,6 +211,7 @@ Partial Public Class frmYakuNameIchiran
 
         Dim SQL As String
         Dim RS As ADODB.Recordset
+        Dim bTrans As Boolean = False
 
         Try
 
@@ -247,6 +259,9 @@ Partial Public Class frmYakuNameIchiran
                 Return False
             End If
 
+            CNPrefCustom.BeginTrans()
+            bTrans = True
+
             'データが既にある場合には一旦全部無効にする
             lngRecCnt2 = 0
             NewData = False
@@ -292,6 +307,7 @@ Partial Public Class frmYakuNameIchiran
                             RS.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
                             'エラー
+                            CNPrefCustom.RollbackTrans()
                             CloseDBPrefCustom()
                             UnLockPrefCustomMDB()
                             Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -337,6 +353,9 @@ Partial Public Class frmYakuNameIchiran
 
             RS.Close()
 
+            CNPrefCustom.CommitTrans()
+            bTrans = False
+
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -344,6 +363,9 @@ Partial Public Class frmYakuNameIchiran
             Return True
 
         Catch ex As Exception
+            If bTrans Then
+                CNPrefCustom.RollbackTrans()
+            End If
             CloseDBPrefCustom()       '常に閉じる
             UnLockPrefCustomMDB()
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
@@ -432,7 +454,10 @@ Partial Public Class frmYakuNameIchiran
 
             Next
 
+            Return True
+
         Catch ex As Exception
+            Return False
 
         End Try
 
@@ -443,7 +468,10 @@ Partial Public Class frmYakuNameIchiran
         SaveData = True
 
         '間借りバージョン サブルーチン作成用
-        Call SaveYakuNameIchiranData()
+        If SaveYakuNameIchiranData() = False Then
+            MessageBox.Show("役員情報を保存できませんでした。　", "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
 
         ' Both tables are attempted even if the master save fails. bEdit is cleared and
         ' SaveRegFlag runs only when both succeed.
@@ -594,7 +622,10 @@ Partial Public Class frmYakuNameIchiran
             newData = Nothing
 
             '保存
-            Call SaveYakuNameIchiranData()
+            If SaveYakuNameIchiranData() = False Then
+                MessageBox.Show("役員の参照を行えませんでした。　", "役員参照", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
 
             Call LoadShokuinRecData()
 

@@ -82,7 +82,7 @@ Module mdlDBMain
             mcnCustomer = New ADODB.Connection
             mcnCustomer.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnCustomer.Open()
-            OpenDBCustomer = True
+            OpenDBCustomer = (mcnCustomer.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -99,7 +99,7 @@ Module mdlDBMain
             mcnPrefCustom = New ADODB.Connection
             mcnPrefCustom.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnPrefCustom.Open()
-            OpenDBPrefCustom = True
+            OpenDBPrefCustom = (mcnPrefCustom.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -116,7 +116,7 @@ Module mdlDBMain
             mcnMaster = New ADODB.Connection
             mcnMaster.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnMaster.Open()
-            OpenDBMaster = True
+            OpenDBMaster = (mcnMaster.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -134,7 +134,7 @@ Module mdlDBMain
             mcnZipcode = New ADODB.Connection
             mcnZipcode.ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             mcnZipcode.Open()
-            OpenDBZipCode = True
+            OpenDBZipCode = (mcnZipcode.State = ObjectStateEnum.adStateOpen)
         Else
             'ファイルが見つかりませんでした。
             Error_Trap()
@@ -332,13 +332,14 @@ Module mdlDBMain
             Dim sSQL As String
             ' sTblName is placed into the SQL text as is.
             sSQL = "SELECT TOP 1 ID FROM " & sTblName & " ORDER BY ID DESC"
-            rs.Open(sSQL, CNPrefCustom, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
+            rs.Open(sSQL, conn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockReadOnly)
             If rs.BOF = False And rs.EOF = False Then
                 If IsDBNull(rs.Fields("ID").Value) = False AndAlso IsNumeric(rs.Fields("ID").Value) AndAlso CDec(rs.Fields("ID").Value) > 0 Then
                     GetNewID = CLng(rs.Fields("ID").Value) + 1
                 Else
                     GetNewID = -1
                 End If
+                rs.Close()
                 Exit Function
             End If
             GetNewID = 1
@@ -346,6 +347,7 @@ Module mdlDBMain
         Catch ex As Exception
             Error_Trap()
             GetNewID = -1
+            If rs.State <> ObjectStateEnum.adStateClosed Then rs.Close()
         End Try
     End Function
 

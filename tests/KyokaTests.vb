@@ -147,6 +147,39 @@ Public Class KyokaTests
         End Using
     End Sub
 
+    '見出し（必要枚数）を直してすぐ行を挿入すると、はみ出す行は直した見出しの新しいページへ移る（見出しの違う次のページへは入らない）
+    <Fact>
+    Public Sub InsertedRowAfterAHeaderEditMovesToAPageWithThatHeader()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        SetPermitDates("2001/04/01", "2005/04/01", "2010/04/01", "2015/04/01", "2020/04/01")
+        Using env As New TestEnv
+            OpenAndDo(Of frmKyokaKakuninShomei)(1201, 12,
+                Sub(f)
+                    f.txtNeedNum.Text = "3"
+                    f.dgvKyokaGyoshuData.CurrentCell = f.dgvKyokaGyoshuData("4", 1)
+                    f.tlbBtnInsertRow.PerformClick()
+                    Assert.EndsWith("（1ページ/3ページ）", f.lblTitle.Text)
+                    f.tlbBtnViewNextPage.PerformClick()
+                    Assert.Equal({"H27/04/01", "3"}, {CStr(f.dgvKyokaGyoshuData("1", 0).Value), f.txtNeedNum.Text})
+                End Sub, Nothing, DialogResult.OK, DialogResult.OK, DialogResult.OK, DialogResult.No)
+        End Using
+    End Sub
+
+    '貼り付け：Integer を超える数の欄は空になって次の欄へ進み、引用符で囲まれていない改行入りの値も貼れる
+    <Fact>
+    Public Sub PasteBlanksAHugeNumberAndTakesALineBreakWithoutQuotes()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            OpenAndDo(Of frmKyokaKakuninShomei)(1201, 12,
+                Sub(f)
+                    Clipboard.SetText("123456789012" & vbTab & "12" & vbLf & "34")
+                    f.dgvKyokaGyoshuData.CurrentCell = f.dgvKyokaGyoshuData("3", 0)
+                    PaperDriver.CallPrivate(f, "dgvPaste")
+                    Assert.Equal({"", "001234"}, {"3", "4"}.Select(Function(c) CStr(f.dgvKyokaGyoshuData(c, 0).Value)))
+                End Sub, Nothing, DialogResult.OK, DialogResult.OK, DialogResult.No)
+        End Using
+    End Sub
+
     '許可証明願（兵庫）：許可業種は会社情報から、保存した使用目的・申請日は「証明願を作成する」で証明願へ渡り、
     '証明願で直して保存すると開き直しても同じ。どちらも印刷は書式印刷へ
     <Fact>
@@ -210,6 +243,45 @@ Public Class KyokaTests
                 End Sub, Nothing)
             OpenAndDo(Of Form)(PaperNo, PrefCode, Sub(f) Assert.Equal(sValue, Value(Field(f, sField))), Nothing)
             Assert.StartsWith("0#" & sPattern & "#", PrintLog(env))
+        End Using
+    End Sub
+    '許可証明書交付願（長崎）：業種を入れずに許可日だけを保存すると、会社情報にも業種がなければ開き直しても許可日は残る
+    <Fact>
+    Public Sub KyokaShomeiNagasakiKeepsAPermitDateSavedWithoutTrades()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        SetPermitDates()
+        Kyo_Rec.Initialize()
+        Using env As New TestEnv
+            OpenAndDo(Of frmKyokaShomeiNagasaki)(4202, 42,
+                Sub(f)
+                    f.txtPmtDate.Text = "令和03年06月15日"
+                    f.tlbBtnSave.PerformClick()
+                End Sub, Nothing)
+            OpenAndDo(Of frmKyokaShomeiNagasaki)(4202, 42, Sub(f) Assert.Equal("令和03年06月15日", f.txtPmtDate.Text), Nothing)
+        End Using
+    End Sub
+
+    '申請者情報入力：連動して解除の確認でキャンセルしても、連動前に入れた申請者の値は残り、解除すると出る
+    <Fact>
+    Public Sub ApplicantLinkCancelKeepsTheEnteredApplicant()
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv
+            Dim sShown As String = Nothing
+            Dim drv As New PaperDriver
+            '会社情報を参照しますか → キャンセル
+            drv.Answer(DialogResult.Cancel) _
+               .On(Of frmInputShinseisha)(Sub(f)
+                                              f.txtCorpName.Text = "株式会社例示工務店"
+                                              f.chkKihonRendo.Checked = True
+                                              f.chkKihonRendo.Checked = False
+                                          End Sub).Answer(DialogResult.Cancel) _
+               .On(Of frmInputShinseisha)(Sub(f) f.chkKihonRendo.Checked = False).Answer(DialogResult.OK) _
+               .On(Of frmInputShinseisha)(Sub(f)
+                                              sShown = f.txtCorpName.Text
+                                              f.btnCancel.PerformClick()
+                                          End Sub)
+            drv.Run(Sub() InputShinseishaData(0, "frmKyokaShomeiNagasaki", 42))
+            Assert.Equal("株式会社例示工務店", sShown)
         End Using
     End Sub
 End Class

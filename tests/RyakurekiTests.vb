@@ -449,6 +449,47 @@ Public Class RyakurekiTests
         Assert.Equal({"1", "2"}, Column("SELECT Seibetu FROM tKYOKA_YAKUINNAME_ITIRAN_SUB WHERE disabled = 0 AND vno <= 2 ORDER BY vno"))
     End Sub
 
+    ' 役員参照 adds the staff list's officers after the rows typed, also when only the first row holds one.
+    <Fact>
+    Public Sub YakuinSansyoKeepsTheFirstRow()
+        Dim seen As String = ""
+        Open(1101, 11,
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             TypeInto(f.dgvYakuNameIchiranData, "1", 0, "Tanaka")
+                                             f.btnYakuinSansyo.PerformClick()
+                                         End Sub),
+             Reply("役員参照", "OK"),
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             seen = Cell(f.dgvYakuNameIchiranData, "1", 0) & "|" & Cell(f.dgvYakuNameIchiranData, "1", 1)
+                                             f.Close()
+                                         End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal("Tanaka|鈴木　花子", seen)
+    End Sub
+
+    ' Cutting a row whose 削除 box was never set puts the row on the clipboard, so pasting brings it back.
+    <Fact>
+    Public Sub YakuNameCutOfAnUnsetBoxKeepsTheRow()
+        Dim seen As String = ""
+        Open(1101, 11,
+             [On](Of frmYakuNameIchiran)(Sub(f)
+                                             Dim dgv As DataGridView = f.dgvYakuNameIchiranData
+                                             TypeInto(dgv, "1", 1, "Tanaka")
+                                             f.ActiveControl = dgv
+                                             dgv.CurrentCell = dgv("0", 1)
+                                             dgv("1", 1).Selected = True
+                                             f.tlbBtnCut.PerformClick()
+                                             seen = Cell(dgv, "1", 1)
+                                             f.tlbBtnPaste.PerformClick()
+                                             seen &= "|" & Cell(dgv, "1", 1)
+                                             f.Close()
+                                         End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal("|Tanaka", seen)
+    End Sub
+
     ' 訂正等の届出書 from both starters (大阪 106 and 27): the checked panel opens for input, the
     ' 様式番号 takes the 第○号 form, a second page is added, both pages are saved and read back, and
     ' the preview passes the minister flag for 106 only.
@@ -524,6 +565,38 @@ Public Class RyakurekiTests
         Assert.Empty(Unexpected)
         Assert.Equal({"専任技術者の略歴書（2ページ/2ページ）", "専任技術者の略歴書", "|二頁目"}, titles)
         Assert.Equal({"二頁目"}, Column("SELECT WorkDetail FROM t12_SENNINRYAKUREKI_SHOKUREKI WHERE disabled = 0 AND vno = 1"))
+    End Sub
+
+    ' A page added after a page was deleted is blank (not the deleted page's person), and the
+    ' page left after deleting keeps its rows when a 専任技術者 is added.
+    <Fact>
+    Public Sub SenninPageDeletedLeavesNothingBehind()
+        Dim seen As New List(Of String)
+        Open(1205, 12,
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmSenninRyakureki)(Sub(f)
+                                             TypeInto(f.dgvShokurekiData, "2", 0, "r0")
+                                             f.tlbBtnInsertPage.PerformClick()
+                                             f.tlbBtnViewTopPage.PerformClick()
+                                             f.tlbBtnDeletePage.PerformClick()
+                                         End Sub),
+             Reply("ページ削除", "OK"),
+             [On](Of frmSenninRyakureki)(Sub(f)
+                                             f.tlbBtnAddPage.PerformClick()
+                                             f.tlbBtnViewNextPage.PerformClick()
+                                             seen.Add(f.cboName.Text)
+                                             f.tlbBtnDeletePage.PerformClick()
+                                         End Sub),
+             Reply("ページ削除", "OK"),
+             [On](Of frmSenninRyakureki)(Sub(f) f.btnAddSennin.PerformClick()),
+             [On](Of frmSelectShokuin)(Sub(f) f.btnOK.PerformClick()),
+             [On](Of frmSenninRyakureki)(Sub(f)
+                                             seen.Add(f.cboName.Text & "|" & Cell(f.dgvShokurekiData, "2", 0))
+                                             f.Close()
+                                         End Sub),
+             Reply("データ保存", "No"))
+        Assert.Empty(Unexpected)
+        Assert.Equal({"", "山田　太郎|r0"}, seen)
     End Sub
 
 End Class

@@ -258,6 +258,27 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' 実務経験者名簿: a pasted multi-line cell keeps all its lines without the quotes, and a number past Integer in a
+    ' months column blanks that cell while the rest of the row is still pasted.
+    <Theory>
+    <InlineData("""A校" & vbLf & "土木科""", "4", 4, "A校" & vbCrLf & "土木科")>
+    <InlineData("99999999999" & vbTab & "12", "8", 9, "12")>
+    Public Sub JitsumuMeiboPasteTakesMultiLineCellsAndLargeNumbers(ByVal text As String, ByVal col As String, ByVal checkCol As Integer, ByVal expected As String)
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(4500, 45, Sub(f)
+                                        Dim frm = CType(f, frmJitsumuMeibo)
+                                        Dim dgv = frm.dgvJitsumuMeiboData
+                                        Clipboard.SetText(text)
+                                        dgv.Focus()
+                                        dgv.CurrentCell = dgv(col, 3)
+                                        frm.mnuEditPaste.PerformClick()
+                                        Assert.Equal(expected, GridText(dgv, 3, checkCol))
+                                        frm.Close()
+                                    End Sub)
+        End Using
+    End Sub
+
     ' ▲ moves a row with its months in office: the dated row goes down with its 12 months, the undated one
     ' comes up with none, on screen and after reopening.
     <Fact>
@@ -481,6 +502,40 @@ Public Class StaffPaperTests
         End Using
     End Sub
 
+    ' １級監理受講者名簿: the update dialog closed from its title bar decides nothing: the list is not replaced and
+    ' the update stays pending. A save that fails on a row (an age past Integer) leaves the stored rows as they were.
+    <Fact>
+    Public Sub KanriJukoMeiboDismissedUpdateAndFailedSaveKeepTheStoredList()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(6, 0, Sub(f)
+                                    Dim frm = CType(f, frmKanriJukoMeibo)
+                                    frm.dgvKanriJukoData("3", 1).Value = "佐藤　一郎"
+                                    frm.dgvKanriJukoData("3", 2).Value = "鈴木　二郎"
+                                    frm.tlbBtnSave.PerformClick()
+                                    frm.dgvKanriJukoData("5", 1).Value = "99999999999"
+                                    frm.tlbBtnSave.PerformClick()
+                                    f.Close()
+                                End Sub)
+            SetRosterPerson(5, "伊藤", "五郎", "イトウ ゴロウ", "1960/10/10", {"002"}, {"9"}, {"1"})
+            OpenDBPrefCustom()
+            CNPrefCustom.Execute("UPDATE t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN SET KoshinFlag = 1")
+            CloseDBPrefCustom()
+            OpenPaperWith(6, 0, Sub(f)
+                                    If TypeOf f Is frmKanriJukoMeiboKoshin Then f.Close() : Exit Sub
+                                    Dim dgv = CType(f, frmKanriJukoMeibo).dgvKanriJukoData
+                                    Assert.Equal({"山田　太郎", "佐藤　一郎", "鈴木　二郎", ""}, {GridText(dgv, 0, 3), GridText(dgv, 1, 3), GridText(dgv, 2, 3), GridText(dgv, 3, 3)})
+                                    f.Close()
+                                End Sub)
+            OpenDBPrefCustom()
+            Dim rs As New ADODB.Recordset
+            rs.Open("SELECT KoshinFlag FROM t99_KEISHIN_1KYUKANRI_JYUKOMEIBO_MAIN", CNPrefCustom, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockReadOnly)
+            Assert.Equal(1, CInt(rs.Fields("KoshinFlag").Value))
+            rs.Close()
+            CloseDBPrefCustom()
+        End Using
+    End Sub
+
     ' １級監理受講者名簿: a filled 業種コード cell begun and left without a pick keeps its code (Mono made the form's
     ' BindingContext on the first read of a combo cell's list and ended that edit empty); a picked code is saved and
     ' shown on reopening.
@@ -545,6 +600,26 @@ Public Class StaffPaperTests
                                     Dim dgv = CType(f, frmGijutsushaKeireki).dgvGijutsushaKeirekiData
                                     Assert.Equal("１級土木施工管理技士" & vbCrLf & "監理技術者資格者証", GridText(dgv, 0, 7))
                                     Assert.Equal("H10/04/01" & vbCrLf & "H20/04/01", GridText(dgv, 0, 8))
+                                    f.Close()
+                                End Sub)
+        End Using
+    End Sub
+
+    ' 技術者経歴書: a save that fails on a row (an age past Integer) leaves the stored rows as they were.
+    <Fact>
+    Public Sub GijutsushaKeirekiFailedSaveKeepsTheStoredRows()
+        Using env As New TestEnv()
+            SetWorkFile()
+            OpenPaperWith(1, 0, Sub(f)
+                                    Dim frm = CType(f, frmGijutsushaKeireki)
+                                    frm.tlbBtnSave.PerformClick()
+                                    frm.dgvGijutsushaKeirekiData("1", 1).Value = "99999999999"
+                                    frm.tlbBtnSave.PerformClick()
+                                    f.Close()
+                                End Sub)
+            OpenPaperWith(1, 0, Sub(f)
+                                    Dim dgv = CType(f, frmGijutsushaKeireki).dgvGijutsushaKeirekiData
+                                    Assert.Equal({"山田　太郎", "鈴木　花子", "田中　三郎"}, Enumerable.Range(0, 3).Select(Function(r) GridText(dgv, r, 0)))
                                     f.Close()
                                 End Sub)
         End Using
