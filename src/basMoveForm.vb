@@ -22,7 +22,7 @@ Module basMoveForm
         If Target Is Nothing Then Exit Sub
 
         If TypeOf Target Is System.Windows.Forms.Form Then
-            If CType(Target, System.Windows.Forms.Form).WindowState = System.Windows.Forms.FormWindowState.Normal Then
+            If Target.WindowState = System.Windows.Forms.FormWindowState.Normal Then
                 ww = Screen.GetWorkingArea(Target).Width
                 wh = Screen.GetWorkingArea(Target).Height
 
@@ -45,7 +45,7 @@ Module basMoveForm
                 End If
                 If ft > ty Then ft = ty
                 If ft < 0 Then ft = 0
-                CType(Target, System.Windows.Forms.Form).SetDesktopLocation(CInt(fl), CInt(ft))
+                Target.SetDesktopLocation(CInt(fl), CInt(ft))
             End If
         End If
 
@@ -78,7 +78,7 @@ Module basMoveForm
         If Target Is Nothing Then Exit Sub
 
         If TypeOf Target Is System.Windows.Forms.Form Then
-            With CType(Target, System.Windows.Forms.Form)
+            With Target
                 If .WindowState = System.Windows.Forms.FormWindowState.Normal Then
                     ww = Screen.GetWorkingArea(Target).Width
                     wh = Screen.GetWorkingArea(Target).Height
