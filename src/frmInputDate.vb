@@ -704,22 +704,22 @@ Public Class frmInputDate
 				mlngDate(0) = CInt(strTmp)
 				' The era year is split into two one-digit boxes, e.g. year 31 gives "3" and "1";
 				' month and day below are split the same way.
-				txtDate1.Text = CInt(mlngDate(0) \ 10)
-				txtDate2.Text = CInt(mlngDate(0) Mod 10)
+				txtDate1.Text = mlngDate(0) \ 10
+				txtDate2.Text = mlngDate(0) Mod 10
 			End If
 
 			strTmp = Format(mDate, "MM")
 			If Len(strTmp) > 0 And IsNumeric(strTmp) Then
 				mlngDate(1) = CInt(strTmp)
-				txtDate3.Text = CInt(mlngDate(1) \ 10)
-				txtDate4.Text = CInt(mlngDate(1) Mod 10)
+				txtDate3.Text = mlngDate(1) \ 10
+				txtDate4.Text = mlngDate(1) Mod 10
 			End If
 
 			strTmp = Format(mDate, "dd")
 			If Len(strTmp) > 0 And IsNumeric(strTmp) Then
 				mlngDate(2) = CInt(strTmp)
-				txtDate5.Text = CInt(mlngDate(2) \ 10)
-				txtDate6.Text = CInt(mlngDate(2) Mod 10)
+				txtDate5.Text = mlngDate(2) \ 10
+				txtDate6.Text = mlngDate(2) Mod 10
 			End If
 
 			If mlngShowType = 0 Then
@@ -744,7 +744,7 @@ Public Class frmInputDate
 					.Text = "和暦：" & GetWareki(mDate)
 					' Keeps the text up to and including the first 月, dropping the day for
 					' year-month entry; with no 月 the label becomes empty.
-					.Text = Strings.Left(.Text, CInt(.Text.IndexOf("月")) + 1)
+					.Text = Strings.Left(.Text, .Text.IndexOf("月") + 1)
 				End With
 			Else
 				lblSeireki.Text = "西暦：" & Format(mDate, "yyyy/MM/dd")
@@ -1048,13 +1048,13 @@ Public Class frmInputDate
 				lblSeireki.Text = "西暦：" & Format(dte, "yyyy/MM")
 				With lblWareki
 					.Text = "和暦：" & GetWareki(dte)
-					.Text = Strings.Left(.Text, CInt(.Text.IndexOf("月")) + 1)
+					.Text = Strings.Left(.Text, .Text.IndexOf("月") + 1)
 				End With
 			ElseIf chkYearStyle.Checked = True Then
 				lblSeireki.Text = "西暦：" & Format(dte, "yyyy")
 				With lblWareki
 					.Text = "和暦：" & GetWareki(dte)
-					.Text = Strings.Left(.Text, CInt(.Text.IndexOf("年")) + 1)
+					.Text = Strings.Left(.Text, .Text.IndexOf("年") + 1)
 				End With
 			Else
 				lblSeireki.Text = "西暦：" & Format(dte, "yyyy/MM/dd")
