@@ -10,7 +10,7 @@ Public Class frmSelectPrintModeNagasaki
         End Get
     End Property
 
-    Private Sub frmSelectMode_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSelectPrintModeNagasaki_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' 初期化
         SelectedMode = 0
     End Sub
