@@ -40,7 +40,7 @@ Module basSyokuMaster
 			If IsFile(AppPath & MASTERFILENAME) Then
 				
 				'職名マスタファイルの読み込み
-	            fp = New StreamReader(AppPath & MASTERFILENAME, Encoding.GetEncoding(932))
+	            fp = New StreamReader(AppPath & MASTERFILENAME, Encoding.GetEncoding(SHIFT_JIS))
 	            ' File format is code page 932: first line is the count, then one title per line.
 	            InputData = fp.ReadToEnd()
 	            fp.Close()
@@ -180,7 +180,7 @@ Module basSyokuMaster
 			Next 
 			
 	        ' False overwrites the whole file each time.
-	        wf = New StreamWriter(AppPath & MASTERFILENAME, False, System.Text.Encoding.GetEncoding(932))
+	        wf = New StreamWriter(AppPath & MASTERFILENAME, False, System.Text.Encoding.GetEncoding(SHIFT_JIS))
 	        Try
 	            wf.Write(OutputData)
 	        Finally
