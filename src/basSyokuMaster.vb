@@ -28,7 +28,7 @@ Module basSyokuMaster
 		Dim InputData As String
 		Dim i As Integer
         Dim fp As StreamReader
-        Dim ECB() As String
+        Dim InputLines() As String
 
 		Try
 			If Not IsFolder(AppPath) Then
@@ -51,13 +51,13 @@ Module basSyokuMaster
 				' Two empty slots are created, but with the count at zero every loop skips them.
 				ReDim SyokuNameMstRec(1)    ' 初期化
 				
-				ECB = Split(InputData, vbNewLine)    ' 1行ごとに分ける
+				InputLines = Split(InputData, vbNewLine)    ' 1行ごとに分ける
 				
 				' 職名マスタの数をまず取得
-				If IsNumeric(Trim(ECB(0))) Then
+				If IsNumeric(Trim(InputLines(0))) Then
 					' A non-numeric first line leaves the count at zero, so the function still
 					' returns True with an empty list.
-					SyokuNameDataNum = CInt(Trim(ECB(0)))
+					SyokuNameDataNum = CInt(Trim(InputLines(0)))
 				End If
 				
 				If SyokuNameDataNum > 0 Then
@@ -65,7 +65,7 @@ Module basSyokuMaster
 					For i = 0 To SyokuNameDataNum - 1
 						' If the file has fewer lines than its count says, this index fails and
 						' the function returns False with the count already set.
-						SyokuNameMstRec(i) = ECB(i + 1)
+						SyokuNameMstRec(i) = InputLines(i + 1)
 					Next 
 				End If
 				
