@@ -75,11 +75,11 @@ Module mdlPrtSubmitDate
 
     Public Function LoadPrtSubmitDate(ByRef cboBox As ComboBox, CustID As Long) As Boolean
         Try
-            ' The value name must match REGKEY_PRTSHINSEIDATE. A stored index above 3 makes the
-            ' assignment throw, and the function then returns False.
+            ' A stored index above 3 makes the assignment throw, and the function then returns
+            ' False.
             cboBox.SelectedIndex = GetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER,
                                                DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS,
-                                               "PrtShinseidate")
+                                               REGKEY_PRTSHINSEIDATE)
             LoadPrtSubmitDate = True
         Catch ex As Exception
             LoadPrtSubmitDate = False
@@ -90,7 +90,7 @@ Module mdlPrtSubmitDate
         Try
             ' The index is stored as a string value. With nothing selected, -1 is written.
             SetKeyValue(EnumRegKeyHandle.HKEY_CURRENT_USER,
-                        DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS, "PrtShinseidate",
+                        DEFAULT_REG_KEYNAME & REGCATEGORY_DESIGN & "\" & REGSECTION_OPTIONS, REGKEY_PRTSHINSEIDATE,
                         CStr(cboBox.SelectedIndex), RegistryValueKind.String)
             SavePrtSubmitDate = True
         Catch ex As Exception
