@@ -48,26 +48,26 @@ Module mdlPrefFunction
             bEnableInsert = True
 
             If Len(srcText) = 0 Then Exit Sub
-            Dim iSPSC As Integer
+            Dim iPrefLen As Integer
             ' A match anywhere in the text selects the 4-character cut, not only a match at the
             ' start.
             If InStr(1, srcText, "神奈川県", CompareMethod.Binary) > 0 Or
                 InStr(1, srcText, "和歌山県", CompareMethod.Binary) > 0 Or
                 InStr(1, srcText, "鹿児島県", CompareMethod.Binary) > 0 Then
-                iSPSC = 4
+                iPrefLen = 4
             Else
-                iSPSC = 3
+                iPrefLen = 3
             End If
-            sPref = Mid(srcText, 1, iSPSC)
+            sPref = Mid(srcText, 1, iPrefLen)
 
             Dim sLast As String
             sLast = Right(sPref, 1)
 
             ' If the cut does not end in a prefecture suffix, the address is treated as having no
-            ' prefecture. iSPSC = 0 then makes the city match expected at position 1.
+            ' prefecture. iPrefLen = 0 then makes the city match expected at position 1.
             If sLast <> "都" And sLast <> "道" And sLast <> "府" And sLast <> "県" Then
                 sPref = ""
-                iSPSC = 0
+                iPrefLen = 0
             End If
 
             '●データベースオープン
@@ -76,9 +76,9 @@ Module mdlPrefFunction
 
             Dim strSql As String
             Dim searchStartPos As Integer
-            If iSPSC > 0 Then
+            If iPrefLen > 0 Then
                 strSql = "SELECT Prefecture,City FROM tZipCode WHERE Prefecture = '" & Replace(sPref, "'", "''") & "' ORDER BY ID"
-                searchStartPos = iSPSC
+                searchStartPos = iPrefLen
             Else
                 strSql = "SELECT Prefecture,City FROM tZipCode ORDER BY ID"
                 searchStartPos = 1
@@ -93,9 +93,9 @@ Module mdlPrefFunction
                     Do Until .EOF
 
                         '最初に見つかったものを処理対象とし、その後のデータは探さない
-                        If InStr(searchStartPos, srcText, CStr(rs.Fields(FIELD_CITY).Value)) = iSPSC + 1 Then
+                        If InStr(searchStartPos, srcText, CStr(rs.Fields(FIELD_CITY).Value)) = iPrefLen + 1 Then
                             sCity = CStr(rs.Fields(FIELD_CITY).Value)
-                            sOther = Mid(srcText, iSPSC + Len(CStr(rs.Fields(FIELD_CITY).Value)) + 1)
+                            sOther = Mid(srcText, iPrefLen + Len(CStr(rs.Fields(FIELD_CITY).Value)) + 1)
                             Exit Do
                         End If
                         .MoveNext()
@@ -108,7 +108,7 @@ Module mdlPrefFunction
 
             If Len(sCity) = 0 Then
                 ' The fallback tries the suffixes in the order 市, 区, 町, 村 and takes the first one
-                ' found, not the one nearest the start. The city keeps its suffix. With iSPSC = 3
+                ' found, not the one nearest the start. The city keeps its suffix. With iPrefLen = 3
                 ' and the suffix at position 6, characters 4–6 become the city.
                 For i = 1 To 4
                     Select Case i
@@ -126,7 +126,7 @@ Module mdlPrefFunction
                     posCity = 0
                     posCity = InStr(searchStartPos, srcText, sCityName)
                     If posCity > 0 Then
-                        sCity = Mid(srcText, iSPSC + 1, posCity - iSPSC)
+                        sCity = Mid(srcText, iPrefLen + 1, posCity - iPrefLen)
                         sOther = Mid(srcText, posCity + 1)
                         Exit For
                     End If
