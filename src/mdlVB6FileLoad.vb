@@ -88,7 +88,7 @@ Module mdlVB6FileLoad
         ' *********************************************************************************************
 
         Dim FLE As Integer
-        Dim TmpDir As String = ""
+        Dim TmpFile As String = ""
         Dim strMSG As String = ""
         Dim retval As Integer = 0
         Try
@@ -103,21 +103,21 @@ Module mdlVB6FileLoad
             End If
 
             'FirstDataからコピー
-            TmpDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-            TmpDir = AddPathBackslash(TmpDir) & IO.Path.GetRandomFileName()
-            If IO.File.Exists(TmpDir) = True Then
-                Kill(TmpDir)
+            TmpFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+            TmpFile = AddPathBackslash(TmpFile) & IO.Path.GetRandomFileName()
+            If IO.File.Exists(TmpFile) = True Then
+                Kill(TmpFile)
             End If
-            FileCopy(F_Name, TmpDir)
+            FileCopy(F_Name, TmpFile)
             ' If the copy's length differs from the source, the copy is made once more. No further
             ' check follows the retry.
-            If FileLen(F_Name) <> FileLen(TmpDir) Then
-                Kill(TmpDir)
-                FileCopy(F_Name, TmpDir)
+            If FileLen(F_Name) <> FileLen(TmpFile) Then
+                Kill(TmpFile)
+                FileCopy(F_Name, TmpFile)
             End If
             'ファイルヘッダー・バージョン取得
             FLE = FreeFile()
-            FileOpen(FLE, TmpDir, OpenMode.Binary, OpenAccess.ReadWrite, OpenShare.Shared, -1)
+            FileOpen(FLE, TmpFile, OpenMode.Binary, OpenAccess.ReadWrite, OpenShare.Shared, -1)
             FileGet(FLE, FileinfRec)
             FileClose(FLE)
             'アプリケーション名 (和暦・西暦を区別する場合は先頭6文字まで有効)
@@ -180,8 +180,8 @@ Module mdlVB6FileLoad
         End If
         ' The temporary copy is removed on every path, including rejection and exceptions, because
         ' this runs after the Try.
-        If IO.File.Exists(TmpDir) = True Then
-            Kill(TmpDir)
+        If IO.File.Exists(TmpFile) = True Then
+            Kill(TmpFile)
         End If
         Return retval
     End Function
@@ -200,7 +200,7 @@ Module mdlVB6FileLoad
         '   備考     : 
         ' *********************************************************************************************
         Dim FLE As Integer
-        Dim TmpDir As String = ""
+        Dim TmpFile As String = ""
         Dim strMSG As String = ""
         Dim retval As Integer = 0
         Try
@@ -214,19 +214,19 @@ Module mdlVB6FileLoad
                 Exit Try
             End If
             'FirstDataからコピー
-            TmpDir = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
-            TmpDir = AddPathBackslash(TmpDir) & IO.Path.GetRandomFileName()
-            If IO.File.Exists(TmpDir) = True Then
-                Kill(TmpDir)
+            TmpFile = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+            TmpFile = AddPathBackslash(TmpFile) & IO.Path.GetRandomFileName()
+            If IO.File.Exists(TmpFile) = True Then
+                Kill(TmpFile)
             End If
-            FileCopy(F_Name, TmpDir)
-            If FileLen(F_Name) <> FileLen(TmpDir) Then
-                Kill(TmpDir)
-                FileCopy(F_Name, TmpDir)
+            FileCopy(F_Name, TmpFile)
+            If FileLen(F_Name) <> FileLen(TmpFile) Then
+                Kill(TmpFile)
+                FileCopy(F_Name, TmpFile)
             End If
             'ファイルヘッダー・バージョン取得
             FLE = FreeFile()
-            FileOpen(FLE, TmpDir, OpenMode.Binary, OpenAccess.ReadWrite, OpenShare.Shared, -1)
+            FileOpen(FLE, TmpFile, OpenMode.Binary, OpenAccess.ReadWrite, OpenShare.Shared, -1)
             FileGet(FLE, FileinfRec)
             FileClose(FLE)
             'アプリケーション名 (和暦・西暦を区別する場合は先頭6文字まで有効)
@@ -266,8 +266,8 @@ Module mdlVB6FileLoad
                 MsgBox(strMSG, MsgBoxStyle.Exclamation, "エラー")
             End If
         End If
-        If IO.File.Exists(TmpDir) = True Then
-            Kill(TmpDir)
+        If IO.File.Exists(TmpFile) = True Then
+            Kill(TmpFile)
         End If
         Return retval
     End Function
