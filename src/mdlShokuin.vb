@@ -399,8 +399,8 @@ exit_function:
         Dim Counter As Integer
         Dim Counter_Page As Integer
         Dim Counter_Row As Integer
-        Dim iMax As Integer
-        Dim iMin As Integer
+        Dim iLastPage As Integer
+        Dim iFreeRow As Integer
 
         Dim ReMakeGMeiboRec2 As GIJYUTUMEIBO_RECORD_G8
 
@@ -418,14 +418,14 @@ exit_function:
             End If
             '------------------------------------------------
 
-            iMax = 0
-            iMin = 0
+            iLastPage = 0
+            iFreeRow = 0
             ' ReDim Preserve can only grow the last dimension, which is why rows come first and
             ' pages last. One page of 30 initialized rows always exists, even when no entry is
             ' kept.
-            ReDim ReMakeGMeiboRec2.Row(29, iMax)
+            ReDim ReMakeGMeiboRec2.Row(29, iLastPage)
 
-            For Counter_Page = 0 To iMax
+            For Counter_Page = 0 To iLastPage
 
                 For Counter_Row = 0 To 29
                     ReMakeGMeiboRec2.Row(Counter_Row, Counter_Page).Initialize()
@@ -442,22 +442,22 @@ exit_function:
                     ' dropped, and so are rows with nothing in any of the four name parts.
                     If DataSpliterRead(GMeiboRec_RowData(Year_flg).Row(Counter_Row, Counter_Page).Other(6), 7, "#") <> "1" And ReMakeGMeiboRecSubInputCheck(GMeiboRec_RowData(Year_flg).Row(Counter_Row, Counter_Page)) Then
 
-                        ' iMin is the next free row on page iMax; when it reaches 30 a new page is
-                        ' added and initialized. For example, 65 kept entries fill pages 0 and 1
-                        ' and rows 0 to 4 of page 2, and the rest of page 2 stays initialized and
-                        ' empty.
-                        If iMin = 30 Then
+                        ' iFreeRow is the next free row on page iLastPage; when it reaches 30 a new
+                        ' page is added and initialized. For example, 65 kept entries fill pages 0
+                        ' and 1 and rows 0 to 4 of page 2, and the rest of page 2 stays initialized
+                        ' and empty.
+                        If iFreeRow = 30 Then
 
-                            iMax = iMax + 1
-                            iMin = 0
-                            ReDim Preserve ReMakeGMeiboRec2.Row(29, iMax)
+                            iLastPage = iLastPage + 1
+                            iFreeRow = 0
+                            ReDim Preserve ReMakeGMeiboRec2.Row(29, iLastPage)
 
                             For Counter = 0 To 29
-                                ReMakeGMeiboRec2.Row(Counter, iMax).Initialize()
+                                ReMakeGMeiboRec2.Row(Counter, iLastPage).Initialize()
                             Next
                         End If
-                        ReMakeGMeiboRec2.Row(iMin, iMax) = GMeiboRec_RowData(Year_flg).Row(Counter_Row, Counter_Page)
-                        iMin = iMin + 1
+                        ReMakeGMeiboRec2.Row(iFreeRow, iLastPage) = GMeiboRec_RowData(Year_flg).Row(Counter_Row, Counter_Page)
+                        iFreeRow = iFreeRow + 1
                     End If
                 Next Counter_Row
             Next Counter_Page
