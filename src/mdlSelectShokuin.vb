@@ -20,7 +20,7 @@ Module mdlSelectShokuin
 		' off.
 		Dim bSetAllCheck As Boolean = True
 		Dim frm As frmSelectShokuin
-		Dim temp As System.Windows.Forms.DialogResult
+		Dim dlgResult As System.Windows.Forms.DialogResult
 		
 		Try
 			'職員選択画面を起動する
@@ -217,8 +217,8 @@ Module mdlSelectShokuin
 				'モーダル表示で起動
 				.ShowDialog()
 				' On anything but OK, GetRec is left as the caller passed it.
-				temp = .DialogResult
-				If temp = System.Windows.Forms.DialogResult.OK Then
+				dlgResult = .DialogResult
+				If dlgResult = System.Windows.Forms.DialogResult.OK Then
 					'tempShokuinRecに設定したデータを返す
 					Call GetSelectedShokuinData(GetRec)
 				End If
@@ -231,7 +231,7 @@ Module mdlSelectShokuin
 			
 			' Combinations with no case above have already returned Cancel without showing the
 			' dialog.
-			SelectShokuin = temp
+			SelectShokuin = dlgResult
 			
 		Catch exp As Exception
 			SelectShokuin = System.Windows.Forms.DialogResult.Cancel
