@@ -238,7 +238,7 @@ Public Class frmSelectShokuin
         End Try
     End Function
 
-    Private Sub chkLstSenninGijutsusha_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLstShokuin.SelectedIndexChanged
+    Private Sub chkLstShokuin_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkLstShokuin.SelectedIndexChanged
         Try
             With chkLstShokuin
                 ' Up is disabled with no selection or on the first entry, and Down with no
