@@ -762,7 +762,7 @@ Public Class frmInputDate
 
 		Dim strTemp As String
 		Dim strClnd As String
-		Dim strDate As Date
+		Dim dteInput As Date
 		Dim nYear As Integer, nMonth As Integer, nDay As Integer
 		Dim info As Globalization.CultureInfo
 		mbInputError = False
@@ -811,13 +811,13 @@ Public Class frmInputDate
 			' The era name and plain numbers form a text such as 令和5年4月1日 for CDate2. With
 			' ShowType 2 the era stays 令和 and mstrClnd is not updated.
 			strTemp = (strClnd & nYear.ToString & "年" & nMonth.ToString & "月" & nDay.ToString & "日")
-			strDate = CDate2(strTemp)
+			dteInput = CDate2(strTemp)
 			' The year-month form hides the day: one the month lacks gives the 1st.
-			If strDate = Date.MinValue And chkYearMonthStyle.Checked = True Then strDate = CDate2(strClnd & nYear.ToString & "年" & nMonth.ToString & "月1日")
+			If dteInput = Date.MinValue And chkYearMonthStyle.Checked = True Then dteInput = CDate2(strClnd & nYear.ToString & "年" & nMonth.ToString & "月1日")
 			' CDate2 gives no date (Date.MinValue) for a day the month lacks.
-			If strDate = Date.MinValue Then mbInputError = True
+			If dteInput = Date.MinValue Then mbInputError = True
 
-			GetInputDate = strDate
+			GetInputDate = dteInput
 
 		Catch ex As Exception
 			mbInputError = True
