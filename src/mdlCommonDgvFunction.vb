@@ -16,12 +16,12 @@ Module mdlCommonDgvFunction
             StartRow = Integer.MaxValue
             EndRow = -1
 
-            For Each oRow As DataGridViewCell In dgv.SelectedCells
-                If StartRow > oRow.RowIndex Then
-                    StartRow = oRow.RowIndex
+            For Each oCell As DataGridViewCell In dgv.SelectedCells
+                If StartRow > oCell.RowIndex Then
+                    StartRow = oCell.RowIndex
                 End If
-                If EndRow < oRow.RowIndex Then
-                    EndRow = oRow.RowIndex
+                If EndRow < oCell.RowIndex Then
+                    EndRow = oCell.RowIndex
                 End If
             Next
 
@@ -50,12 +50,12 @@ Module mdlCommonDgvFunction
             StartCol = 9999
             ' Same sentinels as CountSelectedRows; an exception also returns 0.
             EndCol = -1
-            For Each oCol As DataGridViewCell In dgv.SelectedCells
-                If StartCol > oCol.ColumnIndex Then
-                    StartCol = oCol.ColumnIndex
+            For Each oCell As DataGridViewCell In dgv.SelectedCells
+                If StartCol > oCell.ColumnIndex Then
+                    StartCol = oCell.ColumnIndex
                 End If
-                If EndCol < oCol.ColumnIndex Then
-                    EndCol = oCol.ColumnIndex
+                If EndCol < oCell.ColumnIndex Then
+                    EndCol = oCell.ColumnIndex
                 End If
             Next
             If EndCol - StartCol < 0 Then
