@@ -111,20 +111,20 @@ Public Module MainSystem
         FileOpen(f, sFile, OpenMode.Binary, OpenAccess.Write)
         FilePut(f, fi)
         For Each k As String In {"KihonWisRec2004", "KessanDate", "KihonWisRec2004AddTouki", "PermitDate", "KihonWisRec2004Add", "KihonOtherRec"}
-            FilePut(f, CType(recs(k), ValueType))
+            FilePut(f, recs(k))
         Next
         For Each k As String In {"MstEigyoRec", "ShokuinRec"}
             FilePut(f, lists(k).Count)
             For Each rec As ValueType In lists(k)
-                FilePut(f, CType(rec, ValueType))
+                FilePut(f, rec)
             Next
         Next
-        FilePut(f, CType(recs("Bun"), ValueType))
-        FilePut(f, CType(recs("ss"), ValueType))
+        FilePut(f, recs("Bun"))
+        FilePut(f, recs("ss"))
         FilePut(f, CShort(pages))
         FilePut(f, meibo, , False)
-        FilePut(f, CType(recs("Kyo_Rec"), ValueType))
-        FilePut(f, CType(recs("Gengo_Ks"), ValueType))
+        FilePut(f, recs("Kyo_Rec"))
+        FilePut(f, recs("Gengo_Ks"))
         FilePut(f, flags, , False)
         FileClose(f)
     End Sub
