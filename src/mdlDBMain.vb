@@ -60,11 +60,9 @@ Module mdlDBMain
         Get
             On Error Resume Next
             Dim sPath As String
-            Dim sConnStr As String
             sPath = DBPrefCustomPath()
             If GetFileExist(sPath) Then
-                sConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
-                DBPrefCustomConnStr = sConnStr
+                DBPrefCustomConnStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sPath
             Else
                 'ファイルが見つかりませんでした。
                 Error_Trap()
