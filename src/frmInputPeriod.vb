@@ -138,16 +138,17 @@ Public Class frmInputPeriod
                  txtToDate.Click
 
         Dim gensen As Windows.Forms.TextBox
-        Static bd As String
+        Static sLastBoxName As String
 
         Try
             gensen = CType(sender, Windows.Forms.TextBox)
 
             With gensen
-                ' The static bd holds the name of the last box clicked. Only the first click into
-                ' a box selects all its text, so later clicks in the same box can place the caret.
-                If .Name <> bd Then
-                    bd = .Name
+                ' The static sLastBoxName holds the name of the last box clicked. Only the first
+                ' click into a box selects all its text, so later clicks in the same box can place
+                ' the caret.
+                If .Name <> sLastBoxName Then
+                    sLastBoxName = .Name
                     .SelectAll()
                 End If
             End With
