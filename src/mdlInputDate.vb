@@ -1049,7 +1049,7 @@ Module mdlInputDate
                 Select Case lY
                     Case Is > 2019
                         If bShort Then
-                            str1 = "R"
+                            str1 = GENGO_S05
                         Else
                             str1 = GENGO_05
                         End If
@@ -1057,13 +1057,13 @@ Module mdlInputDate
                     Case 2019
                         If lM < 5 Then
                             If bShort Then
-                                str1 = "H"
+                                str1 = GENGO_S04
                             Else
                                 str1 = GENGO_04
                             End If
                         Else
                             If bShort Then
-                                str1 = "R"
+                                str1 = GENGO_S05
                             Else
                                 str1 = GENGO_05
                             End If
@@ -1071,7 +1071,7 @@ Module mdlInputDate
 
                     Case Is > 1989
                         If bShort Then
-                            str1 = "H"
+                            str1 = GENGO_S04
                         Else
                             str1 = GENGO_04
                         End If
@@ -1079,13 +1079,13 @@ Module mdlInputDate
                     Case 1989
                         If lM = 1 And lD < 8 Then
                             If bShort Then
-                                str1 = "S"
+                                str1 = GENGO_S03
                             Else
                                 str1 = GENGO_03
                             End If
                         Else
                             If bShort Then
-                                str1 = "H"
+                                str1 = GENGO_S04
                             Else
                                 str1 = GENGO_04
                             End If
@@ -1093,7 +1093,7 @@ Module mdlInputDate
 
                     Case Is > 1926
                         If bShort Then
-                            str1 = "S"
+                            str1 = GENGO_S03
                         Else
                             str1 = GENGO_03
                         End If
@@ -1101,13 +1101,13 @@ Module mdlInputDate
                     Case 1926
                         If (lM = 12 And lD < 25) Or (lM < 12) Then
                             If bShort Then
-                                str1 = "T"
+                                str1 = GENGO_S02
                             Else
                                 str1 = GENGO_02
                             End If
                         Else
                             If bShort Then
-                                str1 = "S"
+                                str1 = GENGO_S03
                             Else
                                 str1 = GENGO_03
                             End If
@@ -1115,7 +1115,7 @@ Module mdlInputDate
 
                     Case Is > 1912
                         If bShort Then
-                            str1 = "T"
+                            str1 = GENGO_S02
                         Else
                             str1 = GENGO_02
                         End If
@@ -1123,13 +1123,13 @@ Module mdlInputDate
                     Case 1912
                         If (lM = 7 And lD < 30) Or (lM < 7) Then
                             If bShort Then
-                                str1 = "M"
+                                str1 = GENGO_S01
                             Else
                                 str1 = GENGO_01
                             End If
                         Else
                             If bShort Then
-                                str1 = "T"
+                                str1 = GENGO_S02
                             Else
                                 str1 = GENGO_02
                             End If
@@ -1137,7 +1137,7 @@ Module mdlInputDate
 
                     Case Else
                         If bShort Then
-                            str1 = "M"
+                            str1 = GENGO_S01
                         Else
                             str1 = GENGO_01
                         End If
