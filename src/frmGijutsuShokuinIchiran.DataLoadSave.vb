@@ -497,18 +497,18 @@ Partial Public Class frmGijutsuShokuinIchiran
 
 
     '列コード（GijutsuShokuinIchiranColCode と同じ値。列名は CStr(列コード)）
-    Private Const CustCode As Integer = GijutsuShokuinIchiranColCode.ColPage                 '頁
-    Private Const BranchCode As Integer = GijutsuShokuinIchiranColCode.ColNo                 '通番
-    Private Const WhereJoined As Integer = GijutsuShokuinIchiranColCode.ColBirthday          '生年月日
-    Private Const WhenJoinedYM As Integer = GijutsuShokuinIchiranColCode.ColSotsugyoDate     '卒業年月
-    Private Const IsFullTime As Integer = GijutsuShokuinIchiranColCode.ColSenmonComp         '専門課程修了（チェック）
-    Private Const IsPartTime As Integer = GijutsuShokuinIchiranColCode.ColSenmonTitle        '専門士等の称号（チェック）
-    Private Const MainTyotatsu As Integer = GijutsuShokuinIchiranColCode.ColGyoshuCode0      '業種コード
-    Private Const SubTyotatsu As Integer = GijutsuShokuinIchiranColCode.ColShikakuCode0      '有資格区分コード
-    Private Const WhenJoined As Integer = GijutsuShokuinIchiranColCode.ColKeikenNensu0       '経験年数
-    Private Const MainTyotatsuShikaku As Integer = GijutsuShokuinIchiranColCode.ColGyoshuCode1   '業種コード２
-    Private Const SubTyotatsuShikaku As Integer = GijutsuShokuinIchiranColCode.ColShikakuCode1   '有資格区分コード２
-    Private Const WhenAverage As Integer = GijutsuShokuinIchiranColCode.ColKeikenNensu1      '経験年数２
+    Private Const colDgvPage As Integer = GijutsuShokuinIchiranColCode.ColPage                 '頁
+    Private Const colDgvNo As Integer = GijutsuShokuinIchiranColCode.ColNo                 '通番
+    Private Const colDgvBirthday As Integer = GijutsuShokuinIchiranColCode.ColBirthday          '生年月日
+    Private Const colDgvSotsugyoDate As Integer = GijutsuShokuinIchiranColCode.ColSotsugyoDate     '卒業年月
+    Private Const colDgvSenmonComp As Integer = GijutsuShokuinIchiranColCode.ColSenmonComp         '専門課程修了（チェック）
+    Private Const colDgvSenmonTitle As Integer = GijutsuShokuinIchiranColCode.ColSenmonTitle        '専門士等の称号（チェック）
+    Private Const colDgvGyoshuCode0 As Integer = GijutsuShokuinIchiranColCode.ColGyoshuCode0      '業種コード
+    Private Const colDgvShikakuCode0 As Integer = GijutsuShokuinIchiranColCode.ColShikakuCode0      '有資格区分コード
+    Private Const colDgvKeikenNensu0 As Integer = GijutsuShokuinIchiranColCode.ColKeikenNensu0       '経験年数
+    Private Const colDgvGyoshuCode1 As Integer = GijutsuShokuinIchiranColCode.ColGyoshuCode1   '業種コード２
+    Private Const colDgvShikakuCode1 As Integer = GijutsuShokuinIchiranColCode.ColShikakuCode1   '有資格区分コード２
+    Private Const colDgvKeikenNensu1 As Integer = GijutsuShokuinIchiranColCode.ColKeikenNensu1      '経験年数２
 
     '最後にクリックしたテキストボックス名
     Private a As String
@@ -572,8 +572,8 @@ Partial Public Class frmGijutsuShokuinIchiran
                     iRow = -1
                     For k = 0 To .Rows.Count - 2
                         If Replace(Replace(CStr(.Item(CStr(GijutsuShokuinIchiranColCode.ColName), k).Value), "　", ""), " ", "") = sName _
-                            AndAlso IsDate2(.Item(CStr(WhereJoined), k).Value) _
-                            AndAlso DateDiff(DateInterval.Day, CDate2(.Item(CStr(WhereJoined), k).Value), ReturnRec(i).dBirthday) = 0 Then
+                            AndAlso IsDate2(.Item(CStr(colDgvBirthday), k).Value) _
+                            AndAlso DateDiff(DateInterval.Day, CDate2(.Item(CStr(colDgvBirthday), k).Value), ReturnRec(i).dBirthday) = 0 Then
                             iRow = k
                             Exit For
                         End If
@@ -585,12 +585,12 @@ Partial Public Class frmGijutsuShokuinIchiran
 
                     '頁・通番は技術職員名簿での位置
                     If CheckSomeNameGmeibo(ReturnRec(i).sName, ReturnRec(i).dBirthday, iGmRow, iGmPage) Then
-                        .Item(CStr(CustCode), iRow).Value = iGmPage + 1
-                        .Item(CStr(BranchCode), iRow).Value = iGmRow + 1
+                        .Item(CStr(colDgvPage), iRow).Value = iGmPage + 1
+                        .Item(CStr(colDgvNo), iRow).Value = iGmRow + 1
                     End If
                     .Item(CStr(GijutsuShokuinIchiranColCode.ColName), iRow).Value = ReturnRec(i).sName
                     If ReturnRec(i).dBirthday <> Date.MinValue Then
-                        .Item(CStr(WhereJoined), iRow).Value = ConvertToDateFromNumShort(ReturnRec(i).dBirthday)
+                        .Item(CStr(colDgvBirthday), iRow).Value = ConvertToDateFromNumShort(ReturnRec(i).dBirthday)
                     End If
                     .Item(CStr(GijutsuShokuinIchiranColCode.ColSchool_Gakka), iRow).Value = Trim(ReturnRec(i).sSchool & " " & ReturnRec(i).sSenkou)
 
@@ -601,11 +601,11 @@ Partial Public Class frmGijutsuShokuinIchiran
                         Select Case ReturnRec(i).SelSikaku(k)
                             Case "001", "002", "099"
                                 If iSlot = 0 Then
-                                    .Item(CStr(MainTyotatsu), iRow).Value = FormatCode(ReturnRec(i).SelGyosyu(k), "00")
-                                    .Item(CStr(SubTyotatsu), iRow).Value = ReturnRec(i).SelSikaku(k)
+                                    .Item(CStr(colDgvGyoshuCode0), iRow).Value = FormatCode(ReturnRec(i).SelGyosyu(k), "00")
+                                    .Item(CStr(colDgvShikakuCode0), iRow).Value = ReturnRec(i).SelSikaku(k)
                                 Else
-                                    .Item(CStr(MainTyotatsuShikaku), iRow).Value = FormatCode(ReturnRec(i).SelGyosyu(k), "00")
-                                    .Item(CStr(SubTyotatsuShikaku), iRow).Value = ReturnRec(i).SelSikaku(k)
+                                    .Item(CStr(colDgvGyoshuCode1), iRow).Value = FormatCode(ReturnRec(i).SelGyosyu(k), "00")
+                                    .Item(CStr(colDgvShikakuCode1), iRow).Value = ReturnRec(i).SelSikaku(k)
                                 End If
                                 iSlot = iSlot + 1
                         End Select
@@ -734,13 +734,13 @@ Partial Public Class frmGijutsuShokuinIchiran
                             strValue = ""
                         End If
                         Select Case .Columns(j).Name
-                            Case CustCode
+                            Case colDgvPage
                                 SaveNumber(rs, tFld_Page, strValue)
-                            Case BranchCode
+                            Case colDgvNo
                                 SaveNumber(rs, tFld_No, strValue)
                             Case GijutsuShokuinIchiranColCode.ColName
                                 UpdateData(rs, tFld_Name, strValue)
-                            Case WhereJoined
+                            Case colDgvBirthday
                                 If IsDate2(strValue) Then
                                     rs.Update(tFld_Birthday, CDate2(strValue))
                                 Else
@@ -748,28 +748,28 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 End If
                             Case GijutsuShokuinIchiranColCode.ColSchool_Gakka
                                 UpdateData(rs, tFld_School_Gakka, strValue)
-                            Case WhenJoinedYM
+                            Case colDgvSotsugyoDate
                                 UpdateData(rs, tFld_SotsugyoDate, strValue)
-                            Case IsFullTime, IsPartTime
+                            Case colDgvSenmonComp, colDgvSenmonTitle
                                 'チェックあり（"1"）だけを 1、それ以外は 2
                                 Dim sFld As String = tFld_SenmonComp
-                                If .Columns(j).Name = CStr(IsPartTime) Then sFld = tFld_SenmonTitle
+                                If .Columns(j).Name = CStr(colDgvSenmonTitle) Then sFld = tFld_SenmonTitle
                                 If strValue = "1" OrElse strValue = CStr(True) Then
                                     rs.Update(sFld, 1)
                                 Else
                                     rs.Update(sFld, 2)
                                 End If
-                            Case MainTyotatsu
+                            Case colDgvGyoshuCode0
                                 UpdateData(rs, tFld_GyoshuCode0, strValue)
-                            Case SubTyotatsu
+                            Case colDgvShikakuCode0
                                 UpdateData(rs, tFld_ShikakuCode0, strValue)
-                            Case WhenJoined
+                            Case colDgvKeikenNensu0
                                 SaveNumber(rs, tFld_KeikenNensu0, strValue)
-                            Case MainTyotatsuShikaku
+                            Case colDgvGyoshuCode1
                                 UpdateData(rs, tFld_GyoshuCode1, strValue)
-                            Case SubTyotatsuShikaku
+                            Case colDgvShikakuCode1
                                 UpdateData(rs, tFld_ShikakuCode1, strValue)
-                            Case WhenAverage
+                            Case colDgvKeikenNensu1
                                 SaveNumber(rs, tFld_KeikenNensu1, strValue)
                             Case GijutsuShokuinIchiranColCode.ColBiko
                                 UpdateData(rs, tFld_Biko, strValue)

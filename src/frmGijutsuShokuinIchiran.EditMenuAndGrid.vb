@@ -120,7 +120,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 ' Only a value of 1 is written as "○". A 2, other numbers and
                                 ' non-numeric text give an empty cell, which paste turns back into
                                 ' "2".
-                                Case IsFullTime, IsPartTime
+                                Case colDgvSenmonComp, colDgvSenmonTitle
                                     If IsNumeric(tmpstr) Then
                                         If CType(tmpstr, Integer) = 1 Then
                                             rtnstr &= "○" & vbTab
@@ -250,7 +250,7 @@ Partial Public Class frmGijutsuShokuinIchiran
 
                         Select Case .Columns(selCol1 + pasteColCnt).Name
 
-                            Case CustCode, BranchCode, WhenJoined, WhenAverage
+                            Case colDgvPage, colDgvNo, colDgvKeikenNensu0, colDgvKeikenNensu1
                                 'セルに改行コードが入っていた場合、削除
                                 inStr = Trim(inStr)
                                 inStr = Replace(inStr, vbCrLf, "")
@@ -266,15 +266,15 @@ Partial Public Class frmGijutsuShokuinIchiran
                                 Else
                                     dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""
                                 End If
-                            Case WhereJoined
+                            Case colDgvBirthday
 
                                 dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ChangeJpDateShort(inStr)
 
-                            Case WhenJoinedYM
+                            Case colDgvSotsugyoDate
 
                                 dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ChangeJpDateYearMonthShort(inStr)
 
-                            Case IsFullTime, IsPartTime
+                            Case colDgvSenmonComp, colDgvSenmonTitle
 
                                 ' Any non-empty text, such as the "○" written by copy, stores "1".
                                 ' An empty cell stores "2".
@@ -284,7 +284,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                                     dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = "2"
                                 End If
 
-                            Case MainTyotatsu, MainTyotatsuShikaku
+                            Case colDgvGyoshuCode0, colDgvGyoshuCode1
 
                                 'セルに改行コードが入っていた場合、削除
                                 inStr = Trim(inStr)
@@ -306,14 +306,14 @@ Partial Public Class frmGijutsuShokuinIchiran
                                     ' match only the cell just written is cleared, after the
                                     ' warning, and the row number shown is 1-based. A blank cell
                                     ' is never checked.
-                                    If CType(dgvGijutsuShokuinData(CStr(MainTyotatsu), selRow1 + pasteRowCnt).Value, String) = CType(dgvGijutsuShokuinData(CStr(MainTyotatsuShikaku), selRow1 + pasteRowCnt).Value, String) Then
+                                    If CType(dgvGijutsuShokuinData(CStr(colDgvGyoshuCode0), selRow1 + pasteRowCnt).Value, String) = CType(dgvGijutsuShokuinData(CStr(colDgvGyoshuCode1), selRow1 + pasteRowCnt).Value, String) Then
                                         MessageBox.Show(CType(selRow1 + pasteRowCnt + 1, String) & "行目に同じ業種コードが貼り付けられました。　同じ業種コードは重複して設定できません。　", _
                                                         "業種コード重複", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                                         dgvGijutsuShokuinData(selCol1 + pasteColCnt, selRow1 + pasteRowCnt).Value = ""
                                     End If
                                 End If
 
-                            Case SubTyotatsu, SubTyotatsuShikaku
+                            Case colDgvShikakuCode0, colDgvShikakuCode1
 
                                 'セルに改行コードが入っていた場合、削除
                                 inStr = Trim(inStr)
@@ -365,13 +365,13 @@ Partial Public Class frmGijutsuShokuinIchiran
             Cursor.Current = Cursors.WaitCursor
             For Each dgvCel As DataGridViewCell In dgvGijutsuShokuinData.SelectedCells
                 Select Case dgvGijutsuShokuinData.Columns(dgvCel.ColumnIndex).Name
-                    Case IsFullTime, IsPartTime
+                    Case colDgvSenmonComp, colDgvSenmonTitle
                         dgvCel.Value = False
 
-                    Case MainTyotatsu, MainTyotatsuShikaku
+                    Case colDgvGyoshuCode0, colDgvGyoshuCode1
                         dgvCel.Value = ""
 
-                    Case SubTyotatsu, SubTyotatsuShikaku
+                    Case colDgvShikakuCode0, colDgvShikakuCode1
                         dgvCel.Value = ""
                     Case Else
                         dgvCel.Value = String.Empty
@@ -698,13 +698,13 @@ Partial Public Class frmGijutsuShokuinIchiran
                 For i = 0 To MaxColNum - 1
                     Dim col As DataGridViewColumn
                     Select Case ColCode(i)
-                        Case IsFullTime, IsPartTime
+                        Case colDgvSenmonComp, colDgvSenmonTitle
                             'チェックあり "1"、なし "2"
                             Dim chk As New DataGridViewCheckBoxColumn
                             chk.TrueValue = "1"
                             chk.FalseValue = "2"
                             col = chk
-                        Case MainTyotatsu, MainTyotatsuShikaku
+                        Case colDgvGyoshuCode0, colDgvGyoshuCode1
                             '業種コード 01～29、99
                             Dim cmb As New DataGridViewComboBoxColumn
                             cmb.MaxDropDownItems = 16
@@ -718,9 +718,9 @@ Partial Public Class frmGijutsuShokuinIchiran
                         Case Else
                             Dim txt As New DataGridViewTextBoxColumn
                             Select Case ColCode(i)
-                                Case CustCode, BranchCode, WhenJoined, WhenAverage
+                                Case colDgvPage, colDgvNo, colDgvKeikenNensu0, colDgvKeikenNensu1
                                     txt.MaxInputLength = 2
-                                Case SubTyotatsu, SubTyotatsuShikaku
+                                Case colDgvShikakuCode0, colDgvShikakuCode1
                                     txt.MaxInputLength = 3
                             End Select
                             txt.DefaultCellStyle.WrapMode = DataGridViewTriState.True
@@ -830,12 +830,12 @@ Partial Public Class frmGijutsuShokuinIchiran
             If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
             With dgvGijutsuShokuinData(e.ColumnIndex, e.RowIndex)
                 Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
-                    Case WhereJoined
+                    Case colDgvBirthday
                         '生年月日
                         .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
                         dgvGijutsuShokuinData.RefreshEdit()
                         dgvGijutsuShokuinData.EndEdit()
-                    Case WhenJoinedYM
+                    Case colDgvSotsugyoDate
                         '卒業年月
                         .Value = ChangeJpDateYearMonthShort(SelectDate(CStr(.Value), 0, 2, 0, False))
                         dgvGijutsuShokuinData.RefreshEdit()
@@ -853,9 +853,9 @@ Partial Public Class frmGijutsuShokuinIchiran
             If Len(s) <= 0 Then Exit Sub
             '日付に変換できない入力は元に戻す
             Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
-                Case WhereJoined
+                Case colDgvBirthday
                     If Len(ChangeJpDateShort(s)) <= 0 Then dgvGijutsuShokuinData.CancelEdit()
-                Case WhenJoinedYM
+                Case colDgvSotsugyoDate
                     If Len(ChangeJpDateYearMonthShort(s)) <= 0 Then dgvGijutsuShokuinData.CancelEdit()
             End Select
         Catch ex As Exception
@@ -871,29 +871,29 @@ Partial Public Class frmGijutsuShokuinIchiran
                 sValue = Trim(CStr(.Value))
                 If Len(sValue) <= 0 Then Exit Sub
                 Select Case dgvGijutsuShokuinData.Columns(e.ColumnIndex).Name
-                    Case WhereJoined
+                    Case colDgvBirthday
                         .Value = ChangeJpDateShort(sValue)
                         If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
-                    Case WhenJoinedYM
+                    Case colDgvSotsugyoDate
                         .Value = ChangeJpDateYearMonthShort(sValue)
                         If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
-                    Case CustCode, BranchCode, WhenJoined, WhenAverage
+                    Case colDgvPage, colDgvNo, colDgvKeikenNensu0, colDgvKeikenNensu1
                         '1～99 の数値
                         If IsNumeric(sValue) AndAlso CInt(sValue) > 0 AndAlso CInt(sValue) < 100 Then
                             .Value = CInt(sValue)
                         Else
                             .Value = ""
                         End If
-                    Case SubTyotatsu, SubTyotatsuShikaku
+                    Case colDgvShikakuCode0, colDgvShikakuCode1
                         '有資格区分コード 001、002、099
                         If IsNumeric(sValue) AndAlso (CInt(sValue) = 1 OrElse CInt(sValue) = 2 OrElse CInt(sValue) = 99) Then
                             .Value = CInt(sValue).ToString("000")
                         Else
                             .Value = ""
                         End If
-                    Case MainTyotatsu, MainTyotatsuShikaku
+                    Case colDgvGyoshuCode0, colDgvGyoshuCode1
                         '同じ業種コードは重複して設定できない
-                        If CStr(dgvGijutsuShokuinData(CStr(MainTyotatsu), e.RowIndex).Value) = CStr(dgvGijutsuShokuinData(CStr(MainTyotatsuShikaku), e.RowIndex).Value) Then
+                        If CStr(dgvGijutsuShokuinData(CStr(colDgvGyoshuCode0), e.RowIndex).Value) = CStr(dgvGijutsuShokuinData(CStr(colDgvGyoshuCode1), e.RowIndex).Value) Then
                             MessageBox.Show(CStr(e.RowIndex + 1) & "行目に同じ業種コードが入力されました。　同じ業種コードは重複して設定できません。　", _
                                             "業種コード重複", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             .Value = sOldGyoshuCode
@@ -948,7 +948,7 @@ Partial Public Class frmGijutsuShokuinIchiran
     Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         '数値の列は数字のみ
         Select Case dgvGijutsuShokuinData.CurrentCell.OwningColumn.Name
-            Case CustCode, BranchCode, WhenJoined, WhenAverage, SubTyotatsu, SubTyotatsuShikaku
+            Case colDgvPage, colDgvNo, colDgvKeikenNensu0, colDgvKeikenNensu1, colDgvShikakuCode0, colDgvShikakuCode1
                 AcceptDigitsOnly(e)
         End Select
     End Sub
