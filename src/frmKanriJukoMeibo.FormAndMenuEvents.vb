@@ -818,14 +818,14 @@ Partial Public Class frmKanriJukoMeibo
                             Select Case .Columns(k).Name
                                 ' Checkbox columns copy as "○" when true and as an empty field
                                 ' otherwise. On paste, any non-empty text turns the box on.
-                                Case CStr(colDgvSanchoku)
+                                Case CStr(colDgvPrint)
                                     '直接コード入力(GrdComboBoxColumn)
                                     If CellValue = CStr(True) Then
                                         RtnStr = RtnStr & "○" & vbTab
                                     Else
                                         RtnStr = RtnStr & vbTab
                                     End If
-                                Case CStr(colDgvShuyo)
+                                Case CStr(colDgvShinkiKeisai)
                                     '直接コード入力(GrdComboBoxColumn)
                                     If CellValue = CStr(True) Then
                                         RtnStr = RtnStr & "○" & vbTab
@@ -993,7 +993,7 @@ Partial Public Class frmKanriJukoMeibo
                         '列ごとの最大サイズに注意する
                         'データの最適化を行う
                         Select Case .Columns(ColSt + k).Name
-                            Case CStr(colDgvSanchoku), CStr(colDgvShuyo)
+                            Case CStr(colDgvPrint), CStr(colDgvShinkiKeisai)
                                 '直接コード入力(GrdComboBoxColumn)
                                 If Len(CopyData) > 0 Then
                                     .Item(ColSt + k, RowSt + j).Value = True
@@ -1016,11 +1016,11 @@ Partial Public Class frmKanriJukoMeibo
                                     .Item(ColSt + k, RowSt + j).Value = ""
                                 End If
 
-                            Case CStr(colDgvBirth), CStr(colDgvShotoyakusyoku), CStr(colDgvJukoDate)
+                            Case CStr(colDgvBirth), CStr(colDgvKanriShikakuLimit), CStr(colDgvJukoDate)
                                 '日付項目(1)
                                 .Item(ColSt + k, RowSt + j).Value = ChangeJpDateShort(CopyData)
 
-                            Case CStr(colDgvGyoutaisCode1), CStr(colDgvGyoutaisCode2)
+                            Case CStr(colDgvGyoshuCode0), CStr(colDgvGyoshuCode1)
                                 '数値(半角数字2文字)
                                 CopyData = Trim(CopyData)
                                 CopyData = Replace(CopyData, vbCrLf, "")
@@ -1040,7 +1040,7 @@ Partial Public Class frmKanriJukoMeibo
                                     ' compares it with the other column of the same row. A match
                                     ' shows the message and clears the cell that was just pasted,
                                     ' so the earlier value stays.
-                                    If CStr(dgvKanriJukoData.Item(CStr(colDgvGyoutaisCode1), RowSt + j).Value) = CStr(dgvKanriJukoData.Item(CStr(colDgvGyoutaisCode2), RowSt + j).Value) Then
+                                    If CStr(dgvKanriJukoData.Item(CStr(colDgvGyoshuCode0), RowSt + j).Value) = CStr(dgvKanriJukoData.Item(CStr(colDgvGyoshuCode1), RowSt + j).Value) Then
                                         MessageBox.Show(CStr(RowSt + j + 1) & "行目に同じ業種コードが貼り付けられました。　" & _
                                                         "同じ業種コードは重複して設定できません。　", _
                                                         "業種コード重複", _
@@ -1051,7 +1051,7 @@ Partial Public Class frmKanriJukoMeibo
                                 End If
 
 
-                            Case CStr(colDgvSyokunenScode1), CStr(colDgvSyokunenScode2)
+                            Case CStr(colDgvShikakuCode0), CStr(colDgvShikakuCode1)
                                 '数値(半角数字3文字)
                                 CopyData = Trim(CopyData)
                                 CopyData = Replace(CopyData, vbCrLf, "")
@@ -1062,7 +1062,7 @@ Partial Public Class frmKanriJukoMeibo
                                     .Item(ColSt + k, RowSt + j).Value = ""
                                 End If
 
-                            Case CStr(colDgvMenkyoKubun1), CStr(colDgvMenkyoKubun2)
+                            Case CStr(colDgvKoshuJuko0), CStr(colDgvKoshuJuko1)
                                 '数値(1BYTE)
                                 CopyData = Trim(CopyData)
                                 CopyData = Replace(CopyData, vbCrLf, "")
@@ -1154,13 +1154,13 @@ Partial Public Class frmKanriJukoMeibo
                 Select Case dgvKanriJukoData.Columns(c.ColumnIndex).Name
                     ' Checkbox columns are cleared to False and all other columns to an empty
                     ' string.
-                    Case CStr(colDgvSanchoku), CStr(colDgvShuyo)
+                    Case CStr(colDgvPrint), CStr(colDgvShinkiKeisai)
                         c.Value = False
 
-                    Case CStr(colDgvGyoutaisCode1), CStr(colDgvGyoutaisCode2)
+                    Case CStr(colDgvGyoshuCode0), CStr(colDgvGyoshuCode1)
                         c.Value = ""
 
-                    Case CStr(colDgvSyokunenScode1), CStr(colDgvSyokunenScode2)
+                    Case CStr(colDgvShikakuCode0), CStr(colDgvShikakuCode1)
                         c.Value = ""
                     Case Else
                         c.Value = String.Empty

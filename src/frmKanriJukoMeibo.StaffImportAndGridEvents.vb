@@ -158,17 +158,17 @@ Partial Public Class frmKanriJukoMeibo
     End Enum
 
     '貼り付け・削除・コピーで使う列コード
-    Private Const colDgvSanchoku As Integer = KanriJukoMeiboColCode.ColPrint                '印刷（チェック）
+    Private Const colDgvPrint As Integer = KanriJukoMeiboColCode.ColPrint                '印刷（チェック）
     Private Const colDgvNumber As Integer = KanriJukoMeiboColCode.ColNo                     '通番
-    Private Const colDgvShuyo As Integer = KanriJukoMeiboColCode.ColShinkiKeisai           '新規掲載者（チェック）
+    Private Const colDgvShinkiKeisai As Integer = KanriJukoMeiboColCode.ColShinkiKeisai           '新規掲載者（チェック）
     Private Const colDgvBirth As Integer = KanriJukoMeiboColCode.ColBirthday               '生年月日
-    Private Const colDgvGyoutaisCode1 As Integer = KanriJukoMeiboColCode.ColGyoshuCode0    '業種コード
-    Private Const colDgvSyokunenScode1 As Integer = KanriJukoMeiboColCode.ColShikakuCode0  '有資格区分コード
-    Private Const colDgvMenkyoKubun1 As Integer = KanriJukoMeiboColCode.ColKoshuJuko0      '講習受講
-    Private Const colDgvGyoutaisCode2 As Integer = KanriJukoMeiboColCode.ColGyoshuCode1    '業種コード２
-    Private Const colDgvSyokunenScode2 As Integer = KanriJukoMeiboColCode.ColShikakuCode1  '有資格区分コード２
-    Private Const colDgvMenkyoKubun2 As Integer = KanriJukoMeiboColCode.ColKoshuJuko1      '講習受講２
-    Private Const colDgvShotoyakusyoku As Integer = KanriJukoMeiboColCode.ColKanriShikakuLimit '監理技術者資格者証有効期限
+    Private Const colDgvGyoshuCode0 As Integer = KanriJukoMeiboColCode.ColGyoshuCode0    '業種コード
+    Private Const colDgvShikakuCode0 As Integer = KanriJukoMeiboColCode.ColShikakuCode0  '有資格区分コード
+    Private Const colDgvKoshuJuko0 As Integer = KanriJukoMeiboColCode.ColKoshuJuko0      '講習受講
+    Private Const colDgvGyoshuCode1 As Integer = KanriJukoMeiboColCode.ColGyoshuCode1    '業種コード２
+    Private Const colDgvShikakuCode1 As Integer = KanriJukoMeiboColCode.ColShikakuCode1  '有資格区分コード２
+    Private Const colDgvKoshuJuko1 As Integer = KanriJukoMeiboColCode.ColKoshuJuko1      '講習受講２
+    Private Const colDgvKanriShikakuLimit As Integer = KanriJukoMeiboColCode.ColKanriShikakuLimit '監理技術者資格者証有効期限
     Private Const colDgvJukoDate As Integer = KanriJukoMeiboColCode.ColShuryoDate          '講習修了年月日
 
     'ユーザー操作（F4キー）によりドロップダウンを開いたときのフラグ
@@ -273,9 +273,9 @@ Partial Public Class frmKanriJukoMeibo
                 For i = 0 To Target.Count - 1
                     .Rows.Add()
                     With .Rows(.Rows.Count - 2)
-                        .Cells(CStr(colDgvSanchoku)).Value = True
+                        .Cells(CStr(colDgvPrint)).Value = True
                         .Cells(CStr(colDgvNumber)).Value = i + 1
-                        .Cells(CStr(colDgvShuyo)).Value = False
+                        .Cells(CStr(colDgvShinkiKeisai)).Value = False
                         .Cells(CStr(KanriJukoMeiboColCode.ColName)).Value = Trim(Trim(Target(i).Namae(0)) & "　" & Trim(Target(i).Namae(1)))
                         If IsDate2(Target(i).Born) Then
                             Born = ConvertToDateFromNumShort(Target(i).Born)
@@ -288,12 +288,12 @@ Partial Public Class frmKanriJukoMeibo
                         For k = 0 To UBound(Target(i).SelGyosyu)
                             If iSlot > 1 Then Exit For
                             If Not IsNumeric(Target(i).SelGyosyu(k)) Then Continue For
-                            .Cells(CStr(IIf(iSlot = 0, colDgvGyoutaisCode1, colDgvGyoutaisCode2))).Value = CInt(Target(i).SelGyosyu(k)).ToString("00")
+                            .Cells(CStr(IIf(iSlot = 0, colDgvGyoshuCode0, colDgvGyoshuCode1))).Value = CInt(Target(i).SelGyosyu(k)).ToString("00")
                             If IsNumeric(Target(i).SelSikaku(k)) Then
-                                .Cells(CStr(IIf(iSlot = 0, colDgvSyokunenScode1, colDgvSyokunenScode2))).Value = CInt(Target(i).SelSikaku(k)).ToString("000")
+                                .Cells(CStr(IIf(iSlot = 0, colDgvShikakuCode0, colDgvShikakuCode1))).Value = CInt(Target(i).SelSikaku(k)).ToString("000")
                             End If
                             If Target(i).Jyukou(k) = "1" OrElse Target(i).Jyukou(k) = "2" Then
-                                .Cells(CStr(IIf(iSlot = 0, colDgvMenkyoKubun1, colDgvMenkyoKubun2))).Value = Target(i).Jyukou(k)
+                                .Cells(CStr(IIf(iSlot = 0, colDgvKoshuJuko0, colDgvKoshuJuko1))).Value = Target(i).Jyukou(k)
                             End If
                             iSlot = iSlot + 1
                         Next
@@ -333,7 +333,7 @@ Partial Public Class frmKanriJukoMeibo
         Try
             If e.ColumnIndex < 0 OrElse e.RowIndex < 0 Then Exit Sub
             Select Case dgvKanriJukoData.Columns(e.ColumnIndex).Name
-                Case CStr(colDgvBirth), CStr(colDgvShotoyakusyoku), CStr(colDgvJukoDate)
+                Case CStr(colDgvBirth), CStr(colDgvKanriShikakuLimit), CStr(colDgvJukoDate)
                     With dgvKanriJukoData(e.ColumnIndex, e.RowIndex)
                         .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
                     End With
@@ -351,7 +351,7 @@ Partial Public Class frmKanriJukoMeibo
             If Len(s) <= 0 Then Exit Sub
             '日付に変換できない入力は元に戻す
             Select Case dgvKanriJukoData.Columns(e.ColumnIndex).Name
-                Case CStr(colDgvBirth), CStr(colDgvShotoyakusyoku), CStr(colDgvJukoDate)
+                Case CStr(colDgvBirth), CStr(colDgvKanriShikakuLimit), CStr(colDgvJukoDate)
                     If Len(ChangeJpDateShort(s)) <= 0 Then dgvKanriJukoData.CancelEdit()
             End Select
         Catch ex As Exception
@@ -367,7 +367,7 @@ Partial Public Class frmKanriJukoMeibo
                 sValue = Trim(CStr(.Value))
                 If Len(sValue) <= 0 Then Exit Sub
                 Select Case dgvKanriJukoData.Columns(e.ColumnIndex).Name
-                    Case CStr(colDgvBirth), CStr(colDgvShotoyakusyoku), CStr(colDgvJukoDate)
+                    Case CStr(colDgvBirth), CStr(colDgvKanriShikakuLimit), CStr(colDgvJukoDate)
                         .Value = ChangeJpDateShort(sValue)
                         If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
                     Case CStr(colDgvNumber)
@@ -377,15 +377,15 @@ Partial Public Class frmKanriJukoMeibo
                         Else
                             .Value = ""
                         End If
-                    Case CStr(colDgvSyokunenScode1), CStr(colDgvSyokunenScode2)
+                    Case CStr(colDgvShikakuCode0), CStr(colDgvShikakuCode1)
                         If IsNumeric(sValue) Then
                             .Value = CInt(sValue).ToString("000")
                         Else
                             .Value = ""
                         End If
-                    Case CStr(colDgvGyoutaisCode1), CStr(colDgvGyoutaisCode2)
+                    Case CStr(colDgvGyoshuCode0), CStr(colDgvGyoshuCode1)
                         '同じ業種コードは重複して設定できない
-                        If CStr(dgvKanriJukoData(CStr(colDgvGyoutaisCode1), e.RowIndex).Value) = CStr(dgvKanriJukoData(CStr(colDgvGyoutaisCode2), e.RowIndex).Value) Then
+                        If CStr(dgvKanriJukoData(CStr(colDgvGyoshuCode0), e.RowIndex).Value) = CStr(dgvKanriJukoData(CStr(colDgvGyoshuCode1), e.RowIndex).Value) Then
                             MessageBox.Show(CStr(e.RowIndex + 1) & "行目に同じ業種コードが入力されました。　同じ業種コードは重複して設定できません。　", _
                                             "業種コード重複", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                             .Value = sOldGyoshuCode
@@ -449,7 +449,7 @@ Partial Public Class frmKanriJukoMeibo
     Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         '数値の列は数字のみ
         Select Case dgvKanriJukoData.CurrentCell.OwningColumn.Name
-            Case CStr(colDgvNumber), CStr(KanriJukoMeiboColCode.ColAge), CStr(colDgvSyokunenScode1), CStr(colDgvSyokunenScode2)
+            Case CStr(colDgvNumber), CStr(KanriJukoMeiboColCode.ColAge), CStr(colDgvShikakuCode0), CStr(colDgvShikakuCode1)
                 AcceptDigitsOnly(e)
         End Select
     End Sub
