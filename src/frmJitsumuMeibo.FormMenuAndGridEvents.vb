@@ -597,7 +597,7 @@ Partial Public Class frmJitsumuMeibo
 
                         ' データ入力チェック
                         Select Case .Columns(iSelectedLeftColumn + j).Name
-                            Case tdgJitsumuNends, tdgZaisekiNensu
+                            Case tdgJitsumuMonth, tdgZaisekiMonth
                                 sCellData = Trim(sCellData)
                                 sCellData = Replace(sCellData, vbCrLf, "")
                                 ' Keeps whole numbers 1 to 999 as Integer and blanks anything
@@ -612,9 +612,9 @@ Partial Public Class frmJitsumuMeibo
                                 Else
                                     dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ""
                                 End If
-                            Case tdgZaisekiKikan
+                            Case tdgBirthday
                                 dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ChangeJpDateShort(sCellData)
-                            Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                            Case tdgZaisekiStart, tdgZaisekiEnd
                                 dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ChangeJpDateYearMonthShort(sCellData)
                                 ' Recomputes the row through CalcZaisekiMonth after either of
                                 ' these two dates changes.
@@ -633,7 +633,7 @@ Partial Public Class frmJitsumuMeibo
                                 Else
                                     dgvJitsumuMeiboData(iSelectedLeftColumn + j, iSelectedTopRow + i).Value = ""
                                 End If
-                            Case tdgShokushu
+                            Case tdgKubun
                                 sCellData = Trim(sCellData)
                                 sCellData = Replace(sCellData, vbCrLf, "")
                                 sCellData = StrConv(sCellData, vbWide)
@@ -690,7 +690,7 @@ Partial Public Class frmJitsumuMeibo
                 Select Case dgvJitsumuMeiboData.Columns(objCell.ColumnIndex).Name
                     Case tdgGyoshu
                         objCell.Value = ""
-                    Case tdgShokushu
+                    Case tdgKubun
                         objCell.Value = ""
                     Case Else
                         objCell.Value = String.Empty
@@ -796,12 +796,12 @@ Partial Public Class frmJitsumuMeibo
             If (e.ColumnIndex < 0 OrElse e.RowIndex < 0) Then Exit Sub
             With dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex)
                 Select Case dgvJitsumuMeiboData.Columns(e.ColumnIndex).Name
-                    Case tdgZaisekiKikan
+                    Case tdgBirthday
                         '生年月日
                         .Value = ChangeJpDateShort(SelectDate(CStr(.Value), 0, 0, 0, False))
                         dgvJitsumuMeiboData.RefreshEdit()
                         dgvJitsumuMeiboData.EndEdit()
-                    Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                    Case tdgZaisekiStart, tdgZaisekiEnd
                         '在籍期間（年月）
                         .Value = ChangeJpDateYearMonthShort(SelectDate(CStr(.Value), 0, 2, 0, False))
                         dgvJitsumuMeiboData.RefreshEdit()
@@ -821,9 +821,9 @@ Partial Public Class frmJitsumuMeibo
             If Len(s) <= 0 Then Exit Sub
             '日付に変換できない入力は元に戻す
             Select Case dgv.Columns(e.ColumnIndex).Name
-                Case tdgZaisekiKikan
+                Case tdgBirthday
                     If Len(ChangeJpDateShort(s)) <= 0 Then dgv.CancelEdit()
-                Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                Case tdgZaisekiStart, tdgZaisekiEnd
                     If Len(ChangeJpDateYearMonthShort(s)) <= 0 Then dgv.CancelEdit()
             End Select
         Catch ex As Exception
@@ -836,13 +836,13 @@ Partial Public Class frmJitsumuMeibo
             With dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex)
                 If Len(CStr(.Value)) <= 0 Then Exit Sub
                 Select Case dgvJitsumuMeiboData.Columns(e.ColumnIndex).Name
-                    Case tdgZaisekiKikan
+                    Case tdgBirthday
                         .Value = ChangeJpDateShort(CStr(.Value))
                         If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
-                    Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                    Case tdgZaisekiStart, tdgZaisekiEnd
                         .Value = ChangeJpDateYearMonthShort(CStr(.Value))
                         If Len(CStr(.Value)) <= 0 Then .Value = sOldDate
-                    Case tdgZaisekiNensu, tdgJitsumuNends
+                    Case tdgZaisekiMonth, tdgJitsumuMonth
                         '1～999 の数値
                         If IsNumeric(.Value) AndAlso CInt(.Value) > 0 AndAlso CInt(.Value) < 1000 Then
                             .Value = CInt(.Value)
@@ -890,10 +890,10 @@ Partial Public Class frmJitsumuMeibo
             If bLoad = True OrElse e.RowIndex < 0 Then Exit Sub
             bEdit = True
             Select Case dgvJitsumuMeiboData.Columns(e.ColumnIndex).Name
-                Case tdgShokuninKikan_N, tdgShokuninKikan_Y
+                Case tdgZaisekiStart, tdgZaisekiEnd
                     '在籍月数の再計算
                     CalcZaisekiMonth(e.RowIndex)
-                Case tdgShokushu
+                Case tdgKubun
                     '区分イは学校名・学科名を取得
                     If CStr(dgvJitsumuMeiboData(e.ColumnIndex, e.RowIndex).Value) = "イ" _
                         AndAlso Len(CStr(dgvJitsumuMeiboData(CStr(tdgSchoolName), e.RowIndex).Value)) <= 0 Then
@@ -928,7 +928,7 @@ Partial Public Class frmJitsumuMeibo
     Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         '月数の列は数字のみ
         Select Case dgvJitsumuMeiboData.CurrentCell.OwningColumn.Name
-            Case tdgZaisekiNensu, tdgJitsumuNends
+            Case tdgZaisekiMonth, tdgJitsumuMonth
                 AcceptDigitsOnly(e)
         End Select
     End Sub

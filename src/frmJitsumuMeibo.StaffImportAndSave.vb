@@ -437,14 +437,14 @@ Partial Public Class frmJitsumuMeibo
     End Function
 
     '列コード（JitumuMeiboColCode と同じ値。列名は CStr(列コード)）
-    Private Const tdgZaisekiKikan As Integer = JitumuMeiboColCode.ColBirthday          '生年月日
+    Private Const tdgBirthday As Integer = JitumuMeiboColCode.ColBirthday          '生年月日
     Private Const tdgGyoshu As Integer = JitumuMeiboColCode.ColGyoshu                  '業種
-    Private Const tdgShokushu As Integer = JitumuMeiboColCode.ColKubun                 '区分（イ・ロ・ハ）
+    Private Const tdgKubun As Integer = JitumuMeiboColCode.ColKubun                 '区分（イ・ロ・ハ）
     Private Const tdgSchoolName As Integer = JitumuMeiboColCode.ColSchool_Shikaku      '学校名及び学科名又は資格・免許の名称
-    Private Const tdgShokuninKikan_N As Integer = JitumuMeiboColCode.ColZaiseki_Start  '在籍期間(自)
-    Private Const tdgShokuninKikan_Y As Integer = JitumuMeiboColCode.ColZaiseki_End    '在籍期間(至)
-    Private Const tdgZaisekiNensu As Integer = JitumuMeiboColCode.ColZaiseki_Month     '在籍期間(月数)
-    Private Const tdgJitsumuNends As Integer = JitumuMeiboColCode.ColJitsumu_Month     '実務経験月数
+    Private Const tdgZaisekiStart As Integer = JitumuMeiboColCode.ColZaiseki_Start  '在籍期間(自)
+    Private Const tdgZaisekiEnd As Integer = JitumuMeiboColCode.ColZaiseki_End    '在籍期間(至)
+    Private Const tdgZaisekiMonth As Integer = JitumuMeiboColCode.ColZaiseki_Month     '在籍期間(月数)
+    Private Const tdgJitsumuMonth As Integer = JitumuMeiboColCode.ColJitsumu_Month     '実務経験月数
 
     'ユーザー操作（F4キー）によりドロップダウンを開いたときのフラグ
     Private bUsedF4 As Boolean
@@ -494,7 +494,7 @@ Partial Public Class frmJitsumuMeibo
         Dim sBirthday As String
 
         Try
-            sBirthday = CStr(dgvJitsumuMeiboData(CStr(tdgZaisekiKikan), iRow).Value)
+            sBirthday = CStr(dgvJitsumuMeiboData(CStr(tdgBirthday), iRow).Value)
             If IsDate2(sBirthday) = False Then Exit Sub
 
             iRet = CheckSameNameShokuinMeibo(CStr(dgvJitsumuMeiboData(CStr(JitumuMeiboColCode.ColName), iRow).Value), CDate2(sBirthday))
@@ -514,18 +514,18 @@ Partial Public Class frmJitsumuMeibo
         Dim lMonth As Long
 
         Try
-            sStart = CStr(dgvJitsumuMeiboData(CStr(tdgShokuninKikan_N), iRow).Value)
-            sEnd = CStr(dgvJitsumuMeiboData(CStr(tdgShokuninKikan_Y), iRow).Value)
+            sStart = CStr(dgvJitsumuMeiboData(CStr(tdgZaisekiStart), iRow).Value)
+            sEnd = CStr(dgvJitsumuMeiboData(CStr(tdgZaisekiEnd), iRow).Value)
 
             If Len(sStart) > 0 AndAlso Len(sEnd) > 0 AndAlso IsDate2(sStart & "/01") AndAlso IsDate2(sEnd & "/01") Then
                 lMonth = DateDiff(DateInterval.Month, CDate2(sStart & "/01"), CDate2(sEnd & "/01")) + 1
                 If lMonth > 0 Then
-                    dgvJitsumuMeiboData(CStr(tdgZaisekiNensu), iRow).Value = CInt(lMonth)
+                    dgvJitsumuMeiboData(CStr(tdgZaisekiMonth), iRow).Value = CInt(lMonth)
                 Else
-                    dgvJitsumuMeiboData(CStr(tdgZaisekiNensu), iRow).Value = ""
+                    dgvJitsumuMeiboData(CStr(tdgZaisekiMonth), iRow).Value = ""
                 End If
             Else
-                dgvJitsumuMeiboData(CStr(tdgZaisekiNensu), iRow).Value = ""
+                dgvJitsumuMeiboData(CStr(tdgZaisekiMonth), iRow).Value = ""
             End If
         Catch ex As Exception
         End Try
