@@ -323,15 +323,15 @@ Partial Public Class frmKanriJukoMeibo
             Dim ColNameNum As Integer
             Dim ColBirthdayNum As Integer
 
-            Dim Xart As Long
+            Dim msgRet As Long
 
             If ShowMsg = True Then
-                Xart = MessageBox.Show("満年齢の計算を行いますか？" & vbCrLf & vbCrLf & _
+                msgRet = MessageBox.Show("満年齢の計算を行いますか？" & vbCrLf & vbCrLf & _
                         "※現在入力されている満年齢は上書きされます。", _
                        "満年齢の再計算", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
                 ' MessageBox.Show returns a DialogResult, and this comparison relies on
                 ' DialogResult.Cancel and MsgBoxResult.Cancel sharing the same value.
-                If Xart = MsgBoxResult.Cancel Then
+                If msgRet = MsgBoxResult.Cancel Then
                     Exit Function
                 End If
             End If
