@@ -336,9 +336,9 @@ Partial Public Class frmKanriJukoMeibo
                 End If
             End If
 
-            ColAgeNum = GetColNum(5)
-            ColNameNum = GetColNum(3)
-            ColBirthdayNum = GetColNum(4)
+            ColAgeNum = GetColNum(CStr(KanriJukoMeiboColCode.ColAge))
+            ColNameNum = GetColNum(CStr(KanriJukoMeiboColCode.ColName))
+            ColBirthdayNum = GetColNum(CStr(KanriJukoMeiboColCode.ColBirthday))
             '最終行を除いて年齢計算
             For j = 0 To dgvKanriJukoData.Rows.Count - 2
                 With dgvKanriJukoData.Rows(j)
