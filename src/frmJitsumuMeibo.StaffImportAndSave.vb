@@ -13,7 +13,7 @@ Partial Public Class frmJitsumuMeibo
 
     Private Sub AddShokuin()
         Try
-            Dim dummy2 As Boolean
+            Dim bMatched As Boolean
             Dim i As Integer
             Dim InsertRow As Integer
             Dim dialogRes As DialogResult
@@ -50,7 +50,7 @@ Partial Public Class frmJitsumuMeibo
                         ' Only the first two selection slots are examined. Only codes "001" (イ)
                         ' and "002" (ロ) make a row, and other codes are skipped.
                         If ReturnRec(ShokuinCnt).SelSikaku(SikakuCnt) = "001" OrElse ReturnRec(ShokuinCnt).SelSikaku(SikakuCnt) = "002" Then
-                            dummy2 = False
+                            bMatched = False
                             GyoshuName = ""
                             If Len(ReturnRec(ShokuinCnt).SelGyosyu(SikakuCnt)) > 0 Then
                                 GyoshuName = GetGyoshuNameShort(CInt(ReturnRec(ShokuinCnt).SelGyosyu(SikakuCnt)))
@@ -89,13 +89,13 @@ Partial Public Class frmJitsumuMeibo
                                             ElseIf ReturnRec(ShokuinCnt).SelSikaku(SikakuCnt) = "002" Then
                                                 dgvJitsumuMeiboData.Item(3, i).Value = "ロ"
                                             End If
-                                            dummy2 = True
+                                            bMatched = True
                                             Exit For
                                         End If
                                     End If
                                 End If
                             Next
-                            If dummy2 = False Then
+                            If bMatched = False Then
                                 '一致する氏名が無い場合
                                 InsertRow = -1
                                 ' The search runs from the bottom, so the new row goes just below
@@ -166,7 +166,7 @@ Partial Public Class frmJitsumuMeibo
                                     WorkStr2 = GetGyoshuNameShort(30)
                                 End If
                                 '新しい職名を追加
-                                dummy2 = False
+                                bMatched = False
                                 '上から順に同一レコードがあるか検索
                                 For i = 0 To dgvJitsumuMeiboData.RowCount - 1
                                     ShokuinName = Replace(dgvJitsumuMeiboData.Item(0, i).Value, "　", " ")
@@ -205,14 +205,14 @@ Partial Public Class frmJitsumuMeibo
                                                 ElseIf SikakuNum2 = 2 Then
                                                     dgvJitsumuMeiboData.Item(3, i).Value = "ロ"
                                                 End If
-                                                dummy2 = True
+                                                bMatched = True
                                                 Exit For
                                             End If
                                         End If
                                     End If
                                 Next
 
-                                If dummy2 = False Then
+                                If bMatched = False Then
                                     '一致する氏名が無い場合
                                     InsertRow = -1
                                     For i = dgvJitsumuMeiboData.RowCount - 1 To 0 Step -1
@@ -271,7 +271,7 @@ Partial Public Class frmJitsumuMeibo
                         Next
                     Else
                         '職名未入力の場合
-                        dummy2 = False
+                        bMatched = False
                         '上から順に同一レコードがあるか検索
                         For i = 0 To dgvJitsumuMeiboData.RowCount - 1
                             ShokuinName = Replace(dgvJitsumuMeiboData.Item(0, i).Value, "　", " ")
@@ -306,13 +306,13 @@ Partial Public Class frmJitsumuMeibo
                                     ElseIf SikakuNum2 = 2 Then
                                         dgvJitsumuMeiboData.Item(3, i).Value = "ロ"
                                     End If
-                                    dummy2 = True
+                                    bMatched = True
                                     Exit For
                                 End If
                             End If
                         Next
 
-                        If dummy2 = False Then
+                        If bMatched = False Then
                             '一致する氏名が無い場合
                             InsertRow = -1
                             For i = dgvJitsumuMeiboData.RowCount - 1 To 0 Step -1
