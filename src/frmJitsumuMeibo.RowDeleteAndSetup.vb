@@ -10,7 +10,7 @@ Partial Public Class frmJitsumuMeibo
     Private Sub mnuEditDeleteRow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tlbBtnDeleteRow.Click, mnuEditDeleteRow.Click, contMnuDeleteRow.Click
 
         Dim i As Integer
-        Dim mgs As String
+        Dim msg As String
         Dim iSelectedFirstRow As Integer
         Dim iSelectedLastRow As Integer
 
@@ -31,33 +31,33 @@ Partial Public Class frmJitsumuMeibo
                 '最終行を含む1行のみ(最終行)が選択されている
                 If iSelectedFirstRow = iSelectedLastRow Then
                     '削除する行が新しく入力する行(一番下の行)を含む場合のメッセージ
-                    mgs = CStr(iSelectedFirstRow + 1) & "行目は新しいデータを入力する行のため削除できません。"
+                    msg = CStr(iSelectedFirstRow + 1) & "行目は新しいデータを入力する行のため削除できません。"
 
-                    MessageBox.Show(mgs, "行の削除", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    MessageBox.Show(msg, "行の削除", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
                     iSelectedLastRow -= 1
 
                     If iSelectedFirstRow = iSelectedLastRow Then
-                        mgs = CStr(iSelectedFirstRow + 1) & "行目のデータを削除します。よろしいですか？　"
+                        msg = CStr(iSelectedFirstRow + 1) & "行目のデータを削除します。よろしいですか？　"
                     Else
-                        mgs = CStr(iSelectedFirstRow + 1) & "行目から" & CStr(iSelectedLastRow + 1) & "行目までのデータを削除します。よろしいですか？　"
+                        msg = CStr(iSelectedFirstRow + 1) & "行目から" & CStr(iSelectedLastRow + 1) & "行目までのデータを削除します。よろしいですか？　"
                     End If
 
                     ' iSelectedLastRow has already been lowered by one, so + 2 gives the 1-based
                     ' number of the new-entry row. With 5 rows and rows 3 to 5 selected (indices 2
                     ' to 4), the text says rows 3 to 4 and excludes row 5.
-                    mgs = mgs & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "※" & CStr(iSelectedLastRow + 2) & "行目は新しいデータを入力する行のため削除できません。　"
+                    msg = msg & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "※" & CStr(iSelectedLastRow + 2) & "行目は新しいデータを入力する行のため削除できません。　"
                 End If
             Else
                 If iSelectedFirstRow = iSelectedLastRow Then
-                    mgs = CStr(iSelectedFirstRow + 1) & "行目のデータを削除します。よろしいですか？　"
+                    msg = CStr(iSelectedFirstRow + 1) & "行目のデータを削除します。よろしいですか？　"
                 Else
-                    mgs = CStr(iSelectedFirstRow + 1) & "行目から" & CStr(iSelectedLastRow + 1) & "行目までのデータを削除します。よろしいですか？　"
+                    msg = CStr(iSelectedFirstRow + 1) & "行目から" & CStr(iSelectedLastRow + 1) & "行目までのデータを削除します。よろしいですか？　"
                 End If
             End If
 
-            If MessageBox.Show(mgs, "行の削除", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> System.Windows.Forms.DialogResult.OK Then
+            If MessageBox.Show(msg, "行の削除", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> System.Windows.Forms.DialogResult.OK Then
                 Exit Sub
             End If
 
