@@ -255,7 +255,7 @@ Public Class frmJitsumuSyunin
         Dim _textBoxControl As System.Windows.Forms.TextBox
         Dim _comboBoxControl As System.Windows.Forms.ComboBox
 
-        Static _blockCode As String
+        Static _lastClickedName As String
         Try
             'テキストボックスの場合
             If TypeOf sender Is System.Windows.Forms.TextBox Then
@@ -265,8 +265,8 @@ Public Class frmJitsumuSyunin
 
                     ' The control name is held across calls, so only the first click in a control
                     ' selects all. Later clicks in the same control place the caret normally.
-                    If Not _blockCode = .Name Then
-                        _blockCode = .Name
+                    If Not _lastClickedName = .Name Then
+                        _lastClickedName = .Name
                         .SelectAll()                                                                                        '内容選択
                     End If
 
@@ -281,8 +281,8 @@ Public Class frmJitsumuSyunin
 
                 With _comboBoxControl
 
-                    If Not _blockCode = .Name Then
-                        _blockCode = .Name
+                    If Not _lastClickedName = .Name Then
+                        _lastClickedName = .Name
                         .SelectAll()                                                                                        '内容選択
                     End If
 
