@@ -844,7 +844,7 @@ Partial Public Class frmKakuninSofuH25
     '------------------------------------------------------------------------------------
     Private Sub mnuViewTopPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles tlbBtnViewTopPage.Click, mnuViewTopPage.Click
-        Call ChangePage(0)
+        Call ChangePage(ViewTop)
     End Sub
 
     '------------------------------------------------------------------------------------
@@ -859,7 +859,7 @@ Partial Public Class frmKakuninSofuH25
     '------------------------------------------------------------------------------------
     Private Sub mnuViewPrevPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles tlbBtnViewPrevPage.Click, mnuViewPrevPage.Click
-        Call ChangePage(1)
+        Call ChangePage(ViewPrev)
     End Sub
 
     '------------------------------------------------------------------------------------
@@ -874,7 +874,7 @@ Partial Public Class frmKakuninSofuH25
     '------------------------------------------------------------------------------------
     Private Sub mnuViewNextPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles tlbBtnViewNextPage.Click, mnuViewNextPage.Click
-        Call ChangePage(2)
+        Call ChangePage(ViewNext)
     End Sub
 
     '------------------------------------------------------------------------------------
@@ -889,7 +889,7 @@ Partial Public Class frmKakuninSofuH25
     '------------------------------------------------------------------------------------
     Private Sub mnuViewLastPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles tlbBtnViewLastPage.Click, mnuViewLastPage.Click
-        Call ChangePage(3)
+        Call ChangePage(ViewLast)
     End Sub
 
     Private Sub ChangePage(ByVal iViewMode As Integer)
@@ -906,23 +906,23 @@ Partial Public Class frmKakuninSofuH25
             Select Case iViewMode
                 ' iViewMode is 0 for first, 1 for previous, 2 for next and 3 for last. Previous
                 ' and next are clamped to 1..CurrentMaxPage.
-                Case 0
+                Case ViewTop
                     '先頭ページへ
                     CurrentPage = 1
-                Case 1
+                Case ViewPrev
                     '前のページへ
                     CurrentPage = CurrentPage - 1
                     If CurrentPage <= 0 Then
                         CurrentPage = 1
                     End If
-                Case 2
+                Case ViewNext
                     '次のページへ
                     CurrentPage = CurrentPage + 1
                     If CurrentPage > CurrentMaxPage Then
                         CurrentPage = CurrentMaxPage
                     End If
 
-                Case 3
+                Case ViewLast
                     '最終ページへ
 
                     CurrentPage = CurrentMaxPage
