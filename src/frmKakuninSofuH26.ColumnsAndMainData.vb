@@ -594,7 +594,7 @@ Partial Public Class frmKakuninSofuH26
                                 For col = 0 To MaxColNum - 1
 
                                     Select Case dgvEigyousyoData.Columns(col).Name
-                                        Case 0
+                                        Case EigyousyoIchiranColCode.colPrint
                                             '印刷
                                             If IsDBNull(rs.Fields(tFld_Print).Value) = False Then
 
@@ -609,14 +609,14 @@ Partial Public Class frmKakuninSofuH26
                                                 End If
 
                                             End If
-                                        Case 1
+                                        Case EigyousyoIchiranColCode.colName
                                             '事業所名称
 
                                             If IsDBNull(rs.Fields(tFld_OfficeName).Value) = False Then
                                                 SubEigyoshoRec(readCount).sOfficeName = CStr(rs.Fields(tFld_OfficeName).Value)
                                             End If
 
-                                        Case 3
+                                        Case EigyousyoIchiranColCode.colKeiei
                                             '事務所管理責任者
                                             If IsDBNull(rs.Fields(tFld_Kanrisekininsya).Value) = False Then
 
@@ -628,7 +628,7 @@ Partial Public Class frmKakuninSofuH26
 
                                             End If
 
-                                        Case 4
+                                        Case EigyousyoIchiranColCode.colRei3
                                             '事務所令(事591)３号使用人
                                             If IsDBNull(rs.Fields(tFld_Rei3shiyounin).Value) = False Then
 
@@ -640,7 +640,7 @@ Partial Public Class frmKakuninSofuH26
 
                                             End If
 
-                                        Case 5
+                                        Case EigyousyoIchiranColCode.colSennin
                                             '第１種外交員
                                             If IsDBNull(rs.Fields(tFld_Sennin).Value) = False Then
 
@@ -652,7 +652,7 @@ Partial Public Class frmKakuninSofuH26
 
                                             End If
 
-                                        Case 6
+                                        Case EigyousyoIchiranColCode.colEigyousyo
                                             '営業所支配人
                                             If IsDBNull(rs.Fields(tFld_Eigyousyo).Value) = False Then
 
@@ -664,7 +664,7 @@ Partial Public Class frmKakuninSofuH26
 
                                             End If
 
-                                        Case 7
+                                        Case EigyousyoIchiranColCode.colHoken
                                             '保険勧誘従事員
                                             If IsDBNull(rs.Fields(tFld_HokenKanyu).Value) = False Then
 

@@ -469,9 +469,9 @@ Partial Public Class frmKakuninSofuH26
                     ' Column names are the ColCode values as text. Columns 1 and 2 hold text and
                     ' are emptied; all other columns are check boxes and are set to False.
                     Select Case dgvEigyousyoData.Columns(dgvc.ColumnIndex).Name
-                        Case 1
+                        Case EigyousyoIchiranColCode.colName
                             dgvc.Value = String.Empty
-                        Case 2
+                        Case EigyousyoIchiranColCode.colNameA
                             dgvc.Value = String.Empty
                         Case Else
                             dgvc.Value = False
@@ -519,7 +519,7 @@ Partial Public Class frmKakuninSofuH26
                 Select Case ColCode(i)
                     ' Codes 0 and 3 to 7 are check-box columns; every other code becomes a text
                     ' column limited to 20 characters.
-                    Case 0, 3, 4, 5, 6, 7
+                    Case EigyousyoIchiranColCode.colPrint, EigyousyoIchiranColCode.colKeiei, EigyousyoIchiranColCode.colRei3, EigyousyoIchiranColCode.colSennin, EigyousyoIchiranColCode.colEigyousyo, EigyousyoIchiranColCode.colHoken
                         'チェックボックスの項目
                         ColumnText = New DataGridViewCheckBoxColumn
                         With ColumnText

@@ -129,45 +129,45 @@ Partial Public Class frmKakuninSofuH26
                             ' Columns are matched by their Name, "0" to "7". Column 2 holds only
                             ' the displayed kind label and is not stored.
                             Select Case .Columns(k).Name
-                                Case CStr(0)
+                                Case CStr(EigyousyoIchiranColCode.colPrint)
                                     '印刷チェックボックス
                                     If Val1 Then
                                         rsTBL.Update(tFld_Print, 1)
                                     Else
                                         rsTBL.Update(tFld_Print, 0)
                                     End If
-                                Case CStr(1)
+                                Case CStr(EigyousyoIchiranColCode.colName)
                                     '営業所名
                                     rsTBL.Update(tFld_OfficeName, Val1)
-                                Case CStr(3)
+                                Case CStr(EigyousyoIchiranColCode.colKeiei)
                                     '管理責任者
                                     If Val1 Then
                                         rsTBL.Update(tFld_Kanrisekininsya, 1)
                                     Else
                                         rsTBL.Update(tFld_Kanrisekininsya, 0)
                                     End If
-                                Case CStr(4)
+                                Case CStr(EigyousyoIchiranColCode.colRei3)
                                     '例３条該当者
                                     If Val1 Then
                                         rsTBL.Update(tFld_Rei3shiyounin, 1)
                                     Else
                                         rsTBL.Update(tFld_Rei3shiyounin, 0)
                                     End If
-                                Case CStr(5)
+                                Case CStr(EigyousyoIchiranColCode.colSennin)
                                     '専任
                                     If Val1 Then
                                         rsTBL.Update(tFld_Sennin, 1)
                                     Else
                                         rsTBL.Update(tFld_Sennin, 0)
                                     End If
-                                Case CStr(6)
+                                Case CStr(EigyousyoIchiranColCode.colEigyousyo)
                                     '営業所
                                     If Val1 Then
                                         rsTBL.Update(tFld_Eigyousyo, 1)
                                     Else
                                         rsTBL.Update(tFld_Eigyousyo, 0)
                                     End If
-                                Case CStr(7)
+                                Case CStr(EigyousyoIchiranColCode.colHoken)
                                     '保険加入
                                     If Val1 Then
                                         rsTBL.Update(tFld_HokenKanyu, 1)
