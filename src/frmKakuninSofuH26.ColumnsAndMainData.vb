@@ -508,14 +508,14 @@ Partial Public Class frmKakuninSofuH26
     End Function
 
     ''' <summary>
-    ''' Reads each enabled office row into SubEigyoshoRec in vno order. flag2 carries the result and
-    ''' flag3 marks a user cancel at the lock prompt.
+    ''' Reads each enabled office row into SubEigyoshoRec in vno order. bResult carries the result and
+    ''' bCanceled marks a user cancel at the lock prompt.
     ''' </summary>
     Private Function LoadSubEigyoshoData() As Boolean
 
         Dim cmdtmp As String
-        Dim flag2 As Boolean
-        Dim flag3 As Boolean
+        Dim bResult As Boolean
+        Dim bCanceled As Boolean
         Dim readCount As Integer = 0
         Dim col As Integer
         Dim resDialogResult As DialogResult
@@ -524,8 +524,8 @@ Partial Public Class frmKakuninSofuH26
         Dim dataFileID As Double
 
         Try
-            flag3 = False
-            flag2 = True
+            bCanceled = False
+            bResult = True
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             gstrDataPath = DataFolderPath
             'DBを排他モードで開く
@@ -542,9 +542,9 @@ Partial Public Class frmKakuninSofuH26
                         '排他を解除して閉じる
                         UnLockPrefCustomMDB()
                         ' Cancel skips the open and the read entirely. The function then returns
-                        ' False through flag2.
-                        flag3 = True
-                        flag2 = False
+                        ' False through bResult.
+                        bCanceled = True
+                        bResult = False
                         Exit Do
                     End If
                     resLockPrefCustom = LockPrefCustomMDB()
@@ -552,18 +552,18 @@ Partial Public Class frmKakuninSofuH26
                 Loop While resLockPrefCustom <= 0
 
             End If
-            If flag3 = False Then
+            If bCanceled = False Then
                 '営業所テーブルを開く
 
                 If OpenDBPrefCustom() = False Then
                     '排他を解除して閉じる
                     UnLockPrefCustomMDB()
 
-                    flag2 = False
+                    bResult = False
                 End If
-                ' flag2 is False here only when the database could not be opened. The lock has
+                ' bResult is False here only when the database could not be opened. The lock has
                 ' already been released in that case.
-                If flag2 = True Then
+                If bResult = True Then
                     rs = New ADODB.Recordset
 
                     dataFileID = GetDataFileID()
@@ -580,9 +580,9 @@ Partial Public Class frmKakuninSofuH26
                         CloseDBPrefCustom()
                         UnLockPrefCustomMDB()
 
-                        flag2 = False
+                        bResult = False
                     End If
-                    If flag2 = True Then
+                    If bResult = True Then
                         If rs.BOF = False And rs.EOF = False Then
                             rs.MoveFirst()
                             While Not rs.EOF()
@@ -701,7 +701,7 @@ Partial Public Class frmKakuninSofuH26
                     End If
                 End If
             End If
-            LoadSubEigyoshoData = flag2
+            LoadSubEigyoshoData = bResult
 
         Catch ex As Exception
             'DBを閉じる
