@@ -19,8 +19,8 @@ Partial Public Class frmKakuninSofuH26
         Dim j As Integer
         Dim k As Integer
         Dim Val1 As String
-        Dim lngRow As Long
-        Dim dbl As Double
+        Dim resLockPrefCustom As Long
+        Dim dataFileID As Double
         Dim Buf As DialogResult
         Dim bInTrans As Boolean
         Try
@@ -30,8 +30,8 @@ Partial Public Class frmKakuninSofuH26
             gstrDataPath = DataFolderPath
             ' A result of zero or less means the shared database lock was not obtained. The user
             ' may retry until it succeeds, or cancel, which still calls UnLockPrefCustomMDB.
-            lngRow = LockPrefCustomMDB()
-            If lngRow <= 0 Then
+            resLockPrefCustom = LockPrefCustomMDB()
+            If resLockPrefCustom <= 0 Then
                 Do
                     Buf = MessageBox.Show("営業所のデータベース（表部分）に接続できません。再接続を行いますか？　", "データ保存", System.Windows.Forms.MessageBoxButtons.OKCancel, System.Windows.Forms.MessageBoxIcon.Exclamation)
                     If Buf <> DialogResult.OK Then
@@ -40,8 +40,8 @@ Partial Public Class frmKakuninSofuH26
                         Cursor.Current = System.Windows.Forms.Cursors.Default
                         Return False
                     End If
-                    lngRow = LockPrefCustomMDB()
-                Loop While lngRow <= 0
+                    resLockPrefCustom = LockPrefCustomMDB()
+                Loop While resLockPrefCustom <= 0
             End If
 
             'データベース接続
@@ -53,7 +53,7 @@ Partial Public Class frmKakuninSofuH26
 
 
             rsTBL = New Recordset
-            dbl = GetDataFileID()
+            dataFileID = GetDataFileID()
             ' Only UseID 1 and 2 select rows here. Any other value leaves the table untouched and
             ' reports failure.
             If UseID = 1 OrElse UseID = 2 Then
@@ -101,10 +101,10 @@ Partial Public Class frmKakuninSofuH26
                         rsTBL.Update("CustomerID", CustID)
                         ' UseID 1 and 2 write the same file ID into different column pairs.
                         If UseID = 1 Then
-                            rsTBL.Update("DataFileID", dbl)
+                            rsTBL.Update("DataFileID", dataFileID)
                             rsTBL.Update("DataFileIDStr", DataFileIDStr)
                         ElseIf UseID = 2 Then
-                            rsTBL.Update("DataFileID_KY", dbl)
+                            rsTBL.Update("DataFileID_KY", dataFileID)
                             rsTBL.Update("DataFileIDStr_KY", DataFileIDStr)
                         Else
                             CloseDBPrefCustom()
