@@ -260,8 +260,8 @@ Partial Public Class frmKakuninSofuH25
     Private Function LoadShuEigyoshoData() As Boolean
         Dim iPage As Integer
         Dim iCnt As Integer
-        Dim dd As Long
-        Dim dw As Double
+        Dim lret As Long
+        Dim dMaxDataFileID As Double
         Dim udtAns As DialogResult
 
         Dim tmpADORecordset As ADODB.Recordset
@@ -276,8 +276,8 @@ Partial Public Class frmKakuninSofuH25
             Windows.Forms.Cursor.Current = Cursors.WaitCursor
             gstrDataPath = DataFolderPath
 
-            dd = LockPrefCustomMDB()
-            If dd <= 0 Then
+            lret = LockPrefCustomMDB()
+            If lret <= 0 Then
                 ' Asks again each time the lock fails, until it succeeds or the user cancels;
                 ' cancelling returns False.
                 Do
@@ -290,9 +290,9 @@ Partial Public Class frmKakuninSofuH25
                         LoadShuEigyoshoData = False
                         Exit Function
                     Else
-                        dd = LockPrefCustomMDB()
+                        lret = LockPrefCustomMDB()
                     End If
-                Loop Until dd > 0
+                Loop Until lret > 0
             End If
 
             If OpenDBPrefCustom() = False Then
@@ -305,7 +305,7 @@ Partial Public Class frmKakuninSofuH25
 
             tmpADORecordset = New Recordset
 
-            dw = GetDataFileID()
+            dMaxDataFileID = GetDataFileID()
 
             ' Only UseID 1 and 2 have a query. Any other value closes the connection, unlocks and
             ' returns False.
