@@ -487,7 +487,7 @@ Partial Public Class frmKakuninSofuH26
     End Sub
 
     Private Sub InitDgvEigyousyoData()
-        Dim ColumnText As DataGridViewCheckBoxColumn
+        Dim MyCheckColumn As DataGridViewCheckBoxColumn
         Dim MyTextColumn As DataGridViewTextBoxColumn
 
         Try
@@ -521,8 +521,8 @@ Partial Public Class frmKakuninSofuH26
                     ' column limited to 20 characters.
                     Case EigyousyoIchiranColCode.colPrint, EigyousyoIchiranColCode.colKeiei, EigyousyoIchiranColCode.colRei3, EigyousyoIchiranColCode.colSennin, EigyousyoIchiranColCode.colEigyousyo, EigyousyoIchiranColCode.colHoken
                         'チェックボックスの項目
-                        ColumnText = New DataGridViewCheckBoxColumn
-                        With ColumnText
+                        MyCheckColumn = New DataGridViewCheckBoxColumn
+                        With MyCheckColumn
                             .Name = ColCode(i)
                             .HeaderText = GetEigyousyouIchiranColName(ColCode(i))
                             .DataPropertyName = ColCode(i)
@@ -532,7 +532,7 @@ Partial Public Class frmKakuninSofuH26
                             .SortMode = DataGridViewColumnSortMode.NotSortable
                         End With
 
-                        dgvEigyousyoData.Columns.Add(ColumnText)
+                        dgvEigyousyoData.Columns.Add(MyCheckColumn)
 
                         'ヘッダーとセルの境目を調整出来ないようにする。
                         If ColCode(i) = 0 Then
