@@ -664,7 +664,7 @@ Partial Public Class frmKakuninSofuH26
     End Sub
 
 
-    Private Sub dgvEigyouayoData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvEigyousyoData.SelectionChanged
+    Private Sub dgvEigyousyoData_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvEigyousyoData.SelectionChanged
         Try
             Dim dgv As DataGridView = CType(sender, DataGridView)
             ' Each code is consumed once and reset. A selection change not caused by these keys
