@@ -428,9 +428,9 @@ Partial Public Class frmKakuninSofu
                 Exit Sub
             End If
             '入力を数字に制限
-            Dim txti As System.Windows.Forms.TextBox
+            Dim txtWork As System.Windows.Forms.TextBox
             Dim errFlg As Integer
-            txti = CType(sender, TextBox)
+            txtWork = CType(sender, TextBox)
 
             ' Keys.D0 to Keys.D9 have the same values as the ASCII digits '0' to '9', so comparing
             ' Asc of the typed character against them accepts exactly those ten characters.
@@ -445,7 +445,7 @@ Partial Public Class frmKakuninSofu
             ' therefore pass through along with the digits.
             If errFlg And If(e.KeyChar <> "."c, 1, 0) And If(e.KeyChar <> Chr(Keys.Back), 1, 0) Then
                 '例外処理
-                If Not (txti.Name = "txtOfficeTel") OrElse Not (Asc(e.KeyChar) = 45) Then '45は"-"(Hyphen:ハイフン)を表す
+                If Not (txtWork.Name = "txtOfficeTel") OrElse Not (Asc(e.KeyChar) = 45) Then '45は"-"(Hyphen:ハイフン)を表す
                     '45は"-"(Hyphen:ハイフン)を表す
                     e.Handled = True
                 End If
