@@ -73,7 +73,7 @@ Partial Public Class frmKyokaKakuninShomei
                             ' with any other name is ignored, and the record field for a missing
                             ' column is left unchanged.
                             Select Case dgvKyokaGyoshuData.Columns(ColIdx).Name
-                                Case CStr(0)    '業種コード
+                                Case CStr(colKyokaGyoshu.Min)    '業種コード
                                     If IsNumeric(sWork) = True Then
                                         ' A non-numeric trade code is stored as 0.
                                         .iMinCode = CType(sWork, Integer)
@@ -81,7 +81,7 @@ Partial Public Class frmKyokaKakuninShomei
                                         .iMinCode = 0
                                     End If
 
-                                Case CStr(1)    '申請・完成日
+                                Case CStr(colKyokaGyoshu.PmtDate)    '申請・完成日
                                     If IsDate2(sWork) = True Then
                                         .dPmtDate = CDate2(sWork)
                                     Else
@@ -90,10 +90,10 @@ Partial Public Class frmKyokaKakuninShomei
                                         .dPmtDate = Date.MinValue
                                     End If
 
-                                Case CStr(2)    '申請・完成区分
+                                Case CStr(colKyokaGyoshu.PmtType)    '申請・完成区分
                                     .sPmtType = sWork
 
-                                Case CStr(3)    '番号（年度）
+                                Case CStr(colKyokaGyoshu.PmtYear)    '番号（年度）
                                     If IsNumeric(sWork) = True Then
                                         ' Pads to at least two digits, e.g. "5" becomes "05",
                                         ' while "123" stays "123". A non-numeric entry is stored
@@ -103,7 +103,7 @@ Partial Public Class frmKyokaKakuninShomei
                                         .sPmtYear = ""
                                     End If
 
-                                Case CStr(4)    '番号（文書番号）
+                                Case CStr(colKyokaGyoshu.PmtNo)    '番号（文書番号）
                                     If IsNumeric(sWork) = True Then
                                         ' Pads to six digits, e.g. "42" becomes "000042". A
                                         ' non-numeric entry is stored as an empty string.
@@ -112,93 +112,93 @@ Partial Public Class frmKyokaKakuninShomei
                                         .sPmtNo = ""
                                     End If
 
-                                Case CStr(5)    '土木工事業
+                                Case CStr(colKyokaGyoshu.Doboku)    '土木工事業
                                     ' Every trade column is stored as either Checked or
                                     ' Indeterminate, never Unchecked.
                                     .iDoboku = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(6)    '建築工事業
+                                Case CStr(colKyokaGyoshu.Kenchiku)    '建築工事業
                                     .iKenchiku = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(7)    '大工工事業
+                                Case CStr(colKyokaGyoshu.Daiku)    '大工工事業
                                     .iDaiku = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(8)    '左官工事業
+                                Case CStr(colKyokaGyoshu.Sakan)    '左官工事業
                                     .iSakan = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(9)    'とび・土工工事業
+                                Case CStr(colKyokaGyoshu.Tobi)    'とび・土工工事業
                                     .iTobiDoko = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(10)    '石工事業
+                                Case CStr(colKyokaGyoshu.Ishi)    '石工事業
                                     .iIshi = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(11)    '屋根工事業
+                                Case CStr(colKyokaGyoshu.Yane)    '屋根工事業
                                     .iYane = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(12)    '電気工事業
+                                Case CStr(colKyokaGyoshu.Denki)    '電気工事業
                                     .iDenki = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(13)    '管工事業
+                                Case CStr(colKyokaGyoshu.Kan)    '管工事業
                                     .iKan = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(14)    'タイル・れんが・ブロック工事業
+                                Case CStr(colKyokaGyoshu.Tile)    'タイル・れんが・ブロック工事業
                                     .iTile = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(15)    '鋼構造物工事業
+                                Case CStr(colKyokaGyoshu.KoKozobutsu)    '鋼構造物工事業
                                     .iKoKozobutsu = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(16)    '鉄筋工事業
+                                Case CStr(colKyokaGyoshu.Tekkin)    '鉄筋工事業
                                     .iTekkin = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(17)    '舗装工事業
+                                Case CStr(colKyokaGyoshu.Hoso)    '舗装工事業
                                     .iHoso = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(18)    '浚せつ工事業
+                                Case CStr(colKyokaGyoshu.Shunsetsu)    '浚せつ工事業
                                     .iShunsetsu = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(19)    '板金工事業
+                                Case CStr(colKyokaGyoshu.Bankin)    '板金工事業
                                     .iBankin = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(20)    'ガラス工事業
+                                Case CStr(colKyokaGyoshu.Glass)    'ガラス工事業
                                     .iGlass = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(21)    '塗装工事業
+                                Case CStr(colKyokaGyoshu.Toso)    '塗装工事業
                                     .iToso = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(22)    '防水工事業
+                                Case CStr(colKyokaGyoshu.Bosui)    '防水工事業
                                     .iBosui = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(23)    '内装仕上工事業
+                                Case CStr(colKyokaGyoshu.Naiso)    '内装仕上工事業
                                     .iNaiso = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(24)    '機械器具設置工事業
+                                Case CStr(colKyokaGyoshu.KikaiKigu)    '機械器具設置工事業
                                     .iKikaiKigu = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(25)    '熱絶縁工事業
+                                Case CStr(colKyokaGyoshu.NetsuZetsuen)    '熱絶縁工事業
                                     .iNetsuZetsuen = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(26)    '電気通信工事業
+                                Case CStr(colKyokaGyoshu.DenkiTsushin)    '電気通信工事業
                                     .iDenkiTsushin = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(27)    '造園工事業
+                                Case CStr(colKyokaGyoshu.Zoen)    '造園工事業
                                     .iZoen = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(28)    'さく井工事業
+                                Case CStr(colKyokaGyoshu.Sakusei)    'さく井工事業
                                     .iSakusei = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(29)    '建具工事業
+                                Case CStr(colKyokaGyoshu.Tategu)    '建具工事業
                                     .iTategu = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(30)    '水道施設工事業
+                                Case CStr(colKyokaGyoshu.Suido)    '水道施設工事業
                                     .iSuido = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(31)    '消防施設工事業
+                                Case CStr(colKyokaGyoshu.Shobo)    '消防施設工事業
                                     .iShobo = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(32)    '清掃施設工事業
+                                Case CStr(colKyokaGyoshu.Seiso)    '清掃施設工事業
                                     .iSeiso = GetCurrentPageCheckState(sWork)
 
-                                Case CStr(33)    '解体工事業
+                                Case CStr(colKyokaGyoshu.Kaitai)    '解体工事業
                                     .iKaitai = GetCurrentPageCheckState(sWork)
                             End Select
                         End With
