@@ -327,144 +327,144 @@ Partial Public Class frmKyokaShomeiNagasaki
 
             KyokaGyoshu = ""
 
-            If Me.txtDoboku.Text = CStr(Kubun) Then
+            If Me.txtDoboku.Text = Kubun Then
                 ' The separator is added only once something is already written, so the result
                 ' never starts or ends with "#".
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "1"                               '01．土木工事業
             End If
 
-            If Me.txtKenchiku.Text = CStr(Kubun) Then
+            If Me.txtKenchiku.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "2"                               '02．建築工事業
             End If
 
-            If Me.txtDaiku.Text = CStr(Kubun) Then
+            If Me.txtDaiku.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "3"                               '03．大工工事業
             End If
 
-            If Me.txtSakan.Text = CStr(Kubun) Then
+            If Me.txtSakan.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "4"                               '04．左官工事業
             End If
 
-            If Me.txtTobiDoko.Text = CStr(Kubun) Then
+            If Me.txtTobiDoko.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "5"                               '05．とび・土工工事業
             End If
 
-            If Me.txtIshi.Text = CStr(Kubun) Then
+            If Me.txtIshi.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "6"                               '06．石工事業
             End If
 
-            If Me.txtYane.Text = CStr(Kubun) Then
+            If Me.txtYane.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "7"                               '07．屋根工事業
             End If
 
-            If Me.txtDenki.Text = CStr(Kubun) Then
+            If Me.txtDenki.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "8"                               '08．電気工事業
             End If
 
-            If Me.txtKan.Text = CStr(Kubun) Then
+            If Me.txtKan.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "9"                               '09．管工事業
             End If
 
-            If Me.txtTile.Text = CStr(Kubun) Then
+            If Me.txtTile.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "10"                              '10．タイル・れんが・ブロック工事業
             End If
 
-            If Me.txtKoKozobutsu.Text = CStr(Kubun) Then
+            If Me.txtKoKozobutsu.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "11"                              '11．鋼構造物工事業
             End If
 
-            If Me.txtTekkin.Text = CStr(Kubun) Then
+            If Me.txtTekkin.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "12"                              '12．鉄筋工事業
             End If
 
-            If Me.txtHoso.Text = CStr(Kubun) Then
+            If Me.txtHoso.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "13"                              '13．舗装工事業
             End If
 
-            If Me.txtShunsetsu.Text = CStr(Kubun) Then
+            If Me.txtShunsetsu.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "14"                              '14．しゅんせつ工事業
             End If
 
-            If Me.txtBankin.Text = CStr(Kubun) Then
+            If Me.txtBankin.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "15"                              '15．板金工事業
             End If
 
-            If Me.txtGlass.Text = CStr(Kubun) Then
+            If Me.txtGlass.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "16"                              '16．ガラス工事業
             End If
 
-            If Me.txtToso.Text = CStr(Kubun) Then
+            If Me.txtToso.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "17"                              '17．塗装工事業
             End If
 
-            If Me.txtBosui.Text = CStr(Kubun) Then
+            If Me.txtBosui.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "18"                              '18．防水工事業
             End If
 
-            If Me.txtNaiso.Text = CStr(Kubun) Then
+            If Me.txtNaiso.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "19"                              '19．内装仕上工事業
             End If
 
-            If Me.txtKikaiKigu.Text = CStr(Kubun) Then
+            If Me.txtKikaiKigu.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "20"                              '20．機械器具設置工事業
             End If
 
-            If Me.txtNetsuZetsuen.Text = CStr(Kubun) Then
+            If Me.txtNetsuZetsuen.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "21"                              '21．熱絶縁工事業
             End If
 
-            If Me.txtDenkiTsushin.Text = CStr(Kubun) Then
+            If Me.txtDenkiTsushin.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "22"                              '22．電気通信工事業
             End If
 
-            If Me.txtZoen.Text = CStr(Kubun) Then
+            If Me.txtZoen.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "23"                              '23．造園工事業
             End If
 
-            If Me.txtSakusei.Text = CStr(Kubun) Then
+            If Me.txtSakusei.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "24"                              '24．さく井工事業
             End If
 
-            If Me.txtTategu.Text = CStr(Kubun) Then
+            If Me.txtTategu.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "25"                              '25．建具工事業
             End If
 
-            If Me.txtSuido.Text = CStr(Kubun) Then
+            If Me.txtSuido.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "26"                              '26．水道施設工事業
             End If
 
-            If Me.txtShobo.Text = CStr(Kubun) Then
+            If Me.txtShobo.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "27"                              '27．消防施設工事業
             End If
 
-            If Me.txtSeiso.Text = CStr(Kubun) Then
+            If Me.txtSeiso.Text = Kubun Then
                 If Len(KyokaGyoshu) > 0 Then KyokaGyoshu = KyokaGyoshu & "#"
                 KyokaGyoshu = KyokaGyoshu & "28"
             End If
