@@ -203,11 +203,11 @@ Partial Public Class frmInputShinseisha
             Dim txtSender As TextBox
             txtSender = CType(sender, TextBox)
             With txtSender
-                ' ap holds the name of the last clicked box. Text is selected only on the first
+                ' sLastClickName holds the name of the last clicked box. Text is selected only on the first
                 ' click into a box, so further clicks in the same box place the caret normally.
-                If .Name <> ap Then
+                If .Name <> sLastClickName Then
                     '選択なら全て選択
-                    ap = .Name
+                    sLastClickName = .Name
                     .SelectAll()
                 End If
             End With

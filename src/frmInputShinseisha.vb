@@ -72,7 +72,7 @@ Partial Public Class frmInputShinseisha
 	''' </summary>
 	Private ViewMode As Long '画面モード 入力：0　参照：1
 	Private sOldDate As String '以前の日付を保存
-	Private ap As String = "" '最後にクリックしたテキストボックス名
+	Private sLastClickName As String = "" '最後にクリックしたテキストボックス名
 	Private bLoad As Boolean 'イベント発行フラグ　True:発行しない
 	
 	''' <summary>
