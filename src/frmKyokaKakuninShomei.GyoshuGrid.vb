@@ -542,13 +542,13 @@ Partial Public Class frmKyokaKakuninShomei
         Try
             PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
 
-            Dim dgvcdgv As DataGridViewComboBoxEditingControl = _
+            Dim comboBoxEdit As DataGridViewComboBoxEditingControl = _
                 DirectCast(sender, DataGridViewComboBoxEditingControl)
 
             If e.KeyCode = Keys.Enter And e.Shift = False Then
 
                 'コンボボックスが開いてない場合
-                If dgvcdgv.DroppedDown = False Then
+                If comboBoxEdit.DroppedDown = False Then
 
                     With dgvKyokaGyoshuData
                         '次に移動する行を設定
