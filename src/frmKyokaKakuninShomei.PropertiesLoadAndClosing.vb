@@ -38,7 +38,7 @@ Partial Public Class frmKyokaKakuninShomei
     Private Sub frmKyokaKakuninShomei_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Dim i As Integer
-        Dim dppHorizontal As Graphics
+        Dim formGraphics As Graphics
 
         Try
             ' bLoad stays True for the whole load and is cleared both at the end and in the Catch
@@ -156,11 +156,11 @@ Partial Public Class frmKyokaKakuninShomei
             '許可日付データ取得
             bExistGyoshu = LoadPermitDateRec()
 
-            dppHorizontal = Me.CreateGraphics
+            formGraphics = Me.CreateGraphics
 
             ' Only above 96 DPI: txtNeedNum moves 20 px right for PrefCode 12 and 10 px left for
             ' every other code.
-            If dppHorizontal.DpiY > 96 Then
+            If formGraphics.DpiY > 96 Then
                 Select Case PrefCode
                     Case Is = 12
                         txtNeedNum.Left = txtNeedNum.Left + 20
@@ -168,7 +168,7 @@ Partial Public Class frmKyokaKakuninShomei
                         txtNeedNum.Left = txtNeedNum.Left - 10
                 End Select
             End If
-            dppHorizontal.Dispose()
+            formGraphics.Dispose()
 
             '旧システムのデータを暫定変換
             '----------------------------
