@@ -322,7 +322,7 @@ LoadMakePaperData_Error:
         Dim wMsg As System.Windows.Forms.DialogResult
         Dim oRs As ADODB.Recordset
         Dim wstrSQL As String
-        Dim wBool As Boolean
+        Dim bAddNew As Boolean
         Dim bInTrans As Boolean
 
         On Error GoTo SaveMakePaperData_Error
@@ -377,10 +377,10 @@ SaveTRYNEXT1:
             Loop
             oRs.MoveFirst()
         End If
-        wBool = (wID = 0)
+        bAddNew = (wID = 0)
 
         For ii = 0 To CurrentMaxPage - 1
-            If wBool = True Then
+            If bAddNew = True Then
                 oRs.AddNew()
                 oRs.Update("InetCheckDate", System.DBNull.Value)
             End If
@@ -411,7 +411,7 @@ SaveTRYNEXT1:
             oRs.Update("RecordUpdate", Now)
             oRs.MoveNext()
             If ii = wID - 1 Then
-                wBool = True
+                bAddNew = True
             End If
         Next ii
         oRs.Close()
@@ -458,7 +458,7 @@ LoadCheckStateKyoka_Error:
         Dim wMsg As System.Windows.Forms.DialogResult
         Dim oRs As ADODB.Recordset
         Dim wstrSQL As String
-        Dim wBool As Boolean
+        Dim bAddNew As Boolean
         Dim bInTrans As Boolean
 
         On Error GoTo SaveKyokaGyoshuData_Error
@@ -504,7 +504,7 @@ SaveTRYNEXT2:
         End If
 
         wID = 0
-        wBool = False
+        bAddNew = False
 
         If oRs.BOF = False And oRs.EOF = False Then
             oRs.MoveFirst()
@@ -517,18 +517,18 @@ SaveTRYNEXT2:
         End If
 
         If wID = 0 Then
-            wBool = True
+            bAddNew = True
         End If
 
-        If wBool = True OrElse oRs.BOF = False And oRs.EOF = False Then
-            If wBool = True Then
+        If bAddNew = True OrElse oRs.BOF = False And oRs.EOF = False Then
+            If bAddNew = True Then
 
             Else
                 oRs.MoveFirst()
             End If
             For ii = 0 To CurrentMaxPage - 1
                 For i = 0 To PageRow - 1
-                    If wBool = True Then
+                    If bAddNew = True Then
                         oRs.AddNew()
                     End If
                     oRs.Update("disabled", 0)
@@ -591,7 +591,7 @@ SaveTRYNEXT2:
                         oRs.Update("RecordUpdate", Now)
                         oRs.MoveNext()
                         If ((ii * PageRow) + i) = wID - 1 Then
-                            wBool = True
+                            bAddNew = True
                         End If
                     End With
                 Next i
