@@ -8,8 +8,8 @@ Partial Public Class frmKyokaShomeiNagasaki
         Dim strVal As String    '半角変換値
         Dim bResult As Boolean    '保存チェック
 
-        Dim sglKyokaGyoshu_Han As String  '独自コード状態変換（範囲外）
-        Dim sglKyokaGyoshu_Toku As String '独自コード状態変換（範囲内／特例内）
+        Dim strKyokaGyoshu_Han As String  '独自コード状態変換（範囲外）
+        Dim strKyokaGyoshu_Toku As String '独自コード状態変換（範囲内／特例内）
         Dim rs As Recordset
         Dim sSql As String
         Dim lngData As Long
@@ -112,14 +112,14 @@ Partial Public Class frmKyokaShomeiNagasaki
             End If
 
             '実施区分：範囲外
-            sglKyokaGyoshu_Han = GetKyokaGyoshu("1")
+            strKyokaGyoshu_Han = GetKyokaGyoshu("1")
 
-            UpdateData(rs, tFld_KyokaGyoshu_Han, sglKyokaGyoshu_Han)
+            UpdateData(rs, tFld_KyokaGyoshu_Han, strKyokaGyoshu_Han)
 
             '実施区分：範囲内、特例内
-            sglKyokaGyoshu_Toku = GetKyokaGyoshu("2")
+            strKyokaGyoshu_Toku = GetKyokaGyoshu("2")
 
-            UpdateData(rs, tFld_KyokaGyoshu_Toku, sglKyokaGyoshu_Toku)
+            UpdateData(rs, tFld_KyokaGyoshu_Toku, strKyokaGyoshu_Toku)
 
             rs.Update("RecordUpdate", Now)
 
