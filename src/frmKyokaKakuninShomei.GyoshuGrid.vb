@@ -88,7 +88,7 @@ Partial Public Class frmKyokaKakuninShomei
                 For i As Integer = 0 To MaxColNum - 1
                     Select Case ColCode(i)
                         '記号
-                        Case 0
+                        Case colKyokaGyoshu.Min
                             Dim dgv As New DataGridViewComboBoxColumn
                             With dgv
                                 ' The integer code is converted to text, so columns are named "0",
@@ -119,7 +119,7 @@ Partial Public Class frmKyokaKakuninShomei
                                 System.Windows.Forms.DataGridViewTriState.False             '幅の調整不可
 
                             '頁数（開始）
-                        Case 1
+                        Case colKyokaGyoshu.PmtDate
                             'テキストボックス列を作成
                             Dim dgv As New DataGridViewTextBoxColumn
                             With dgv
@@ -136,7 +136,7 @@ Partial Public Class frmKyokaKakuninShomei
                                 System.Windows.Forms.DataGridViewTriState.False             '幅の調整不可
 
                             '種類等
-                        Case 2
+                        Case colKyokaGyoshu.PmtType
                             Dim dgv As New DataGridViewComboBoxColumn
                             With dgv
                                 .DataPropertyName = ColCode(i)                                  'データのバインド先プロパティーの名前
@@ -158,7 +158,7 @@ Partial Public Class frmKyokaKakuninShomei
                                 System.Windows.Forms.DataGridViewTriState.False             '幅の調整不可
 
                             '施設数
-                        Case 3
+                        Case colKyokaGyoshu.PmtYear
                             'テキストボックス列を作成
                             Dim dgv As New DataGridViewTextBoxColumn
                             With dgv
@@ -178,7 +178,7 @@ Partial Public Class frmKyokaKakuninShomei
                                 System.Windows.Forms.DataGridViewTriState.False             '幅の調整不可
 
                             '工事費
-                        Case 4
+                        Case colKyokaGyoshu.PmtNo
                             'テキストボックス列を作成
                             Dim dgv As New DataGridViewTextBoxColumn
                             With dgv
@@ -378,7 +378,7 @@ Partial Public Class frmKyokaKakuninShomei
                 'IMEのオン・オフ切り替え
                 Select Case propColumn.Name
                     '頁数
-                    Case "1"
+                    Case CStr(colKyokaGyoshu.PmtDate)
                         ' ImeMode.Off starts the IME off in column "1" but lets the user turn it
                         ' on. Every other column uses Disable, which keeps the IME from being
                         ' turned on.
@@ -931,7 +931,7 @@ Partial Public Class frmKyokaKakuninShomei
             ' leaves it empty.
             If dgv.Item(propColumn.Name, e.RowIndex).Value IsNot Nothing Then
                 Select Case propColumn.Name
-                    Case "1"
+                    Case CStr(colKyokaGyoshu.PmtDate)
                         sOldDate = CStr(dgv.Item(propColumn.Name, e.RowIndex).Value)
                 End Select
             End If
@@ -952,21 +952,21 @@ Partial Public Class frmKyokaKakuninShomei
 
             '入力値の整形（貼り付け時と同じ規則）
             Select Case dgv.Columns(e.ColumnIndex).Name
-                Case "1"
+                Case CStr(colKyokaGyoshu.PmtDate)
                     '和暦変換、変換できなければ編集前に戻す
                     If Len(sWork) > 0 Then
                         sWork = ChangeJpDateShort(sWork)
                         If Len(sWork) <= 0 Then sWork = sOldDate
                         dgv(e.ColumnIndex, e.RowIndex).Value = sWork
                     End If
-                Case "3"
+                Case CStr(colKyokaGyoshu.PmtYear)
                     '0～99の数値を設定可
                     If IsNumeric(sWork) AndAlso CInt(sWork) >= 0 AndAlso CInt(sWork) < 100 Then
                         dgv(e.ColumnIndex, e.RowIndex).Value = CInt(sWork).ToString("00")
                     Else
                         dgv(e.ColumnIndex, e.RowIndex).Value = ""
                     End If
-                Case "4"
+                Case CStr(colKyokaGyoshu.PmtNo)
                     '0～999999の数値を設定可
                     If IsNumeric(sWork) AndAlso CInt(sWork) >= 0 AndAlso CInt(sWork) < 1000000 Then
                         dgv(e.ColumnIndex, e.RowIndex).Value = CInt(sWork).ToString("000000")

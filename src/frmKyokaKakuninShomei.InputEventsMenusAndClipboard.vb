@@ -728,7 +728,7 @@ Partial Public Class frmKyokaKakuninShomei
                         '貼付文字列の型チェック
                         Select Case .Columns(sCol + j).Name
 
-                            Case "0"
+                            Case CStr(colKyokaGyoshu.Min)
                                 If .Columns(j).Visible = True Then
                                     'NOTE: 大臣に関する文字列が含まれるかチェックし、含まれる場合はcboのvalue:1をセットする
                                     If bufStr.IndexOf("大臣") >= 0 OrElse _
@@ -751,11 +751,11 @@ Partial Public Class frmKyokaKakuninShomei
                                     End If
                                 End If
 
-                            Case "1"
+                            Case CStr(colKyokaGyoshu.PmtDate)
                                 '和暦変換
                                 Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ChangeJpDateShort(bufStr)
 
-                            Case "2"
+                            Case CStr(colKyokaGyoshu.PmtType)
                                 '般・特の区分
                                 If bufStr = "般特" OrElse (bufStr.IndexOf("般") >= 0 And bufStr.IndexOf("特") >= 0) Then
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = "般特"
@@ -767,7 +767,7 @@ Partial Public Class frmKyokaKakuninShomei
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ""    '値を空にする．
                                 End If
 
-                            Case "3"
+                            Case CStr(colKyokaGyoshu.PmtYear)
                                 bufStr = Trim(bufStr)
                                 bufStr = Replace(bufStr, vbCrLf, "", , , CompareMethod.Binary)
                                 '0～99の数値を設定可
@@ -784,7 +784,7 @@ Partial Public Class frmKyokaKakuninShomei
                                     Me.dgvKyokaGyoshuData((sCol + j), sRow + i).Value = ""
                                 End If
 
-                            Case "4"
+                            Case CStr(colKyokaGyoshu.PmtNo)
                                 bufStr = Trim(bufStr)
                                 bufStr = Replace(bufStr, vbCrLf, "", , , CompareMethod.Binary)
                                 '0～999999の数値を設定可
