@@ -222,7 +222,7 @@ Partial Public Class frmKyokaShomeiNagasaki
 
     End Sub
 
-    Private ba As String
+    Private sLastClickName As String
     Private Sub textBox_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtPmtDate.Click, txtSubmitDate.Click, txtSeiso.Click, txtShobo.Click, txtSuido.Click, txtTategu.Click, txtSakusei.Click, txtZoen.Click, txtDenkiTsushin.Click, txtNetsuZetsuen.Click, txtKikaiKigu.Click, txtNaiso.Click, txtBosui.Click, txtToso.Click, txtGlass.Click, txtBankin.Click, txtShunsetsu.Click, txtHoso.Click, txtTekkin.Click, txtKoKozobutsu.Click, txtTile.Click, txtKan.Click, txtDenki.Click, txtYane.Click, txtIshi.Click, txtTobiDoko.Click, txtSakan.Click, txtDaiku.Click, txtKenchiku.Click, txtDoboku.Click
 
         Dim textBox As System.Windows.Forms.TextBox
@@ -231,10 +231,10 @@ Partial Public Class frmKyokaShomeiNagasaki
             textBox = eventSender
 
             With textBox
-                ' Select-all happens only when this box's name differs from ba. ba then takes this
-                ' name, so a second click in the same box places the caret normally.
-                If .Name <> ba Then
-                    ba = .Name
+                ' Select-all happens only when this box's name differs from sLastClickName, which then
+                ' takes this name, so a second click in the same box places the caret normally.
+                If .Name <> sLastClickName Then
+                    sLastClickName = .Name
                     .SelectAll()
                 End If
 

@@ -211,7 +211,7 @@ Public Class frmKyokaShomeiNara
     ''' This holds the name of the last box clicked. Only the first click after moving to a
     ''' different box selects all the text.
     ''' </summary>
-    Private bb As String
+    Private sLastClickName As String
     Private Sub textBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
             Handles txtSubmitDate.Click, txtNeedNum.Click
 
@@ -219,8 +219,8 @@ Public Class frmKyokaShomeiNara
             Dim txt As TextBox = DirectCast(sender, TextBox)
 
             With txt
-                If .Name <> bb Then
-                    bb = .Name
+                If .Name <> sLastClickName Then
+                    sLastClickName = .Name
                     .SelectAll()
                 End If
             End With
