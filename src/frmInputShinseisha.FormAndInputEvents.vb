@@ -203,8 +203,8 @@ Partial Public Class frmInputShinseisha
             Dim txtSender As TextBox
             txtSender = CType(sender, TextBox)
             With txtSender
-                ' sLastClickName holds the name of the last clicked box. Text is selected only on the first
-                ' click into a box, so further clicks in the same box place the caret normally.
+                ' sLastClickName holds the name of the last clicked box. Text is selected only on the
+                ' first click into a box, so further clicks in the same box place the caret normally.
                 If .Name <> sLastClickName Then
                     '選択なら全て選択
                     sLastClickName = .Name
