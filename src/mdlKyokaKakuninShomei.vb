@@ -4,9 +4,8 @@
 Module mdlKyokaKakuninShomei
 
     ''' <summary>
-    ''' Ordinals 0 to 33 are the grid column positions. GetKyokaGyoshuColWidth switches on these raw
-    ''' numbers, so reordering or inserting members must be mirrored there and in
-    ''' KyokaGyoshuColWidth.
+    ''' Ordinals 0 to 33 are the grid column positions and names, so reordering or inserting members
+    ''' must be mirrored in frmKyokaKakuninShomei's colKyokaGyoshu.
     ''' </summary>
     Public Enum KyokaGyoshuColCode
         ColMinCode
@@ -346,9 +345,8 @@ Module mdlKyokaKakuninShomei
     End Function
 
     ''' <summary>
-    ''' Width in pixels per column code. The cases use the raw ordinals of KyokaGyoshuColCode and
-    ''' repeat the KyokaGyoshuColWidth values. Codes outside 0 to 33 give 0, and PrefCode is not
-    ''' consulted.
+    ''' Width in pixels per column code, from KyokaGyoshuColWidth. Codes outside 0 to 33 give 0, and
+    ''' PrefCode is not consulted.
     ''' </summary>
     Public Function GetKyokaGyoshuColWidth(ByVal ColCode As Integer, ByVal PrefCode As Long) As Integer
         Try
@@ -359,74 +357,74 @@ Module mdlKyokaKakuninShomei
 
             Select Case ColCode
                 ' 0 is ColMinCode; 5 to 33 are the one-character trade columns, all 27 px.
-                Case 0
-                    ColWidth = 110
-                Case 1
-                    ColWidth = 95
-                Case 2
-                    ColWidth = 50
-                Case 3
-                    ColWidth = 55
-                Case 4
-                    ColWidth = 75
-                Case 5
-                    ColWidth = 27
-                Case 6
-                    ColWidth = 27
-                Case 7
-                    ColWidth = 27
-                Case 8
-                    ColWidth = 27
-                Case 9
-                    ColWidth = 27
-                Case 10
-                    ColWidth = 27
-                Case 11
-                    ColWidth = 27
-                Case 12
-                    ColWidth = 27
-                Case 13
-                    ColWidth = 27
-                Case 14
-                    ColWidth = 27
-                Case 15
-                    ColWidth = 27
-                Case 16
-                    ColWidth = 27
-                Case 17
-                    ColWidth = 27
-                Case 18
-                    ColWidth = 27
-                Case 19
-                    ColWidth = 27
-                Case 20
-                    ColWidth = 27
-                Case 21
-                    ColWidth = 27
-                Case 22
-                    ColWidth = 27
-                Case 23
-                    ColWidth = 27
-                Case 24
-                    ColWidth = 27
-                Case 25
-                    ColWidth = 27
-                Case 26
-                    ColWidth = 27
-                Case 27
-                    ColWidth = 27
-                Case 28
-                    ColWidth = 27
-                Case 29
-                    ColWidth = 27
-                Case 30
-                    ColWidth = 27
-                Case 31
-                    ColWidth = 27
-                Case 32
-                    ColWidth = 27
-                Case 33
-                    ColWidth = 27
+                Case KyokaGyoshuColCode.ColMinCode
+                    ColWidth = KyokaGyoshuColWidth.ColMinCodeWidth
+                Case KyokaGyoshuColCode.ColPmtDate
+                    ColWidth = KyokaGyoshuColWidth.ColPmtDateWidth
+                Case KyokaGyoshuColCode.ColPmtType
+                    ColWidth = KyokaGyoshuColWidth.ColPmtTypeWidth
+                Case KyokaGyoshuColCode.ColPmtYear
+                    ColWidth = KyokaGyoshuColWidth.ColPmtYearWidth
+                Case KyokaGyoshuColCode.ColPmtNo
+                    ColWidth = KyokaGyoshuColWidth.ColPmtNoWidth
+                Case KyokaGyoshuColCode.ColDoboku
+                    ColWidth = KyokaGyoshuColWidth.ColDobokuWidth
+                Case KyokaGyoshuColCode.ColKenchiku
+                    ColWidth = KyokaGyoshuColWidth.ColKenchikuWidth
+                Case KyokaGyoshuColCode.ColDaiku
+                    ColWidth = KyokaGyoshuColWidth.ColDaikuWidth
+                Case KyokaGyoshuColCode.ColSakan
+                    ColWidth = KyokaGyoshuColWidth.ColSakanWidth
+                Case KyokaGyoshuColCode.ColTobiDoko
+                    ColWidth = KyokaGyoshuColWidth.ColTobiDokoWidth
+                Case KyokaGyoshuColCode.ColIshi
+                    ColWidth = KyokaGyoshuColWidth.ColIshiWidth
+                Case KyokaGyoshuColCode.ColYane
+                    ColWidth = KyokaGyoshuColWidth.ColYaneWidth
+                Case KyokaGyoshuColCode.ColDenki
+                    ColWidth = KyokaGyoshuColWidth.ColDenkiWidth
+                Case KyokaGyoshuColCode.ColKan
+                    ColWidth = KyokaGyoshuColWidth.ColKanWidth
+                Case KyokaGyoshuColCode.ColTile
+                    ColWidth = KyokaGyoshuColWidth.ColTileWidth
+                Case KyokaGyoshuColCode.ColKoKozobutsu
+                    ColWidth = KyokaGyoshuColWidth.ColKoKozobutsuWidth
+                Case KyokaGyoshuColCode.ColTekkin
+                    ColWidth = KyokaGyoshuColWidth.ColTekkinWidth
+                Case KyokaGyoshuColCode.ColHoso
+                    ColWidth = KyokaGyoshuColWidth.ColHosoWidth
+                Case KyokaGyoshuColCode.ColShunsetsu
+                    ColWidth = KyokaGyoshuColWidth.ColShunsetsuWidth
+                Case KyokaGyoshuColCode.ColBankin
+                    ColWidth = KyokaGyoshuColWidth.ColBankinWidth
+                Case KyokaGyoshuColCode.ColGlass
+                    ColWidth = KyokaGyoshuColWidth.ColGlassWidth
+                Case KyokaGyoshuColCode.ColToso
+                    ColWidth = KyokaGyoshuColWidth.ColTosoWidth
+                Case KyokaGyoshuColCode.ColBosui
+                    ColWidth = KyokaGyoshuColWidth.ColBosuiWidth
+                Case KyokaGyoshuColCode.ColNaiso
+                    ColWidth = KyokaGyoshuColWidth.ColNaisoWidth
+                Case KyokaGyoshuColCode.ColKikaiKigu
+                    ColWidth = KyokaGyoshuColWidth.ColKikaiKiguWidth
+                Case KyokaGyoshuColCode.ColNetsuZetsuen
+                    ColWidth = KyokaGyoshuColWidth.ColNetsuZetsuenWidth
+                Case KyokaGyoshuColCode.ColDenkiTsushin
+                    ColWidth = KyokaGyoshuColWidth.ColDenkiTsushinWidth
+                Case KyokaGyoshuColCode.ColZoen
+                    ColWidth = KyokaGyoshuColWidth.ColZoenWidth
+                Case KyokaGyoshuColCode.ColSakusei
+                    ColWidth = KyokaGyoshuColWidth.ColSakuseiWidth
+                Case KyokaGyoshuColCode.ColTategu
+                    ColWidth = KyokaGyoshuColWidth.ColTateguWidth
+                Case KyokaGyoshuColCode.ColSuido
+                    ColWidth = KyokaGyoshuColWidth.ColSuidoWidth
+                Case KyokaGyoshuColCode.ColShobo
+                    ColWidth = KyokaGyoshuColWidth.ColShoboWidth
+                Case KyokaGyoshuColCode.ColSeiso
+                    ColWidth = KyokaGyoshuColWidth.ColSeisoWidth
+                Case KyokaGyoshuColCode.ColKaitai
+                    ColWidth = KyokaGyoshuColWidth.ColKaitaiWidth
             End Select
 
             GetKyokaGyoshuColWidth = ColWidth
