@@ -477,23 +477,23 @@ Partial Public Class frmKyokaKakuninShomei
             If e.Shift = False And e.KeyCode = Keys.Right Then
                 ' The codes are 1 Right, 2 Left, 3 Up, 4 Down, 5 Tab and 6 Shift+Tab. Any other
                 ' key, including Shift+arrow, leaves 0.
-                PressKey = 1
+                PressKey = pKeyRight
 
             ElseIf e.Shift = False And e.KeyCode = Keys.Left Then
-                PressKey = 2
+                PressKey = pKeyLeft
 
             ElseIf e.Shift = False And e.KeyCode = Keys.Up Then
-                PressKey = 3
+                PressKey = pKeyUp
 
             ElseIf e.Shift = False And e.KeyCode = Keys.Down Then
-                PressKey = 4
+                PressKey = pKeyDown
 
             ElseIf e.Shift = False And e.KeyCode = Keys.Tab Then
-                PressKey = 5
+                PressKey = pKeyTab
 
             ElseIf e.Shift = True And e.KeyCode = Keys.Tab Then
                 '上記の優先順位１位
-                PressKey = 6
+                PressKey = pKeyShiftTab
             End If
         End If
     End Sub
@@ -564,18 +564,18 @@ Partial Public Class frmKyokaKakuninShomei
             Else
                 ' Up and Down are not recorded for combo cells, so they leave PressKey at 0.
                 If e.Shift = False And e.KeyCode = Keys.Right Then
-                    PressKey = 1
+                    PressKey = pKeyRight
 
                 ElseIf e.Shift = False And e.KeyCode = Keys.Left Then
-                    PressKey = 2
+                    PressKey = pKeyLeft
 
                 ElseIf e.Shift = False And e.KeyCode = Keys.Tab Then
                     '上記の優先順位１位
-                    PressKey = 5
+                    PressKey = pKeyTab
 
                 ElseIf e.Shift = True And e.KeyCode = Keys.Tab Then
                     '上記の優先順位１位
-                    PressKey = 6
+                    PressKey = pKeyShiftTab
                 End If
             End If
 
@@ -602,28 +602,28 @@ Partial Public Class frmKyokaKakuninShomei
             ' Codes 1 to 4 resend the arrow key and call MoveCell* with True. Codes 5 and 6 set
             ' bPressTab and let DispCell predict the Tab target, because the current cell has not
             ' moved yet.
-            If PressKey = 1 Then
+            If PressKey = pKeyRight Then
                 PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
                 bPressTab = False
                 SendKeys.Send("{Right}")
 
                 Call MoveCellRight(dgv, True)
 
-            ElseIf PressKey = 2 Then
+            ElseIf PressKey = pKeyLeft Then
                 PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
                 bPressTab = False
                 SendKeys.Send("{Left}")
 
                 Call MoveCellLeft(dgv, True)
 
-            ElseIf PressKey = 3 Then
+            ElseIf PressKey = pKeyUp Then
                 PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
                 bPressTab = False
                 SendKeys.Send("{Up}")
 
                 Call MoveCellAbove(dgv, True)
 
-            ElseIf PressKey = 4 Then
+            ElseIf PressKey = pKeyDown Then
                 PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
                 bPressTab = False
 
@@ -631,14 +631,14 @@ Partial Public Class frmKyokaKakuninShomei
 
                 Call MoveCellBelow(dgv, True)
 
-            ElseIf PressKey = 5 Then
+            ElseIf PressKey = pKeyTab Then
                 PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
                 bPressTab = True
 
                 Call MoveCellRight(dgv, False)
                 Call DispCell(dgv, True, False)
 
-            ElseIf PressKey = 6 Then
+            ElseIf PressKey = pKeyShiftTab Then
                 PressKey = 0    'キー判定用（押下したキーを格納）変数の初期化
                 bPressTab = True
 
