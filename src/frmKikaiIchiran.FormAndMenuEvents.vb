@@ -378,10 +378,10 @@ Partial Public Class frmKikaiIchiran
         Try
             Dim txtBox As Windows.Forms.TextBox = sender
             With txtBox
-                ' ax holds the last clicked box, so the text is only selected on the first click
+                ' sLastClickedTextBox holds the last clicked box, so the text is only selected on the first click
                 ' into a different box. Later clicks can place the caret.
-                If .Name <> ax Then    '2024/01/04 upd
-                    ax = .Name
+                If .Name <> sLastClickedTextBox Then    '2024/01/04 upd
+                    sLastClickedTextBox = .Name
                     .SelectAll()
                 End If
             End With

@@ -166,7 +166,7 @@ Partial Public Class frmKikaiIchiran
     Private Const sColHyojiNum As String = "54"
     Private Const sColJikaEigyou As String = "55"
     ''' 最後にクリックしたテキストボックス名
-    Private ax As String
+    Private sLastClickedTextBox As String
 
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''
     ' ＤＢテーブル名
