@@ -329,9 +329,9 @@ Partial Public Class frmISOIchiran
             txtObject = CType(sender, TextBox)
             With txtObject
                 ' SelectAll runs only when the clicked box differs from the name last stored in
-                ' au, so later clicks in the same box place the caret instead of reselecting.
-                If au <> .Name Then
-                    au = .Name
+                ' sLastClickedTextBox, so later clicks in the same box place the caret instead of reselecting.
+                If sLastClickedTextBox <> .Name Then
+                    sLastClickedTextBox = .Name
                     .SelectAll()
                 End If
             End With

@@ -79,7 +79,7 @@ Partial Public Class frmISOIchiran
     ' Tabキー押下の挙動を変更するフラグ
     Private bPressTab As Boolean
     ' 最後にクリックしたテキストボックス名
-    Private au As String
+    Private sLastClickedTextBox As String
     ' ダブルクォーテーション
     Private Const DQ As String = """"
 
