@@ -26,15 +26,15 @@ Partial Public Class frmKikaiIchiran
             'コピー内容を行毎に格納する配列へ
             '行毎をタブ毎に区切り、格納する
             Dim arrCopy As New ArrayList
-            Dim twici As String() = Split(Clipboard.GetText, vbCrLf)
-            For iRow As Integer = 0 To twici.Length - 1
+            Dim clipLines As String() = Split(Clipboard.GetText, vbCrLf)
+            For iRow As Integer = 0 To clipLines.Length - 1
                 ' Every line is kept except an empty last one, left by the trailing CRLF of copied
                 ' text. Example: "a TAB b CRLF c CRLF" splits into three pieces and gives two
                 ' rows. A blank line in the middle is kept as a row with one empty cell. An empty
                 ' clipboard gives one empty piece, so nothing is pasted.
-                If iRow < twici.Length - 1 OrElse Len(twici(iRow)) > 0 Then
-                    Dim kaigyouzumi As String() = Split(twici(iRow), vbTab)
-                    arrCopy.Add(kaigyouzumi)
+                If iRow < clipLines.Length - 1 OrElse Len(clipLines(iRow)) > 0 Then
+                    Dim clipCells As String() = Split(clipLines(iRow), vbTab)
+                    arrCopy.Add(clipCells)
                 End If
             Next
 
