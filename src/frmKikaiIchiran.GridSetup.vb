@@ -412,8 +412,8 @@ Partial Public Class frmKikaiIchiran
                             dgvKikaiIchiranData.Columns(dgvKikaiIchiranData.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
                         Case 29 '休止中
-                            Dim ChekRopusure2 As New DataGridViewCheckBoxColumn()
-                            With ChekRopusure2
+                            Dim chkCheckTarget As New DataGridViewCheckBoxColumn()
+                            With chkCheckTarget
                                 .DataPropertyName = ColCode(i)
                                 .Name = ColCode(i)
                                 .HeaderText = GetKikaiIchiranColName(ColCode(i), PrefCode)
@@ -421,7 +421,7 @@ Partial Public Class frmKikaiIchiran
                                 .TrueValue = "1"
                                 .FalseValue = "2"
                             End With
-                            dgvKikaiIchiranData.Columns.Add(ChekRopusure2)
+                            dgvKikaiIchiranData.Columns.Add(chkCheckTarget)
                             dgvKikaiIchiranData.Columns(dgvKikaiIchiranData.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
                         Case 34
@@ -438,8 +438,8 @@ Partial Public Class frmKikaiIchiran
                             dgvKikaiIchiranData.Columns(dgvKikaiIchiranData.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
                         Case 37
-                            Dim ChekRopusure4 As New DataGridViewCheckBoxColumn()
-                            With ChekRopusure4
+                            Dim chkSubmitPic As New DataGridViewCheckBoxColumn()
+                            With chkSubmitPic
                                 .DataPropertyName = ColCode(i)
                                 .Name = ColCode(i)
                                 .HeaderText = GetKikaiIchiranColName(ColCode(i), PrefCode)
@@ -450,7 +450,7 @@ Partial Public Class frmKikaiIchiran
                                 .TrueValue = "1"
                                 .FalseValue = "2"
                             End With
-                            dgvKikaiIchiranData.Columns.Add(ChekRopusure4)
+                            dgvKikaiIchiranData.Columns.Add(chkSubmitPic)
                             dgvKikaiIchiranData.Columns(dgvKikaiIchiranData.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
                         Case 25         '施工管理技士等
@@ -573,8 +573,8 @@ Partial Public Class frmKikaiIchiran
                             dgvKikaiIchiranData.Columns(dgvKikaiIchiranData.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
                         Case Else
-                            Dim str30 As New DataGridViewTextBoxColumn()
-                            With str30
+                            Dim txtColumn As New DataGridViewTextBoxColumn()
+                            With txtColumn
                                 .DataPropertyName = ColCode(i)
                                 .Name = ColCode(i)
                                 .HeaderText = GetKikaiIchiranColName(ColCode(i), PrefCode)
@@ -600,7 +600,7 @@ Partial Public Class frmKikaiIchiran
                                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                                 .DefaultCellStyle.WrapMode = DataGridViewTriState.True
                             End With
-                            dgvKikaiIchiranData.Columns.Add(str30)
+                            dgvKikaiIchiranData.Columns.Add(txtColumn)
                             ' Only these codes are locked against resizing by the user. Other
                             ' plain text columns can still be resized.
                             If (ColCode(i) = 6) OrElse (ColCode(i) = 7) OrElse (ColCode(i) = 8) OrElse (ColCode(i) = 9) OrElse (ColCode(i) = 14) OrElse (ColCode(i) = 35) _
