@@ -8,7 +8,7 @@ Partial Public Class frmKikaiIchiran
 
 	Private Function SaveKikaiIchiranKihonISOData() As Boolean
 		Dim rs As ADODB.Recordset
-		Dim RecduConst As Double 'DBの会社情報のレコードID
+		Dim DataFileID As Double 'DBの会社情報のレコードID
 		Dim lRet As Long
 
 		Dim NewRFlag As Boolean
@@ -46,7 +46,7 @@ Partial Public Class frmKikaiIchiran
 			End If
 
 			rs = New ADODB.Recordset
-			RecduConst = GetDataFileID()
+			DataFileID = GetDataFileID()
 			Dim strSQLStr As String
 			If UseID = 1 OrElse UseID = 2 Then
 				' Only UseID 1 and 2 are saved; any other value closes the database, releases the
@@ -77,10 +77,10 @@ Partial Public Class frmKikaiIchiran
 			' UseID chooses which ID column pair gets the file ID: 1 writes DataFileID and
 			' DataFileIDStr, 2 writes the _KY pair.
 			If UseID = 1 Then
-				rs.Update("DataFileID", RecduConst)
+				rs.Update("DataFileID", DataFileID)
 				rs.Update("DataFileIDStr", DataFileIDStr)
 			ElseIf UseID = 2 Then
-				rs.Update("DataFileID_KY", RecduConst)
+				rs.Update("DataFileID_KY", DataFileID)
 				rs.Update("DataFileIDStr_KY", DataFileIDStr)
 			Else
 				CloseDBPrefCustom()

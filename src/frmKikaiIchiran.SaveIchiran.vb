@@ -21,7 +21,7 @@ Partial Public Class frmKikaiIchiran
 
         Dim Rs As ADODB.Recordset
 
-        Dim a1 As Double
+        Dim DataFileID As Double
         Dim intVal As Integer
         Dim grid As System.Windows.Forms.DataGridView
 
@@ -66,7 +66,7 @@ Partial Public Class frmKikaiIchiran
             Rs = New ADODB.Recordset
 
             'データファイル番号を取得
-            a1 = GetDataFileID()
+            DataFileID = GetDataFileID()
 
             ' Only UseID 1 and 2 are saved. Any other value closes the connection, releases the
             ' lock and returns False before any record is changed.
@@ -143,10 +143,10 @@ Partial Public Class frmKikaiIchiran
                     If UseID = 1 Then
                         ' UseID 1 and 2 write the same ID value and string to different column
                         ' pairs.
-                        Rs.Update("DataFileID", a1)
+                        Rs.Update("DataFileID", DataFileID)
                         Rs.Update("DataFileIDStr", DataFileIDStr) '2008/04/08
                     ElseIf UseID = 2 Then
-                        Rs.Update("DataFileID_KY", a1)
+                        Rs.Update("DataFileID_KY", DataFileID)
                         Rs.Update("DataFileIDStr_KY", DataFileIDStr) '2008/04/08
                     Else
                         CloseDBPrefCustom()
