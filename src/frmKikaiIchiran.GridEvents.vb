@@ -793,8 +793,8 @@ Partial Public Class frmKikaiIchiran
         '備考：
         '*************************************************************
         Try
-            Dim i As Integer
-            Dim ii As Integer
+            Dim iShinsya As Integer
+            Dim iMachineType As Integer
 
             ' Only customers 33 and 5 use this check. For others, column 9 keeps its colour.
             If PrefCode <> 33 AndAlso PrefCode <> 5 Then
@@ -803,32 +803,32 @@ Partial Public Class frmKikaiIchiran
 
             ' Empty or non-numeric values in columns 49 and 1 count as 0.
             If Not (dgv("49", RowIndex).Value Is Nothing) And IsNumeric(dgv("49", RowIndex).Value) Then
-                i = CInt(dgv("49", RowIndex).Value)
+                iShinsya = CInt(dgv("49", RowIndex).Value)
             Else
-                i = 0
+                iShinsya = 0
             End If
 
             If Not (dgv("1", RowIndex).Value Is Nothing) And IsNumeric(dgv("1", RowIndex).Value) Then
-                ii = CInt(dgv("1", RowIndex).Value)
+                iMachineType = CInt(dgv("1", RowIndex).Value)
             Else
-                ii = 0
+                iMachineType = 0
             End If
 
             ' For customer 33, code 5 in column 1 greys column 9 whatever column 49 holds. Only
             ' the colour changes and the value stays, but the greyed colour is enough to stop the
             ' calendar from opening.
-            If ii = 5 And PrefCode = 33 Then
+            If iMachineType = 5 And PrefCode = 33 Then
                 dgv("9", RowIndex).Style.BackColor = System.Drawing.SystemColors.AppWorkspace
                 Exit Sub
             End If
 
             ' Code 1 in column 49 greys column 9 for both customers. For customer 33, a zero or
             ' empty column 1 also greys it.
-            If i = 1 Then
+            If iShinsya = 1 Then
                 '新車を参照不可にする
                 dgv("9", RowIndex).Style.BackColor = System.Drawing.SystemColors.AppWorkspace
             Else
-                If ii = 0 And PrefCode = 33 Then
+                If iMachineType = 0 And PrefCode = 33 Then
                     '新車を参照不可にする
                     dgv("9", RowIndex).Style.BackColor = System.Drawing.SystemColors.AppWorkspace
                 Else

@@ -23,24 +23,24 @@ Partial Public Class frmKikaiIchiran
                 Exit Sub
             End If
 
-            Dim cmb1 As Integer
+            Dim iMachineType As Integer
             ' A missing or non-numeric machine type counts as 0 and falls to the outer Case Else,
             ' which greys the row out. Or does not short-circuit, so IsNumeric is still called
             ' when Value is Nothing. It returns False for Nothing, so no exception arises there.
             If dgv.Item("1", RowIndex).Value Is Nothing Or Not IsNumeric(dgv.Item("1", RowIndex).Value) Then
-                cmb1 = 0
+                iMachineType = 0
             Else
                 ' The Object to Integer conversion rounds halves to the nearest even number, so
                 ' 2.5 becomes 2 and 3.5 becomes 4. A numeric value beyond the Integer range throws
                 ' OverflowException, which the Catch takes, leaving the row untouched.
-                cmb1 = dgv.Item("1", RowIndex).Value
+                iMachineType = dgv.Item("1", RowIndex).Value
             End If
 
             ' The quoted numbers are column names looked up through Item(String, Integer), not
             ' positions. Renaming a grid column makes the lookup throw, and the rest of that
             ' branch is skipped. Each PrefCode touches its own set of columns, so a column outside
             ' that set keeps whatever colour it had before the type changed.
-            Select Case cmb1
+            Select Case iMachineType
                 Case 1 '機械の種類(群まとめ）
                     Select Case PrefCode
                         ' PrefCode 29 only fills a fixed remark in column 21 for types 1 to 3 and
