@@ -27,8 +27,8 @@ Partial Public Class frmKikaiIchiran
         Dim CellStyle As DataGridViewCell
         Try
 
-            Dim bootYM As Boolean
-            Dim bootY As Boolean
+            Dim savedYearMonthStyle As Boolean
+            Dim savedYearStyle As Boolean
 
             dgv = CType(sender, DataGridView)
 
@@ -143,12 +143,12 @@ Partial Public Class frmKikaiIchiran
                     ' The two format flags are saved and put back around ChangeJpDateShort.
                     ' CheckInputYearMonthDate then sees the values read from this row's format
                     ' column, whatever the conversion leaves in them.
-                    bootYM = YearMonthStyle
-                    bootY = YearStyle
+                    savedYearMonthStyle = YearMonthStyle
+                    savedYearStyle = YearStyle
 
                     CellStyle.Value = ChangeJpDateShort(CellStyle.Value)
-                    YearMonthStyle = bootYM
-                    YearStyle = bootY
+                    YearMonthStyle = savedYearMonthStyle
+                    YearStyle = savedYearStyle
 
                     'チェックセルに入っているコード値を取得
                     CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
@@ -205,12 +205,12 @@ Partial Public Class frmKikaiIchiran
                     CellStyle.Value = SelectDate(CellStyle.Value, 0, 2, 0, False)
 
                     ' Saved and restored around ChangeJpDateShort, as in the branch above.
-                    bootYM = YearMonthStyle
-                    bootY = YearStyle
+                    savedYearMonthStyle = YearMonthStyle
+                    savedYearStyle = YearStyle
 
                     CellStyle.Value = ChangeJpDateShort(CellStyle.Value)
-                    YearMonthStyle = bootYM
-                    YearStyle = bootY
+                    YearMonthStyle = savedYearMonthStyle
+                    YearStyle = savedYearStyle
 
                     'チェックセルに入っているコード値を取得
                     CheckInputYearMonthDate(dgv, e.ColumnIndex, e.RowIndex)
