@@ -536,7 +536,7 @@ Partial Public Class frmKikaiIchiran
 			If (PrefCode = 44) Then
 				' The remap covers only 6 to 8. A 6 that is already remapped would shift again, so
 				' call this once per loaded value.
-				Select Case CInt(isMachineType)
+				Select Case isMachineType
 					Case 6
 						ConvMachineTypeComboBox_R5 = 8
 					Case 7
@@ -567,7 +567,7 @@ Partial Public Class frmKikaiIchiran
 		ConvMachineTypeSave_R5 = isMachineType
 		Try
 			If (PrefCode = 44) Then
-				Select Case CInt(isMachineType)
+				Select Case isMachineType
 					Case 6
 						ConvMachineTypeSave_R5 = 7
 					Case 7
