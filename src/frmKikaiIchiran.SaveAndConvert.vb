@@ -524,19 +524,19 @@ Partial Public Class frmKikaiIchiran
 	''' <summary>
 	''' 機械の種類　コンボボックスリスト
 	''' </summary>
-	''' <param name="isMachineType">機械の種類</param>
-	''' <param name="isMachineTypeStr">機械の種類（名称）</param>
+	''' <param name="iMachineType">機械の種類</param>
+	''' <param name="sMachineTypeName">機械の種類（名称）</param>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Private Function ConvMachineTypeComboBox_R5(isMachineType As Integer, ByVal isMachineTypeStr As String) As Integer
+	Private Function ConvMachineTypeComboBox_R5(iMachineType As Integer, ByVal sMachineTypeName As String) As Integer
 		' For PrefCode 44 this remaps the stored type code to the combo-box code (6→8, 7→6, 8→7).
 		' Other codes and other regions pass through unchanged.
-		ConvMachineTypeComboBox_R5 = isMachineType
+		ConvMachineTypeComboBox_R5 = iMachineType
 		Try
 			If (PrefCode = 44) Then
 				' The remap covers only 6 to 8. A 6 that is already remapped would shift again, so
 				' call this once per loaded value.
-				Select Case isMachineType
+				Select Case iMachineType
 					Case 6
 						ConvMachineTypeComboBox_R5 = 8
 					Case 7
@@ -547,7 +547,7 @@ Partial Public Class frmKikaiIchiran
 
 				' This tests the code as passed in, before any remapping. bBigDumpCar is only ever
 				' set True here and never cleared.
-				If (isMachineType = 5 And isMachineTypeStr = "大型ダンプ車") Then
+				If (iMachineType = 5 And sMachineTypeName = "大型ダンプ車") Then
 					bBigDumpCar = True
 				End If
 			End If
@@ -557,17 +557,17 @@ Partial Public Class frmKikaiIchiran
 	''' <summary>
 	''' 機械の種類　保存用
 	''' </summary>
-	''' <param name="isMachineType">機械の種類</param>
+	''' <param name="iMachineType">機械の種類</param>
 	''' <returns></returns>
 	''' <remarks></remarks>
-	Private Function ConvMachineTypeSave_R5(isMachineType As Integer) As Integer
+	Private Function ConvMachineTypeSave_R5(iMachineType As Integer) As Integer
 		' This is the exact inverse of ConvMachineTypeComboBox_R5 (6→7, 7→8, 8→6). A stored 6
 		' shows as 8 and saves back as 6. Change both tables together, or codes will shift on
 		' every load and save.
-		ConvMachineTypeSave_R5 = isMachineType
+		ConvMachineTypeSave_R5 = iMachineType
 		Try
 			If (PrefCode = 44) Then
-				Select Case isMachineType
+				Select Case iMachineType
 					Case 6
 						ConvMachineTypeSave_R5 = 7
 					Case 7
