@@ -13,7 +13,7 @@ Module mdlKikaiShashin
     Public Sub MakeKikaiShashin(ByVal CustID As Long, ByVal PrefCode As Long, ByVal PaperName As String, Optional ByVal ShowType As Integer = 0)
         '機械車両写真票作成
         Try
-            Dim FormKikaiShahin As New frmKikaiShashin
+            Dim FormKikaiShashin As New frmKikaiShashin
             Dim intColCode() As Int32
             Dim intColCount As Int32
 
@@ -101,7 +101,7 @@ Module mdlKikaiShashin
                 Exit Sub
             End Select
 
-            With FormKikaiShahin
+            With FormKikaiShashin
                 .Text = PaperName
                 .SetCustID = CustID
                 .SetPrefCode = PrefCode
@@ -116,7 +116,7 @@ Module mdlKikaiShashin
                 ' A form shown with ShowDialog is not disposed when it closes, so it is disposed
                 ' explicitly afterwards.
                 .ShowDialog()
-                If Not FormKikaiShahin Is Nothing Then
+                If Not FormKikaiShashin Is Nothing Then
                     .Dispose()
                 End If
             End With
