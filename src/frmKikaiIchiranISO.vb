@@ -371,10 +371,10 @@ Public Class frmKikaiIchiranISO
             Dim rowIndex As Integer 'クリップボード上の行インデックス
             Dim colIndex As Integer 'クリップボード上の列インデックス
 
-            Dim iSelFirstRIdx As Integer  '選択範囲（終点行インデックス）
-            Dim iSelLastRIdx As Integer   '（始点行インデックス）
-            Dim iSelFirstCIdx As Integer  '（終点列インデックス）
-            Dim iSelLastCIdx As Integer   '（始点列インデックス）
+            Dim iSelEndRIdx As Integer  '選択範囲（終点行インデックス）
+            Dim iSelStartRIdx As Integer   '（始点行インデックス）
+            Dim iSelEndCIdx As Integer  '（終点列インデックス）
+            Dim iSelStartCIdx As Integer   '（始点列インデックス）
 
             Dim sValue As String             '貼り付け値
             Dim vaClipLines As ArrayList     'クリップボード行リスト
@@ -399,24 +399,24 @@ Public Class frmKikaiIchiranISO
             With dgvKikaiIchiranISOData
                 '=== 選択範囲に貼り付け ===
                 '行の範囲設定
-                CountSelectedRows(dgvKikaiIchiranISOData, iSelLastRIdx, iSelFirstRIdx)
+                CountSelectedRows(dgvKikaiIchiranISOData, iSelStartRIdx, iSelEndRIdx)
 
                 '列の範囲設定
-                CountSelectedColumns(dgvKikaiIchiranISOData, iSelLastCIdx, iSelFirstCIdx)
+                CountSelectedColumns(dgvKikaiIchiranISOData, iSelStartCIdx, iSelEndCIdx)
                 ' Clearing the current cell ends any edit in progress before values are written;
                 ' the anchor cell then becomes current.
                 .CurrentCell = Nothing
 
-                .CurrentCell = dgvKikaiIchiranISOData(iSelLastCIdx, iSelLastRIdx)
+                .CurrentCell = dgvKikaiIchiranISOData(iSelStartCIdx, iSelStartRIdx)
                 ' The whole clipboard block is pasted from the anchor regardless of selection
                 ' size. Rows and columns beyond the grid's edge are dropped, so at most two rows
                 ' are written.
                 For rowIndex = 0 To vaClipLines.Count - 1
-                    If (iSelLastRIdx + rowIndex) > .Rows.Count - 1 Then Exit For
+                    If (iSelStartRIdx + rowIndex) > .Rows.Count - 1 Then Exit For
 
                     vaClipColumns = CType(vaClipLines.Item((rowIndex)), String())
                     For colIndex = 0 To vaClipColumns.Length - 1
-                        If (iSelLastCIdx + colIndex) > .Columns.Count - 1 Then Exit For
+                        If (iSelStartCIdx + colIndex) > .Columns.Count - 1 Then Exit For
                         sValue = vaClipColumns(colIndex).ToString()
 
                         'セル内改行が存在する場合
@@ -429,20 +429,20 @@ Public Class frmKikaiIchiranISO
                             End If
                         End If
 
-                        Select Case iSelLastCIdx + colIndex
+                        Select Case iSelStartCIdx + colIndex
                             Case (.Columns(sColValidStart).Index)
                                 ' Pasted dates go through era conversion and fill the empty end of
                                 ' the period. Unlike typed input, a value that does not read as a
                                 ' date is kept as converted, not reverted.
-                                dgvKikaiIchiranISOData(iSelLastCIdx + colIndex, iSelLastRIdx + rowIndex).Value = mdlInputDate.ChangeJpDate(sValue)
+                                dgvKikaiIchiranISOData(iSelStartCIdx + colIndex, iSelStartRIdx + rowIndex).Value = mdlInputDate.ChangeJpDate(sValue)
                                 If mdlInputDate.IsDate2(mdlInputDate.ChangeJpDate(sValue)) Then
-                                    InputISOValidDate(dgvKikaiIchiranISOData, iSelLastCIdx + colIndex, iSelLastRIdx + rowIndex, mdlInputDate.CDate2(mdlInputDate.ChangeJpDate(sValue)))
+                                    InputISOValidDate(dgvKikaiIchiranISOData, iSelStartCIdx + colIndex, iSelStartRIdx + rowIndex, mdlInputDate.CDate2(mdlInputDate.ChangeJpDate(sValue)))
                                 End If
 
                             Case (.Columns(sColValidEnd).Index)
-                                dgvKikaiIchiranISOData(iSelLastCIdx + colIndex, iSelLastRIdx + rowIndex).Value = mdlInputDate.ChangeJpDate(sValue)
+                                dgvKikaiIchiranISOData(iSelStartCIdx + colIndex, iSelStartRIdx + rowIndex).Value = mdlInputDate.ChangeJpDate(sValue)
                                 If mdlInputDate.IsDate2(mdlInputDate.ChangeJpDate(sValue)) Then
-                                    InputISOValidDate(dgvKikaiIchiranISOData, iSelLastCIdx + colIndex, iSelLastRIdx + rowIndex, mdlInputDate.CDate2(mdlInputDate.ChangeJpDate(sValue)))
+                                    InputISOValidDate(dgvKikaiIchiranISOData, iSelStartCIdx + colIndex, iSelStartRIdx + rowIndex, mdlInputDate.CDate2(mdlInputDate.ChangeJpDate(sValue)))
                                 End If
 
                             ' The "～" column keeps its fixed text but still consumes one clipboard
@@ -451,13 +451,13 @@ Public Class frmKikaiIchiranISO
                                 '処理なし
 
                             Case Else
-                                dgvKikaiIchiranISOData(iSelLastCIdx + colIndex, iSelLastRIdx + rowIndex).Value = sValue
+                                dgvKikaiIchiranISOData(iSelStartCIdx + colIndex, iSelStartRIdx + rowIndex).Value = sValue
 
                         End Select
 
                         ' Each written cell is selected so the pasted block shows as the
                         ' selection.
-                        dgvKikaiIchiranISOData(iSelLastCIdx + colIndex, iSelLastRIdx + rowIndex).Selected = True
+                        dgvKikaiIchiranISOData(iSelStartCIdx + colIndex, iSelStartRIdx + rowIndex).Selected = True
                     Next
                 Next
 
