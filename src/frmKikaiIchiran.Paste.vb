@@ -14,8 +14,8 @@ Partial Public Class frmKikaiIchiran
         Dim iSelectedRowIndex As Integer
         Dim iSelectedColumnIndex As Integer
         Dim iCheckSelectedRowIndex As Integer
-        Dim iSelectedRowCount As Integer
-        Dim iSelectedColumnCount As Integer
+        Dim iSelectedRowEnd As Integer
+        Dim iSelectedColumnEnd As Integer
         Dim sCheck As String
         Dim bIgnoreSelectedFlag As Boolean '選択列数無視
 
@@ -60,8 +60,8 @@ Partial Public Class frmKikaiIchiran
 
                 ' The paste anchor comes from these calls. The block then runs as far as the
                 ' pasted text and the grid's columns allow.
-                Call CountSelectedRows(Me.dgvKikaiIchiranData, iSelectedRowIndex, iSelectedRowCount)
-                Call CountSelectedColumns(Me.dgvKikaiIchiranData, iSelectedColumnIndex, iSelectedColumnCount)
+                Call CountSelectedRows(Me.dgvKikaiIchiranData, iSelectedRowIndex, iSelectedRowEnd)
+                Call CountSelectedColumns(Me.dgvKikaiIchiranData, iSelectedColumnIndex, iSelectedColumnEnd)
 
                 If (.SelectedRows.Count > 0 AndAlso .Columns(CStr(0)).Visible = False) Then
                     ' With whole rows selected and column "0" hidden, the start column moves one
