@@ -138,9 +138,9 @@ Partial Public Class frmISOIchiran
             'ペースト先の設定
             With dgvISOIchiranData
                 Call CountSelectedRows(dgvISOIchiranData, rowFromInv, rowToInv)
-                ' The arguments are swapped compared with the copy code, so clmToInv receives the
-                ' first selected column and is used as the column where the paste starts.
-                Call CountSelectedColumns(dgvISOIchiranData, clmToInv, clmFromInv)
+                ' clmFromInv receives the first selected column and is used as the column where the
+                ' paste starts.
+                Call CountSelectedColumns(dgvISOIchiranData, clmFromInv, clmToInv)
 
                 'ペースト先の範囲設定 
                 If .SelectedRows.Count > 0 Then
@@ -149,13 +149,13 @@ Partial Public Class frmISOIchiran
                     If .Columns(CStr(0)).Visible = False Then
                         ' When whole rows are selected, the start moves one column right so that
                         ' text without the hidden code column does not land in it.
-                        clmToInv = clmToInv + 1
+                        clmFromInv = clmFromInv + 1
                     End If
                 End If
 
                 '選択を一度解除しないと選択中の項目が青で表示されてしまう
                 .CurrentCell = Nothing
-                .CurrentCell = dgvISOIchiranData(clmToInv, rowFromInv)
+                .CurrentCell = dgvISOIchiranData(clmFromInv, rowFromInv)
 
                 ' Grows the grid when the pasted block reaches the input row. Example: 5 rows
                 ' (index 4 is the input row), paste of 3 lines from row 3: 3+3-1 = 5 >= 4, the
@@ -177,7 +177,7 @@ Partial Public Class frmISOIchiran
                     clmWk = aryData.Item(rowNo)
                     For clmNo = 0 To clmWk.Length - 1
                         ' Values to the right of the last column are dropped.
-                        If clmToInv + clmNo > .Columns.Count - 1 Then
+                        If clmFromInv + clmNo > .Columns.Count - 1 Then
                             Exit For
                         End If
 
@@ -198,7 +198,7 @@ Partial Public Class frmISOIchiran
                             End If
                         End If
 
-                        Select Case .Columns(clmToInv + clmNo).Name
+                        Select Case .Columns(clmFromInv + clmNo).Name
                             Case 0 'ISOコード
                                 ' The code takes only numeric text, with spaces and line breaks
                                 ' removed. Any other text leaves the cell as it was.
@@ -206,24 +206,24 @@ Partial Public Class frmISOIchiran
                                 cbUniformData = Replace(cbUniformData, vbCrLf, "", 1, , vbBinaryCompare)
 
                                 If IsNumeric(cbUniformData) = True Then
-                                    dgvISOIchiranData(clmToInv + clmNo, rowFromInv + rowNo).Value = CInt(cbUniformData)
+                                    dgvISOIchiranData(clmFromInv + clmNo, rowFromInv + rowNo).Value = CInt(cbUniformData)
                                 End If
                             Case 7 '有効期間開始日
                                 ' The converted text is stored even when it is not a valid date.
                                 ' InputISOValidDate runs only for valid dates.
-                                dgvISOIchiranData(clmToInv + clmNo, rowFromInv + rowNo).Value = ChangeJpDateShort(cbUniformData)
+                                dgvISOIchiranData(clmFromInv + clmNo, rowFromInv + rowNo).Value = ChangeJpDateShort(cbUniformData)
                                 If IsDate2(ChangeJpDateShort(cbUniformData)) = True Then
-                                    Call InputISOValidDate(dgvISOIchiranData, clmToInv + clmNo, rowFromInv + rowNo, CDate2(ChangeJpDateShort(cbUniformData)))
+                                    Call InputISOValidDate(dgvISOIchiranData, clmFromInv + clmNo, rowFromInv + rowNo, CDate2(ChangeJpDateShort(cbUniformData)))
                                 End If
                             Case 8   '有効期間終了日
-                                dgvISOIchiranData(clmToInv + clmNo, rowFromInv + rowNo).Value = ChangeJpDateShort(cbUniformData)
+                                dgvISOIchiranData(clmFromInv + clmNo, rowFromInv + rowNo).Value = ChangeJpDateShort(cbUniformData)
                                 If IsDate2(ChangeJpDateShort(cbUniformData)) = True Then
-                                    Call InputISOValidDate(dgvISOIchiranData, clmToInv + clmNo, rowFromInv + rowNo, CDate2(ChangeJpDateShort(cbUniformData)))
+                                    Call InputISOValidDate(dgvISOIchiranData, clmFromInv + clmNo, rowFromInv + rowNo, CDate2(ChangeJpDateShort(cbUniformData)))
                                 End If
                             Case Else
-                                dgvISOIchiranData(clmToInv + clmNo, rowFromInv + rowNo).Value = cbUniformData
+                                dgvISOIchiranData(clmFromInv + clmNo, rowFromInv + rowNo).Value = cbUniformData
                         End Select
-                        dgvISOIchiranData(clmToInv + clmNo, rowFromInv + rowNo).Selected = True
+                        dgvISOIchiranData(clmFromInv + clmNo, rowFromInv + rowNo).Selected = True
                     Next
                 Next
             End With
@@ -316,7 +316,7 @@ Partial Public Class frmISOIchiran
 
                 ' Only the returned count is used. Rows are added at the end, as many as are
                 ' selected.
-                For rowNo = 0 To CountSelectedRows(dgvISOIchiranData, rowToInv, rowFromInv) - 1
+                For rowNo = 0 To CountSelectedRows(dgvISOIchiranData, rowFromInv, rowToInv) - 1
                     dgvISOIchiranData.Rows.Add()
                 Next
 
@@ -344,34 +344,33 @@ Partial Public Class frmISOIchiran
                 Exit Sub
             End If
 
-            ' The arguments are swapped here too: rowToInv is the first selected row and
-            ' rowFromInv the last.
-            Call CountSelectedRows(dgvISOIchiranData, rowToInv, rowFromInv)
+            ' rowFromInv receives the first selected row and rowToInv the last.
+            Call CountSelectedRows(dgvISOIchiranData, rowFromInv, rowToInv)
 
             ' The last grid row is the input row for new data and is never removed. If only that
             ' row is selected, nothing happens; otherwise the range ends one row earlier.
-            If rowFromInv = dgvISOIchiranData.Rows.Count - 1 Then
-                If rowToInv = rowFromInv Then
+            If rowToInv = dgvISOIchiranData.Rows.Count - 1 Then
+                If rowFromInv = rowToInv Then
                     '最終行の場合(最終行は新しく入力するところなので削除できない)
-                    msg = rowToInv + 1 & "行目は新しいデータを入力する行のため削除できません。"
+                    msg = rowFromInv + 1 & "行目は新しいデータを入力する行のため削除できません。"
                     MessageBox.Show(msg, "行の削除", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Exit Sub
                 Else
-                    rowFromInv = rowFromInv - 1
+                    rowToInv = rowToInv - 1
 
-                    If rowToInv = rowFromInv Then
-                        msg = rowToInv + 1 & "行目のデータを削除します。よろしいですか？　"
+                    If rowFromInv = rowToInv Then
+                        msg = rowFromInv + 1 & "行目のデータを削除します。よろしいですか？　"
                     Else
-                        msg = rowToInv + 1 & "行目から" & rowFromInv + 1 & "行目までのデータを削除します。よろしいですか？　"
+                        msg = rowFromInv + 1 & "行目から" & rowToInv + 1 & "行目までのデータを削除します。よろしいですか？　"
                     End If
-                    ' rowFromInv + 2 is the 1-based number of that input row after the range was
+                    ' rowToInv + 2 is the 1-based number of that input row after the range was
                     ' shortened.
-                    msg = msg & vbCrLf & vbCrLf & "※" & rowFromInv + 2 & "行目は新しいデータを入力する行のため削除できません。　"
+                    msg = msg & vbCrLf & vbCrLf & "※" & rowToInv + 2 & "行目は新しいデータを入力する行のため削除できません。　"
                 End If
-            ElseIf rowToInv = rowFromInv Then
-                msg = rowToInv + 1 & "行目のデータを削除します。よろしいですか？　"
+            ElseIf rowFromInv = rowToInv Then
+                msg = rowFromInv + 1 & "行目のデータを削除します。よろしいですか？　"
             Else
-                msg = rowToInv + 1 & "行目から" & rowFromInv + 1 & "行目までのデータを削除します。よろしいですか？　"
+                msg = rowFromInv + 1 & "行目から" & rowToInv + 1 & "行目までのデータを削除します。よろしいですか？　"
             End If
 
             If MessageBox.Show(msg, "行の削除", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> System.Windows.Forms.DialogResult.OK Then
@@ -380,10 +379,10 @@ Partial Public Class frmISOIchiran
 
             Cursor.Current = Cursors.WaitCursor
 
-            For rowNo = rowToInv To rowFromInv
-                ' Each removal shifts the following rows up, so the same index rowToInv is removed
+            For rowNo = rowFromInv To rowToInv
+                ' Each removal shifts the following rows up, so the same index rowFromInv is removed
                 ' once for each row from first to last.
-                dgvISOIchiranData.Rows.RemoveAt(rowToInv)
+                dgvISOIchiranData.Rows.RemoveAt(rowFromInv)
             Next
             With dgvISOIchiranData
                 .CurrentCell = dgvISOIchiranData(.CurrentCell.ColumnIndex, .CurrentCell.RowIndex)
