@@ -27,15 +27,15 @@ Partial Public Class frmBetsutojiHyoshi
         InputShinseishaData(CustID, Me.Name, PrefCode)
     End Sub
 
-    Private aq As String
+    Private sTxtPrevClick As String
     Private Sub txtReceptDate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtReceptDate.Click
         Try
             Dim w As TextBox = CType(sender, TextBox)
             With w
                 ' Text is selected only on the first click into this box, so later clicks can
                 ' place the caret.
-                If .Name <> aq Then
-                    aq = .Name
+                If .Name <> sTxtPrevClick Then
+                    sTxtPrevClick = .Name
                     .SelectAll()
                 End If
             End With

@@ -358,7 +358,7 @@ Partial Public Class frmKeishinTeishutsuhyo
         End Try
     End Sub
 
-    Private aw As String
+    Private sTxtPrevClick As String
     '============================================================================
     ' 処理名　：textBox_Click
     '
@@ -382,8 +382,8 @@ Partial Public Class frmKeishinTeishutsuhyo
 
             With txt
                 'SelectAllをClickごとにかけてしまうとキャレットの位置が移動できない
-                If .Name <> aw Then
-                    aw = .Name
+                If .Name <> sTxtPrevClick Then
+                    sTxtPrevClick = .Name
                     .SelectAll()
                 End If
             End With
