@@ -16,14 +16,14 @@ Partial Public Class frmKengyoSeiriList
         Dim Flag_NoRec As Boolean
         Dim LockID As Long
         Dim DataFileID As Double
-        Dim bErr_Decmeber As Boolean
+        Dim bErr As Boolean
         Dim msgBtn As DialogResult
         Dim rs As ADODB.Recordset
         Dim sSqlcmd As String
         Dim bTrans As Boolean = False
 
         Try
-            bErr_Decmeber = False
+            bErr = False
 
             ' マウスカーソルを砂時計にする
             System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -155,7 +155,7 @@ Partial Public Class frmKengyoSeiriList
                                             ' null and brings up the 15-digit warning after the
                                             ' save. Non-numeric or empty text is saved as null
                                             ' without a warning.
-                                            bErr_Decmeber = True
+                                            bErr = True
                                             rs.Update(tFld_KojiHiyo, System.DBNull.Value)
                                         End If
                                     Else
@@ -167,7 +167,7 @@ Partial Public Class frmKengyoSeiriList
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_KishuMisei, CDec(sItemTmp))
                                         Else
-                                            bErr_Decmeber = True
+                                            bErr = True
                                             rs.Update(tFld_KishuMisei, System.DBNull.Value)
                                         End If
                                     Else
@@ -179,7 +179,7 @@ Partial Public Class frmKengyoSeiriList
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_KimatuMisei, CDec(sItemTmp))
                                         Else
-                                            bErr_Decmeber = True
+                                            bErr = True
                                             rs.Update(tFld_KimatuMisei, System.DBNull.Value)
                                         End If
                                     Else
@@ -191,7 +191,7 @@ Partial Public Class frmKengyoSeiriList
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_Genka, CDec(sItemTmp))
                                         Else
-                                            bErr_Decmeber = True
+                                            bErr = True
                                             rs.Update(tFld_Genka, System.DBNull.Value)
                                         End If
                                     Else
@@ -227,7 +227,7 @@ Partial Public Class frmKengyoSeiriList
             ' マウスカーソルを元に戻す
             System.Windows.Forms.Cursor.Current = Cursors.Default
 
-            If bErr_Decmeber = True Then
+            If bErr = True Then
                 System.Windows.Forms.MessageBox.Show("完成工事原価表の一部の保存に失敗しました。" & vbCrLf & _
                                       "金額入力欄は15桁まで入力可能です。", _
                                       sDlgTitle, MessageBoxButtons.OK, MessageBoxIcon.Warning)
