@@ -27,7 +27,7 @@ Partial Public Class frmKeishinTeishutsuhyo
     ''' Every other character, including pasted-in keystrokes, is swallowed.
     ''' </summary>
     Private Sub pmtTextBox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPmtYear.KeyPress, txtPmtNo.KeyPress
-        Dim no_Renamed As Boolean
+        Dim bNotDigit As Boolean
 
         'Enter キー  または Esc キーの場合
         If e.KeyChar = Chr(13) Or e.KeyChar = Chr(27) Then
@@ -39,14 +39,14 @@ Partial Public Class frmKeishinTeishutsuhyo
 
         '入力可能かチェック
         If Asc(e.KeyChar) >= 48 And Asc(e.KeyChar) <= 57 Then   '0から9の範囲
-            no_Renamed = False
+            bNotDigit = False
         Else    '入力不可の場合
             ' A flag of True alone does not block the key. The final test still lets "." and
             ' Backspace through.
-            no_Renamed = True
+            bNotDigit = True
         End If
         '右寄せフィールドにおける正のコードの場合
-        If no_Renamed And e.KeyChar <> "."c And e.KeyChar <> Chr(8) Then e.Handled = True
+        If bNotDigit And e.KeyChar <> "."c And e.KeyChar <> Chr(8) Then e.Handled = True
     End Sub
 #End Region
 
