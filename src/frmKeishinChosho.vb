@@ -886,13 +886,13 @@ Public Class frmKeishinChosho
         Dim sHeight As Integer
         Dim ypos1 As Integer
         Dim tFlags As TextFormatFlags
-        Dim ie As Double
+        Dim dDpiScale As Double
         Dim gg As System.Drawing.Graphics
-        ' ie is the ratio of the screen DPI to 96 and scales the fixed pixel offsets below. At 144
+        ' dDpiScale is the ratio of the screen DPI to 96 and scales the fixed pixel offsets below. At 144
         ' DPI it is 1.5.
         gg = Me.CreateGraphics()
         Dim sWidth As Integer
-        ie = gg.DpiY / 96
+        dDpiScale = gg.DpiY / 96
         gg.Dispose()
 
         Try
@@ -1176,7 +1176,7 @@ Public Class frmKeishinChosho
                             If dgvKeishinChoshoData.Columns(e.ColumnIndex).Name = sColTypeName Then
                                 ' In the re-examination layout only row 18 above row 19 is taller,
                                 ' by 20 pixels. At 96 DPI the band top is 19×30+20 = 590.
-                                ypos1 = dgvKeishinChoshoData.RowTemplate.Height * rNum_Re_KikaiIchiran + CInt(20 * ie) - dgvKeishinChoshoData.VerticalScrollingOffset
+                                ypos1 = dgvKeishinChoshoData.RowTemplate.Height * rNum_Re_KikaiIchiran + CInt(20 * dDpiScale) - dgvKeishinChoshoData.VerticalScrollingOffset
                                 sHeight = dgvKeishinChoshoData.Rows(rNum_Re_KikaiIchiran).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_Re_ShoyuLeaseKeiyaku).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_Re_JishukensaKiroku).Height
@@ -1357,9 +1357,9 @@ Public Class frmKeishinChosho
                             If dgvKeishinChoshoData.Columns(e.ColumnIndex).Name = sColTypeName Then
                                 ' The label spans rows 11–15 and starts at the top of row 11. Rows
                                 ' 9 and 10 each carry 20 extra pixels, so 40 pixels are added to
-                                ' 11 template rows, scaled by ie. At 96 DPI this is 11×30+40 =
+                                ' 11 template rows, scaled by dDpiScale. At 96 DPI this is 11×30+40 =
                                 ' 370, less the scroll offset.
-                                ypos1 = dgvKeishinChoshoData.RowTemplate.Height * rNum_ShikakuKakunin + CInt(40 * ie) - dgvKeishinChoshoData.VerticalScrollingOffset
+                                ypos1 = dgvKeishinChoshoData.RowTemplate.Height * rNum_ShikakuKakunin + CInt(40 * dDpiScale) - dgvKeishinChoshoData.VerticalScrollingOffset
                                 sHeight = dgvKeishinChoshoData.Rows(rNum_ShikakuKakunin).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_KanriGijutsusha).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_KinmuJittaiShomei).Height
@@ -1395,7 +1395,7 @@ Public Class frmKeishinChosho
                             If dgvKeishinChoshoData.Columns(e.ColumnIndex).Name = sColTypeName Then
                                 ' Rows 9, 10 and 15 above row 16 each carry 20 extra pixels, hence
                                 ' 60. At 96 DPI the band top is 16×30+60 = 540.
-                                ypos1 = (dgvKeishinChoshoData.RowTemplate.Height * rNum_HiHokenDaicho) + CInt(60 * ie) - dgvKeishinChoshoData.VerticalScrollingOffset
+                                ypos1 = (dgvKeishinChoshoData.RowTemplate.Height * rNum_HiHokenDaicho) + CInt(60 * dDpiScale) - dgvKeishinChoshoData.VerticalScrollingOffset
                                 sHeight = dgvKeishinChoshoData.Rows(rNum_HiHokenDaicho).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_HokenNofuShomei).Height
 
@@ -1422,7 +1422,7 @@ Public Class frmKeishinChosho
                                 ' Rows above row 27 carry 160 extra pixels: 20 on each of rows 9,
                                 ' 10 and 15, 40 on row 18, 20 on row 20 and 40 on row 22. At 96
                                 ' DPI the band top is 27×30+160 = 970, less the scroll offset.
-                                ypos1 = (dgvKeishinChoshoData.RowTemplate.Height * rNum_KikaiIchiran) + CInt(160 * ie) - dgvKeishinChoshoData.VerticalScrollingOffset
+                                ypos1 = (dgvKeishinChoshoData.RowTemplate.Height * rNum_KikaiIchiran) + CInt(160 * dDpiScale) - dgvKeishinChoshoData.VerticalScrollingOffset
                                 sHeight = dgvKeishinChoshoData.Rows(rNum_KikaiIchiran).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_ShoyuLeaseKeiyaku).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_JishukensaKiroku).Height
@@ -1465,13 +1465,13 @@ Public Class frmKeishinChosho
                                 ' = 1210, which equals 34×30 plus the 190 extra pixels carried by
                                 ' rows above 34. Changing the template height or any extra row
                                 ' height means revising this constant.
-                                ypos1 = (dgvKeishinChoshoData.RowTemplate.Height * rNum_KakuteiShinkoku_ShohiZei) + CInt(160 * ie) - dgvKeishinChoshoData.VerticalScrollingOffset
+                                ypos1 = (dgvKeishinChoshoData.RowTemplate.Height * rNum_KakuteiShinkoku_ShohiZei) + CInt(160 * dDpiScale) - dgvKeishinChoshoData.VerticalScrollingOffset
                                 sHeight = dgvKeishinChoshoData.Rows(rNum_KakuteiShinkoku_ShotokuZei).Height
                                 sHeight = sHeight + dgvKeishinChoshoData.Rows(rNum_KakuteiShinkoku_ShohiZei).Height
 
                                 sWidth = dgvKeishinChoshoData.Columns(sColTypeName).Width
                                 sWidth = sWidth + dgvKeishinChoshoData.Columns(sColFormatName).Width
-                                If (ie > 1) Then
+                                If (dDpiScale > 1) Then
                                     tRect = New Rectangle(1, ypos1 - 2, sWidth - 4, sHeight - 1)
                                 Else
                                     tRect = New Rectangle(1, ypos1 + 2, sWidth - 1, sHeight - 1)
