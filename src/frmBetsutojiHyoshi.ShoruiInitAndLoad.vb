@@ -60,7 +60,7 @@ Partial Public Class frmBetsutojiHyoshi
 
                         ' ReDim chkSyorui(15) gives 16 slots, so counti is 14, the last filled
                         ' index; slot 15 stays Nothing and is never added.
-                        counti = CInt(UBound(chkSyorui) - 1)
+                        counti = UBound(chkSyorui) - 1
 
                         ' 15 checkboxes laid out two per row fill rows 0 to 7, so 8 rows: k = 5
                         ' goes to column 5 Mod 2 = 1, row 5 \ 2 = 2.

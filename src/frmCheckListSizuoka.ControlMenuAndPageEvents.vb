@@ -1234,7 +1234,7 @@ Partial Public Class frmCheckListSizuoka
             Call SaveCurrentPageData()
 
             ' ページ数を更新する
-            Select Case CInt(iViewMode)
+            Select Case iViewMode
                 Case 0   '先頭
                     CurrentPage = 1
                 Case 1   '前ページ

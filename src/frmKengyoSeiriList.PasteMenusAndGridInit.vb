@@ -51,7 +51,7 @@ Partial Public Class frmKengyoSeiriList
                         ' Columns past the last one are dropped for this row only.
                         If CntCol + j > .Columns.Count - 1 Then Exit For
                         '改行がある場合は、ダブルクォーテーションを取り除く
-                        Dim s As String = arr(j).ToString()
+                        Dim s As String = arr(j)
                         ' Rows were split on CRLF above, so a bare LF can only come from inside
                         ' one cell. Such a cell is widened back to CRLF and its doubled quotes
                         ' collapse to one.
