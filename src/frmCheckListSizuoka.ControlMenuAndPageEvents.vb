@@ -672,7 +672,7 @@ Partial Public Class frmCheckListSizuoka
         ' checklist. The first argument is True to print and False to preview.
         Select Case ViewMode
 
-            Case 0
+            Case enumCheckListViewMode.ViewMode_Shinseisya
                 PrintPreview(True, "*建設業許可　申請者用チェックリスト*", "*建設業許可　申請者用チェックリスト", False)
             Case Else
                 PrintPreview(True, "*建設業許可　届出者用チェックリスト*", "*建設業許可　届出者用チェックリスト", False)
@@ -711,7 +711,7 @@ Partial Public Class frmCheckListSizuoka
 
         Select Case ViewMode
 
-            Case 0
+            Case enumCheckListViewMode.ViewMode_Shinseisya
                 PrintPreview(False, "*建設業許可　申請者用チェックリスト*", "*建設業許可　申請者用チェックリスト", False)
             Case Else
                 PrintPreview(False, "*建設業許可　届出者用チェックリスト*", "*建設業許可　届出者用チェックリスト", False)

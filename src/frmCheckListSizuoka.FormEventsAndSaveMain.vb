@@ -331,7 +331,7 @@ Partial Public Class frmCheckListSizuoka
             Select Case UseID
                 Case 1, 2
                     Select Case ViewMode
-                        Case 0
+                        Case enumCheckListViewMode.ViewMode_Shinseisya
                             tblName = tblName_tKYOKA_CHECKLIST_SHINSEISYA_MAIN
                         Case Else
                             tblName = tblName_tKYOKA_CHECKLIST_TODOKEDESYA_MAIN
@@ -388,7 +388,7 @@ Partial Public Class frmCheckListSizuoka
                 ' Only ViewMode 0 writes the check boxes and only ViewMode 1 writes the office
                 ' name. Any other ViewMode opens the notifier table but saves just the common date
                 ' fields below.
-                Case 0                                                          ' 1枚目　申請者モード
+                Case enumCheckListViewMode.ViewMode_Shinseisya                  ' 1枚目　申請者モード
                     Call SaveCheckState(myRecordset, tFld_Shinki, chkShinki.Checked)            ' 新規　
                     Call SaveCheckState(myRecordset, tFld_KyokaGaeShinki, chkKyokaGaeShinki.Checked)            ' 許可替新規　
                     Call SaveCheckState(myRecordset, tFld_HanTokuShinki, chkHanTokuShinki.Checked)              ' 般特新規　
@@ -458,7 +458,7 @@ Partial Public Class frmCheckListSizuoka
                     Call SaveCheckState(myRecordset, tFld_Seiso_Toku, chkSeiso_Toku.Checked)    ' 清掃施設工事（特）
                     Call SaveCheckState(myRecordset, tFld_Kaitai_Toku, chkKaitai_Toku.Checked)  ' 解体工事（特）
 
-                Case 1                                               '2枚目・3枚目　届出者モード・公用モード
+                Case enumCheckListViewMode.ViewMode_Todokedesya       '2枚目・3枚目　届出者モード・公用モード
                     Call UpdateData(myRecordset, tFld_DobokuJimusyo, cboDoboku.Text)        ' 土木建築事業者承認印を押した場合（土木事務所名）
 
             End Select

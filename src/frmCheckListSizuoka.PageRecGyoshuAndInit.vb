@@ -300,7 +300,7 @@ Partial Public Class frmCheckListSizuoka
 	Private Sub InitForm()
 		' Mode 0 is the applicant sheet; every other value gives the notifier sheet.
 		Select Case ViewMode
-			Case 0
+			Case enumCheckListViewMode.ViewMode_Shinseisya
 				pnlDoboku.Visible = False
 				Me.Name = "frmShinseisyaCheckList"
 				lblDate.Text = "申請日"

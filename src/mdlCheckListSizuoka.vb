@@ -17,9 +17,6 @@ Module mdlCheckListSizuoka
 		colDate
 	End Enum
 	
-	''' <summary>
-	''' These widths are repeated as literals in GetKikanColWidth, so change both together.
-	''' </summary>
 	Public Enum KikanKeisanColCodeWidth
 		colGyosyuWidth = 64
 		colDateWidth = 145
@@ -41,9 +38,9 @@ Module mdlCheckListSizuoka
 			' date pairs, even though the array is named for widths.
 			For i = 0 To shinseicount - 1
 				If i Mod 2 = 0 Then
-					iColWidth(i) = 0
+					iColWidth(i) = KikanKeisanColCode.colGyosyu
 				Else
-					iColWidth(i) = 1
+					iColWidth(i) = KikanKeisanColCode.colDate
 				End If
 			Next 
 			
@@ -54,7 +51,7 @@ Module mdlCheckListSizuoka
 					With formList
 						.SetPrefCode = 22
 						.SetCustID = CustID
-						.SetViewMode = 0
+						.SetViewMode = enumCheckListViewMode.ViewMode_Shinseisya
 						.GetColCode(iColWidth, shinseicount)
 						.StartPosition = FormStartPosition.CenterScreen
 						.ShowDialog()
@@ -64,7 +61,7 @@ Module mdlCheckListSizuoka
 					With formList
 						.SetPrefCode = 22
 						.SetCustID = CustID
-						.SetViewMode = 1
+						.SetViewMode = enumCheckListViewMode.ViewMode_Todokedesya
 						.GetColCode(iColWidth, shinseicount)
 						.StartPosition = FormStartPosition.CenterScreen
 						.ShowDialog()
@@ -81,9 +78,9 @@ Module mdlCheckListSizuoka
 		
 		Try
 			Select Case ColCode
-				Case 0
+				Case KikanKeisanColCode.colGyosyu
 					msg = "業種"
-				Case 1
+				Case KikanKeisanColCode.colDate
 					msg = "日付"
 				Case Else
 					' Any code other than 0 or 1 gets an empty name.
@@ -101,10 +98,10 @@ Module mdlCheckListSizuoka
 		
 		Try
 			Select Case ColCode
-				Case 0
-					msg = 64 'colGyosyuWidth
-				Case 1
-					msg = 145 'colDateWidth
+				Case KikanKeisanColCode.colGyosyu
+					msg = KikanKeisanColCodeWidth.colGyosyuWidth
+				Case KikanKeisanColCode.colDate
+					msg = KikanKeisanColCodeWidth.colDateWidth
 				Case Else
 					' Any code other than 0 or 1 gets a width of 0.
 					msg = 0
