@@ -49,7 +49,7 @@ Partial Class frmKengyoSeiriList
                 For j = 1 To KankoMaxColNum - 1
 
                     Select Case KankoColCode(j)
-                        Case 0
+                        Case KankoGenkaColCode.colKamoku
                             'セル項目名の設定
                             objdgvColumn = New DataGridViewTextBoxColumn
                             With objdgvColumn

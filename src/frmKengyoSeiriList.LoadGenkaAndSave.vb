@@ -100,11 +100,11 @@ Partial Public Class frmKengyoSeiriList
                                             ' must be named "0" to "4". The number picks the
                                             ' column's role, not its position.
                                             Select Case dgvKankoGenkaData.Columns(cno).Name
-                                                Case 0
+                                                Case KankoGenkaColCode.colKamoku
                                                     ' The row label comes from the row code, not from
                                                     ' the record.
                                                     .Value = mdlKengyoSeiriList.GetKankoGenkaRowName(KankoRowCode(rno))
-                                                Case 1
+                                                Case KankoGenkaColCode.colKojiHiyo
                                                     ' A NULL or non-numeric value leaves the cell empty.
                                                     ' Format "#,0" drops the fraction and adds
                                                     ' separators, so 1234567.4 is shown as "1,234,567".
@@ -113,19 +113,19 @@ Partial Public Class frmKengyoSeiriList
                                                             .Value = Format(CDec(rs.Fields(tFld_KojiHiyo).Value), "#,0")
                                                         End If
                                                     End If
-                                                Case 2
+                                                Case KankoGenkaColCode.colKishuMisei
                                                     If IsDBNull(rs.Fields(tFld_KishuMisei).Value) = False Then
                                                         If IsNumeric(rs.Fields(tFld_KishuMisei).Value) = True Then
                                                             .Value = Format(CDec(rs.Fields(tFld_KishuMisei).Value), "#,0")
                                                         End If
                                                     End If
-                                                Case 3
+                                                Case KankoGenkaColCode.colKimatuMisei
                                                     If IsDBNull(rs.Fields(tFld_KimatuMisei).Value) = False Then
                                                         If IsNumeric(rs.Fields(tFld_KimatuMisei).Value) = True Then
                                                             .Value = Format(CDec(rs.Fields(tFld_KimatuMisei).Value), "#,0")
                                                         End If
                                                     End If
-                                                Case 4
+                                                Case KankoGenkaColCode.colGenka
                                                     '工事原価
                                                     If IsDBNull(rs.Fields(tFld_Genka).Value) = False Then
                                                         If IsNumeric(rs.Fields(tFld_Genka).Value) = True Then
@@ -486,7 +486,7 @@ Partial Public Class frmKengyoSeiriList
                             ' Columns are matched by their numeric Name "1" to "5". The column
                             ' named "0" holds the row label and is never saved.
                             Select Case .Columns(cno).Name
-                                Case 1
+                                Case HiyoKubunColCode.colKingaku
                                     '金額
                                     If IsNumeric(str) = True Then
                                         If IsDecimal(str) = True Then
@@ -498,11 +498,11 @@ Partial Public Class frmKengyoSeiriList
                                     Else
                                         rs.Update(tFld_Kingaku, System.DBNull.Value)
                                     End If
-                                Case 2
+                                Case HiyoKubunColCode.colKankoKamoku
                                     ' The cost item is stored as text, so a blank cell is saved as
                                     ' an empty string rather than NULL.
                                     rs.Update(tFld_KankoKamoku, str)
-                                Case 3
+                                Case HiyoKubunColCode.colKankoKingaku
                                     If IsNumeric(str) = True Then
                                         If IsDecimal(str) = True Then
                                             rs.Update(tFld_KankoKingaku, CDec(str))
@@ -513,7 +513,7 @@ Partial Public Class frmKengyoSeiriList
                                     Else
                                         rs.Update(tFld_KankoKingaku, System.DBNull.Value)
                                     End If
-                                Case 4
+                                Case HiyoKubunColCode.colSeizo
                                     If IsNumeric(str) = True Then
                                         If IsDecimal(str) = True Then
                                             rs.Update(tFld_Seizo, CDec(str))
@@ -524,7 +524,7 @@ Partial Public Class frmKengyoSeiriList
                                     Else
                                         rs.Update(tFld_Seizo, System.DBNull.Value)
                                     End If
-                                Case 5
+                                Case HiyoKubunColCode.colHankan
                                     If IsNumeric(str) = True Then
                                         If IsDecimal(str) = True Then
                                             rs.Update(tFld_Hankan, CDec(str))

@@ -596,7 +596,7 @@ Partial Public Class frmKengyoSeiriList
                 For UriageColNo = 1 To UriageMaxColNum - 1
                     Select Case (UriageColCode(UriageColNo))
                         '詳細すべて
-                        Case 0
+                        Case UriageKubunColCode.colKubun
                             dgvTxtCol = New DataGridViewTextBoxColumn
                             With dgvTxtCol
                                 .SortMode = DataGridViewColumnSortMode.NotSortable
@@ -721,7 +721,7 @@ Partial Public Class frmKengyoSeiriList
                     'データグリッドビュー列設定
                     Select Case (HiyoColCode(HiyoColNo))
                         '詳細すべて
-                        Case 0
+                        Case HiyoKubunColCode.colKamoku
                             dgvTxtCol = New DataGridViewTextBoxColumn
                             With dgvTxtCol
                                 .SortMode = DataGridViewColumnSortMode.NotSortable
@@ -738,7 +738,7 @@ Partial Public Class frmKengyoSeiriList
                             .Columns.Add(dgvTxtCol)
                             .Columns(.Columns.Count - 1).Resizable = DataGridViewTriState.False
                             '勘定科目
-                        Case 2
+                        Case HiyoKubunColCode.colKankoKamoku
                             dgvTxtCol = New DataGridViewTextBoxColumn
                             With dgvTxtCol
                                 .DataPropertyName = HiyoColCode(HiyoColNo)

@@ -146,7 +146,7 @@ Partial Public Class frmKengyoSeiriList
                             Select Case .Columns(i).Name
                                 ' A column is stored only when its Name compares equal to 1, 2, 3
                                 ' or 4. Other columns are read but not written.
-                                Case 1
+                                Case KankoGenkaColCode.colKojiHiyo
                                     If IsNumeric(sItemTmp) = True Then
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_KojiHiyo, CDec(sItemTmp))
@@ -162,7 +162,7 @@ Partial Public Class frmKengyoSeiriList
                                         rs.Update(tFld_KojiHiyo, System.DBNull.Value)
                                     End If
 
-                                Case 2
+                                Case KankoGenkaColCode.colKishuMisei
                                     If IsNumeric(sItemTmp) = True Then
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_KishuMisei, CDec(sItemTmp))
@@ -174,7 +174,7 @@ Partial Public Class frmKengyoSeiriList
                                         rs.Update(tFld_KishuMisei, System.DBNull.Value)
                                     End If
 
-                                Case 3
+                                Case KankoGenkaColCode.colKimatuMisei
                                     If IsNumeric(sItemTmp) = True Then
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_KimatuMisei, CDec(sItemTmp))
@@ -186,7 +186,7 @@ Partial Public Class frmKengyoSeiriList
                                         rs.Update(tFld_KimatuMisei, System.DBNull.Value)
                                     End If
 
-                                Case 4
+                                Case KankoGenkaColCode.colGenka
                                     If IsNumeric(sItemTmp) = True Then
                                         If IsDecimal(sItemTmp) = True Then
                                             rs.Update(tFld_Genka, CDec(sItemTmp))
