@@ -75,7 +75,7 @@ Public Class frmHenkoTeisei
     '
     '備考      :
     '********************************************************************************
-    Private Sub frmShomeiNegaiHyogo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmHenkoTeisei_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         Try
             ' bLoad stops the Changed handlers from setting bEdit while Load fills the controls.
@@ -159,7 +159,7 @@ Public Class frmHenkoTeisei
     '
     '備考      :
     '********************************************************************************
-    Private Sub frmShomeiNegaiHyogo_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmHenkoTeisei_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         Dim myDialogReturn As DialogResult
 
@@ -188,7 +188,7 @@ Public Class frmHenkoTeisei
     '備考：
     '   なし
     '***************************************
-    Private Sub frmShomeiNegaiHyogo_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmHenkoTeisei_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         Try
 
