@@ -365,7 +365,7 @@ Partial Public Class frmCheckListSizuoka
                             ' name. A non-numeric value gives an empty cell.
                             Select Case .Columns(lCol).Name
 
-                                Case CStr(0)
+                                Case CStr(KikanKeisanColCode.colGyosyu)
 
                                     '許可職種が取得されていれば
                                     If IsNumeric(sValue) = True Then
@@ -516,7 +516,7 @@ Partial Public Class frmCheckListSizuoka
                             ' name is turned back into a code. This mirrors the name written on
                             ' copy.
                             Select Case .Columns.Item(lLeftCol + lCol).Name
-                                Case CStr(0)
+                                Case CStr(KikanKeisanColCode.colGyosyu)
                                     '許可業種は、業種コードに
                                     dgvKikanKeisan.Item(lLeftCol + lCol, lTopRow + lRow).Value = GetGyoshuCode(sData)
                                 Case Else
@@ -571,7 +571,7 @@ Partial Public Class frmCheckListSizuoka
             Dim cell As DataGridViewCell
             For Each cell In dgvKikanKeisan.SelectedCells
                 Select Case dgvKikanKeisan.Columns(cell.ColumnIndex).Name
-                    Case CStr(0)
+                    Case CStr(KikanKeisanColCode.colGyosyu)
                         cell.Value = 0
                     Case Else
                         cell.Value = String.Empty

@@ -261,10 +261,10 @@ Partial Class frmKengyoSeiriList
                                 ' Column names are code strings. Column "0" gets the row name.
                                 ' Column "1" gets Kanko, Kengyo or Gokei by row code 0, 1 or 2. A
                                 ' null or non-numeric field leaves the cell empty.
-                                Case CStr(0)
+                                Case CStr(UriageKubunColCode.colKubun)
                                     '行項目名の設定
                                     objdgvCell.Value = GetUriageKubunRowName(UriageRowCode(i))
-                                Case CStr(1)
+                                Case CStr(UriageKubunColCode.colKingaku)
                                     '各行1列目に金額を設定
                                     Select Case UriageRowCode(i)
                                         Case 0
@@ -422,35 +422,35 @@ Partial Class frmKengyoSeiriList
                                             objdgvCell = dgvHiyoKubunData.Rows(i).Cells(j)
                                             strObjdgvCol = dgvHiyoKubunData.Columns(j).Name
                                             Select Case strObjdgvCol
-                                                Case CStr(0)
+                                                Case CStr(HiyoKubunColCode.colKamoku)
                                                     objdgvCell.Value = GetHiyokubunRowName(HiyoRowCode(i))
-                                                Case CStr(1)
+                                                Case CStr(HiyoKubunColCode.colKingaku)
                                                     '金額を設定  --人件費を「設定不可」としている為AcceptChangeでは入力できない
                                                     If Not IsDBNull(.Fields(tFld_Kingaku).Value) Then
                                                         If IsNumeric(.Fields(tFld_Kingaku).Value) Then
                                                             objdgvCell.Value = Format(CDec(.Fields(tFld_Kingaku).Value), "#,0")
                                                         End If
                                                     End If
-                                                Case CStr(2)
+                                                Case CStr(HiyoKubunColCode.colKankoKamoku)
                                                     '関連工事科目を設定
                                                     If Not IsDBNull(.Fields(tFld_KankoKamoku).Value) Then
                                                         objdgvCell.Value = CStr(.Fields(tFld_KankoKamoku).Value)
                                                     End If
-                                                Case CStr(3)
+                                                Case CStr(HiyoKubunColCode.colKankoKingaku)
                                                     '関連工事費金額を設定
                                                     If Not IsDBNull(.Fields(tFld_KankoKingaku).Value) Then
                                                         If IsNumeric(.Fields(tFld_KankoKingaku).Value) Then
                                                             objdgvCell.Value = Format(CDec(.Fields(tFld_KankoKingaku).Value), "#,0")
                                                         End If
                                                     End If
-                                                Case CStr(4)
+                                                Case CStr(HiyoKubunColCode.colSeizo)
                                                     '製造を設定
                                                     If Not IsDBNull(.Fields(tFld_Seizo).Value) Then
                                                         If IsNumeric(.Fields(tFld_Seizo).Value) Then
                                                             objdgvCell.Value = Format(CDec(.Fields(tFld_Seizo).Value), "#,0")
                                                         End If
                                                     End If
-                                                Case CStr(5)
+                                                Case CStr(HiyoKubunColCode.colHankan)
                                                     '販管費を設定
                                                     If Not IsDBNull(.Fields(tFld_Hankan).Value) Then
                                                         If IsNumeric(.Fields(tFld_Hankan).Value) Then
