@@ -113,10 +113,10 @@ Partial Class frmKengyoSeiriList
 
                 'DataGridViewの幅を求める
                 '行ヘッダーの幅を求める
-                DgvWidth = CInt(.RowHeadersWidth)
+                DgvWidth = .RowHeadersWidth
                 '(表示されている)列ごとの幅を求める
                 For j = 0 To .Columns.Count - 1
-                    If .Columns(j).Visible Then DgvWidth = CInt(DgvWidth + .Columns(j).Width)
+                    If .Columns(j).Visible Then DgvWidth = DgvWidth + .Columns(j).Width
                 Next
                 'DataGridView枠の幅を求める
                 DgvWidth = DgvWidth + 20
