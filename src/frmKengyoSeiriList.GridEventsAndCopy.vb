@@ -434,7 +434,7 @@ Partial Public Class frmKengyoSeiriList
             Dim dgv As DataGridView = CType(sender, DataGridView)
             With dgv(e.ColumnIndex, e.RowIndex)
                 '完成工事原価科目（文字）以外は金額
-                If Not (dgv.Name = dgvHiyoKubunData.Name And dgv.Columns(e.ColumnIndex).Name = "2") Then
+                If Not (dgv.Name = dgvHiyoKubunData.Name And dgv.Columns(e.ColumnIndex).Name = CStr(HiyoKubunColCode.colKankoKamoku)) Then
                     If IsNumeric(.Value) Then
                         .Value = Format(CLng(.Value), "#,0")
                     Else
@@ -459,7 +459,7 @@ Partial Public Class frmKengyoSeiriList
     Private Sub DataGridView_CellEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvUriageKubunData.CellEnter, dgvHiyoKubunData.CellEnter, dgvKankoGenkaData.CellEnter
         Try
             Dim dgv As DataGridView = CType(sender, DataGridView)
-            If dgv.Name = dgvHiyoKubunData.Name And dgv.Columns(e.ColumnIndex).Name = "2" Then
+            If dgv.Name = dgvHiyoKubunData.Name And dgv.Columns(e.ColumnIndex).Name = CStr(HiyoKubunColCode.colKankoKamoku) Then
                 dgv.ImeMode = ImeMode.Hiragana
             Else
                 dgv.ImeMode = ImeMode.Disable
@@ -483,7 +483,7 @@ Partial Public Class frmKengyoSeiriList
     Private Sub dgvTextBoxEditingControl_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs)
         Try
             Dim dgv As DataGridView = CType(sender, DataGridViewTextBoxEditingControl).EditingControlDataGridView
-            If dgv.Name = dgvHiyoKubunData.Name And dgv.CurrentCell.OwningColumn.Name = "2" Then Exit Sub
+            If dgv.Name = dgvHiyoKubunData.Name And dgv.CurrentCell.OwningColumn.Name = CStr(HiyoKubunColCode.colKankoKamoku) Then Exit Sub
             If Not (Char.IsDigit(e.KeyChar) Or e.KeyChar = "-"c Or e.KeyChar = ","c Or e.KeyChar = ControlChars.Back) Then
                 e.Handled = True
             End If

@@ -66,16 +66,16 @@ Partial Public Class frmKengyoSeiriList
                         If dgv.Name = dgvHiyoKubunData.Name Then
                             Select Case .Columns(CntCol + j).Name
                                 ' Column names hold the numeric codes set at init, so code 2
-                                ' becomes "2" and Case 2 and Case 1 match by code, not by
+                                ' becomes "2" and the Cases match by code, not by
                                 ' position. In the Hiyo grid, code 2 is the text column. Pasted
                                 ' text goes in as is, except on row indexes 4 to 9 and 26, which
                                 ' keep their current value.
-                                Case 2
+                                Case HiyoKubunColCode.colKankoKamoku
                                     If (CntRow + i >= 4 And CntRow + i < 10) Or CntRow + i = 26 Then
                                     Else
                                         dgv(CntCol + j, CntRow + i).Value = s
                                     End If
-                                Case 1
+                                Case HiyoKubunColCode.colKingaku
                                     ' Code-1 cells on row indexes 6 and 8 are always blanked,
                                     ' whatever was pasted.
                                     If CntRow + i = 6 Or CntRow + i = 8 Then
