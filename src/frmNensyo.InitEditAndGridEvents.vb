@@ -6,17 +6,17 @@ Partial Public Class frmNensyo
 
 #Region "列名・職員名簿の添字"
     '列名（列コードの文字列）
-    Private Const COL_ISSUE As String = "0"                 '印刷
+    Private Const COL_PRINT As String = "0"                 '印刷
     Private Const COL_NO As String = "1"                    '氏名
     Private Const COL_NAME As String = "1"                  '氏名
-    Private Const COL_SHOZAI_Type5 As String = "2"          '住所
-    Private Const COL_SHUSHOKU_KAISYA As String = "3"       '誓約日
-    Private Const COL_BUMON As String = "4"                 '常勤開始日
+    Private Const COL_JUSHO As String = "2"                 '住所
+    Private Const COL_SEIYAKU As String = "3"               '誓約日
+    Private Const COL_JYOKIN As String = "4"                '常勤開始日
     Private Const COL_EIGYO As String = "5"                 '営業所名
-    Private Const COL_SHOKUSYU As String = "7"              '役員区分
-    Private Const COL_KENMINKENH_MINNYUSYA As String = "8"  '役員等の誓約日
-    Private Const COL_SHOZAI_Type4 As String = "9"          '役員等の住所
-    Private Const COL_YOMIGANA As String = "10"             '役員等の氏名
+    Private Const COL_YAKU_TYPE As String = "7"             '役員区分
+    Private Const COL_YAKU_SEIYAKU As String = "8"          '役員等の誓約日
+    Private Const COL_YAKU_ADDR As String = "9"             '役員等の住所
+    Private Const COL_YAKU_NAME As String = "10"            '役員等の氏名
 
     '職員名簿（ShokuinRec）の Namae / Bunrui の添字
     Private Const EIGYO_KEIEI_SEI As Integer = 0            '氏
@@ -213,7 +213,7 @@ Partial Public Class frmNensyo
             For i As Integer = 0 To .Rows.Count - 2
                 For j As Integer = 0 To .Columns.Count - 1
                     Select Case .Columns(j).Name
-                        Case COL_ISSUE, CStr(NensyoColCode.colPaperType)
+                        Case COL_PRINT, CStr(NensyoColCode.colPaperType)
                         Case Else
                             If Len(Trim(CStr(.Rows(i).Cells(j).Value))) > 0 Then Return True
                     End Select
@@ -239,7 +239,7 @@ Partial Public Class frmNensyo
             Cursor.Current = Cursors.WaitCursor
             For Each objCell As DataGridViewCell In dgvNensyoData.SelectedCells
                 Select Case dgvNensyoData.Columns(objCell.ColumnIndex).Name
-                    Case COL_ISSUE
+                    Case COL_PRINT
                         objCell.Value = "2"
                     Case CStr(NensyoColCode.colPaperType)
                     Case Else
@@ -296,7 +296,7 @@ Partial Public Class frmNensyo
                                 End If
                             End If
                             Select Case .Columns(col + j).Name
-                                Case COL_ISSUE
+                                Case COL_PRINT
                                     dgvNensyoData(col + j, row + i).Value = If(Len(sValue) > 0, "1", "2")
                                 Case CStr(NensyoColCode.colSeiyaku), CStr(NensyoColCode.colJyokin), CStr(NensyoColCode.colYakuSeiyaku)
                                     dgvNensyoData(col + j, row + i).Value = ChangeJpDateShort(sValue)

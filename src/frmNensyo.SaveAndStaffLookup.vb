@@ -184,7 +184,7 @@ Partial Public Class frmNensyo
                     Next
 
                     ' A match reuses that row: its name, address and branch are overwritten, and
-                    ' COL_ISSUE is left as it is. Without a match, the person takes the next free
+                    ' COL_PRINT is left as it is. Without a match, the person takes the next free
                     ' row.
                     If intmax <> -1 Then
                         bNameFind = True
@@ -200,16 +200,16 @@ Partial Public Class frmNensyo
 
                     '連番を入れる
                     If bNameFind = False Then
-                        ' A new row gets COL_ISSUE = 1. That value by itself makes GetLastInputRow
+                        ' A new row gets COL_PRINT = 1. That value by itself makes GetLastInputRow
                         ' treat the row as filled.
-                        dgvNensyoData.Item(COL_ISSUE, intmax).Value = "1"
+                        dgvNensyoData.Item(COL_PRINT, intmax).Value = "1"
                     End If
 
                     '名前を転記
                     dgvNensyoData.Item(COL_NAME, intmax).Value = strName
 
                     '住所、営業所をコピー
-                    If Len(Trim$(ShokuinRec(lngSeqNo).Jusyo)) > 0 Then dgvNensyoData.Item(COL_SHOZAI_Type5, intmax).Value = Trim$(ShokuinRec(lngSeqNo).Jusyo)
+                    If Len(Trim$(ShokuinRec(lngSeqNo).Jusyo)) > 0 Then dgvNensyoData.Item(COL_JUSHO, intmax).Value = Trim$(ShokuinRec(lngSeqNo).Jusyo)
                     ' The address and branch are overwritten only when the register value is not
                     ' blank. The branch is written only if the grid has a COL_EIGYO column.
                     If Len(Trim$(ShokuinRec(lngSeqNo).Eigyo)) > 0 And dgvNensyoData.Columns.Contains(COL_EIGYO) = True Then dgvNensyoData.Item(COL_EIGYO, intmax).Value = Trim$(ShokuinRec(lngSeqNo).Eigyo)
@@ -241,12 +241,12 @@ Partial Public Class frmNensyo
             For i = dgvNensyoData.Rows.Count - 1 To 0 Step -1
                 For c = 0 To dgvNensyoData.Columns.Count - 1
                     Select Case dgvNensyoData.Columns(c).Name
-                        ' In COL_ISSUE, only a value of 1 counts as input. In every other listed
+                        ' In COL_PRINT, only a value of 1 counts as input. In every other listed
                         ' column, any non-empty text counts. Columns not listed are ignored.
-                        Case COL_ISSUE
+                        Case COL_PRINT
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value Is Nothing Then
-                                If IsNumeric(dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value) AndAlso CInt(dgvNensyoData.Item(GetColNum(COL_ISSUE, dgvNensyoData), i).Value) = 1 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_PRINT, dgvNensyoData), i).Value Is Nothing Then
+                                If IsNumeric(dgvNensyoData.Item(GetColNum(COL_PRINT, dgvNensyoData), i).Value) AndAlso CInt(dgvNensyoData.Item(GetColNum(COL_PRINT, dgvNensyoData), i).Value) = 1 Then
                                     bInputData = True
                                     Exit For
                                 End If
@@ -259,26 +259,26 @@ Partial Public Class frmNensyo
                                     Exit For
                                 End If
                             End If
-                        Case COL_SHUSHOKU_KAISYA
+                        Case COL_SEIYAKU
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_SHUSHOKU_KAISYA, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_SHUSHOKU_KAISYA, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_SEIYAKU, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_SEIYAKU, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
                             End If
-                        Case COL_BUMON
+                        Case COL_JYOKIN
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_BUMON, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_BUMON, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_JYOKIN, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_JYOKIN, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
                             End If
-                        Case COL_SHOKUSYU
+                        Case COL_YAKU_TYPE
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_SHOKUSYU, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_SHOKUSYU, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_YAKU_TYPE, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_YAKU_TYPE, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
@@ -291,26 +291,26 @@ Partial Public Class frmNensyo
                                     Exit For
                                 End If
                             End If
-                        Case COL_KENMINKENH_MINNYUSYA
+                        Case COL_YAKU_SEIYAKU
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_KENMINKENH_MINNYUSYA, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_KENMINKENH_MINNYUSYA, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_YAKU_SEIYAKU, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_YAKU_SEIYAKU, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
                             End If
-                        Case COL_SHOZAI_Type4
+                        Case COL_YAKU_ADDR
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_SHOZAI_Type4, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_SHOZAI_Type4, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_YAKU_ADDR, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_YAKU_ADDR, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
                             End If
-                        Case COL_SHOZAI_Type5
+                        Case COL_JUSHO
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_SHOZAI_Type5, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_SHOZAI_Type5, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_JUSHO, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_JUSHO, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
@@ -323,10 +323,10 @@ Partial Public Class frmNensyo
                                     Exit For
                                 End If
                             End If
-                        Case COL_YOMIGANA
+                        Case COL_YAKU_NAME
                             ' 行がある? なし?
-                            If Not dgvNensyoData.Item(GetColNum(COL_YOMIGANA, dgvNensyoData), i).Value Is Nothing Then
-                                If dgvNensyoData.Item(GetColNum(COL_YOMIGANA, dgvNensyoData), i).Value.ToString.Length > 0 Then
+                            If Not dgvNensyoData.Item(GetColNum(COL_YAKU_NAME, dgvNensyoData), i).Value Is Nothing Then
+                                If dgvNensyoData.Item(GetColNum(COL_YAKU_NAME, dgvNensyoData), i).Value.ToString.Length > 0 Then
                                     bInputData = True
                                     Exit For
                                 End If
