@@ -18,9 +18,9 @@ Partial Public Class frmNensyo
     '申請日
     ''' <summary>
     ''' Name of the text box that last got a select-all from a click. A repeat click on the same box
-    ''' keeps the caret where it is. The copy routine declares a local r that hides this field.
+    ''' keeps the caret where it is.
     ''' </summary>
-    Private r As String
+    Private sLastTextBoxName As String
 
     '会社コード
     Public WriteOnly Property SetCustID() As Long
@@ -208,8 +208,8 @@ Partial Public Class frmNensyo
         Try
             tbo = DirectCast(sender, TextBox)
             With tbo
-                If .Name <> r Then
-                    r = .Name
+                If .Name <> sLastTextBoxName Then
+                    sLastTextBoxName = .Name
                     .SelectAll()
                 End If
             End With
