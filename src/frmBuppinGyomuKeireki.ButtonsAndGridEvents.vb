@@ -8,7 +8,7 @@ Partial Public Class frmBuppinGyomuKeireki
     '全部印刷する／全部印刷しない（表示されている行の印刷欄。印刷するのは入力のある行だけ）
     Private Sub btnPrintAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintAll.Click, btnNotPrintAll.Click
         Dim sFlag As String = If(sender Is btnPrintAll, "1", "2")
-        Dim sCol As String = If(MakeSheet = 1, COL_SYSTEM_KBN, COL_SEQ_SYSTEM_KBN)
+        Dim sCol As String = If(MakeSheet = 1, COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT)
         Dim bData As Boolean
 
         With dgvBuppinGyomuKeirekiData
@@ -118,12 +118,12 @@ Partial Public Class frmBuppinGyomuKeireki
 #Region "表のイベント"
     '金額・日付の列名か
     Private Function IsPriceCol(ByVal ColName As String) As Boolean
-        Return ColName = COL_CEL_MINNUM_JYUUJITSU OrElse ColName = COL_CEL_MAXNUM_JYUUJITSU
+        Return ColName = COL_BUPPIN_ITAKUPRICE OrElse ColName = COL_GYOMU_ITAKUPRICE
     End Function
 
     Private Function IsDateCol(ByVal ColName As String) As Boolean
         Select Case ColName
-            Case COL_HAKKOUDATE_YMD, COL_TOUROKUDATE_YMD, COL_CEL_MAXNUM_TEKIGNYG, COL_CEL_MAXNUM_TOUROKUDATE, COL_CEL_MAXNUM_KANSENDATE
+            Case COL_BUPPIN_SUPPLYDATE, COL_BUPPIN_CONTRACTDATE, COL_GYOMU_CHAKKODATE, COL_GYOMU_FINISHDATE, COL_GYOMU_CONTRACTDATE
                 Return True
         End Select
         Return False
@@ -175,7 +175,7 @@ Partial Public Class frmBuppinGyomuKeireki
                         CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, e.ColumnIndex, e.RowIndex)
                         ShowKeirekiInPeriod()
                     End If
-                ElseIf .OwningColumn.Name = COL_GYOUMUKEIREKI_RENBAN OrElse .OwningColumn.Name = COL_SEQ_GYOUMUKEIREKI_RENBAN Then
+                ElseIf .OwningColumn.Name = COL_BUPPIN_PREFNAME OrElse .OwningColumn.Name = COL_GYOMU_PREFNAME Then
                     '都道府県は番号でも名前でも入力でき、確定した値を都道府県名にする（空・該当なしは空白）
                     .Value = If(IsNumeric(.Value), ConvertPrefName(CLng(.Value)), ConvertPrefName(CStr(.Value)))
                 End If
@@ -250,7 +250,7 @@ Partial Public Class frmBuppinGyomuKeireki
 
             With dgvBuppinGyomuKeirekiData
                 Select Case .Columns(e.ColumnIndex).Name
-                    Case COL_SYSTEM_KBN, COL_SEQ_SYSTEM_KBN
+                    Case COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT
                         If Not bPressCellCheck Then
                             .EndEdit()
                             .Item(e.ColumnIndex, e.RowIndex).Value = If(CStr(.Item(e.ColumnIndex, e.RowIndex).Value) = "1", "2", "1")
@@ -282,9 +282,9 @@ Partial Public Class frmBuppinGyomuKeireki
     Private Sub dgvBuppinGyomuKeirekiData_DefaultValuesNeeded(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles dgvBuppinGyomuKeirekiData.DefaultValuesNeeded
         Dim sCols() As String
         If MakeSheet = 1 Then
-            sCols = {COL_SYSTEM_KBN, COL_TEKIGNYG_KINKYU, COL_TEKIGNYG_RINZIKIN}
+            sCols = {COL_BUPPIN_CHECKPRINT, COL_BUPPIN_SUPPLYDATE_NODAY, COL_BUPPIN_CONTRACTDATE_NODAY}
         Else
-            sCols = {COL_SEQ_SYSTEM_KBN, COL_SAISHIN_KINKYU, COL_SAISHIN_RINZIKIN, COL_CEL_MAXNUM_KANSENFLG}
+            sCols = {COL_GYOMU_CHECKPRINT, COL_GYOMU_CHAKKODATE_NODAY, COL_GYOMU_FINISHDATE_NODAY, COL_GYOMU_CONTRACTDATE_NODAY}
         End If
         For Each sCol As String In sCols
             e.Row.Cells(sCol).Value = "2"

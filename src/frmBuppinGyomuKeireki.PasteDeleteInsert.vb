@@ -32,7 +32,7 @@ Partial Public Class frmBuppinGyomuKeireki
                             For iCol = iStartColumn To iEndColumn
                                 ' Amount columns always copy the displayed text, so the copied
                                 ' number follows the grid's display format.
-                                If .Columns(iCol).Name = COL_CEL_MINNUM_JYUUJITSU OrElse .Columns(iCol).Name = COL_CEL_MAXNUM_JYUUJITSU Then
+                                If .Columns(iCol).Name = COL_BUPPIN_ITAKUPRICE OrElse .Columns(iCol).Name = COL_GYOMU_ITAKUPRICE Then
                                     If (IsNothing(.Rows(iRow).Cells(iCol).FormattedValue) = False) Then
                                         sValue = .Rows(iRow).Cells(iCol).FormattedValue
                                     Else
@@ -43,9 +43,9 @@ Partial Public Class frmBuppinGyomuKeireki
                                     ' selection without whole rows. A single cell or whole-row
                                     ' copy takes the stored value instead.
                                     If .SelectedCells.Count > 1 AndAlso .SelectedRows.Count <= 0 AndAlso _
-                                     (.Columns(iCol).Name = COL_HAKKOUDATE_YMD OrElse .Columns(iCol).Name = COL_TOUROKUDATE_YMD OrElse _
-                                     .Columns(iCol).Name = COL_CEL_MAXNUM_TEKIGNYG OrElse .Columns(iCol).Name = COL_CEL_MAXNUM_TOUROKUDATE OrElse _
-                                     .Columns(iCol).Name = COL_CEL_MAXNUM_KANSENDATE) Then
+                                     (.Columns(iCol).Name = COL_BUPPIN_SUPPLYDATE OrElse .Columns(iCol).Name = COL_BUPPIN_CONTRACTDATE OrElse _
+                                     .Columns(iCol).Name = COL_GYOMU_CHAKKODATE OrElse .Columns(iCol).Name = COL_GYOMU_FINISHDATE OrElse _
+                                     .Columns(iCol).Name = COL_GYOMU_CONTRACTDATE) Then
                                         If (IsNothing(.Rows(iRow).Cells(iCol).FormattedValue) = False) Then
                                             sValue = .Rows(iRow).Cells(iCol).FormattedValue
                                         Else
@@ -63,7 +63,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                 ' Flag columns copy "○" for the value 1 and an empty field for
                                 ' anything else, including non-numeric values.
                                 Select Case .Columns(iCol).Name
-                                    Case COL_TEKIGNYG_KINKYU
+                                    Case COL_BUPPIN_SUPPLYDATE_NODAY
                                         If IsNumeric(sValue) Then
                                             If CType(sValue, Integer) = 1 Then
                                                 sList = sList + "○" + vbTab
@@ -73,7 +73,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         Else
                                             sList = sList + vbTab
                                         End If
-                                    Case COL_TEKIGNYG_RINZIKIN
+                                    Case COL_BUPPIN_CONTRACTDATE_NODAY
                                         If IsNumeric(sValue) Then
                                             If CType(sValue, Integer) = 1 Then
                                                 sList = sList + "○" + vbTab
@@ -83,7 +83,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         Else
                                             sList = sList + vbTab
                                         End If
-                                    Case COL_SAISHIN_KINKYU
+                                    Case COL_GYOMU_CHAKKODATE_NODAY
                                         If IsNumeric(sValue) Then
                                             If CType(sValue, Integer) = 1 Then
                                                 sList = sList + "○" + vbTab
@@ -93,7 +93,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         Else
                                             sList = sList + vbTab
                                         End If
-                                    Case COL_SAISHIN_RINZIKIN
+                                    Case COL_GYOMU_FINISHDATE_NODAY
                                         If IsNumeric(sValue) Then
                                             If CType(sValue, Integer) = 1 Then
                                                 sList = sList + "○" + vbTab
@@ -103,7 +103,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         Else
                                             sList = sList + vbTab
                                         End If
-                                    Case COL_CEL_MAXNUM_KANSENFLG
+                                    Case COL_GYOMU_CONTRACTDATE_NODAY
                                         If IsNumeric(sValue) Then
                                             If CType(sValue, Integer) = 1 Then
                                                 sList = sList + "○" + vbTab
@@ -113,7 +113,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         Else
                                             sList = sList + vbTab
                                         End If
-                                    Case COL_SYSTEM_KBN, COL_SEQ_SYSTEM_KBN
+                                    Case COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT
                                         If IsNumeric(sValue) Then
                                             If CType(sValue, Integer) = 1 Then
                                                 sList = sList + "○" + vbTab
@@ -142,16 +142,16 @@ Partial Public Class frmBuppinGyomuKeireki
                                         ' the same pairing.
                                         If .SelectedCells.Count = 1 Then
                                             Select Case .Columns(iCol).Name
-                                                Case COL_HAKKOUDATE_YMD
-                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_TEKIGNYG_KINKYU, iRow).Value
-                                                Case COL_TOUROKUDATE_YMD
-                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_TEKIGNYG_RINZIKIN, iRow).Value
-                                                Case COL_CEL_MAXNUM_TEKIGNYG
-                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_SAISHIN_KINKYU, iRow).Value
-                                                Case COL_CEL_MAXNUM_TOUROKUDATE
-                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_SAISHIN_RINZIKIN, iRow).Value
-                                                Case COL_CEL_MAXNUM_KANSENDATE
-                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_CEL_MAXNUM_KANSENFLG, iRow).Value
+                                                Case COL_BUPPIN_SUPPLYDATE
+                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_BUPPIN_SUPPLYDATE_NODAY, iRow).Value
+                                                Case COL_BUPPIN_CONTRACTDATE
+                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_BUPPIN_CONTRACTDATE_NODAY, iRow).Value
+                                                Case COL_GYOMU_CHAKKODATE
+                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_CHAKKODATE_NODAY, iRow).Value
+                                                Case COL_GYOMU_FINISHDATE
+                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_FINISHDATE_NODAY, iRow).Value
+                                                Case COL_GYOMU_CONTRACTDATE
+                                                    sNoDayFlag = dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_CONTRACTDATE_NODAY, iRow).Value
                                             End Select
                                         End If
 
@@ -329,23 +329,23 @@ Partial Public Class frmBuppinGyomuKeireki
                             ' Date columns are converted and then checked. This matches the set of
                             ' date columns that get formatted text on copy.
                             Select Case .Columns(iStartColumn + iRowNum).Name
-                                Case COL_HAKKOUDATE_YMD
+                                Case COL_BUPPIN_SUPPLYDATE
                                     dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = mdlInputDate.ChangeJpDateShort(sValue)
                                     CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, iStartColumn + iRowNum, iRow)
                                     ' Only "1" or "2" is written to the paired flag column. An
                                     ' empty or other saved value leaves the flag as it was.
                                     If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                        dgvBuppinGyomuKeirekiData.Item(COL_TEKIGNYG_KINKYU, iRow).Value = sNoDayFlag
+                                        dgvBuppinGyomuKeirekiData.Item(COL_BUPPIN_SUPPLYDATE_NODAY, iRow).Value = sNoDayFlag
                                     End If
-                                Case COL_TOUROKUDATE_YMD
+                                Case COL_BUPPIN_CONTRACTDATE
                                     dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = mdlInputDate.ChangeJpDateShort(sValue)
                                     CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, iStartColumn + iRowNum, iRow)
                                     If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                        dgvBuppinGyomuKeirekiData.Item(COL_TEKIGNYG_RINZIKIN, iRow).Value = sNoDayFlag
+                                        dgvBuppinGyomuKeirekiData.Item(COL_BUPPIN_CONTRACTDATE_NODAY, iRow).Value = sNoDayFlag
                                     End If
                                 ' Any non-empty text, including the "○" written on copy, stores
                                 ' "1". Empty text stores "2".
-                                Case COL_TEKIGNYG_KINKYU
+                                Case COL_BUPPIN_SUPPLYDATE_NODAY
                                     If bTorikeshi Then
                                         If Len(sValue) > 0 Then
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "1"
@@ -353,7 +353,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "2"
                                         End If
                                     End If
-                                Case COL_TEKIGNYG_RINZIKIN
+                                Case COL_BUPPIN_CONTRACTDATE_NODAY
                                     If bTorikeshi Then
                                         If Len(sValue) > 0 Then
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "1"
@@ -361,25 +361,25 @@ Partial Public Class frmBuppinGyomuKeireki
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "2"
                                         End If
                                     End If
-                                Case COL_CEL_MAXNUM_TEKIGNYG
+                                Case COL_GYOMU_CHAKKODATE
                                     dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = mdlInputDate.ChangeJpDateShort(sValue)
                                     CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, iStartColumn + iRowNum, iRow)
                                     If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                        dgvBuppinGyomuKeirekiData.Item(COL_SAISHIN_KINKYU, iRow).Value = sNoDayFlag
+                                        dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_CHAKKODATE_NODAY, iRow).Value = sNoDayFlag
                                     End If
-                                Case COL_CEL_MAXNUM_TOUROKUDATE
+                                Case COL_GYOMU_FINISHDATE
                                     dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = mdlInputDate.ChangeJpDateShort(sValue)
                                     CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, iStartColumn + iRowNum, iRow)
                                     If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                        dgvBuppinGyomuKeirekiData.Item(COL_SAISHIN_RINZIKIN, iRow).Value = sNoDayFlag
+                                        dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_FINISHDATE_NODAY, iRow).Value = sNoDayFlag
                                     End If
-                                Case COL_CEL_MAXNUM_KANSENDATE
+                                Case COL_GYOMU_CONTRACTDATE
                                     dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = mdlInputDate.ChangeJpDateShort(sValue)
                                     CheckInputYearMonthDate(dgvBuppinGyomuKeirekiData, iStartColumn + iRowNum, iRow)
                                     If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                        dgvBuppinGyomuKeirekiData.Item(COL_CEL_MAXNUM_KANSENFLG, iRow).Value = sNoDayFlag
+                                        dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_CONTRACTDATE_NODAY, iRow).Value = sNoDayFlag
                                     End If
-                                Case COL_SAISHIN_KINKYU
+                                Case COL_GYOMU_CHAKKODATE_NODAY
                                     If bTorikeshi Then
                                         If Len(sValue) > 0 Then
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "1"
@@ -387,7 +387,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "2"
                                         End If
                                     End If
-                                Case COL_SAISHIN_RINZIKIN
+                                Case COL_GYOMU_FINISHDATE_NODAY
                                     If bTorikeshi Then
                                         If Len(sValue) > 0 Then
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "1"
@@ -395,7 +395,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "2"
                                         End If
                                     End If
-                                Case COL_CEL_MAXNUM_KANSENFLG
+                                Case COL_GYOMU_CONTRACTDATE_NODAY
                                     If bTorikeshi Then
                                         If Len(sValue) > 0 Then
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "1"
@@ -403,7 +403,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                             dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "2"
                                         End If
                                     End If
-                                Case COL_GYOUMUKEIREKI_RENBAN, COL_SEQ_GYOUMUKEIREKI_RENBAN
+                                Case COL_BUPPIN_PREFNAME, COL_GYOMU_PREFNAME
                                     If IsNumeric(sValue) Then
                                         ' Numeric text goes to the Long overload of
                                         ' ConvertPrefName, and any other text goes to the string
@@ -412,7 +412,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                     Else
                                         dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = ConvertPrefName(sValue)
                                     End If
-                                Case COL_CEL_MINNUM_JYUUJITSU, COL_CEL_MAXNUM_JYUUJITSU
+                                Case COL_BUPPIN_ITAKUPRICE, COL_GYOMU_ITAKUPRICE
                                     sValue = Trim(sValue)
                                     sValue = Replace(sValue, vbCrLf, "")
                                     ' Negative or non-numeric amounts are cleared. With yen
@@ -427,7 +427,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                     Else
                                         dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = ""
                                     End If
-                                Case COL_SYSTEM_KBN, COL_SEQ_SYSTEM_KBN
+                                Case COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT
                                     If Len(sValue) > 0 Then
                                         dgvBuppinGyomuKeirekiData.Item(iStartColumn + iRowNum, iRow).Value = "1"
                                     Else
@@ -483,9 +483,9 @@ Partial Public Class frmBuppinGyomuKeireki
             For Each Value In dgvBuppinGyomuKeirekiData.SelectedCells
                 If Me.dgvBuppinGyomuKeirekiData.Rows(Value.RowIndex).Visible = True Then
                     Select Case dgvBuppinGyomuKeirekiData.Columns(Value.ColumnIndex).Name
-                        Case COL_GYOUMUKEIREKI_RENBAN, COL_SEQ_GYOUMUKEIREKI_RENBAN
+                        Case COL_BUPPIN_PREFNAME, COL_GYOMU_PREFNAME
                             Value.Value = ""
-                        Case COL_SYSTEM_KBN, COL_SEQ_SYSTEM_KBN
+                        Case COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT
                             ' System kbn columns go back to "2", the same value that pasting an
                             ' empty field stores.
                             Value.Value = "2"
@@ -542,9 +542,9 @@ Partial Public Class frmBuppinGyomuKeireki
                         ' MakeSheet decides which kbn column of the new row is set to "2". For
                         ' values other than 1 and 2, neither column is set.
                         If MakeSheet = 1 Then
-                            dgvBuppinGyomuKeirekiData.Item(COL_SYSTEM_KBN, iRow).Value = "2"
+                            dgvBuppinGyomuKeirekiData.Item(COL_BUPPIN_CHECKPRINT, iRow).Value = "2"
                         ElseIf MakeSheet = 2 Then
-                            dgvBuppinGyomuKeirekiData.Item(COL_SEQ_SYSTEM_KBN, iRow).Value = "2"
+                            dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_CHECKPRINT, iRow).Value = "2"
                         End If
                     Next
                     Exit For

@@ -82,22 +82,22 @@ Partial Public Class frmBuppinGyomuKeireki
     Private bUsedF4 As Boolean
 
 #Region "列名（列コードの文字列）"
-    Private Const COL_GYOUMUKEIREKI_RENBAN As String = "2"          '物品:都道府県
-    Private Const COL_CEL_MINNUM_JYUUJITSU As String = "3"          '物品:契約金額
-    Private Const COL_HAKKOUDATE_YMD As String = "4"                '物品:納入年月日
-    Private Const COL_TOUROKUDATE_YMD As String = "5"               '物品:契約締結年月日
-    Private Const COL_SYSTEM_KBN As String = "6"                    '物品:印刷
-    Private Const COL_TEKIGNYG_KINKYU As String = "7"               '物品:納入年月日_日にちナシ
-    Private Const COL_TEKIGNYG_RINZIKIN As String = "8"             '物品:契約締結年月日_日にちナシ
-    Private Const COL_SEQ_GYOUMUKEIREKI_RENBAN As String = "11"     '業務:都道府県
-    Private Const COL_CEL_MAXNUM_JYUUJITSU As String = "12"         '業務:契約金額
-    Private Const COL_CEL_MAXNUM_TEKIGNYG As String = "13"          '業務:着工年月日
-    Private Const COL_CEL_MAXNUM_TOUROKUDATE As String = "14"       '業務:完成年月日
-    Private Const COL_CEL_MAXNUM_KANSENDATE As String = "15"        '業務:契約締結年月日
-    Private Const COL_SEQ_SYSTEM_KBN As String = "16"               '業務:印刷
-    Private Const COL_SAISHIN_KINKYU As String = "17"               '業務:着工年月日_日にちナシ
-    Private Const COL_SAISHIN_RINZIKIN As String = "18"             '業務:完成年月日_日にちナシ
-    Private Const COL_CEL_MAXNUM_KANSENFLG As String = "19"         '業務:契約締結年月日_日にちナシ
+    Private Const COL_BUPPIN_PREFNAME As String = "2"               '物品:都道府県
+    Private Const COL_BUPPIN_ITAKUPRICE As String = "3"             '物品:契約金額
+    Private Const COL_BUPPIN_SUPPLYDATE As String = "4"             '物品:納入年月日
+    Private Const COL_BUPPIN_CONTRACTDATE As String = "5"           '物品:契約締結年月日
+    Private Const COL_BUPPIN_CHECKPRINT As String = "6"             '物品:印刷
+    Private Const COL_BUPPIN_SUPPLYDATE_NODAY As String = "7"       '物品:納入年月日_日にちナシ
+    Private Const COL_BUPPIN_CONTRACTDATE_NODAY As String = "8"     '物品:契約締結年月日_日にちナシ
+    Private Const COL_GYOMU_PREFNAME As String = "11"               '業務:都道府県
+    Private Const COL_GYOMU_ITAKUPRICE As String = "12"             '業務:契約金額
+    Private Const COL_GYOMU_CHAKKODATE As String = "13"             '業務:着工年月日
+    Private Const COL_GYOMU_FINISHDATE As String = "14"             '業務:完成年月日
+    Private Const COL_GYOMU_CONTRACTDATE As String = "15"           '業務:契約締結年月日
+    Private Const COL_GYOMU_CHECKPRINT As String = "16"             '業務:印刷
+    Private Const COL_GYOMU_CHAKKODATE_NODAY As String = "17"       '業務:着工年月日_日にちナシ
+    Private Const COL_GYOMU_FINISHDATE_NODAY As String = "18"       '業務:完成年月日_日にちナシ
+    Private Const COL_GYOMU_CONTRACTDATE_NODAY As String = "19"     '業務:契約締結年月日_日にちナシ
 #End Region
 
 #Region "物品納入の列ヘッダーと対応テーブル"
