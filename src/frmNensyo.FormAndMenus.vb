@@ -527,14 +527,14 @@ Partial Public Class frmNensyo
 
         Select Case Me.PaperType
 
-            Case 1
+            Case NensyoTypeCode.typeKeikan
                 ' The first argument is True here to print, and False in the preview handler.
                 Call PrintPreview(True, "*念書*経営業務*", "*念書*経営業務*", False)
 
-            Case 2
+            Case NensyoTypeCode.typeRei3
                 Call PrintPreview(True, "*念書*使用人*", "*念書*使用人*", False)
 
-            Case 3
+            Case NensyoTypeCode.typeSennin
                 Call PrintPreview(True, "*念書*専任技術者*", "*念書*専任技術者*", False)
 
 
@@ -565,13 +565,13 @@ Partial Public Class frmNensyo
 
         Select Case Me.PaperType
 
-            Case 1
+            Case NensyoTypeCode.typeKeikan
                 Call PrintPreview(False, "*念書*経営業務*", "*念書*経営業務*", False)
 
-            Case 2
+            Case NensyoTypeCode.typeRei3
                 Call PrintPreview(False, "*念書*使用人*", "*念書*使用人*", False)
 
-            Case 3
+            Case NensyoTypeCode.typeSennin
                 Call PrintPreview(False, "*念書*専任技術者*", "*念書*専任技術者*", False)
         End Select
 

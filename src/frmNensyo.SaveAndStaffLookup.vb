@@ -23,11 +23,11 @@ Partial Public Class frmNensyo
 
         '各々の年少人編成表の保存
         Select Case PaperType
-            Case 1
+            Case NensyoTypeCode.typeKeikan
                 strPerName = "経営業務管理責任者"
-            Case 2
+            Case NensyoTypeCode.typeRei3
                 strPerName = "令3条使用人"
-            Case 3
+            Case NensyoTypeCode.typeSennin
                 strPerName = "専任技術者"
         End Select
 
@@ -71,15 +71,15 @@ Partial Public Class frmNensyo
             ' If PaperType is not 1 to 3, the dialog has an empty message and the title "参照".
             ' Pressing OK still runs the import.
             Select Case PaperType
-                Case 1
+                Case NensyoTypeCode.typeKeikan
                     strPersonName = "経営業務の管理責任者"
                     strMessage = "職員名簿に登録されている" & strPersonName & "の参照を行います。" & vbCrLf & vbCrLf & _
                                  "※住所欄は職員名簿のデータで上書きされます。　"
-                Case 2
+                Case NensyoTypeCode.typeRei3
                     strPersonName = "令3条使用人"
                     strMessage = "職員名簿に登録されている" & strPersonName & "の参照を行います。" & vbCrLf & vbCrLf & _
                                  "※住所、営業所欄は職員名簿のデータで上書きされます。　"
-                Case 3
+                Case NensyoTypeCode.typeSennin
                     strPersonName = "専任技術者"
                     strMessage = "職員名簿に登録されている" & strPersonName & "の参照を行います。" & vbCrLf & vbCrLf & _
                                  "※住所、営業所欄は職員名簿のデータで上書きされます。　"
@@ -128,7 +128,7 @@ Partial Public Class frmNensyo
                 bWriteData = False
                 bNameFind = False
                 Select Case PaperType
-                    Case 1
+                    Case NensyoTypeCode.typeKeikan
                         ' A person is taken only when the role flag is "○", the surname or the
                         ' given name is not blank, the closed flag is not "○" and the closing date
                         ' is empty. All three paper types read the name from the EIGYO_KEIEI_SEI
@@ -142,7 +142,7 @@ Partial Public Class frmNensyo
                                 bWriteData = True
                             End If
                         End If
-                    Case 2
+                    Case NensyoTypeCode.typeRei3
                         If ShokuinRec(lngSeqNo).Bunrui(EIGYO_REISANJYO_FLAG) = "○" AndAlso _
                            (Len(Trim$(ShokuinRec(lngSeqNo).Namae(EIGYO_KEIEI_SEI))) > 0 OrElse _
                             Len(Trim$(ShokuinRec(lngSeqNo).Namae(EIGYO_KEIEI_MEI))) > 0) Then
@@ -152,7 +152,7 @@ Partial Public Class frmNensyo
                                 bWriteData = True
                             End If
                         End If
-                    Case 3
+                    Case NensyoTypeCode.typeSennin
                         If ShokuinRec(lngSeqNo).Bunrui(EIGYO_SENNIN_FLAG) = "○" AndAlso _
                            (Len(Trim$(ShokuinRec(lngSeqNo).Namae(EIGYO_KEIEI_SEI))) > 0 OrElse _
                             Len(Trim$(ShokuinRec(lngSeqNo).Namae(EIGYO_KEIEI_MEI))) > 0) Then
