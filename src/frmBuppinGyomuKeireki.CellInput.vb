@@ -7,12 +7,12 @@ Partial Public Class frmBuppinGyomuKeireki
 
             Select Case MakeSheet
 
-                Case Galnoro130.GyomuKeireki.業務経歴
+                Case BuppinGyomuKeirekiCodes.GyomuKeireki.業務経歴
 
                     ' Only non-Nothing numeric values in the income column are rescaled. Blank or
                     ' text values fall through to the date checks and, matching no date column,
                     ' are shown unchanged.
-                    If Not e.Value Is Nothing AndAlso dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name = CStr(Galnoro130.BuppinGyomuKeirekiData.業務請負収入) AndAlso IsNumeric(e.Value) Then
+                    If Not e.Value Is Nothing AndAlso dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name = CStr(BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.業務請負収入) AndAlso IsNumeric(e.Value) Then
 
                         If bEditPrice = True Then
                             If rdoYen.Checked = True Then
@@ -43,7 +43,7 @@ Partial Public Class frmBuppinGyomuKeireki
                     Else
 
                         Select Case dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name
-                            Case Galnoro130.BuppinGyomuKeirekiData.開始年月
+                            Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.開始年月
 
                                 ' The era date is shown only when the paired 確認 column holds the
                                 ' string "1"; any other value, including Nothing, leaves the
@@ -51,7 +51,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                 ' era year and two-digit month, e.g. era year 5 and March give
                                 ' prefix & "05/03". The prefix becomes part of the format string,
                                 ' so it must not contain braces.
-                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(Galnoro130.BuppinGyomuKeirekiData.開始年月確認), e.RowIndex).Value) = "1" Then
+                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.開始年月確認), e.RowIndex).Value) = "1" Then
 
                                     If IsDate2(e.Value) Then
                                         Dim setDate As Date = CDate2(e.Value)
@@ -60,9 +60,9 @@ Partial Public Class frmBuppinGyomuKeireki
                                     End If
                                 End If
 
-                            Case Galnoro130.BuppinGyomuKeirekiData.終了年月
+                            Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.終了年月
 
-                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(Galnoro130.BuppinGyomuKeirekiData.終了年月確認), e.RowIndex).Value) = "1" Then
+                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.終了年月確認), e.RowIndex).Value) = "1" Then
                                     If IsDate2(e.Value) Then
                                         Dim setDate As Date = CDate2(e.Value)
                                         e.Value = String.Format(GetNengo(setDate, True) & "{0:00}/{1:MM}", GetJpYear(setDate), setDate)
@@ -74,9 +74,9 @@ Partial Public Class frmBuppinGyomuKeireki
 
                     End If
 
-                Case Galnoro130.GyomuKeireki.その他業種の経歴
+                Case BuppinGyomuKeirekiCodes.GyomuKeireki.その他業種の経歴
                     ' Same conversion as the 業務経歴 sheet, applied to その他業務請負収入.
-                    If Not e.Value Is Nothing AndAlso dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name = CStr(Galnoro130.SonotaBuppinGyomuKeirekiData.その他業務請負収入) AndAlso IsNumeric(e.Value) Then
+                    If Not e.Value Is Nothing AndAlso dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name = CStr(BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他業務請負収入) AndAlso IsNumeric(e.Value) Then
 
                         If bEditPrice = True Then
                             If rdoYen.Checked = True Then
@@ -98,9 +98,9 @@ Partial Public Class frmBuppinGyomuKeireki
                     Else
 
                         Select Case dgvBuppinGyomuKeirekiData.Columns(e.ColumnIndex).Name
-                            Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他開始年月
+                            Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他開始年月
 
-                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(Galnoro130.SonotaBuppinGyomuKeirekiData.その他開始年月確認), e.RowIndex).Value) = "1" Then
+                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他開始年月確認), e.RowIndex).Value) = "1" Then
 
                                     If IsDate2(e.Value) Then
                                         Dim setDate As Date = CDate2(e.Value)
@@ -109,9 +109,9 @@ Partial Public Class frmBuppinGyomuKeireki
                                     End If
                                 End If
 
-                            Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他終了年月
+                            Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他終了年月
 
-                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(Galnoro130.SonotaBuppinGyomuKeirekiData.その他終了年月確認), e.RowIndex).Value) = "1" Then
+                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他終了年月確認), e.RowIndex).Value) = "1" Then
                                     If IsDate2(e.Value) Then
                                         Dim setDate As Date = CDate2(e.Value)
                                         e.Value = String.Format(GetNengo(setDate, True) & "{0:00}/{1:MM}", GetJpYear(setDate), setDate)
@@ -121,9 +121,9 @@ Partial Public Class frmBuppinGyomuKeireki
 
                             ' その他年月 belongs only to this sheet and follows the same "1" rule with
                             ' its own 確認 column.
-                            Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他年月
+                            Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他年月
 
-                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(Galnoro130.SonotaBuppinGyomuKeirekiData.その他年月確認), e.RowIndex).Value) = "1" Then
+                                If CStr(dgvBuppinGyomuKeirekiData.Item(CStr(BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他年月確認), e.RowIndex).Value) = "1" Then
                                     If IsDate2(e.Value) Then
                                         Dim setDate As Date = CDate2(e.Value)
                                         e.Value = String.Format(GetNengo(setDate, True) & "{0:00}/{1:MM}", GetJpYear(setDate), setDate)
@@ -154,83 +154,83 @@ Partial Public Class frmBuppinGyomuKeireki
                 ' set on the grid, not the column, so columns not listed keep whatever mode the
                 ' previous cell left.
                 Select Case .Columns(e.ColumnIndex).Name
-                    Case Galnoro130.BuppinGyomuKeirekiData.郵便番号
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.郵便番号
 
                         .ImeMode = ImeMode.Hiragana
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.所在地語句１
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.所在地語句１
 
                         .ImeMode = ImeMode.Hiragana
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.所在地県名
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.所在地県名
 
                         .ImeMode = ImeMode.Hiragana
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.業務請負収入
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.業務請負収入
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.開始年月
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.開始年月
 
                         .ImeMode = ImeMode.Off
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.終了年月
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.終了年月
 
                         .ImeMode = ImeMode.Off
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.開始年月確認
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.開始年月確認
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.終了年月確認
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.終了年月確認
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.BuppinGyomuKeirekiData.金額確認
+                    Case BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.金額確認
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他郵便番号
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他郵便番号
 
                         .ImeMode = ImeMode.Hiragana
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他所在地語句１
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他所在地語句１
 
                         .ImeMode = ImeMode.Hiragana
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他所在地県名
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他所在地県名
 
                         .ImeMode = ImeMode.Hiragana
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他業務請負収入
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他業務請負収入
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他開始年月
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他開始年月
 
                         .ImeMode = ImeMode.Off
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他終了年月
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他終了年月
 
                         .ImeMode = ImeMode.Off
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他年月
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他年月
 
                         .ImeMode = ImeMode.Off
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他開始年月確認
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他開始年月確認
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他終了年月確認
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他終了年月確認
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他年月確認
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他年月確認
 
                         .ImeMode = ImeMode.Disable
 
-                    Case Galnoro130.SonotaBuppinGyomuKeirekiData.その他金額確認
+                    Case BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他金額確認
 
                         .ImeMode = ImeMode.Disable
 
@@ -298,7 +298,7 @@ Partial Public Class frmBuppinGyomuKeireki
 
         'Return Key
 
-        PressKey = Galnoro130.PressKey.None
+        PressKey = BuppinGyomuKeirekiCodes.PressKey.None
 
         'Return
         If e.KeyCode = Keys.Enter And Not e.Shift Then
@@ -318,22 +318,22 @@ Partial Public Class frmBuppinGyomuKeireki
             End With
 
         ElseIf Not e.Shift And e.KeyCode = Keys.Right Then
-            PressKey = Galnoro130.PressKey.Right
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.Right
 
         ElseIf Not e.Shift And e.KeyCode = Keys.Left Then
-            PressKey = Galnoro130.PressKey.Left
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.Left
 
         ElseIf Not e.Shift And e.KeyCode = Keys.Up Then
-            PressKey = Galnoro130.PressKey.Up
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.Up
 
         ElseIf Not e.Shift And e.KeyCode = Keys.Down Then
-            PressKey = Galnoro130.PressKey.Down
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.Down
 
         ElseIf Not e.Shift And e.KeyCode = Keys.Tab Then
-            PressKey = Galnoro130.PressKey.Tab
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.Tab
 
         ElseIf e.Shift And e.KeyCode = Keys.Tab Then
-            PressKey = Galnoro130.PressKey.ShiftTab
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.ShiftTab
 
         ElseIf e.KeyCode = Keys.Delete Or e.KeyCode = Keys.Back Then
             'Delete/BackSpace
@@ -358,7 +358,7 @@ Partial Public Class frmBuppinGyomuKeireki
             ' In income columns only digits, '.' and Backspace (char 8) get through; minus signs
             ' and commas are discarded. And between the Integer AscCode and the Boolean
             ' comparisons is nonzero only when the key is none of these.
-            If .OwningColumn.Name = CStr(Galnoro130.BuppinGyomuKeirekiData.業務請負収入) Or .OwningColumn.Name = CStr(Galnoro130.SonotaBuppinGyomuKeirekiData.その他業務請負収入) Then
+            If .OwningColumn.Name = CStr(BuppinGyomuKeirekiCodes.BuppinGyomuKeirekiData.業務請負収入) Or .OwningColumn.Name = CStr(BuppinGyomuKeirekiCodes.SonotaBuppinGyomuKeirekiData.その他業務請負収入) Then
 
                 Dim AscCode As Integer
                 If Asc(e.KeyChar) < 48 OrElse Asc(e.KeyChar) > 57 Then
@@ -382,7 +382,7 @@ Partial Public Class frmBuppinGyomuKeireki
 
         Try
 
-            PressKey = Galnoro130.PressKey.None
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.None
 
             Dim dgv As DataGridViewComboBoxEditingControl = CType(sender, DataGridViewComboBoxEditingControl)
 
@@ -403,15 +403,15 @@ Partial Public Class frmBuppinGyomuKeireki
 
                 End If
             ElseIf Not e.Shift And e.KeyCode = Keys.Right Then
-                PressKey = Galnoro130.PressKey.Right
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.Right
 
             ElseIf Not e.Shift And e.KeyCode = Keys.Left Then
-                PressKey = Galnoro130.PressKey.Left
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.Left
 
             ElseIf Not e.Shift And e.KeyCode = Keys.Tab Then
-                PressKey = Galnoro130.PressKey.Tab
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.Tab
             ElseIf e.Shift And e.KeyCode = Keys.Tab Then
-                PressKey = Galnoro130.PressKey.ShiftTab
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.ShiftTab
 
             End If
 
@@ -429,12 +429,12 @@ Partial Public Class frmBuppinGyomuKeireki
             bUsedF4 = False
 
             'Right
-            If PressKey = Galnoro130.PressKey.Right Then
+            If PressKey = BuppinGyomuKeirekiCodes.PressKey.Right Then
 
                 ' PressKey is cleared before the arrow is re-sent because SendKeys only queues the
                 ' key. The selection change it causes comes back through this handler and must
                 ' find None, or it would send the key again.
-                PressKey = Galnoro130.PressKey.None
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.None
                 bPressTab = False
 
                 System.Windows.Forms.SendKeys.Send("{Right}")
@@ -442,35 +442,35 @@ Partial Public Class frmBuppinGyomuKeireki
 
 
                 'Left
-            ElseIf PressKey = Galnoro130.PressKey.Left Then
+            ElseIf PressKey = BuppinGyomuKeirekiCodes.PressKey.Left Then
 
-                PressKey = Galnoro130.PressKey.None
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.None
                 bPressTab = False
 
                 System.Windows.Forms.SendKeys.Send("{Left}")
                 MoveCellLeft(dgv, True)
                 'Up
-            ElseIf PressKey = Galnoro130.PressKey.Up Then
+            ElseIf PressKey = BuppinGyomuKeirekiCodes.PressKey.Up Then
 
-                PressKey = Galnoro130.PressKey.None
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.None
                 bPressTab = False
 
                 System.Windows.Forms.SendKeys.Send("{Up}")
                 MoveCellAbove(dgv, True)
 
                 'Down
-            ElseIf PressKey = Galnoro130.PressKey.Down Then
+            ElseIf PressKey = BuppinGyomuKeirekiCodes.PressKey.Down Then
 
-                PressKey = Galnoro130.PressKey.None
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.None
                 bPressTab = False
 
                 System.Windows.Forms.SendKeys.Send("{Down}")
                 MoveCellBelow(dgv, True)
 
                 'Tab
-            ElseIf PressKey = Galnoro130.PressKey.Tab Then
+            ElseIf PressKey = BuppinGyomuKeirekiCodes.PressKey.Tab Then
 
-                PressKey = Galnoro130.PressKey.None
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.None
                 ' Tab sets bPressTab so the plain DispCell at the end is skipped, and DispCell is
                 ' told the direction instead. Within this handler a later change with no tracked
                 ' key leaves bPressTab True.
@@ -480,9 +480,9 @@ Partial Public Class frmBuppinGyomuKeireki
                 DispCell(dgv, True, False)
 
                 'Shift + Tab
-            ElseIf PressKey = Galnoro130.PressKey.ShiftTab Then
+            ElseIf PressKey = BuppinGyomuKeirekiCodes.PressKey.ShiftTab Then
 
-                PressKey = Galnoro130.PressKey.None
+                PressKey = BuppinGyomuKeirekiCodes.PressKey.None
                 bPressTab = True
 
                 MoveCellLeft(dgv, False)
@@ -491,7 +491,7 @@ Partial Public Class frmBuppinGyomuKeireki
             End If
 
             ' Cleared again so no key value is carried to the next selection change.
-            PressKey = Galnoro130.PressKey.None
+            PressKey = BuppinGyomuKeirekiCodes.PressKey.None
 
             If Not bPressTab Then
                 DispCell(dgv, False, False)
@@ -519,9 +519,9 @@ Partial Public Class frmBuppinGyomuKeireki
                 ' reaches is Columns.Count - RightCount. E.g. 12 columns on 業務経歴 give index 10.
                 Dim RightCount As Integer = 4
 
-                If MakeSheet = Galnoro130.GyomuKeireki.業務経歴 Then
+                If MakeSheet = BuppinGyomuKeirekiCodes.GyomuKeireki.業務経歴 Then
                     RightCount = 2
-                ElseIf MakeSheet = Galnoro130.GyomuKeireki.その他業種の経歴 Then
+                ElseIf MakeSheet = BuppinGyomuKeirekiCodes.GyomuKeireki.その他業種の経歴 Then
                     RightCount = 3
                 End If
 

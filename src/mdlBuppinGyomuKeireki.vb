@@ -372,7 +372,7 @@ Module mdlBuppinGyomuKeireki
 End Module
 
 '経歴書の種類・列コード・押されたキー（クラスにまとめ、入れ子の名前がフォームの PressKey などと重ならないようにする）
-Friend NotInheritable Class Galnoro130
+Friend NotInheritable Class BuppinGyomuKeirekiCodes
 
     '作成する一覧表（MakeSheet の値）
     Public Enum GyomuKeireki
