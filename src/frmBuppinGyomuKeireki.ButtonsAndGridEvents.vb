@@ -8,7 +8,7 @@ Partial Public Class frmBuppinGyomuKeireki
     '全部印刷する／全部印刷しない（表示されている行の印刷欄。印刷するのは入力のある行だけ）
     Private Sub btnPrintAll_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPrintAll.Click, btnNotPrintAll.Click
         Dim sFlag As String = If(sender Is btnPrintAll, "1", "2")
-        Dim sCol As String = If(MakeSheet = 1, COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT)
+        Dim sCol As String = If(MakeSheet = BUPPIN, COL_BUPPIN_CHECKPRINT, COL_GYOMU_CHECKPRINT)
         Dim bData As Boolean
 
         With dgvBuppinGyomuKeirekiData
@@ -29,7 +29,7 @@ Partial Public Class frmBuppinGyomuKeireki
     Private Sub btnOutputExcel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnOutputExcel.Click
         Try
             dgvBuppinGyomuKeirekiData.EndEdit()
-            Select Case SelectMode(12, If(MakeSheet = 1, 1206, 1207))
+            Select Case SelectMode(12, If(MakeSheet = BUPPIN, 1206, 1207))
                 Case WINDOW_FORMAT
                     OutputExcel_WindowFormat()
                 Case JISSEKI_FORMAT
@@ -281,7 +281,7 @@ Partial Public Class frmBuppinGyomuKeireki
     '新しい行の印刷欄と日にちナシ欄
     Private Sub dgvBuppinGyomuKeirekiData_DefaultValuesNeeded(ByVal sender As Object, ByVal e As DataGridViewRowEventArgs) Handles dgvBuppinGyomuKeirekiData.DefaultValuesNeeded
         Dim sCols() As String
-        If MakeSheet = 1 Then
+        If MakeSheet = BUPPIN Then
             sCols = {COL_BUPPIN_CHECKPRINT, COL_BUPPIN_SUPPLYDATE_NODAY, COL_BUPPIN_CONTRACTDATE_NODAY}
         Else
             sCols = {COL_GYOMU_CHECKPRINT, COL_GYOMU_CHAKKODATE_NODAY, COL_GYOMU_FINISHDATE_NODAY, COL_GYOMU_CONTRACTDATE_NODAY}

@@ -75,10 +75,10 @@ Partial Public Class frmBuppinGyomuKeireki
         ' A MakeSheet other than 1 or 2 prints nothing. The first argument of PrintPreview is True
         ' here, to preview and then print.
         Select Case MakeSheet
-            Case 1
+            Case BUPPIN
                 'プレビュー表示後印刷
                 PrintPreview(True, "*物品納入経歴書*", "*物品納入経歴書*", False)
-            Case 2
+            Case GYOMU
                 'プレビュー表示後印刷
                 PrintPreview(True, "*業務委託経歴書*", "*業務委託経歴書*", False)
         End Select
@@ -116,11 +116,11 @@ Partial Public Class frmBuppinGyomuKeireki
 
         Select Case MakeSheet
             ' False shows the preview only.
-            Case 1
+            Case BUPPIN
                 '印刷プレビュー表示
 
                 PrintPreview(False, "*物品納入経歴書*", "*物品納入経歴書*", False)
-            Case 2
+            Case GYOMU
                 '印刷プレビュー表示
 
                 PrintPreview(False, "*業務委託経歴書*", "*業務委託経歴書*", False)
@@ -244,7 +244,7 @@ Partial Public Class frmBuppinGyomuKeireki
         'エラー処理
         Try
             '作成する一覧表
-            If MakeSheet <> 1 AndAlso MakeSheet <> 2 Then Exit Sub
+            If MakeSheet <> BUPPIN AndAlso MakeSheet <> GYOMU Then Exit Sub
 
             'ていねいなマウスポインタ
             Cursor.Current = Cursors.WaitCursor
@@ -369,7 +369,7 @@ Partial Public Class frmBuppinGyomuKeireki
                 For i = 0 To .Rows.Count - 2
 
                     If .Rows(i).Visible = True Then
-                        If MakeSheet = 1 Then
+                        If MakeSheet = BUPPIN Then
                             ' Only visible rows whose column "6" holds "1" go onto the delivery
                             ' sheet. The service sheet uses column "16" instead.
                             If CStr(.Rows(i).Cells(CStr(6)).Value) = "1" Then

@@ -80,9 +80,9 @@ Partial Public Class frmBuppinGyomuKeireki
             End Using
 
             If LoadBuppinGyomuKeirekiData() = False Then
-                If MakeSheet = 1 Then
+                If MakeSheet = BUPPIN Then
                     MessageBox.Show("物品納入経歴のデータを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                ElseIf MakeSheet = 2 Then
+                ElseIf MakeSheet = GYOMU Then
                     MessageBox.Show("業務委託経歴のデータを読み込めませんでした。　", "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Else
                     MessageBox.Show("データを読み込めませんでした。　", "データ読込", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
@@ -101,14 +101,14 @@ Partial Public Class frmBuppinGyomuKeireki
                 ShowKeirekiInPeriod()
             End If
 
-            If MakeSheet = 1 Then
+            If MakeSheet = BUPPIN Then
                 ' The sort keys are column indexes, sorted by the first ascending and then the
                 ' second descending. The values -1 and None mean no sort for an unknown sheet
                 ' type.
                 SortKeys(0) = 4 : SortKeys(1) = 3
                 SortDirections(0) = SortOrder.Ascending
                 SortDirections(1) = SortOrder.Descending
-            ElseIf MakeSheet = 2 Then
+            ElseIf MakeSheet = GYOMU Then
                 SortKeys(0) = 5 : SortKeys(1) = 3
                 SortDirections(0) = SortOrder.Ascending
                 SortDirections(1) = SortOrder.Descending
@@ -324,7 +324,7 @@ Partial Public Class frmBuppinGyomuKeireki
                         bEmptyDate = True
                         Include = False
 
-                        If MakeSheet = 1 Then
+                        If MakeSheet = BUPPIN Then
                             If Len(CStr(.Rows(n).Cells("4").Value)) <= 0 Then
                                 bEmptyDate = False
                             End If
@@ -337,7 +337,7 @@ Partial Public Class frmBuppinGyomuKeireki
                             If CStr(.Rows(n).Cells("7").Value) = "1" Then
                                 Include = True
                             End If
-                        ElseIf MakeSheet = 2 Then
+                        ElseIf MakeSheet = GYOMU Then
                             If Len(CStr(.Rows(n).Cells("14").Value)) <= 0 Then
                                 bEmptyDate = False
                             End If
@@ -496,18 +496,18 @@ Partial Public Class frmBuppinGyomuKeireki
             ' Only the header text of the amount column changes, and the column depends on the
             ' sheet type: "3" for goods, "12" for contracts.
             If rdoSenYen.Checked Then
-                If MakeSheet = 1 Then
+                If MakeSheet = BUPPIN Then
                     dgvBuppinGyomuKeirekiData.Columns("3").HeaderText = "契約金額" & vbCrLf & "　　　（千円）"
-                ElseIf MakeSheet = 2 Then
+                ElseIf MakeSheet = GYOMU Then
                     dgvBuppinGyomuKeirekiData.Columns("12").HeaderText = "契約金額" & vbCrLf & "　　　（千円）"
                 Else
                     Exit Sub
                 End If
                 Me.Refresh()
             ElseIf rdoYen.Checked Then
-                If MakeSheet = 1 Then
+                If MakeSheet = BUPPIN Then
                     dgvBuppinGyomuKeirekiData.Columns("3").HeaderText = "契約金額（円）"
-                ElseIf MakeSheet = 2 Then
+                ElseIf MakeSheet = GYOMU Then
                     dgvBuppinGyomuKeirekiData.Columns("12").HeaderText = "契約金額（円）"
                 Else
                     Exit Sub

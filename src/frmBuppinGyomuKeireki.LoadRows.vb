@@ -38,7 +38,7 @@ Partial Public Class frmBuppinGyomuKeireki
             ' point calls UnLockPrefCustomMDB.
             If LockPrefCustomMDB() <= 0 Then
                 Do
-                    If MakeSheet = 1 Then
+                    If MakeSheet = BUPPIN Then
                         If MessageBox.Show("物品納入経歴のデータベースに接続できません。再接続を行いますか？　", _
                          "データ読込", _
                          MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) <> System.Windows.Forms.DialogResult.OK Then
@@ -49,7 +49,7 @@ Partial Public Class frmBuppinGyomuKeireki
                             LoadBuppinGyomuKeirekiData = False
                             Exit Do
                         End If
-                    ElseIf MakeSheet = 2 Then
+                    ElseIf MakeSheet = GYOMU Then
                         If MessageBox.Show("業務委託経歴のデータベースに接続できません。再接続を行いますか？　", _
                          "データ読込", _
                          MessageBoxButtons.OKCancel, MessageBoxIcon.Warning) <> System.Windows.Forms.DialogResult.OK Then
@@ -120,7 +120,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                     ' The row just added is taken as the second-to-last row. This
                                     ' holds only while the grid keeps a blank new row at the end.
                                     objCell = dgvBuppinGyomuKeirekiData.Rows(dgvBuppinGyomuKeirekiData.Rows.Count - 2).Cells(i)
-                                    If MakeSheet = 1 Then
+                                    If MakeSheet = BUPPIN Then
                                         owner = dgvBuppinGyomuKeirekiData.Columns(i).Name
                                         Select Case owner
                                             ' Columns are matched by their Name, "0" to "8" for
@@ -194,7 +194,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                                     objCell.Value = "1"
                                                 End If
                                         End Select
-                                    ElseIf MakeSheet = 2 Then
+                                    ElseIf MakeSheet = GYOMU Then
                                         work = dgvBuppinGyomuKeirekiData.Columns(i).Name
                                         Select Case work
                                             Case CStr(9)
@@ -309,11 +309,11 @@ Partial Public Class frmBuppinGyomuKeireki
             For j = RowIdx To RowMax - 1
                 With dgvBuppinGyomuKeirekiData
                     .Rows.Add()
-                    If MakeSheet = 1 Then
+                    If MakeSheet = BUPPIN Then
                         ' Padded rows get the print flag "2", so their flag column is not left
                         ' blank.
                         dgvBuppinGyomuKeirekiData.Item(CStr(6), .Rows.Count - 2).Value = "2"
-                    ElseIf MakeSheet = 2 Then
+                    ElseIf MakeSheet = GYOMU Then
                         dgvBuppinGyomuKeirekiData.Item(CStr(16), .Rows.Count - 2).Value = "2"
                     End If
                 End With

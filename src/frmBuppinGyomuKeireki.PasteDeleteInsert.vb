@@ -541,9 +541,9 @@ Partial Public Class frmBuppinGyomuKeireki
                         dgvBuppinGyomuKeirekiData.Rows.Insert(iRow)
                         ' MakeSheet decides which kbn column of the new row is set to "2". For
                         ' values other than 1 and 2, neither column is set.
-                        If MakeSheet = 1 Then
+                        If MakeSheet = BUPPIN Then
                             dgvBuppinGyomuKeirekiData.Item(COL_BUPPIN_CHECKPRINT, iRow).Value = "2"
-                        ElseIf MakeSheet = 2 Then
+                        ElseIf MakeSheet = GYOMU Then
                             dgvBuppinGyomuKeirekiData.Item(COL_GYOMU_CHECKPRINT, iRow).Value = "2"
                         End If
                     Next

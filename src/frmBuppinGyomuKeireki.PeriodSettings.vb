@@ -128,7 +128,7 @@ Partial Public Class frmBuppinGyomuKeireki
                 ' Only the first matching record is used. If none exists, the controls keep their
                 ' current values and the function still returns True.
                 objRS.MoveFirst()
-                If MakeSheet = 1 Then
+                If MakeSheet = BUPPIN Then
                     If IsDBNull(objRS.Fields(tFld_ChibaBuppinFromDate).Value) = False Then
                         '開始を表示
                         txtFromDate.Text = ConvertToDateFromNumShort(objRS.Fields(tFld_ChibaBuppinFromDate).Value)
@@ -156,7 +156,7 @@ Partial Public Class frmBuppinGyomuKeireki
                         rdoSenYen.Checked = True
                         rdoYen.Checked = False
                     End If
-                ElseIf MakeSheet = 2 Then
+                ElseIf MakeSheet = GYOMU Then
                     If IsDBNull(objRS.Fields(tFld_ChibaGyomuFromDate).Value) = False Then
                         '開始を表示
                         txtFromDate.Text = ConvertToDateFromNumShort(objRS.Fields(tFld_ChibaGyomuFromDate).Value)
@@ -295,7 +295,7 @@ Partial Public Class frmBuppinGyomuKeireki
             ' Only the current MakeSheet's columns are written, so the other sheet's period and
             ' unit stay as stored. With any other MakeSheet value, only the shared fields above
             ' are written.
-            If MakeSheet = 1 Then
+            If MakeSheet = BUPPIN Then
                 '開始
                 If IsDate2(Trim(txtFromDate.Text)) = True Then
                     objRS.Update(tFld_ChibaBuppinFromDate, CDate2(Trim(txtFromDate.Text)))
@@ -315,7 +315,7 @@ Partial Public Class frmBuppinGyomuKeireki
                 Else
                     objRS.Update(tFld_ChibaBuppinYenUnit, 2)
                 End If
-            ElseIf MakeSheet = 2 Then
+            ElseIf MakeSheet = GYOMU Then
                 '開始
                 If IsDate2(Trim(txtFromDate.Text)) = True Then
                     objRS.Update(tFld_ChibaGyomuFromDate, CDate2(Trim(txtFromDate.Text)))

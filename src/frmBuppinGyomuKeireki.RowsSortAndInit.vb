@@ -35,9 +35,9 @@ Partial Public Class frmBuppinGyomuKeireki
                         ' "2" is the FalseValue of the check box columns. This starts the added row's
                         ' box unchecked instead of empty. MakeSheet 1 uses the wagakuni column and
                         ' MakeSheet 2 uses the kokusai column.
-                        If MakeSheet = 1 Then
+                        If MakeSheet = BUPPIN Then
                             Me.dgvBuppinGyomuKeirekiData.Item(CStr(enumBuppinGyomuKeirekiInputColCode.wagakuni_koyuu_gijutsuka), iNewRow).Value = "2"
-                        ElseIf MakeSheet = 2 Then
+                        ElseIf MakeSheet = GYOMU Then
                             Me.dgvBuppinGyomuKeirekiData.Item(CStr(enumBuppinGyomuKeirekiInputColCode.kokusai_koyuu_gijutsuka), iNewRow).Value = "2"
                         End If
                     End If
@@ -413,7 +413,7 @@ Partial Public Class frmBuppinGyomuKeireki
 
         ' Sheet type 2 widens the grid and panel by 95 before the base sizes are recorded. Every
         ' later calculation starts from the widened size.
-        If MakeSheet = 2 Then
+        If MakeSheet = GYOMU Then
             Me.dgvBuppinGyomuKeirekiData.Width = Me.dgvBuppinGyomuKeirekiData.Width + 95
             Me.pnlSheet.Width = Me.pnlSheet.Width + 95
         End If

@@ -40,10 +40,10 @@ Partial Public Class frmBuppinGyomuKeireki
             ' until it succeeds, or cancel and the save fails.
             If lMsgRet <= 0 Then
                 Do
-                    If MakeSheet = 1 Then
+                    If MakeSheet = BUPPIN Then
                         mr = MessageBox.Show("物品納入経歴のデータベースに接続できません。再接続を行いますか？　", _
                                 "データ保存", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
-                    ElseIf MakeSheet = 2 Then
+                    ElseIf MakeSheet = GYOMU Then
                         mr = MessageBox.Show("業務委託経歴のデータベースに接続できません。再接続を行いますか？　", _
                                 "データ保存", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation)
                     Else
@@ -156,7 +156,7 @@ Partial Public Class frmBuppinGyomuKeireki
                             s = ""
                         End If
 
-                        If MakeSheet = 1 Then
+                        If MakeSheet = BUPPIN Then
                             ' Cells are matched by column Name "0" to "8" for sheet 1. Columns
                             ' with any other name are skipped.
                             Select Case dgvBuppinGyomuKeirekiData.Columns(col).Name
@@ -210,7 +210,7 @@ Partial Public Class frmBuppinGyomuKeireki
                                         rs.Update("ContractDateNoDayFlag", 0)
                                     End If
                             End Select
-                        ElseIf MakeSheet = 2 Then
+                        ElseIf MakeSheet = GYOMU Then
                             ' Sheet 2 uses column Names "9" to "19". Columns with any other name
                             ' are skipped.
                             Select Case dgvBuppinGyomuKeirekiData.Columns(col).Name
@@ -331,10 +331,10 @@ Partial Public Class frmBuppinGyomuKeireki
         ' The grid save runs even if the view period save failed. Both results decide whether the
         ' edit flag is cleared.
         If SaveBuppinGyomuKeirekiData() = False Then
-            If MakeSheet = 1 Then
+            If MakeSheet = BUPPIN Then
                 MessageBox.Show("物品納入経歴のデータを保存できませんでした。　", _
                     "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ElseIf MakeSheet = 2 Then
+            ElseIf MakeSheet = GYOMU Then
                 MessageBox.Show("業務委託経歴のデータを保存できませんでした。　", _
                     "データ保存", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Else
