@@ -34,9 +34,9 @@ Module mdlSelectMode
                                 .btnMode1.Text = "入力画面の形式(&W)"
                                 ' Mode1 and Mode2 carry the numbers that go back to the caller, so
                                 ' keep them distinct from each other and from 0.
-                                .Mode1 = 1
+                                .Mode1 = WINDOW_FORMAT
                                 .btnMode2.Text = "実績調書の形式(&J)"
-                                .Mode2 = 2
+                                .Mode2 = JISSEKI_FORMAT
                             End With
                         Case Else
                             SelectMode = 0
