@@ -464,59 +464,59 @@ Partial Public Class frmShinkoTekiyo
 
     '請負期間内かの判定を行う
     Private Function CheckInPeriod(ByVal KojiRec As KojiRowRecord2008, ByVal From_Date As String, ByVal To_Date As String) As Boolean
-        Dim ok_dakuhi As Boolean
-        Dim Kojiymd_surplus As Date, baseday As Boolean
+        Dim bInPeriod As Boolean
+        Dim dKojiDate As Date, bHasDate As Boolean
 
         Try
-            ok_dakuhi = True
+            bInPeriod = True
 
             '工事期間の開始
-            Kojiymd_surplus = Date.MinValue
-            baseday = True
+            dKojiDate = Date.MinValue
+            bHasDate = True
             If VB.Len(KojiRec.Date1) <= 0 Then
-                baseday = False
+                bHasDate = False
             End If
-            If baseday AndAlso IsDate2(KojiRec.Date1) Then
-                Kojiymd_surplus = CDate2(KojiRec.Date1)
+            If bHasDate AndAlso IsDate2(KojiRec.Date1) Then
+                dKojiDate = CDate2(KojiRec.Date1)
             End If
-            If baseday Then
-                If Kojiymd_surplus = Date.MinValue Then
+            If bHasDate Then
+                If dKojiDate = Date.MinValue Then
                     '規定はしていない
                 End If
                 ' The record is excluded when Date1 falls after To_Date. The same day counts as
                 ' inside, because DateDiff must be greater than 0. A Date1 that is not blank but
                 ' cannot be parsed stays Date.MinValue, so it never excludes the record.
-                If IsDate2(To_Date) AndAlso DateDiff(DateInterval.Day, CDate2(To_Date), Kojiymd_surplus) > 0 Then
-                    ok_dakuhi = False
+                If IsDate2(To_Date) AndAlso DateDiff(DateInterval.Day, CDate2(To_Date), dKojiDate) > 0 Then
+                    bInPeriod = False
                 End If
             End If
 
-            If ok_dakuhi = False Then
-                Return ok_dakuhi
+            If bInPeriod = False Then
+                Return bInPeriod
             End If
 
             '工事期間の終了
-            Kojiymd_surplus = Date.MinValue
-            baseday = True
+            dKojiDate = Date.MinValue
+            bHasDate = True
             If VB.Len(KojiRec.Date2) <= 0 Then
-                baseday = False
+                bHasDate = False
             End If
-            If baseday AndAlso IsDate2(KojiRec.Date2) Then
-                Kojiymd_surplus = CDate2(KojiRec.Date2)
+            If bHasDate AndAlso IsDate2(KojiRec.Date2) Then
+                dKojiDate = CDate2(KojiRec.Date2)
             End If
-            If baseday Then
-                If Kojiymd_surplus = Date.MinValue Then
+            If bHasDate Then
+                If dKojiDate = Date.MinValue Then
                     '規定はしていない
                 End If
                 ' The record is excluded when Date2 falls before From_Date. Taken together, a
                 ' record is kept when its Date1..Date2 span touches the period. A blank or
                 ' unparsable bound skips that side of the check.
-                If IsDate2(From_Date) AndAlso DateDiff(DateInterval.Day, Kojiymd_surplus, CDate2(From_Date)) > 0 Then
-                    ok_dakuhi = False
+                If IsDate2(From_Date) AndAlso DateDiff(DateInterval.Day, dKojiDate, CDate2(From_Date)) > 0 Then
+                    bInPeriod = False
                 End If
             End If
 
-            Return ok_dakuhi
+            Return bInPeriod
 
         Catch ex As Exception
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
