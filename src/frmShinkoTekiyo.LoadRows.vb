@@ -25,7 +25,7 @@ Partial Public Class frmShinkoTekiyo
         Dim intRet As System.Windows.Forms.DialogResult
         Dim CNADOKEY As Long
         Dim HeaderDivOrder As Double ' ﾃﾞｰﾀﾌｧｲﾙ参照順(基本情報)
-        Dim GamenHyoshiMaxKaishu As Integer
+        Dim iTargetRowCount As Integer
 
         Try
             '初期化
@@ -63,9 +63,9 @@ Partial Public Class frmShinkoTekiyo
 
             ' Target total row count of the grid, counting the trailing new-row entry.
             If PrefCode = 107 Then
-                GamenHyoshiMaxKaishu = 13
+                iTargetRowCount = 13
             Else
-                GamenHyoshiMaxKaishu = 8
+                iTargetRowCount = 8
             End If
 
             k = 1
@@ -255,10 +255,10 @@ Partial Public Class frmShinkoTekiyo
                 k = 1
             End If
 
-            ' Adds GamenHyoshiMaxKaishu - k rows. After n records k is n + 1, so with 3 records
+            ' Adds iTargetRowCount - k rows. After n records k is n + 1, so with 3 records
             ' and a maximum of 13 this adds 9 empty rows, and 3 + 9 plus the new-row entry make
             ' 13. Once n reaches the maximum - 1 nothing is added.
-            For i = k To GamenHyoshiMaxKaishu - 1
+            For i = k To iTargetRowCount - 1
                 With Me
                     'データグリッドにレコードの値設定
                     '一行追加
