@@ -86,12 +86,12 @@ Public Class frmSortBuppinGyomu
             With cboKey0.Items
                 .Clear()
 
-                If MakeSheet = 1 Then
+                If MakeSheet = BUPPIN Then
                     .Add(New DictionaryEntry("", -1))
                     .Add(New DictionaryEntry("契約金額", 3))
                     .Add(New DictionaryEntry("納入年月日", 4))
                     .Add(New DictionaryEntry("契約締結年月日", 5))
-                ElseIf MakeSheet = 2 Then
+                ElseIf MakeSheet = GYOMU Then
                     .Add(New DictionaryEntry("", -1))
                     .Add(New DictionaryEntry("契約金額", 3))
                     .Add(New DictionaryEntry("着工年月日", 4))
@@ -102,12 +102,12 @@ Public Class frmSortBuppinGyomu
 
             With cboKey1.Items
                 .Clear()
-                If MakeSheet = 1 Then
+                If MakeSheet = BUPPIN Then
                     .Add(New DictionaryEntry("", -1))
                     .Add(New DictionaryEntry("契約金額", 3))
                     .Add(New DictionaryEntry("納入年月日", 4))
                     .Add(New DictionaryEntry("契約締結年月日", 5))
-                ElseIf MakeSheet = 2 Then
+                ElseIf MakeSheet = GYOMU Then
                     .Add(New DictionaryEntry("", -1))
                     .Add(New DictionaryEntry("契約金額", 3))
                     .Add(New DictionaryEntry("着工年月日", 4))

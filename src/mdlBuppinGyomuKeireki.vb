@@ -6,10 +6,6 @@ Option Explicit On
 ''' </summary>
 Module mdlBuppinGyomuKeireki
 
-    ''' <summary>
-    ''' MakeBuppinGyomuKeireki matches KeirekiType against the literals 1 and 2, which equal BUPPIN
-    ''' and GYOMU. Changing these constants alone does not change that match.
-    ''' </summary>
     Public Const BUPPIN As Integer = 1
     Public Const GYOMU As Integer = 2
     Public Const WINDOW_FORMAT As Integer = 1
@@ -30,7 +26,7 @@ Module mdlBuppinGyomuKeireki
             ' A KeirekiType other than 1 or 2 leaves without showing any window.
             Select Case KeirekiType
 
-                Case 1  '物品
+                Case BUPPIN  '物品
 
                     ItemCount = 9
 
@@ -50,7 +46,7 @@ Module mdlBuppinGyomuKeireki
                     ColCode(7) = BuppinKeirekiColCode.ColSupplyDateNoDayFlag
                     ColCode(8) = BuppinKeirekiColCode.ColContractDateNoDayFlag
 
-                Case 2  '業務
+                Case GYOMU  '業務
 
                     ItemCount = 11
 
