@@ -125,7 +125,7 @@ Partial Public Class frmShinkoTekiyo
                                         ' input mode 2 or 4 the value is divided by 1000, so
                                         ' 1234000 is stored as 1234.
                                         If (CDec(sCbValue) >= 0) Then
-                                            If (InputMode = 2 OrElse InputMode = 4) Then
+                                            If (InputMode = YEN_ZEINUKI OrElse InputMode = YEN_ZEIKOMI) Then
                                                 dgvKojiIchiranData(col + j, row + i).Value = CDec(sCbValue) / 1000
                                             Else
                                                 dgvKojiIchiranData(col + j, row + i).Value = CDec(sCbValue)
@@ -213,12 +213,12 @@ Partial Public Class frmShinkoTekiyo
                     ' cleared. Modes 1 and 2 clear the even-named columns and modes 3 and 4 the
                     ' odd-named ones.
                     Case "4", "6", "8", "10", "12", "14"  '入力モードが1または2の場合に削除する列
-                        If InputMode = 1 OrElse InputMode = 2 Then
+                        If InputMode = SENYEN_ZEINUKI OrElse InputMode = YEN_ZEINUKI Then
                             objCell.Value = String.Empty
                             SetDaikin(dgvKojiIchiranData, objCell.RowIndex, dgvKojiIchiranData.Columns(objCell.ColumnIndex).Name)
                         End If
                     Case "5", "7", "9", "11", "13", "15"  '入力モードが3または4の場合に削除する列
-                        If InputMode = 3 OrElse InputMode = 4 Then
+                        If InputMode = SENYEN_ZEIKOMI OrElse InputMode = YEN_ZEIKOMI Then
                             objCell.Value = String.Empty
                             SetDaikin(dgvKojiIchiranData, objCell.RowIndex, dgvKojiIchiranData.Columns(objCell.ColumnIndex).Name)
                         End If

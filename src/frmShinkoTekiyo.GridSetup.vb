@@ -259,7 +259,7 @@ Partial Public Class frmShinkoTekiyo
         Try
             Dim colNum As Int32
 
-            If InputMode = 1 OrElse InputMode = 2 Then
+            If InputMode = SENYEN_ZEINUKI OrElse InputMode = YEN_ZEINUKI Then
                 For colNum = 0 To dgvKojiIchiranData.Columns.Count - 1
                     With dgvKojiIchiranData.Columns(colNum)
                         Select Case .Name
@@ -304,7 +304,7 @@ Partial Public Class frmShinkoTekiyo
                 Next
 
                 dgvKojiIchiranData.Refresh()
-            ElseIf InputMode = 3 OrElse InputMode = 4 Then
+            ElseIf InputMode = SENYEN_ZEIKOMI OrElse InputMode = YEN_ZEIKOMI Then
                 For colNum = 0 To dgvKojiIchiranData.Columns.Count - 1
                     With dgvKojiIchiranData.Columns(colNum)
                         Select Case .Name
@@ -431,7 +431,7 @@ Partial Public Class frmShinkoTekiyo
                                  CStr(IchiranColumnCode.tankahiActual), CStr(IchiranColumnCode.tankahiSinkou)
                                 ' While bEditPrice is set, no group separators are added.
                                 If bEditPrice Then
-                                    If InputMode = 2 OrElse InputMode = 4 Then
+                                    If InputMode = YEN_ZEINUKI OrElse InputMode = YEN_ZEIKOMI Then
                                         ' Modes 2 and 4 show the value times 1000, cut toward
                                         ' zero: 1.2345 shows as 1234.
                                         e.Value = (Fix(CDec(e.Value) * 1000)).ToString()
@@ -439,7 +439,7 @@ Partial Public Class frmShinkoTekiyo
                                         e.Value = Round(CDec(e.Value), 0).ToString()
                                     End If
                                 Else
-                                    If InputMode = 2 OrElse InputMode = 4 Then
+                                    If InputMode = YEN_ZEINUKI OrElse InputMode = YEN_ZEIKOMI Then
                                         ' Example: 1234.567 in mode 2 shows as 1,234,567.
                                         e.Value = (Fix(CDec(e.Value) * 1000)).ToString("#,##0")
                                     Else
