@@ -356,7 +356,7 @@ Partial Public Class frmNensyo
                 ' built, and any exception leaves the grid with the columns made so far.
                 For i As Integer = 0 To MaxColNum - 1
                     Select Case ColCode(i)
-                        Case 0
+                        Case NensyoColCode.colPrint
                             ctl = New DataGridViewCheckBoxColumn()
                             With DirectCast(ctl, DataGridViewCheckBoxColumn)
                                 .Name = ColCode(i)
@@ -375,7 +375,7 @@ Partial Public Class frmNensyo
                             '幅の変更を不可
                             .Columns(.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
-                        Case 7
+                        Case NensyoColCode.colYakuType
                             ctl = New DataGridViewComboBoxColumn()
 
                             With DirectCast(ctl, DataGridViewComboBoxColumn)
@@ -399,7 +399,7 @@ Partial Public Class frmNensyo
                             '幅の変更を不可
                             .Columns(.Columns.Count - 1).Resizable = DataGridViewTriState.False
 
-                        Case 11
+                        Case NensyoColCode.colShinType
                             ctl = New DataGridViewComboBoxColumn()
 
                             With DirectCast(ctl, DataGridViewComboBoxColumn)
