@@ -497,18 +497,18 @@ Partial Public Class frmBuppinGyomuKeireki
             ' sheet type: "3" for goods, "12" for contracts.
             If rdoSenYen.Checked Then
                 If MakeSheet = BUPPIN Then
-                    dgvBuppinGyomuKeirekiData.Columns("3").HeaderText = "契約金額" & vbCrLf & "　　　（千円）"
+                    dgvBuppinGyomuKeirekiData.Columns(COL_BUPPIN_ITAKUPRICE).HeaderText = "契約金額" & vbCrLf & "　　　（千円）"
                 ElseIf MakeSheet = GYOMU Then
-                    dgvBuppinGyomuKeirekiData.Columns("12").HeaderText = "契約金額" & vbCrLf & "　　　（千円）"
+                    dgvBuppinGyomuKeirekiData.Columns(COL_GYOMU_ITAKUPRICE).HeaderText = "契約金額" & vbCrLf & "　　　（千円）"
                 Else
                     Exit Sub
                 End If
                 Me.Refresh()
             ElseIf rdoYen.Checked Then
                 If MakeSheet = BUPPIN Then
-                    dgvBuppinGyomuKeirekiData.Columns("3").HeaderText = "契約金額（円）"
+                    dgvBuppinGyomuKeirekiData.Columns(COL_BUPPIN_ITAKUPRICE).HeaderText = "契約金額（円）"
                 ElseIf MakeSheet = GYOMU Then
-                    dgvBuppinGyomuKeirekiData.Columns("12").HeaderText = "契約金額（円）"
+                    dgvBuppinGyomuKeirekiData.Columns(COL_GYOMU_ITAKUPRICE).HeaderText = "契約金額（円）"
                 Else
                     Exit Sub
                 End If

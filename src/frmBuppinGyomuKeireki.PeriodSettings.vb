@@ -26,35 +26,35 @@ Partial Public Class frmBuppinGyomuKeireki
             ' "1" only when YearMonthStyle is True and the cell holds text. An empty or Nothing
             ' value always gives "2".
             Select Case strColName
-                Case "4"
+                Case COL_BUPPIN_SUPPLYDATE
                     If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
-                        dgv.Item("7", RowIndex).Value = "1"
+                        dgv.Item(COL_BUPPIN_SUPPLYDATE_NODAY, RowIndex).Value = "1"
                     Else
-                        dgv.Item("7", RowIndex).Value = "2"
+                        dgv.Item(COL_BUPPIN_SUPPLYDATE_NODAY, RowIndex).Value = "2"
                     End If
-                Case "5"
+                Case COL_BUPPIN_CONTRACTDATE
                     If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
-                        dgv.Item("8", RowIndex).Value = "1"
+                        dgv.Item(COL_BUPPIN_CONTRACTDATE_NODAY, RowIndex).Value = "1"
                     Else
-                        dgv.Item("8", RowIndex).Value = "2"
+                        dgv.Item(COL_BUPPIN_CONTRACTDATE_NODAY, RowIndex).Value = "2"
                     End If
-                Case "13"
+                Case COL_GYOMU_CHAKKODATE
                     If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
-                        dgv.Item("17", RowIndex).Value = "1"
+                        dgv.Item(COL_GYOMU_CHAKKODATE_NODAY, RowIndex).Value = "1"
                     Else
-                        dgv.Item("17", RowIndex).Value = "2"
+                        dgv.Item(COL_GYOMU_CHAKKODATE_NODAY, RowIndex).Value = "2"
                     End If
-                Case "14"
+                Case COL_GYOMU_FINISHDATE
                     If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
-                        dgv.Item("18", RowIndex).Value = "1"
+                        dgv.Item(COL_GYOMU_FINISHDATE_NODAY, RowIndex).Value = "1"
                     Else
-                        dgv.Item("18", RowIndex).Value = "2"
+                        dgv.Item(COL_GYOMU_FINISHDATE_NODAY, RowIndex).Value = "2"
                     End If
-                Case "15"
+                Case COL_GYOMU_CONTRACTDATE
                     If YearMonthStyle = True AndAlso Len(Convert.ToString(udtCell.Value)) > 0 Then
-                        dgv.Item("19", RowIndex).Value = "1"
+                        dgv.Item(COL_GYOMU_CONTRACTDATE_NODAY, RowIndex).Value = "1"
                     Else
-                        dgv.Item("19", RowIndex).Value = "2"
+                        dgv.Item(COL_GYOMU_CONTRACTDATE_NODAY, RowIndex).Value = "2"
                     End If
             End Select
             udtCell = Nothing
