@@ -3,7 +3,7 @@ Partial Class frmNensyo
 
     Friend WithEvents pnlBase As System.Windows.Forms.Panel
     Friend WithEvents pnlSheet As System.Windows.Forms.Panel
-    Friend WithEvents contMnuKikaiIchiran As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents contMnuNensyo As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents contMnuCut As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents contMnuCopy As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents contMnuPaste As System.Windows.Forms.ToolStripMenuItem

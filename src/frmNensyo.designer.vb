@@ -11,7 +11,7 @@ Partial Class frmNensyo
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmNensyo))
         Me.pnlBase = New System.Windows.Forms.Panel
         Me.pnlSheet = New System.Windows.Forms.Panel
-        Me.contMnuKikaiIchiran = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.contMnuNensyo = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.contMnuCut = New System.Windows.Forms.ToolStripMenuItem
         Me.contMnuCopy = New System.Windows.Forms.ToolStripMenuItem
         Me.contMnuPaste = New System.Windows.Forms.ToolStripMenuItem
@@ -68,7 +68,7 @@ Partial Class frmNensyo
         Me.tlbBtnDeleteRow = New System.Windows.Forms.ToolStripButton
         Me.pnlBase.SuspendLayout()
         Me.pnlSheet.SuspendLayout()
-        Me.contMnuKikaiIchiran.SuspendLayout()
+        Me.contMnuNensyo.SuspendLayout()
         CType(Me.dgvNensyoData, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.mnuKikaiIchiran.SuspendLayout()
         Me.tlbKikaiIchiran.SuspendLayout()
@@ -89,7 +89,7 @@ Partial Class frmNensyo
         '
         Me.pnlSheet.BackColor = System.Drawing.SystemColors.Control
         Me.pnlSheet.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.pnlSheet.ContextMenuStrip = Me.contMnuKikaiIchiran
+        Me.pnlSheet.ContextMenuStrip = Me.contMnuNensyo
         Me.pnlSheet.Controls.Add(Me.lblDateInfo)
         Me.pnlSheet.Controls.Add(Me.lblPrtShinseiDate)
         Me.pnlSheet.Controls.Add(Me.txtSubmitDate)
@@ -106,12 +106,12 @@ Partial Class frmNensyo
         Me.pnlSheet.Size = New System.Drawing.Size(844, 552)
         Me.pnlSheet.TabIndex = 0
         '
-        'contMnuKikaiIchiran
+        'contMnuNensyo
         '
-        Me.contMnuKikaiIchiran.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contMnuCut, Me.contMnuCopy, Me.contMnuPaste, Me.contMnuDelete, Me.contMnuSep1, Me.contMnuInsertRow, Me.contMnuAddRow, Me.contMnuDeleteRow})
-        Me.contMnuKikaiIchiran.Name = "contMnuIchiran"
-        Me.contMnuKikaiIchiran.Size = New System.Drawing.Size(143, 164)
-        Me.contMnuKikaiIchiran.Text = "役員等一覧表コンテキストメニュー"
+        Me.contMnuNensyo.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.contMnuCut, Me.contMnuCopy, Me.contMnuPaste, Me.contMnuDelete, Me.contMnuSep1, Me.contMnuInsertRow, Me.contMnuAddRow, Me.contMnuDeleteRow})
+        Me.contMnuNensyo.Name = "contMnuIchiran"
+        Me.contMnuNensyo.Size = New System.Drawing.Size(143, 164)
+        Me.contMnuNensyo.Text = "役員等一覧表コンテキストメニュー"
         '
         'contMnuCut
         '
@@ -580,7 +580,7 @@ Partial Class frmNensyo
         Me.pnlBase.ResumeLayout(False)
         Me.pnlSheet.ResumeLayout(False)
         Me.pnlSheet.PerformLayout()
-        Me.contMnuKikaiIchiran.ResumeLayout(False)
+        Me.contMnuNensyo.ResumeLayout(False)
         CType(Me.dgvNensyoData, System.ComponentModel.ISupportInitialize).EndInit()
         Me.mnuKikaiIchiran.ResumeLayout(False)
         Me.mnuKikaiIchiran.PerformLayout()
