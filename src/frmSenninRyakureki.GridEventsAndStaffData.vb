@@ -44,7 +44,7 @@ Partial Public Class frmSenninRyakureki
             End If
 
             '年月日欄クリック時カレンダー開く
-            If dgv.Columns(e.ColumnIndex).Name = CStr(0) Or dgv.Columns(e.ColumnIndex).Name = CStr(1) Then
+            If dgv.Columns(e.ColumnIndex).Name = CStr(ShokurekiColCode.ColWorkStart) Or dgv.Columns(e.ColumnIndex).Name = CStr(ShokurekiColCode.ColWorkEnd) Then
 
                 dgv.Item(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort( _
                 SelectDate(dgv.Item(e.ColumnIndex, e.RowIndex).Value, 0, 0, 0, False))
@@ -53,7 +53,7 @@ Partial Public Class frmSenninRyakureki
                 dgv.RefreshEdit()
                 dgvShokurekiData.EndEdit()
 
-            ElseIf dgv.Columns(e.ColumnIndex).Name = CStr(3) Then
+            ElseIf dgv.Columns(e.ColumnIndex).Name = CStr(ShobatsuColCode.ColShobatsuDate) Then
 
                 dgv.Item(e.ColumnIndex, e.RowIndex).Value = ChangeJpDateShort( _
                 SelectDate(dgv.Item(e.ColumnIndex, e.RowIndex).Value, 0, 0, 0, False))
@@ -97,7 +97,7 @@ Partial Public Class frmSenninRyakureki
 
             sOldDate = ""
             Select Case dgv.Columns(e.ColumnIndex).Name
-                Case CStr(0), CStr(1), CStr(3)
+                Case CStr(ShokurekiColCode.ColWorkStart), CStr(ShokurekiColCode.ColWorkEnd), CStr(ShobatsuColCode.ColShobatsuDate)
                     sOldDate = CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value)
             End Select
         Catch ex As Exception
@@ -112,7 +112,7 @@ Partial Public Class frmSenninRyakureki
             Dim dgv As DataGridView = CType(sender, DataGridView)
 
             Select Case dgv.Columns(e.ColumnIndex).Name
-                Case CStr(0), CStr(1), CStr(3)
+                Case CStr(ShokurekiColCode.ColWorkStart), CStr(ShokurekiColCode.ColWorkEnd), CStr(ShobatsuColCode.ColShobatsuDate)
                     If Len(dgv.Item(e.ColumnIndex, e.RowIndex).Value) > 0 Then
                         Dim sDate As String = ChangeJpDateShort(CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value))
                         If IsDate2(sDate) Then
@@ -130,7 +130,7 @@ Partial Public Class frmSenninRyakureki
         Try
             Dim dgv As DataGridView = CType(sender, DataGridView)
             Select Case dgv.Columns(e.ColumnIndex).Name
-                Case CStr(0), CStr(1), CStr(3)
+                Case CStr(ShokurekiColCode.ColWorkStart), CStr(ShokurekiColCode.ColWorkEnd), CStr(ShobatsuColCode.ColShobatsuDate)
                     dgv.ImeMode = ImeMode.Off
                 Case Else
                     dgv.ImeMode = ImeMode.Hiragana

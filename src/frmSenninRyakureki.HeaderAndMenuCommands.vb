@@ -394,13 +394,13 @@ ErrorHandler:
           Select Case .Columns(StartColIndex + c).Name
             ' Columns whose Name is "0", "1" or "3" go through ChangeJpDateShort. Every other
             ' column takes the text as is.
-            Case CStr(0)
+            Case CStr(ShokurekiColCode.ColWorkStart)
               .Item(StartColIndex + c, StartRowIndex + r).Value = ChangeJpDateShort(Node)
 
-            Case CStr(1)
+            Case CStr(ShokurekiColCode.ColWorkEnd)
               .Item(StartColIndex + c, StartRowIndex + r).Value = ChangeJpDateShort(Node)
 
-            Case CStr(3)
+            Case CStr(ShobatsuColCode.ColShobatsuDate)
               .Item(StartColIndex + c, StartRowIndex + r).Value = ChangeJpDateShort(Node)
 
             Case Else
