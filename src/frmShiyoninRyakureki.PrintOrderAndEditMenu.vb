@@ -189,7 +189,7 @@ Partial Public Class frmShiyoninRyakureki
                         ' cells are selected without whole rows. Otherwise the stored Value is
                         ' copied.
                         If .SelectedCells.Count > 1 AndAlso .SelectedRows.Count <= 0 Then
-                            If .Columns(intCol).Name = CInt(0).ToString OrElse .Columns(intCol).Name = CInt(1).ToString Then
+                            If .Columns(intCol).Name = CInt(ShiyoRyakurekiColCode.ColFromDate).ToString OrElse .Columns(intCol).Name = CInt(ShiyoRyakurekiColCode.ColToDate).ToString Then
                                 If Not .Rows(intRow).Cells(intCol).FormattedValue Is Nothing Then
                                     sTmp = CStr(.Rows(intRow).Cells(intCol).FormattedValue)
                                 Else
@@ -209,7 +209,7 @@ continuefor:
                         ' otherwise. Paste turns any non-empty text back into "1" and empty text
                         ' into "2".
                         Select Case .Columns(intCol).Name
-                            Case CInt(7).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColFromDateNoDayFlag).ToString
                                 If IsNumeric(sTmp) Then
                                     If CInt(sTmp) = 1 Then
                                         str = str & "○" & vbTab
@@ -220,7 +220,7 @@ continuefor:
                                     str = str & vbTab
                                 End If
 
-                            Case CInt(8).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColToDateNoDayFlag).ToString
                                 If IsNumeric(sTmp) Then
                                     If CInt(sTmp) = 1 Then
                                         str = str & "○" & vbTab
@@ -244,10 +244,10 @@ continuefor:
                                 ' a date column can then restore that flag.
                                 If .SelectedCells.Count = 1 Then
                                     Select Case .Columns(intCol).Name
-                                        Case CInt(0).ToString
-                                            sNoDayFlag = CStr(dgvShokurekiData(CInt(7).ToString, intRow).Value)
-                                        Case CInt(1).ToString
-                                            sNoDayFlag = CStr(dgvShokurekiData(CInt(8).ToString, intRow).Value)
+                                        Case CInt(ShiyoRyakurekiColCode.ColFromDate).ToString
+                                            sNoDayFlag = CStr(dgvShokurekiData(CInt(ShiyoRyakurekiColCode.ColFromDateNoDayFlag).ToString, intRow).Value)
+                                        Case CInt(ShiyoRyakurekiColCode.ColToDate).ToString
+                                            sNoDayFlag = CStr(dgvShokurekiData(CInt(ShiyoRyakurekiColCode.ColToDateNoDayFlag).ToString, intRow).Value)
                                     End Select
                                 End If
 
@@ -371,32 +371,32 @@ continuefor:
                         End If
                         Dim data As DataGridView
                         Select Case .Columns(sColIndexStart + intCol).Name
-                            Case CInt(0).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColFromDate).ToString
                                 dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ChangeJpDateShort(sTmp)
                                 data = dgvShokurekiData
                                 CheckInputYearMonthDate(data, sColIndexStart + intCol, sRowIndexStart + intRow)
                                 dgvShokurekiData = data
                                 If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                    dgvShokurekiData(CInt(7).ToString, sRowIndexStart + intRow).Value = sNoDayFlag
+                                    dgvShokurekiData(CInt(ShiyoRyakurekiColCode.ColFromDateNoDayFlag).ToString, sRowIndexStart + intRow).Value = sNoDayFlag
                                 End If
 
-                            Case CInt(1).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColToDate).ToString
                                 dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ChangeJpDateShort(sTmp)
                                 data = dgvShokurekiData
                                 CheckInputYearMonthDate(data, sColIndexStart + intCol, sRowIndexStart + intRow)
                                 dgvShokurekiData = data
                                 If sNoDayFlag = "1" OrElse sNoDayFlag = "2" Then
-                                    dgvShokurekiData(CInt(8).ToString, sRowIndexStart + intRow).Value = sNoDayFlag
+                                    dgvShokurekiData(CInt(ShiyoRyakurekiColCode.ColToDateNoDayFlag).ToString, sRowIndexStart + intRow).Value = sNoDayFlag
                                 End If
                             ' A numeric value is looked up as a code through GetGyoshuName. Any
                             ' other text goes through ConvertGyoshuName.
-                            Case CInt(4).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColSyuruiNo).ToString
                                 If IsNumeric(sTmp) Then
                                     dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = If(Math.Abs(Math.Round(CDbl(sTmp))) <= Integer.MaxValue, GetGyoshuName(CInt(sTmp)), "")
                                 Else
                                     dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ConvertGyoshuName(sTmp)
                                 End If
-                            Case CInt(5).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColTotalYear).ToString
                                 sTmp = Trim(sTmp)
                                 sTmp = Replace(sTmp, vbCrLf, "")
                                 If IsNumeric(sTmp) Then
@@ -411,7 +411,7 @@ continuefor:
                                 Else
                                     dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ""
                                 End If
-                            Case CInt(6).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColTotalMonth).ToString
                                 sTmp = Trim(sTmp)
                                 sTmp = Replace(sTmp, vbCrLf, "")
                                 If IsNumeric(sTmp) Then
@@ -423,7 +423,7 @@ continuefor:
                                 Else
                                     dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = ""
                                 End If
-                            Case CInt(7).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColFromDateNoDayFlag).ToString
                                 If blnDraw Then
                                     If Len(sTmp) > 0 Then
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = "1"
@@ -431,7 +431,7 @@ continuefor:
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = "2"
                                     End If
                                 End If
-                            Case CInt(8).ToString
+                            Case CInt(ShiyoRyakurekiColCode.ColToDateNoDayFlag).ToString
                                 If blnDraw Then
                                     If Len(sTmp) > 0 Then
                                         dgvShokurekiData(sColIndexStart + intCol, sRowIndexStart + intRow).Value = "1"
@@ -479,7 +479,7 @@ continuefor:
             Dim datacell As DataGridViewCell
             For Each datacell In dgvShokurekiData.SelectedCells
                 Select Case dgvShokurekiData.Columns(datacell.ColumnIndex).Name
-                    Case CInt(4).ToString
+                    Case CInt(ShiyoRyakurekiColCode.ColSyuruiNo).ToString
                         datacell.Value = ""
                     Case Else
                         ' Every selected cell is emptied whatever its column. This includes the
