@@ -238,7 +238,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             sOldDate = ""
             Dim c As DataGridViewColumn = dgv.Columns(e.ColumnIndex)
             If Not dgv.Item(c.Name, e.RowIndex).Value Is Nothing Then
-                If (c.Name = CStr(1) Or c.Name = CStr(5)) Then
+                If (c.Name = CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday) Or c.Name = CStr(SonotaSyokuinMeiboColCode.ColBirthday)) Then
                     sOldDate = CStr(dgv.Item(c.Name, e.RowIndex).Value)
                 End If
             End If
@@ -256,7 +256,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
 
             Dim c As DataGridViewColumn = dgv.Columns(e.ColumnIndex)
             If Not dgv.Item(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
-                If (c.Name = CStr(1) Or c.Name = CStr(5)) Then
+                If (c.Name = CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday) Or c.Name = CStr(SonotaSyokuinMeiboColCode.ColBirthday)) Then
                     ' An emptied cell is left empty and is not validated.
                     If Len(dgv.Item(e.ColumnIndex, e.RowIndex).Value) > 0 Then
                         Dim sDate As String = mdlInputDate.ChangeJpDateShort(CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value))
@@ -295,7 +295,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                 Exit Sub
             End If
 
-            If dgv.Columns(e.ColumnIndex).Name = CStr(1) Or dgv.Columns(e.ColumnIndex).Name = CStr(5) Then
+            If dgv.Columns(e.ColumnIndex).Name = CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday) Or dgv.Columns(e.ColumnIndex).Name = CStr(SonotaSyokuinMeiboColCode.ColBirthday) Then
                 Dim c As DataGridViewCell = dgv.Item(e.ColumnIndex, e.RowIndex)
                 c.Value = mdlInputDate.ChangeJpDateShort(mdlInputDate.SelectDate(CStr(dgv.Item(e.ColumnIndex, e.RowIndex).Value), 0, 0, 0, False))
                 ' Commit right away so the picked date goes through CellEndEdit validation.
@@ -323,27 +323,27 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                 ' Column names are the numbers as strings. Names outside 0 to 10 leave the IME
                 ' mode as it was.
                 Select Case .Columns(e.ColumnIndex).Name
-                    Case CStr(0)  'ひらがな入力可に設定
+                    Case CStr(KeiriShikakuHoyuuMeiboColCode.ColName)  'ひらがな入力可に設定
                         .ImeMode = ImeMode.Hiragana
-                    Case CStr(1)  'ローマ字入力可に設定
+                    Case CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday)  'ローマ字入力可に設定
                         .ImeMode = ImeMode.Off
-                    Case CStr(2)
+                    Case CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification)
                         .ImeMode = ImeMode.Off
-                    Case CStr(3)
+                    Case CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya)
                         .ImeMode = ImeMode.Off
-                    Case CStr(4)  'ひらがな入力可に設定
+                    Case CStr(SonotaSyokuinMeiboColCode.ColName)  'ひらがな入力可に設定
                         .ImeMode = ImeMode.Hiragana
-                    Case CStr(5)  'ローマ字入力可に設定
+                    Case CStr(SonotaSyokuinMeiboColCode.ColBirthday)  'ローマ字入力可に設定
                         .ImeMode = ImeMode.Off
-                    Case CStr(6)  'ローマ字入力可に設定
+                    Case CStr(SonotaSyokuinMeiboColCode.ColYakuinCheck)  'ローマ字入力可に設定
                         .ImeMode = ImeMode.Off
-                    Case CStr(7)
+                    Case CStr(SonotaSyokuinMeiboColCode.ColSyomuCheck)
                         .ImeMode = ImeMode.Off
-                    Case CStr(8)
+                    Case CStr(SonotaSyokuinMeiboColCode.ColKeiriCheck)
                         .ImeMode = ImeMode.Off
-                    Case CStr(9)
+                    Case CStr(SonotaSyokuinMeiboColCode.ColEigyoCheck)
                         .ImeMode = ImeMode.Off
-                    Case CStr(10)
+                    Case CStr(SonotaSyokuinMeiboColCode.ColOthersCheck)
                         .ImeMode = ImeMode.Off
                 End Select
             End With

@@ -48,7 +48,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             ' read.
                             ColNum = GetColNum(dgvAccMeibo.Columns(i2).Name, dgvAccMeibo)
                             Select Case dgvAccMeibo.Columns(i2).Name()
-                                Case CStr(0)      '名前
+                                Case CStr(KeiriShikakuHoyuuMeiboColCode.ColName)      '名前
                                     If Not dgvAccMeibo(ColNum, i).Value Is Nothing Then
                                         If dgvAccMeibo(ColNum, i).Value.ToString.Length > 0 Then
                                             row = True
@@ -57,21 +57,21 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(1)    '生年月日
+                                Case CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday)    '生年月日
                                     If Not dgvAccMeibo(ColNum, i).Value Is Nothing Then
                                         If dgvAccMeibo(ColNum, i).Value.ToString.Length > 0 Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(2)       '認定
+                                Case CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification)       '認定
                                     If Not dgvAccMeibo(ColNum, i).Value Is Nothing Then
                                         If dgvAccMeibo(ColNum, i).Value.ToString.Length > 0 Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(3)
+                                Case CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya)
                                     If Not dgvAccMeibo(ColNum, i).Value Is Nothing Then
                                         ' Columns "3" and "6" to "10" hold check values, so they
                                         ' count as filled only when True, not merely when
@@ -97,49 +97,49 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                         For i2 = 0 To dgvOthersMeibo.Columns.Count - 1
                             ColNum = GetColNum(dgvOthersMeibo.Columns(i2).Name, dgvOthersMeibo)
                             Select Case dgvOthersMeibo.Columns(i2).Name()
-                                Case CStr(4)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColName)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If dgvOthersMeibo(ColNum, i).Value.ToString.Length > 0 Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(5)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColBirthday)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If dgvOthersMeibo(ColNum, i).Value.ToString.Length > 0 Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(6)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColYakuinCheck)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If CBool(dgvOthersMeibo(ColNum, i).Value) Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(7)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColSyomuCheck)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If CBool(dgvOthersMeibo(ColNum, i).Value) Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(8)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColKeiriCheck)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If CBool(dgvOthersMeibo(ColNum, i).Value) Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(9)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColEigyoCheck)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If CBool(dgvOthersMeibo(ColNum, i).Value) Then
                                             row = True
                                             Exit For
                                         End If
                                     End If
-                                Case CStr(10)
+                                Case CStr(SonotaSyokuinMeiboColCode.ColOthersCheck)
                                     If Not dgvOthersMeibo(ColNum, i).Value Is Nothing Then
                                         If CBool(dgvOthersMeibo(ColNum, i).Value) Then
                                             row = True
@@ -184,10 +184,10 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Try
 
             ' The column indexes are looked up once before counting rather than on every row.
-            ColNum = GetColNum(CStr(2), dgvAccMeibo)
-            ColNum2 = GetColNum(CStr(4), dgvOthersMeibo)
-            ColNum3 = GetColNum(CStr(0), dgvAccMeibo)
-            ColNum4 = GetColNum(CStr(3), dgvAccMeibo)
+            ColNum = GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo)
+            ColNum2 = GetColNum(CStr(SonotaSyokuinMeiboColCode.ColName), dgvOthersMeibo)
+            ColNum3 = GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColName), dgvAccMeibo)
+            ColNum4 = GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo)
 
             Select Case btnNum
                 Case DataRecNum.KeiriShikakuSyaMeibo
@@ -298,37 +298,37 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             SonotaShokuinName = Replace(SonotaShokuinName, " ", "")
                             For i2 = 0 To dgvAccMeibo.RowCount - 1
 
-                                ShokuinName = Replace(dgvAccMeibo(GetColNum(CStr(0), dgvAccMeibo), i2).Value, "　", " ")
+                                ShokuinName = Replace(dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColName), dgvAccMeibo), i2).Value, "　", " ")
                                 ShokuinName = Replace(ShokuinName, " ", "")
 
                                 If ShokuinName = SonotaShokuinName Then
                                     ' A name match alone is not enough; the birthday must also
                                     ' fall on the same day. Every row that matches is updated,
                                     ' because the loop does not stop at the first hit.
-                                    If DateDiff(DateInterval.Day, CDate2(dgvAccMeibo(GetColNum(CStr(1), dgvAccMeibo), i2).Value), Shokuin(NumZu).dBirthday) = 0 Then
+                                    If DateDiff(DateInterval.Day, CDate2(dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday), dgvAccMeibo), i2).Value), Shokuin(NumZu).dBirthday) = 0 Then
 
                                         ' The matched row takes the picker's spelling of the name,
                                         ' spaces included.
-                                        dgvAccMeibo(GetColNum(CStr(0), dgvAccMeibo), i2).Value = Shokuin(NumZu).sName
+                                        dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColName), dgvAccMeibo), i2).Value = Shokuin(NumZu).sName
                                         If Shokuin(NumZu).dBirthday <> Nothing Then
-                                            dgvAccMeibo(GetColNum(CStr(1), dgvAccMeibo), i2).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
+                                            dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday), dgvAccMeibo), i2).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
                                         End If
                                         ' AndAlso binds tighter than OrElse, so either "○" or "〇"
                                         ' marks the qualification. When both Other(0) and Other(1)
                                         ' are marked, the CPA value wins.
                                         If Len(Shokuin(NumZu).Other(0)) > 0 AndAlso Shokuin(NumZu).Other(0) = "○" OrElse Shokuin(NumZu).Other(0) = "〇" Then
-                                            dgvAccMeibo(GetColNum(CStr(2), dgvAccMeibo), i2).Value = sCPA
+                                            dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo), i2).Value = sCPA
                                         ElseIf Len(Shokuin(NumZu).Other(1)) > 0 AndAlso Shokuin(NumZu).Other(1) = "○" OrElse Shokuin(NumZu).Other(1) = "〇" Then
-                                            dgvAccMeibo(GetColNum(CStr(2), dgvAccMeibo), i2).Value = s2ndAcc
+                                            dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo), i2).Value = s2ndAcc
                                         End If
 
                                         If CheckSomeNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
                                             ' Column "3" is written as True or False on every
                                             ' update, because CalNunzu subtracts the rows ticked
                                             ' there from the total.
-                                            dgvAccMeibo(GetColNum(CStr(3), dgvAccMeibo), i2).Value = True
+                                            dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), i2).Value = True
                                         Else
-                                            dgvAccMeibo(GetColNum(CStr(3), dgvAccMeibo), i2).Value = False
+                                            dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), i2).Value = False
                                         End If
 
                                         row = True
@@ -348,20 +348,20 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                     dgvAccMeibo.Rows.Add()
                                 End If
 
-                                dgvAccMeibo(GetColNum(CStr(0), dgvAccMeibo), LastRow).Value = Shokuin(NumZu).sName
+                                dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColName), dgvAccMeibo), LastRow).Value = Shokuin(NumZu).sName
                                 If Shokuin(NumZu).dBirthday <> Nothing Then
-                                    dgvAccMeibo(GetColNum(CStr(1), dgvAccMeibo), LastRow).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
+                                    dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday), dgvAccMeibo), LastRow).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
                                 End If
                                 If Len(Shokuin(NumZu).Other(0)) > 0 AndAlso Shokuin(NumZu).Other(0) = "○" OrElse Shokuin(NumZu).Other(0) = "〇" Then
-                                    dgvAccMeibo(GetColNum(CStr(2), dgvAccMeibo), LastRow).Value = sCPA
+                                    dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo), LastRow).Value = sCPA
                                 ElseIf Len(Shokuin(NumZu).Other(1)) > 0 AndAlso Shokuin(NumZu).Other(1) = "○" OrElse Shokuin(NumZu).Other(1) = "〇" Then
-                                    dgvAccMeibo(GetColNum(CStr(2), dgvAccMeibo), LastRow).Value = s2ndAcc
+                                    dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo), LastRow).Value = s2ndAcc
                                 End If
 
                                 If CheckSomeNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
-                                    dgvAccMeibo(GetColNum(CStr(3), dgvAccMeibo), LastRow).Value = True
+                                    dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), LastRow).Value = True
                                 Else
-                                    dgvAccMeibo(GetColNum(CStr(3), dgvAccMeibo), LastRow).Value = False
+                                    dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), LastRow).Value = False
                                 End If
                             End If
                         Next
@@ -374,15 +374,15 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                             SonotaShokuinName = Replace(SonotaShokuinName, " ", "")
                             For i2 = 0 To dgvOthersMeibo.RowCount - 1
 
-                                ShokuinName = Replace(dgvOthersMeibo(GetColNum(CStr(4), dgvOthersMeibo), i2).Value, "　", " ")
+                                ShokuinName = Replace(dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColName), dgvOthersMeibo), i2).Value, "　", " ")
                                 ShokuinName = Replace(ShokuinName, " ", "")
 
                                 If ShokuinName = SonotaShokuinName Then
-                                    If DateDiff(DateInterval.Day, CDate2(dgvOthersMeibo(GetColNum(CStr(5), dgvOthersMeibo), i2).Value), Shokuin(NumZu).dBirthday) = 0 Then
+                                    If DateDiff(DateInterval.Day, CDate2(dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColBirthday), dgvOthersMeibo), i2).Value), Shokuin(NumZu).dBirthday) = 0 Then
 
-                                        dgvOthersMeibo(GetColNum(CStr(4), dgvOthersMeibo), i2).Value = Shokuin(NumZu).sName
+                                        dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColName), dgvOthersMeibo), i2).Value = Shokuin(NumZu).sName
                                         If Shokuin(NumZu).dBirthday <> Nothing Then
-                                            dgvOthersMeibo(GetColNum(CStr(5), dgvOthersMeibo), i2).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
+                                            dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColBirthday), dgvOthersMeibo), i2).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
                                         End If
                                         ' Bunrui(2) accepts only "○", unlike the Other() checks,
                                         ' which also accept "〇".
@@ -390,29 +390,29 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                             ' Ticks are only ever set here and never cleared, so a
                                             ' tick already in the row survives an update even when
                                             ' the picker no longer marks it.
-                                            dgvOthersMeibo(GetColNum(CStr(6), dgvOthersMeibo), i2).Value = True
+                                            dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColYakuinCheck), dgvOthersMeibo), i2).Value = True
                                         End If
                                         If Len(Shokuin(NumZu).Other(2)) > 0 Then
                                             If Shokuin(NumZu).Other(2) = "○" OrElse Shokuin(NumZu).Other(2) = "〇" Then
-                                                dgvOthersMeibo(GetColNum(CStr(7), dgvOthersMeibo), i2).Value = True
+                                                dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColSyomuCheck), dgvOthersMeibo), i2).Value = True
                                             End If
                                         End If
 
                                         If Len(Shokuin(NumZu).Other(3)) > 0 Then
                                             If Shokuin(NumZu).Other(3) = "○" OrElse Shokuin(NumZu).Other(3) = "〇" Then
-                                                dgvOthersMeibo(GetColNum(CStr(8), dgvOthersMeibo), i2).Value = True
+                                                dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColKeiriCheck), dgvOthersMeibo), i2).Value = True
                                             End If
                                         End If
 
                                         If Len(Shokuin(NumZu).Other(4)) > 0 Then
                                             If Shokuin(NumZu).Other(4) = "○" OrElse Shokuin(NumZu).Other(4) = "〇" Then
-                                                dgvOthersMeibo(GetColNum(CStr(9), dgvOthersMeibo), i2).Value = True
+                                                dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColEigyoCheck), dgvOthersMeibo), i2).Value = True
                                             End If
                                         End If
 
                                         If Len(Shokuin(NumZu).Other(5)) > 0 Then
                                             If Shokuin(NumZu).Other(5) = "○" OrElse Shokuin(NumZu).Other(5) = "〇" Then
-                                                dgvOthersMeibo(GetColNum(CStr(10), dgvOthersMeibo), i2).Value = True
+                                                dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColOthersCheck), dgvOthersMeibo), i2).Value = True
                                             End If
                                         End If
 
@@ -427,34 +427,34 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                     dgvOthersMeibo.Rows.Add()
                                 End If
 
-                                dgvOthersMeibo(GetColNum(CStr(4), dgvOthersMeibo), LastRow).Value = Shokuin(NumZu).sName
+                                dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColName), dgvOthersMeibo), LastRow).Value = Shokuin(NumZu).sName
                                 If Shokuin(NumZu).dBirthday <> Nothing Then
-                                    dgvOthersMeibo(GetColNum(CStr(5), dgvOthersMeibo), LastRow).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
+                                    dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColBirthday), dgvOthersMeibo), LastRow).Value = ConvertToDateFromNumShort(CStr(Shokuin(NumZu).dBirthday))
                                 End If
                                 If Shokuin(NumZu).Bunrui(2) = "○" Then
-                                    dgvOthersMeibo(GetColNum(CStr(6), dgvOthersMeibo), LastRow).Value = True
+                                    dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColYakuinCheck), dgvOthersMeibo), LastRow).Value = True
                                 End If
                                 If Len(Shokuin(NumZu).Other(2)) > 0 Then
                                     If Shokuin(NumZu).Other(2) = "○" OrElse Shokuin(NumZu).Other(2) = "〇" Then
-                                        dgvOthersMeibo(GetColNum(CStr(7), dgvOthersMeibo), LastRow).Value = True
+                                        dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColSyomuCheck), dgvOthersMeibo), LastRow).Value = True
                                     End If
                                 End If
 
                                 If Len(Shokuin(NumZu).Other(3)) > 0 Then
                                     If Shokuin(NumZu).Other(3) = "○" OrElse Shokuin(NumZu).Other(3) = "〇" Then
-                                        dgvOthersMeibo(GetColNum(CStr(8), dgvOthersMeibo), LastRow).Value = True
+                                        dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColKeiriCheck), dgvOthersMeibo), LastRow).Value = True
                                     End If
                                 End If
 
                                 If Len(Shokuin(NumZu).Other(4)) > 0 Then
                                     If Shokuin(NumZu).Other(4) = "○" OrElse Shokuin(NumZu).Other(4) = "〇" Then
-                                        dgvOthersMeibo(GetColNum(CStr(9), dgvOthersMeibo), LastRow).Value = True
+                                        dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColEigyoCheck), dgvOthersMeibo), LastRow).Value = True
                                     End If
                                 End If
 
                                 If Len(Shokuin(NumZu).Other(5)) > 0 Then
                                     If Shokuin(NumZu).Other(5) = "○" OrElse Shokuin(NumZu).Other(5) = "〇" Then
-                                        dgvOthersMeibo(GetColNum(CStr(10), dgvOthersMeibo), LastRow).Value = True
+                                        dgvOthersMeibo(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColOthersCheck), dgvOthersMeibo), LastRow).Value = True
                                     End If
                                 End If
                             End If

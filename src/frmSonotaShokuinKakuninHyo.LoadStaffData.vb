@@ -93,17 +93,17 @@ ReConnectionDB:
                                     ' Columns are found by their names, the digit strings "4" to
                                     ' "10", not by position.
                                     Select Case dgvOthersMeibo.Columns(i).Name
-                                        Case CStr(4)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColName)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_OthersName).Value) Then
                                                 .Value = CStr(rsShokuin.Fields(tFld_OthersName).Value)
                                             End If
-                                        Case CStr(5)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColBirthday)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_OthersBirthday).Value) Then
                                                 If IsDate2(rsShokuin.Fields(tFld_OthersBirthday).Value) Then
                                                     .Value = ConvertToDateFromNumShort(rsShokuin.Fields(tFld_OthersBirthday).Value)
                                                 End If
                                             End If
-                                        Case CStr(6)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColYakuinCheck)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_YakuinCheck).Value) Then
                                                 If IsNumeric(rsShokuin.Fields(tFld_YakuinCheck).Value) Then
                                                     ' A flag is shown as checked only when the field
@@ -120,7 +120,7 @@ ReConnectionDB:
                                             Else
                                                 .Value = False
                                             End If
-                                        Case CStr(7)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColSyomuCheck)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_SyomuCheck).Value) Then
                                                 If IsNumeric(rsShokuin.Fields(tFld_SyomuCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_SyomuCheck).Value) = 1 Then
@@ -134,7 +134,7 @@ ReConnectionDB:
                                             Else
                                                 .Value = False
                                             End If
-                                        Case CStr(8)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColKeiriCheck)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_KeiriCheck).Value) Then
                                                 If IsNumeric(rsShokuin.Fields(tFld_KeiriCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_KeiriCheck).Value) = 1 Then
@@ -148,7 +148,7 @@ ReConnectionDB:
                                             Else
                                                 .Value = False
                                             End If
-                                        Case CStr(9)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColEigyoCheck)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_EigyoCheck).Value) Then
                                                 If IsNumeric(rsShokuin.Fields(tFld_EigyoCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_EigyoCheck).Value) = 1 Then
@@ -162,7 +162,7 @@ ReConnectionDB:
                                             Else
                                                 .Value = False
                                             End If
-                                        Case CStr(10)
+                                        Case CStr(SonotaSyokuinMeiboColCode.ColOthersCheck)
                                             If Not IsDBNull(rsShokuin.Fields(tFld_OthersCheck).Value) Then
                                                 If IsNumeric(rsShokuin.Fields(tFld_OthersCheck).Value) Then
                                                     If CInt(rsShokuin.Fields(tFld_OthersCheck).Value) = 1 Then
@@ -271,8 +271,8 @@ LoadExit:
                                 ' Matches on both name and birth date. A person with no valid
                                 ' birth date keeps the default DateTime.MinValue and so matches
                                 ' any row with the same name.
-                                If SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).sName = CStr(dgvAccMeibo.Item(GetColNum(CStr(0), dgvAccMeibo), jcnt).Value) _
-                                    And (ConvertToDateFromNumShort(SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).dBirthday) = ConvertToDateFromNumShort(CStr(dgvAccMeibo.Item(GetColNum(CStr(1), dgvAccMeibo), jcnt).Value)) OrElse SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).dBirthday = DateTime.MinValue) Then
+                                If SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).sName = CStr(dgvAccMeibo.Item(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColName), dgvAccMeibo), jcnt).Value) _
+                                    And (ConvertToDateFromNumShort(SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).dBirthday) = ConvertToDateFromNumShort(CStr(dgvAccMeibo.Item(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColBirthday), dgvAccMeibo), jcnt).Value)) OrElse SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).dBirthday = DateTime.MinValue) Then
                                     SonotaSyokuinRec(0).LoadSyokuinRec(idx - 1).bTarget = True
                                 End If
                             Next
@@ -301,8 +301,8 @@ LoadExit:
                             SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).bTarget = False
 
                             For jcnt = 0 To dgvOthersMeibo.RowCount - 1
-                                If SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).sName = CStr(dgvOthersMeibo.Item(GetColNum(CStr(4), dgvOthersMeibo), jcnt).Value) _
-                                    And (ConvertToDateFromNumShort(SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).dBirthday) = ConvertToDateFromNumShort(CStr(dgvOthersMeibo.Item(GetColNum(CStr(5), dgvOthersMeibo), jcnt).Value)) OrElse SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).dBirthday = DateTime.MinValue) Then
+                                If SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).sName = CStr(dgvOthersMeibo.Item(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColName), dgvOthersMeibo), jcnt).Value) _
+                                    And (ConvertToDateFromNumShort(SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).dBirthday) = ConvertToDateFromNumShort(CStr(dgvOthersMeibo.Item(GetColNum(CStr(SonotaSyokuinMeiboColCode.ColBirthday), dgvOthersMeibo), jcnt).Value)) OrElse SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).dBirthday = DateTime.MinValue) Then
                                     SonotaSyokuinRec(1).LoadSyokuinRec(idx - 1).bTarget = True
                                 End If
                             Next
