@@ -348,13 +348,13 @@ Partial Public Class frmYakuNameIchiran
                             ' text a spreadsheet can take. A ticked box becomes "○", and gender
                             ' codes 1 and 2 become 男 and 女, while anything else is left blank.
                             Select Case .Columns(j).Name                                        '列の名前で判定
-                                Case CStr(0)                                                    '削除
+                                Case CStr(YakuCol.Print)                                                    '削除
                                     If sCellValue <> "" AndAlso CBool(sCellValue) Then
                                         sRet = sRet & "○" & vbTab
                                     Else
                                         sRet = sRet & vbTab
                                     End If
-                                Case CStr(3)                                                    '性別
+                                Case CStr(YakuCol.Seibetu)                                                    '性別
                                     If IsNumeric(sCellValue) Then
                                         If CInt(sCellValue) = 1 Then
                                             sRet = sRet & "男" & vbTab
@@ -491,7 +491,7 @@ Partial Public Class frmYakuNameIchiran
                             sCellValue = Replace(sCellValue, """""", """")
                         End If
                         Select Case .Columns(FirstColNum + j).Name '貼付処理を行っている列名で判定
-                            Case CStr(0)                                                            '削除
+                            Case CStr(YakuCol.Print)                                                            '削除
                                 ' Any text at all, including the "○" written by copy, ticks the
                                 ' box, and only an empty cell clears it. This lets a copied block
                                 ' paste back unchanged.
@@ -500,7 +500,7 @@ Partial Public Class frmYakuNameIchiran
                                 Else
                                     dgvYakuNameIchiranData(FirstColNum + j, FirstRowNum + i).Value = False
                                 End If
-                            Case CStr(3)                                                            '性別
+                            Case CStr(YakuCol.Seibetu)                                                            '性別
                                 ' Matching is by contained text and 男 is checked first, so text
                                 ' holding both characters becomes 1. Text with neither becomes 0,
                                 ' the blank entry.
@@ -511,12 +511,12 @@ Partial Public Class frmYakuNameIchiran
                                 Else
                                     dgvYakuNameIchiranData(FirstColNum + j, FirstRowNum + i).Value = 0
                                 End If
-                            Case CStr(8)
+                            Case CStr(YakuCol.ZipCode)
                                 ' The zip code is stored formatted, and the same formatted value
                                 ' is used to fill the column named "6" on the same row, which is
                                 ' found by name and not by position.
                                 dgvYakuNameIchiranData(FirstColNum + j, FirstRowNum + i).Value = FormatZipCode(sCellValue)        '郵便番号編集
-                                SetZipCodeToAddress(FormatZipCode(sCellValue), GetColNum(CStr(6), dgvYakuNameIchiranData), FirstRowNum + i)
+                                SetZipCodeToAddress(FormatZipCode(sCellValue), GetColNum(CStr(YakuCol.Address), dgvYakuNameIchiranData), FirstRowNum + i)
                             Case Else
                                 dgvYakuNameIchiranData(FirstColNum + j, FirstRowNum + i).Value = sCellValue
                         End Select
@@ -575,9 +575,9 @@ Partial Public Class frmYakuNameIchiran
                 Select Case dgvYakuNameIchiranData.Columns(cell.ColumnIndex).Name              '値を入れる列の名前で判定
                     ' Each kind of cell goes back to its blank state: an unticked box, the 0
                     ' gender entry, or an empty string.
-                    Case CStr(0)                                                                '削除
+                    Case CStr(YakuCol.Print)                                                                '削除
                         cell.Value = False
-                    Case CStr(3)                                                                '性別
+                    Case CStr(YakuCol.Seibetu)                                                                '性別
                         cell.Value = 0
                     Case Else
                         cell.Value = String.Empty
