@@ -510,11 +510,11 @@ Partial Public Class frmYakuNameIchiran
                         End If
                     End If
 
-                    chkShinki.Checked = LoadCheckState(adoRs, CStr(tFld_Shinki))
+                    chkShinki.Checked = LoadCheckState(adoRs, tFld_Shinki)
 
-                    chkKoshin.Checked = LoadCheckState(adoRs, CStr(tFld_Koshin))
+                    chkKoshin.Checked = LoadCheckState(adoRs, tFld_Koshin)
 
-                    chkTsuika.Checked = LoadCheckState(adoRs, CStr(tFld_Tsuika))
+                    chkTsuika.Checked = LoadCheckState(adoRs, tFld_Tsuika)
 
                     adoRs.MoveNext()
 
