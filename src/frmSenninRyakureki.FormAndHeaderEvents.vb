@@ -15,7 +15,7 @@ Partial Public Class frmSenninRyakureki
         End Set
     End Property
 
-    Private Sub frmSeninRyakureki_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSenninRyakureki_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' While bLoad is set, text changes do not mark the data as edited and Resize does not
             ' reposition the sheet.
@@ -116,7 +116,7 @@ Partial Public Class frmSenninRyakureki
         End Try
     End Sub
 
-    Private Sub frmSeninRyakureki_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmSenninRyakureki_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim rtn As Windows.Forms.DialogResult
 
         ' Pending cell edits are committed first so bEdit reflects them before the check.
@@ -140,12 +140,12 @@ Partial Public Class frmSenninRyakureki
     ''' This scroll position is what the Resize handler restores after switching AutoScroll off and
     ''' on again.
     ''' </summary>
-    Private Sub frmSeninRyakureki_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
+    Private Sub frmSenninRyakureki_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         'リサイズ開始時のスクロール位置を記録
         CurrentPoint = pnlBase.AutoScrollPosition
     End Sub
 
-    Private Sub frmSeninRyakureki_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub frmSenninRyakureki_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         'ウインドウサイズ変更時にシートポジション再設定
         Try
             '最小化の場合は抜ける
