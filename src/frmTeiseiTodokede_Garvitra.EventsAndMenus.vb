@@ -52,7 +52,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
             SetViewFuncStatus()
             SetPageEditFuncStatus()
             For i As Integer = 1 To 3
-                SetPanleFuncStatus(chkSubmitCheck(i))
+                SetPanelFuncStatus(chkSubmitCheck(i))
             Next
 
             '届出日の印刷設定を取得
@@ -121,7 +121,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
     End Function
 
     Private Sub chkSubmitCheck_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkSubmitCheck1.CheckedChanged, chkSubmitCheck2.CheckedChanged, chkSubmitCheck3.CheckedChanged
-        SetPanleFuncStatus(CType(sender, CheckBox))
+        SetPanelFuncStatus(CType(sender, CheckBox))
         If bLoad = False And bShow = False Then bEdit = True
     End Sub
 
@@ -158,7 +158,7 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         If e.KeyCode = Keys.Delete Then dgvDelete()
     End Sub
 
-    Private Sub SetPanleFuncStatus(ByVal chk As CheckBox)
+    Private Sub SetPanelFuncStatus(ByVal chk As CheckBox)
         Dim ctlCollection() As Control
         Dim myStyleBody As New DataGridViewCellStyle
         Dim myStyleHead As New DataGridViewCellStyle
