@@ -172,7 +172,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
     ''' <summary>
     ''' 人数の計算
     ''' </summary>
-    Private Sub CalNunzu(ByVal btnNum As Integer)
+    Private Sub CalcNinzu(ByVal btnNum As Integer)
         Dim NumZu As Integer
         Dim i As Integer
         Dim i2 As Integer
@@ -324,7 +324,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
 
                                         If CheckSomeNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
                                             ' Column "3" is written as True or False on every
-                                            ' update, because CalNunzu subtracts the rows ticked
+                                            ' update, because CalcNinzu subtracts the rows ticked
                                             ' there from the total.
                                             dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), i2).Value = True
                                         Else

@@ -465,7 +465,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Try
             btn = CType(sender, Button)
             ' Both buttons share this handler and pass their Tag to tell the two grids apart.
-            CalNunzu(btn.Tag)
+            CalcNinzu(btn.Tag)
         Catch ex As Exception
             Cursor.Current = Cursors.Default
         End Try
