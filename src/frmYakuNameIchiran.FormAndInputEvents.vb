@@ -275,7 +275,7 @@ Partial Public Class frmYakuNameIchiran
 #Region "イベント"
 
     '中身の変更
-    Private Sub rdoBotton_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoDoboku.CheckedChanged, rdoKen.CheckedChanged
+    Private Sub rdoButton_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rdoDoboku.CheckedChanged, rdoKen.CheckedChanged
         If Not bLoad Then
             bEdit = True
         End If
