@@ -28,7 +28,7 @@ Module mdlTeiseiTodokedesho
 
         Try
 
-            Dim daihyouForm As New frmTeiseiTodokede_Garvitra
+            Dim frmTeiseiTodokede As New frmTeiseiTodokede_Garvitra
             Dim ColNumMax As Integer
             Dim ColNum() As Integer
 
@@ -40,7 +40,7 @@ Module mdlTeiseiTodokedesho
             ColNum(1) = TodokedeJikoColCode.ColYoshikiNum
             ColNum(2) = TodokedeJikoColCode.ColTeiseiNaiyo
 
-            With daihyouForm
+            With frmTeiseiTodokede
 
                 .Text = PaperName
                 .Name = "frmTeiseiTodokedesho"
@@ -50,7 +50,7 @@ Module mdlTeiseiTodokedesho
                 .StartPosition = FormStartPosition.CenterScreen
                 .ShowDialog()
                 ' ShowDialog forms are not disposed on close, so the form is disposed here.
-                If Not daihyouForm Is Nothing Then
+                If Not frmTeiseiTodokede Is Nothing Then
                     .Dispose()
                 End If
 
