@@ -114,23 +114,23 @@ Module mdlTeiseiTodokede_Garvitra
 		Try
 			
 			
-			Dim sColWidth As Integer
-			sColWidth = 0
+			Dim iColWidth As Integer
+			iColWidth = 0
 			
 			Select Case ColCode
 
 				Case TeiseiTodokedeColCode.ColTodokedeJiko '届出事項
-					sColWidth = TeiseiTodokedeColWidth.ColTodokedeJikoWidth
+					iColWidth = TeiseiTodokedeColWidth.ColTodokedeJikoWidth
 					
 				Case TeiseiTodokedeColCode.ColYoshiki '様式番号
-                    sColWidth = TeiseiTodokedeColWidth.ColYoshikiWidth
+                    iColWidth = TeiseiTodokedeColWidth.ColYoshikiWidth
 
 				Case TeiseiTodokedeColCode.ColNaiyo '訂正の内容
-					sColWidth = TeiseiTodokedeColWidth.ColNaiyoWidth
+					iColWidth = TeiseiTodokedeColWidth.ColNaiyoWidth
 				
 			End Select
 			
-			GetTeiseiTodokedeColWidth = sColWidth
+			GetTeiseiTodokedeColWidth = iColWidth
 			
 		Catch excep As Exception
 			GetTeiseiTodokedeColWidth = 0
