@@ -386,7 +386,6 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim jCol As Integer
         Dim DelRows As Integer
         Dim bRowDataAllDelete As Boolean
-        Dim bSaveOK As Boolean
         Dim strOneCellData As String
         Dim lngRes As Long
         Dim DataFileID As Double

@@ -12,7 +12,6 @@ Partial Public Class frmSonotaShokuinKakuninHyo
     Private Function SaveSonotaSyokuinDataSonota() As Boolean
         Dim i As Integer
         Dim k As Integer
-        Dim cnt As Long
         Dim vItem As String
         Dim lngRes As Long
         Dim varEdit As DialogResult
@@ -342,7 +341,6 @@ Partial Public Class frmSonotaShokuinKakuninHyo
         Dim dataFileID As Double
         Dim rs As Recordset
         Dim sSQL As String
-        Dim VItem As Object
 
         Try
             bForceFinish = False
