@@ -21,11 +21,8 @@ Partial Public Class frmYakuNameIchiran
 
         Dim NewData As Boolean              ' データ新規フラグ
         Dim RecCount As Integer
-        Dim i As Integer
-        Dim r As Integer
         Dim lngRecCnt2 As Integer
 
-        Dim tgtTable As String
         Dim TScnt As Long
         Dim datafileid As Double
         Dim LockCode As Long
@@ -199,11 +196,9 @@ Partial Public Class frmYakuNameIchiran
 
         Dim NewData As Boolean              ' データ新規フラグ
         Dim RecCount As Integer
-        Dim i As Integer
         Dim r As Integer
         Dim lngRecCnt2 As Integer
 
-        Dim tgtTable As String
         Dim TScnt As Long
         Dim datafileid As Double
         Dim LockCode As Long
@@ -506,7 +501,6 @@ Partial Public Class frmYakuNameIchiran
     '-------------------------------------------------------------------------------
     Private Sub LoadShokuinRecData()
 
-        Dim cnt As Integer
         Dim i As Integer
         Dim LastGyou As Integer
         Dim sName As String
