@@ -584,7 +584,7 @@ Partial Public Class frmGijutsuShokuinIchiran
                     End If
 
                     '頁・通番は技術職員名簿での位置
-                    If CheckSomeNameGmeibo(ReturnRec(i).sName, ReturnRec(i).dBirthday, iGmRow, iGmPage) Then
+                    If CheckSameNameGmeibo(ReturnRec(i).sName, ReturnRec(i).dBirthday, iGmRow, iGmPage) Then
                         .Item(CStr(colDgvPage), iRow).Value = iGmPage + 1
                         .Item(CStr(colDgvNo), iRow).Value = iGmRow + 1
                     End If

@@ -322,7 +322,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                             dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo), i2).Value = s2ndAcc
                                         End If
 
-                                        If CheckSomeNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
+                                        If CheckSameNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
                                             ' Column "3" is written as True or False on every
                                             ' update, because CalcNinzu subtracts the rows ticked
                                             ' there from the total.
@@ -358,7 +358,7 @@ Partial Public Class frmSonotaShokuinKakuninHyo
                                     dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColQualification), dgvAccMeibo), LastRow).Value = s2ndAcc
                                 End If
 
-                                If CheckSomeNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
+                                If CheckSameNameGmeibo(Shokuin(NumZu).sName, Shokuin(NumZu).dBirthday) Then
                                     dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), LastRow).Value = True
                                 Else
                                     dgvAccMeibo(GetColNum(CStr(KeiriShikakuHoyuuMeiboColCode.ColIsGijutsusya), dgvAccMeibo), LastRow).Value = False

@@ -159,7 +159,7 @@ Module mdlShokuin
     End Function
 
     'G建設業許可申請書--技術者一覧表（様式第８号の３）
-    Public Function CheckSomeNameGmeibo(ByVal sName As String, ByVal dBirthday As Date) As Boolean
+    Public Function CheckSameNameGmeibo(ByVal sName As String, ByVal dBirthday As Date) As Boolean
         Dim iii As Integer
         Dim jjj As Integer
         Dim flg As Boolean
@@ -213,11 +213,11 @@ Module mdlShokuin
 
 
 exit_function:
-            CheckSomeNameGmeibo = flg
+            CheckSameNameGmeibo = flg
             Exit Function
         Catch ex As Exception
             ' Any error, such as page data that is not yet set, is reported as no match.
-            CheckSomeNameGmeibo = False
+            CheckSameNameGmeibo = False
             Exit Function
         End Try
     End Function
@@ -225,7 +225,7 @@ exit_function:
     ''' Uses the same name and birth-date rule as the overload above, but deleted rows are not
     ''' skipped. Row and Page are set only when True is returned.
     ''' </summary>
-    Public Function CheckSomeNameGmeibo(ByVal sName As String, ByVal dBirthday As Date, ByRef Row As Integer, ByRef Page As Integer) As Boolean
+    Public Function CheckSameNameGmeibo(ByVal sName As String, ByVal dBirthday As Date, ByRef Row As Integer, ByRef Page As Integer) As Boolean
         Dim iii As Integer
         Dim jjj As Integer
         Dim flg As Boolean
