@@ -49,7 +49,7 @@ Module mdlJitsumuMoshitate
 
         Try
 
-            Dim daihyouForm As New frmJitsumuMoshitate
+            Dim frmMoshitate As New frmJitsumuMoshitate
             Dim ColNumMax As Integer
             Dim ColNum() As Integer
 
@@ -70,7 +70,7 @@ Module mdlJitsumuMoshitate
             ColNum(9) = JitsumuKeikenColCode.ColCorpName
             ColNum(10) = JitsumuKeikenColCode.ColJitsumuDetail
 
-            With daihyouForm
+            With frmMoshitate
 
                 ' Title, customer ID and column codes are set before ShowDialog so the form
                 ' already holds them when it loads.
@@ -81,7 +81,7 @@ Module mdlJitsumuMoshitate
                 .ShowDialog()
                 ' A form shown with ShowDialog is not disposed when closed, so it is disposed here
                 ' after the dialog returns.
-                If Not daihyouForm Is Nothing Then
+                If Not frmMoshitate Is Nothing Then
                     .Dispose()
                 End If
 
