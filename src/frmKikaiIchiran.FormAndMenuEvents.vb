@@ -169,10 +169,12 @@ Partial Public Class frmKikaiIchiran
             End If
             bLoad = False
         Catch ex As Exception
-            ' Any load error is shown. Resetting bLoad here keeps edit tracking and resizing
-            ' working afterwards.
+            ' Any load error is shown and closes the form without saving, so a half-loaded list
+            ' never replaces the stored one.
             bLoad = False
             MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 

@@ -141,4 +141,22 @@ Public Class DataLayerTests
         End Using
     End Sub
 
+    ' A paper whose load fails (prefcustom.dat damaged) shows the failure and closes, so no
+    ' half-loaded paper stays open to be saved over the stored rows.
+    <Theory>
+    <InlineData(7, 27)>
+    Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
+        Assert.True(StartTests.LoadSampleWorkFile())
+        Using env As New TestEnv()
+            File.WriteAllBytes(Path.Combine(env.DataFolder, conDBPrefCustom), Enumerable.Repeat(CByte(&H5A), 4096).ToArray())
+            Dim drv As New PaperDriver()
+            Try
+                drv.Run(Sub() OpenPaper(PaperNo, PrefCode, 1), 8)
+            Catch ex As Xunit.Sdk.EmptyException
+            End Try
+            Assert.NotEmpty(drv.Unexpected)
+            Assert.DoesNotContain("timed out", drv.Unexpected)
+        End Using
+    End Sub
+
 End Class
