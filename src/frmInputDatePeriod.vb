@@ -469,13 +469,13 @@ Public Class frmInputDatePeriod
         ' mDate2 each time.
         Static bShown As Boolean
 
-        ' mbLoad is cleared before ShowDate runs. So the list selections made inside ShowDate
-        ' already run the era handlers, and a change of the start list also runs AutoCalcPeriod.
-        mbLoad = False
+        ' mbLoad is cleared after ShowDate runs, so the list selections made inside ShowDate do
+        ' not run the era handlers, and AutoCalcPeriod does not replace the given end date.
         If bShown = False Then
             ShowDate()
             bShown = True
         End If
+        mbLoad = False
 
     End Sub
 

@@ -50,6 +50,17 @@ Public Class FormTests
         Assert.Equal("R05/04/01", ChangeJpDateShort(sDate))
     End Sub
 
+    ' The period dialog with the automatic period on (変更届出書's business year) shows the given
+    ' end date, also when the start lies in an earlier era than 令和; OK returns both as given.
+    <Fact>
+    Public Sub InputDatePeriodKeepsTheGivenEndDate()
+        Dim sDate1 As String = ""
+        Dim sDate2 As String = ""
+        Call New PaperDriver().On(Of frmInputDatePeriod)(Sub(d) d.btnOK.PerformClick()).Run(
+            Sub() SelectDatePeriod("H30/04/01～R01/09/30", sDate1, sDate2, True))
+        Assert.Equal({"H30/04/01", "R01/09/30"}, {ChangeJpDateShort(sDate1), ChangeJpDateShort(sDate2)})
+    End Sub
+
     ' The staff pick that opens unticked (青森, 2001) ticks the flagged records, also when a record
     ' with no name comes first and is left out of the list.
     <Fact>
