@@ -263,11 +263,11 @@ Partial Public Class frmKakuninSofuH25
 		
 		If rdoEditShuEigyosho.Checked = True Then
 			' CurrentPage is 1-based, while the stored pages are 0-based.
-			Call SaveEditingShuEigyoshoData(CurrentPage - 1)
+			If SaveEditingShuEigyoshoData(CurrentPage - 1) = False Then Return False
 		Else
 			' With no branch selected, no branch edits are copied from the form.
 			If lstJuEigyosho.SelectedIndex >= 0 Then
-				Call SaveEditingJuEigyoshoData(lstJuEigyosho.SelectedIndex, CurrentPage - 1)
+				If SaveEditingJuEigyoshoData(lstJuEigyosho.SelectedIndex, CurrentPage - 1) = False Then Return False
 			End If
 		End If
 		

@@ -460,7 +460,7 @@ Partial Public Class frmKakuninSofuH26
         blnRtn = True
 
         '表示している内容をバッファにセットする
-        SaveEditingEigyoshoData()
+        If SaveEditingEigyoshoData() = False Then Return False
 
         ' Both database saves run even if the first fails, so one part can be saved without the
         ' other. bEdit is cleared and SaveRegFlag runs only when both succeed.
