@@ -28,7 +28,8 @@ Partial Public Class frmGijutsuShokuinIchiran
     Private Sub frmGijutsuShokuinIchiran_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' bLoad stops TextChanged from setting bEdit while the fields are filled in. It is
-            ' also cleared in Catch so a failed load does not leave editing suppressed.
+            ' also cleared in Catch, where a failed load is shown and closes the form without
+            ' saving, so a half-loaded list never replaces the stored one.
             bLoad = True
             bEdit = False
             PressKey = 0
@@ -111,6 +112,8 @@ Partial Public Class frmGijutsuShokuinIchiran
         Catch ex As Exception
             bLoad = False
             MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 #End Region

@@ -145,6 +145,7 @@ Public Class DataLayerTests
     ' half-loaded paper stays open to be saved over the stored rows.
     <Theory>
     <InlineData(7, 27)>
+    <InlineData(10302, 103)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
