@@ -147,6 +147,7 @@ Public Class DataLayerTests
     <InlineData(7, 27)>
     <InlineData(10302, 103)>
     <InlineData(1, 27)>
+    <InlineData(2, 27)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
