@@ -104,12 +104,15 @@ Partial Public Class frmJitsumuMeibo
                 If bRes = True Then Call AddShokuin()
             End If
 
-            ' With no rows this throws; the catch clears bLoad and shows the error.
+            ' With no rows this throws; the catch clears bLoad, shows the error and closes the
+            ' form without saving.
             dgvJitsumuMeiboData.CurrentCell = dgvJitsumuMeiboData(0, 0)
 
         Catch ex As Exception
             bLoad = False
             MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 #End Region

@@ -148,6 +148,7 @@ Public Class DataLayerTests
     <InlineData(10302, 103)>
     <InlineData(1, 27)>
     <InlineData(2, 27)>
+    <InlineData(4500, 45)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
