@@ -135,10 +135,12 @@ Partial Public Class frmKanriJukoMeibo
             '初期フォーカス
             dgvKanriJukoData.CurrentCell = Nothing
         Catch ex As System.Exception
-            ' Clears the load flag on failure as well, because Resize does nothing while bLoad
-            ' stays True.
+            ' Any load error is shown and closes the form without saving, so a half-loaded roster
+            ' never replaces the stored one.
             bLoad = False
             MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 

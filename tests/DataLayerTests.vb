@@ -149,6 +149,7 @@ Public Class DataLayerTests
     <InlineData(1, 27)>
     <InlineData(2, 27)>
     <InlineData(4500, 45)>
+    <InlineData(6, 27)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
