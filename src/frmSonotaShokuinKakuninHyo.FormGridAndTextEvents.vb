@@ -138,9 +138,12 @@ Partial Public Class frmSonotaShokuinKakuninHyo
             bLoad = False
 
         Catch ex As Exception
-            ' Reset the flag on failure too; otherwise Resize would never reposition the sheet.
+            ' Any load error is shown and closes the form without saving, so half-loaded lists
+            ' never replace the stored ones.
             bLoad = False
             MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
             Exit Sub
         End Try
 
