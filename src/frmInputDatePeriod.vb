@@ -1774,6 +1774,12 @@ Public Class frmInputDatePeriod
                 Exit Sub
             End If
 
+            ' With no start date to count from (boxes empty, or a day the month lacks), the end
+            ' date is left as it is.
+            If GetInputDate(0) = Nothing Then
+                Exit Sub
+            End If
+
             ' mbShow keeps each digit written below from triggering txtDate_Changed and its focus
             ' move.
             mbShow = True

@@ -50,8 +50,8 @@ Public Class FormTests
         Assert.Equal("R05/04/01", ChangeJpDateShort(sDate))
     End Sub
 
-    ' The period dialog with the automatic period on (変更届出書's business year) shows the given
-    ' end date, also when the start lies in an earlier era than 令和; OK returns both as given.
+    ' The period dialog with the automatic period on (訂正届出書's 事業年度) keeps the given end date:
+    ' also when the start lies in an earlier era than 令和, and when an era is picked before any start.
     <Fact>
     Public Sub InputDatePeriodKeepsTheGivenEndDate()
         Dim sDate1 As String = ""
@@ -59,6 +59,13 @@ Public Class FormTests
         Call New PaperDriver().On(Of frmInputDatePeriod)(Sub(d) d.btnOK.PerformClick()).Run(
             Sub() SelectDatePeriod("H30/04/01～R01/09/30", sDate1, sDate2, True))
         Assert.Equal({"H30/04/01", "R01/09/30"}, {ChangeJpDateShort(sDate1), ChangeJpDateShort(sDate2)})
+        ' An era picked for a start not yet entered leaves the end date empty.
+        Call New PaperDriver().On(Of frmInputDatePeriod)(
+            Sub(d)
+                d.lstNengo1.SelectedIndex = 1
+                d.btnOK.PerformClick()
+            End Sub).Run(Sub() SelectDatePeriod("", sDate1, sDate2, True))
+        Assert.Equal({"", ""}, {sDate1, sDate2})
     End Sub
 
     ' The staff pick that opens unticked (青森, 2001) ticks the flagged records, also when a record
