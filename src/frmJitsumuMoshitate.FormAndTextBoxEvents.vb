@@ -116,10 +116,12 @@ Partial Public Class frmJitsumuMoshitate
             txtSubmitDate.SelectAll()   'すべて選択
 
         Catch ex As Exception
-            ' Cleared on failure too, otherwise Resize and edit tracking would stay off for the
-            ' life of the form.
+            ' Any load error is shown and closes the form without saving, so half-loaded pages
+            ' never replace the stored ones.
             bLoad = False   '失敗
             MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
