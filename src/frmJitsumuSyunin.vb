@@ -139,6 +139,8 @@ Public Class frmJitsumuSyunin
         Catch ex As Exception
             bLoad = False
             MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
