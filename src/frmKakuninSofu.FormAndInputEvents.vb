@@ -186,11 +186,13 @@ Partial Public Class frmKakuninSofu
             Me.splContBase.Panel2.AutoScrollPosition = New Point(0, 0)
 
         Catch ex As Exception
-            ' On any error the rest of initialization is skipped and a message is shown. bLoad is
-            ' still cleared so that resizing and edit tracking work.
+            ' On any error the rest of initialization is skipped, a message is shown and the form
+            ' closes without saving, so half-loaded offices never replace the stored ones.
             bLoad = False
             MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
                     "初期化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         Finally
         End Try
     End Sub

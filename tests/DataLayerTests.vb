@@ -152,6 +152,7 @@ Public Class DataLayerTests
     <InlineData(6, 27)>
     <InlineData(2001, 2)>
     <InlineData(2702, 27)>
+    <InlineData(5, 27)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
