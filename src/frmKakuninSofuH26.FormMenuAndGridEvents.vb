@@ -126,6 +126,8 @@ Partial Public Class frmKakuninSofuH26
             bLoad = False
             MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
                     "初期化", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
 
     End Sub
