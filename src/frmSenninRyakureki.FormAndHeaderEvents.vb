@@ -109,10 +109,12 @@ Partial Public Class frmSenninRyakureki
             cboName.SelectAll()
 
         Catch ex As Exception
-            ' On any failure the flag is cleared anyway, so later edits and resizes are not
-            ' blocked.
+            ' Any load error is shown and closes the form without saving, so half-loaded pages
+            ' never replace the stored ones.
             bLoad = False
             MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 

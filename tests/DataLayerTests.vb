@@ -154,6 +154,7 @@ Public Class DataLayerTests
     <InlineData(2702, 27)>
     <InlineData(5, 27)>
     <InlineData(4, 27)>
+    <InlineData(1205, 12)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
