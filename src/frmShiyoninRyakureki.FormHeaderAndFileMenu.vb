@@ -123,10 +123,12 @@ Partial Public Class frmShiyoninRyakureki
             Call Me.cboName.SelectAll()
 
         Catch ex As System.Exception
-            ' Clearing bLoad on failure keeps Resize and the change handlers from staying
-            ' suppressed.
+            ' Any load error is shown and closes the form without saving, so half-loaded pages
+            ' never replace the stored ones.
             bLoad = False
             MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            bEdit = False
+            Me.Close()
 
         End Try
     End Sub
