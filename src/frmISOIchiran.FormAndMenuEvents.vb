@@ -146,6 +146,8 @@ Partial Public Class frmISOIchiran
         Catch ex As Exception
             bLoad = False
             MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 #End Region
