@@ -100,6 +100,8 @@ Partial Public Class frmShokaiIchiran
         Catch ex As Exception
             bLoad = False
             MessageBox.Show("データの読込中にエラーが発生しました。　" & ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 

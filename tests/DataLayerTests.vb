@@ -157,6 +157,7 @@ Public Class DataLayerTests
     <InlineData(1205, 12)>
     <InlineData(4200, 42)>
     <InlineData(10501, 105)>
+    <InlineData(1001, 10)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
