@@ -191,6 +191,8 @@ Partial Public Class frmNensyo
             'Err申請書マスタロード失敗
             MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
                         "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 
