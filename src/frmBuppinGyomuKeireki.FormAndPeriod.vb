@@ -123,11 +123,13 @@ Partial Public Class frmBuppinGyomuKeireki
 
         Catch exp As System.Exception
 
-            ' bLoad is cleared even on failure so later edits are still tracked for the close
-            ' prompt.
+            ' Any load error is shown and closes the form without saving, so a half-loaded list
+            ' never replaces the stored one.
             bLoad = False
             MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & exp.Message, _
                         "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
 
     End Sub

@@ -158,6 +158,7 @@ Public Class DataLayerTests
     <InlineData(4200, 42)>
     <InlineData(10501, 105)>
     <InlineData(1001, 10)>
+    <InlineData(1206, 12)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
