@@ -198,6 +198,8 @@ Partial Public Class frmShinkoTekiyo
             bLoad = False
             MessageBox.Show("画面の初期化中にエラーが発生しました。　" & vbCrLf & ex.Message, _
                         "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
 
         End Try
     End Sub

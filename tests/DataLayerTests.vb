@@ -159,6 +159,7 @@ Public Class DataLayerTests
     <InlineData(10501, 105)>
     <InlineData(1001, 10)>
     <InlineData(1206, 12)>
+    <InlineData(10, 109)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
