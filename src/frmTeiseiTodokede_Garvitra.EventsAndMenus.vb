@@ -66,6 +66,8 @@ Partial Public Class frmTeiseiTodokede_Garvitra
         Catch ex As Exception
             bLoad = False
             MessageBox.Show(ex.Message, "データ読込", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            bEdit = False
+            Me.Close()
         End Try
     End Sub
 

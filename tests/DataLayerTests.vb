@@ -160,6 +160,7 @@ Public Class DataLayerTests
     <InlineData(1001, 10)>
     <InlineData(1206, 12)>
     <InlineData(10, 109)>
+    <InlineData(10602, 106)>
     Public Sub PaperWithAFailedLoadCloses(ByVal PaperNo As Integer, ByVal PrefCode As Integer)
         Assert.True(StartTests.LoadSampleWorkFile())
         Using env As New TestEnv()
