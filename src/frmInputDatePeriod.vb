@@ -1776,7 +1776,8 @@ Public Class frmInputDatePeriod
 
             ' With no start date to count from (boxes empty, or a day the month lacks), the end
             ' date is left as it is.
-            If GetInputDate(0) = Nothing Then
+            d1 = GetInputDate(0)
+            If d1 = Nothing Then
                 Exit Sub
             End If
 
@@ -1786,7 +1787,7 @@ Public Class frmInputDatePeriod
             ' The end date is one year after the start, less one day. For example, 2023-04-01
             ' gives 2024-03-31. A start of 2024-02-29 gives 2025-02-27, because AddYears lands on
             ' Feb 28 in a non-leap year.
-            d1 = GetInputDate(0).AddYears(1).AddDays(-1)
+            d1 = d1.AddYears(1).AddDays(-1)
             strNengo = GetNengo(d1, False)
 
             '入力日付から積極的に暦選択する
